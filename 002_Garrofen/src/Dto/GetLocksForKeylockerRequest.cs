@@ -1,0 +1,5 @@
+using ServiceStack;
+
+namespace Garrofen.Dto
+{
+}

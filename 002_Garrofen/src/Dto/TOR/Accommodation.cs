@@ -1,0 +1,14 @@
+using Garrofen.DTO.TOR;
+using Newtonsoft.Json;
+using Newtonsoft.Json.Converters;
+
+namespace Garrofen.Dto.TOR
+{
+    public class Accommodation    {
+        /// <summary>
+        /// Wraps the rentalUnits array from the platform response.
+        /// </summary>
+        [JsonProperty("rentalUnits")]
+        public RentalUnit[] RentalUnits { get; set; }
+    }
+}

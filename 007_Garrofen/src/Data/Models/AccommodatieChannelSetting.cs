@@ -1,0 +1,5 @@
+using Garrofen.Data.Interfaces;
+
+namespace Garrofen.Data.Models
+{
+}

@@ -1,0 +1,15 @@
+namespace Garrofen.Data.Models
+{
+	/// <summary>
+	/// Of accommodation is available
+	/// </summary>
+	public enum AccommodationAvailability
+	{
+		/// <summary>
+		/// None means availability is not known.
+		/// </summary>
+		None,
+		Available,
+		NotAvailable
+	}
+}

@@ -1,0 +1,79 @@
+using Garrofen.Data.Interfaces;
+using System;
+using System.Collections.Generic;
+
+namespace Garrofen.Data.Models
+{
+    public class Arrangement : IBusinessEntity, IDatumtijdLaatstGewijzigd, IIsDeleted
+    {
+        /// <summary>
+        /// Child lists start empty for new packages.
+        /// </summary>
+        public Arrangement()
+        {
+            ArrangementAccommodaties = new List<ArrangementAccommodaties>();
+            ArrangementAfbeelding = new List<ArrangementAfbeelding>();
+            ArrangementExtraKosten = new List<ArrangementExtraKosten>();
+            ArrangementLand = new List<ArrangementLand>();
+            ReserveringRegels = new List<ReserveringRegel>();
+        }
+
+        public int? ParkID { get; set; }
+
+        /// <summary>
+        /// Een optionele externe ID voor deze entiteit
+        /// </summary>
+        public string ExternID { get; set; }
+
+        public int ID { get; set; }
+
+        public string Naam { get; set; }
+
+        public Guid? Guid { get; set; }
+
+        public int? AantalPersonen { get; set; }
+
+        public DateTime? DatumtijdLaatstGewijzigd { get; set; }
+
+        public DateTime? IsDeleted { get; set; }
+        /// <summary>
+        /// TimeStamp has no Timestamp attribute here, unlike Actie.
+        /// </summary>
+        public byte[] TimeStamp { get; set; }
+        public int Actiefdagen { get; set; }
+        public decimal PrijsArrangement { get; set; }
+        public int? MinAantalNachten { get; set; }
+        public int? MaxAantalNachten { get; set; }
+        public PriceType PriceType { get; set; }
+        public bool IsAccommodationIncluded { get; set; }
+        /// <summary>
+        /// Booking period and arrival period are separate windows. Both are meant to hold for the
+        /// package to apply.
+        /// </summary>
+        public DateTime BoekVanaf { get; set; }
+        public DateTime BoekTotEnMet { get; set; }
+        public DateTime AankomstVanaf { get; set; }
+        public DateTime AankomstTotEnMet { get; set; }
+        public decimal KortingHuur { get; set; }
+        /// <summary>
+        /// When set, the package is tied to this rateplan ID.
+        /// </summary>
+        public int? VerplichtRateplan { get; set; }
+        public string ShowOnArrangementPage { get; set; }
+        public bool NeedsConfirmationFromGuest { get; set; }
+        public bool ShowOnBookingPage { get; set; }
+
+        public virtual IList<ArrangementAccommodaties> ArrangementAccommodaties { get; set; }
+        public virtual IList<ArrangementAfbeelding> ArrangementAfbeelding { get; set; }
+        public virtual IList<ArrangementExtraKosten> ArrangementExtraKosten { get; set; }
+        public virtual IList<ArrangementLand> ArrangementLand { get; set; }
+        public virtual IList<ReserveringRegel> ReserveringRegels { get; set; }
+
+        public override string ToString()
+        {
+            // Example result: "Weekend | 1-3-2024 0:00:00 - 31-3-2024 0:00:00". The format follows
+            // the current culture.
+            return $"{Naam} | {AankomstVanaf} - {AankomstTotEnMet}";
+        }
+    }
+}

@@ -1,0 +1,24 @@
+using System;
+
+namespace Garrofen.Data.Models
+{
+	/// <summary>
+	/// Welk type bed is er in de ruimte.
+	/// </summary>
+	public enum BedType
+	{
+		/// <summary>
+		/// The numbers are fixed codes, not an order; stored values keep their meaning only while
+		/// each number stays the same.
+		/// </summary>
+		Standard=0,
+        Double=249 ,
+        FutonMat=200,
+        ExtralargeDouble=58,
+        LargeDouble=86,
+        SofaBed=102,
+        Twin=113,
+        Single=203,
+        Bunk=4001
+    }
+}

@@ -1,0 +1,15 @@
+namespace Garrofen.Data.Models
+{
+	/// <summary>
+	/// Prices syncronistation type
+	/// </summary>
+	public enum ChannelPriceType
+	{
+		/// <summary>
+		/// None means prices are not synced.
+		/// </summary>
+		None,
+		PerNight,
+		PerPeriod,
+	}
+}

@@ -1,0 +1,12 @@
+namespace Garrofen.Data.Models
+{
+	/// <summary>
+	/// Values are stored as numbers, so keep each number as it is.
+	/// </summary>
+	public enum GeneratedDocumentStatus
+	{
+		Pending = 0,
+		Success = 1,
+		Failed = 2
+	}
+}

@@ -1,0 +1,36 @@
+using System;
+
+namespace Garrofen.Data.Models
+{
+	/// <summary>
+	/// Soort regel in de reservering (wordt dus echt op het scherm gewijzigd en in de database bewaard).
+	/// </summary>
+	public enum RegelSoort
+	{
+		/// <summary>
+		/// Vrije tekst regel ingevoerd bij reservering.
+		/// </summary>
+		Tekst,
+		/// <summary>
+		/// Kost per eenheid.
+		/// </summary>
+		Accommodatie,
+		/// <summary>
+		/// Object falls between Accommodatie and Kosten in the numbering, so the order here is
+		/// fixed.
+		/// </summary>
+		Object,
+		/// <summary>
+		/// Kosten die gekocht kunnen worden.
+		/// </summary>
+		Kosten,
+		/// <summary>
+		/// Bij importeren van TEV soms wordt een arrangement meegestuurd.
+		/// </summary>
+		Arrangement,
+		/// <summary>
+		/// Enkelvoudig objectje, maar inhoudende meerdere accommodaties en objecten.
+		/// </summary>
+		AccommodatieSamengesteld,
+	}
+}

@@ -1,0 +1,32 @@
+namespace Garrofen.Data.Models
+{
+	/// <summary>
+	/// Aktuele status op de reservering wat nu de reservering bestatut.
+	/// Of zich nog in een draft stat bevindt, meegeweven is of actie.
+	/// </summary>
+	public enum ReserveringStatus
+	{
+		/// <summary>
+		/// The numbers are explicit so that stored statuses keep their meaning; add new ones after
+		/// 17.
+		/// </summary>
+		Reservering = 0,
+		Bevestiging = 1,
+		Factuur = 2,
+		Annulering = 3,
+		Blokkering = 4,
+		Fout = 5,
+		ZonderAccommodatie = 6,
+		Gedownload = 7,
+		GeannuleerdeFactuur = 8,
+		AanvullendeOrder = 9,
+		AanvullendeFactuur = 10,
+		EindAfrekening = 11,
+		Creditering = 12,
+		GecrediteerdeFactuur = 13,
+		AnnuleringFactuur = 14,
+		VerzamelFactuur = 15,
+		DeelFactuur = 16,
+		CreditVerzamelFactuur = 17,
+	}
+}

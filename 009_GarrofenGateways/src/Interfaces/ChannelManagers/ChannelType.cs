@@ -1,0 +1,29 @@
+using System.ComponentModel;
+using System.ComponentModel.DataAnnotations;
+
+namespace Garrofen.Gateways.Interfaces.ChannelManagers
+{
+    public enum ChannelType
+    {
+        /// <summary>
+        /// Value 0 is the default, so an unset channel type reads as Invalid.
+        /// </summary>
+        [Description("Onbekend"), Display(Name = "Onbekend")]
+        Invalid = 0,
+        [Description("Booking.com"), Display(Name = "Booking.com")]
+        BookingCom = 1,
+        [Description("SmartHotel"), Display(Name = "SmartHotel")]
+        SmartHotel = 2,
+        [Description("Cubilis"), Display(Name = "Cubilis")]
+        Cubilis = 3,
+        /// <summary>
+        /// Member name and display name differ: Tor displays as Travelbase.
+        /// </summary>
+        [Description("Travelbase"), Display(Name = "Travelbase")]
+        Tor = 4,
+        [Description("Airbnb"), Display(Name = "Airbnb")]
+        Airbnb = 5,
+        [Description("Belvilla"), Display(Name = "Belvilla")]
+        Belvilla = 6
+    }
+}

@@ -1,0 +1,20 @@
+namespace Garrofen.Gateways.Interfaces.StorageBlob
+{
+    public enum StorageBlobGatewayType
+    {
+        /// <summary>
+        /// Value 0 is the default, so an unset type reads as Invalid.
+        /// </summary>
+        Invalid = 0,
+        /// <summary>
+        /// Value 0 is Invalid.
+        /// </summary>
+        Reports = 1,
+        Reservations = 2,
+        Documents = 3,
+        Emails = 4,
+        Angular = 5,
+        Bookkeeping = 6,
+        Content = 7
+    }
+}

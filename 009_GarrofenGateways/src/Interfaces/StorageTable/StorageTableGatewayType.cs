@@ -1,0 +1,14 @@
+namespace Garrofen.Gateways.Interfaces.StorageTable
+{
+    public enum StorageTableGatewayType
+    {
+        /// <summary>
+        /// Value 0 is the default, so an unset type reads as Invalid.
+        /// </summary>
+        Invalid = 0,
+        Account = 1,
+        BookingComReservation = 2,
+        ContentChanges = 3,
+        ContentChangesArchive = 4
+    }
+}

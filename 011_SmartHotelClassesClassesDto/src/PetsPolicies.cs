@@ -1,0 +1,14 @@
+using System.Xml.Serialization;
+
+namespace SmartHotelClasses.Classes.Dto
+{
+    /// <summary>
+    /// Holds one PetsPolicy element.
+    /// </summary>
+    [XmlRoot(ElementName = "PetsPolicies")]
+    public class PetsPolicies
+    {
+        [XmlElement(ElementName = "PetsPolicy")]
+        public PetsPolicy PetsPolicy { get; set; }
+    }
+}

@@ -1,0 +1,51 @@
+Partial Class frmInstellingen
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents txtVrijveld4Naam As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblVrijveld4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVrijveld3Naam As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblVrijveld3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVrijveld2Naam As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblVrijveld2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVrijveld1Naam As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblVrijveld1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GroupControl4 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtMijnSnelStartWachtwoord As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl13 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl14 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMijnSnelStartGebruikersnaam As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblSeniorVanaf As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblTm3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtSenior As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl35 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tabNuvopos As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents grpInstellingen As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtNuvoposApiKey As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblNuvoposApiKey As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtNuvoposApiUrl As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl29 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkBedragenVerzamelen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents txtTextRegel As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl56 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl57 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbKostenNuvoposOverig As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents cmbKostenNuvoposHoog As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents cmbKostenNuvoposLaag As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents cmbKostenNuvoposGeen As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents LabelControl61 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl60 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl58 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtGrootboekVooruitbetalingen As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl59 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtPercentageVooruitbetalingen As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents tabSmartHotel As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GroupControl5 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtSmartHotelHotelcode As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl64 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtSmartHotelWachtwoord As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtSmartHotelAgentSine As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl62 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelAgentSineWhiteLabel As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtSmartHotelUrl As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl65 As DevExpress.XtraEditors.LabelControl
+End Class

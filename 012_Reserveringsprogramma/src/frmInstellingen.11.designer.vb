@@ -1,0 +1,50 @@
+Partial Class frmInstellingen
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents GroupControl6 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LabelControl66 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtKeyplanPassword As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl72 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtKeyplayUsername As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl73 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkKeyplanSynchroniseren As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents txtKeyplanCompanyID As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl67 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbBlokkeringCash As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents chkBerekendeProvisieIsExBtw As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents txtOmzetgroepOverig As DevExpress.XtraEditors.TokenEdit
+    Friend WithEvents txtOmzetgroepHoog As DevExpress.XtraEditors.TokenEdit
+    Friend WithEvents txtOmzetgroepLaag As DevExpress.XtraEditors.TokenEdit
+    Friend WithEvents txtOmzetgroepGeen As DevExpress.XtraEditors.TokenEdit
+    Friend WithEvents LabelControl68 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents Panel1LayoutControl1ConvertedLayout As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem1 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem4 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem5 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem9 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutConverter1 As DevExpress.XtraLayout.Converter.LayoutConverter
+    Friend WithEvents tabKeyplan As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents CashRegisterSplitTicketsPerTravelerCheckBox As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents CashRegisterTicketsToNewInvoiceCheckBox As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents NuvoposExportOnCheckinCheckbox As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents NuvoposImportOnCheckoutCheckBox As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkKeyplanV2 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkRateplanRequired As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents tabEigenaren As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabWebhoteliers As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GroupControl7 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LabelControl37 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtWebhotelierPassword As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl54 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtWebhotelierUsername As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl55 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtWebhotelierPropertyCode As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents chkWebhotelierVoorraadNaarPms As DevExpress.XtraEditors.CheckEdit
+End Class

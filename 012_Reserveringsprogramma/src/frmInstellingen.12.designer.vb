@@ -1,0 +1,55 @@
+Partial Class frmInstellingen
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents tabExact As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents grpExact As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LabelControl30 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbBlokkeringExact As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LabelControl40 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents CheckEdit2 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents txtClientSecret As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl41 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl46 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtClientID As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtDivision As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl47 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtEmailLogin As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl48 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkCubilisVerwerkCancellations As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkCubilisVerwerkModifications As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl49 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtTemplateText As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents LabelControl51 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbCashRegisterBetalingen As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents tabVeltetro As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GroupControl9 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents lblBetriebskennzeichen As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtBetriebskennzeichen As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblGemeindeNummer As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblKennwort As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtKennwort As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblBenutzername As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtBenutzername As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblMCNummer As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMCNummer As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtGemeindeNummer As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents txtRekeningVerkoopExact As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl63 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtDagboekVerkoopExact As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl69 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl70 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents ComboBoxEdit4 As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents tabCatControl As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GroupControl10 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtCatUrl As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl74 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtCatRelationApiKey As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl75 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tabFacility2 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GroupControl11 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtFacility2Password As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl76 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtFacility2Username As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl77 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtHousekeeping5 As DevExpress.XtraEditors.TextEdit
+End Class

@@ -1,0 +1,53 @@
+Partial Class frmInstellingen
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents txtvrij2 As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents LabelControl95 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtvrij1 As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents OmschrijvingenPanel As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents chkArrangementKeuze As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents ColorPickEigenaar As DevExpress.XtraEditors.ColorPickEdit
+    Friend WithEvents LabelControl100 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbOptieDatum As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmbOptieVoorNa As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl101 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl102 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtOptiePeriode As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents txtBic As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl104 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtIban As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl103 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl105 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents ComboBoxEdit6 As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents chkCatOnlineSync As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl106 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbCatCardType As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents tabStEnD As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GroupControl13 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents cmbTemplates As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl109 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtStEnDPassword As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl107 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtStEnDUsername As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl108 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents MemoEdit1 As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents LabelControl111 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbIdentifierTypes As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl110 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents SimpleButton3 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton4 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblJongerenJaar As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl113 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtJongeren As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblJongeren As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtStenDUrl As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl112 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkPayonArrival As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents txtApiKey As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl114 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl115 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtPrefixFactuurnummer As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl116 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl117 As DevExpress.XtraEditors.LabelControl
+End Class

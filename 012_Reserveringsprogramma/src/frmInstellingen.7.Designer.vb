@@ -1,0 +1,53 @@
+Partial Class frmInstellingen
+	Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents frmInstellingen_Fill_Panel As Panel
+    Friend WithEvents tabInstellingen As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPage1 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents XtraTabPage2 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabTalen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents XtraTabPage6 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtVolgendFactuurnummer As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVolgendreserveringsnummer As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbBtwTarief As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkBtwPlichtig As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkPrijzen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents GroupControl2 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents GroupControl1 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents picLogo As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents btnLeegmaken As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnKiesLogo As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtVrijveld5 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl11 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVrijveld4 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl10 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVrijveld3 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl9 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVrijveld2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl8 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVrijveld1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl7 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtPostcodePlaats As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl6 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtAdres As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtNaam As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl12 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents gridControlLanden As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewLanden As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents tabBtwTarieven As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPage9 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents XtraTabPage10 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents PanelPercentages As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents LabelControl15 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl17 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVanaf As DevExpress.XtraEditors.DateEdit
+	Friend WithEvents LabelControl16 As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents btnOk As DevExpress.XtraEditors.SimpleButton
+	Friend WithEvents btnAnnuleren As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents KortingPanel As Panel
+End Class

@@ -1,0 +1,52 @@
+Partial Class frmInstellingen
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents txtHuidigPercentage As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents txtPercentageVanaf As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents txtAanbetalingsperiode As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents txtVertrektijd As DevExpress.XtraEditors.TimeEdit
+    Friend WithEvents txtAankomsttijd As DevExpress.XtraEditors.TimeEdit
+    Friend WithEvents LabelControl23 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl22 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl21 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl20 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl19 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl18 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtAanbetalingspercentage As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents tabSnelStart As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents gpSnelStart As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents btnSelectAdmi As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtSnelStartWachtwoord As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl25 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl26 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtSnelStartGebruiker As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtAdministratie As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl27 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtServer As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl28 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkJetOfSQL As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents lblGrootboekOmschrijving As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl24 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbGrootboekrekeningen As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents DxErrorProvider1 As DevExpress.XtraEditors.DXErrorProvider.DXErrorProvider
+    Friend WithEvents cmbBetalingDatum As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmbBetalingVoorNa As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl31 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl32 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtBetalingPeriode As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents cmbAanbetalingDatum As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmbAanbetalingVoorNa As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents tabYob As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GroupControl3 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtCashWachtwoord As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl33 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl34 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtCashEmail As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCashRelatie As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl36 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblEigenarenHeader As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbBtwTariefEigenaren As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents lblBtwtariefEigenaren As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents StandaloneBarDockControl3 As DevExpress.XtraBars.StandaloneBarDockControl
+    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
+End Class

@@ -1,0 +1,55 @@
+Partial Class frmInstellingen
+    Inherits DevExpress.XtraEditors.XtraForm
+
+    Friend WithEvents BarButtonItem2 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem3 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarDockControl4 As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents ComboBoxEdit1 As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl38 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl39 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtGrootboekEindafrekening As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblGrootboekProvisie As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblUrlAlgemeneVoorwaarden As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents TextEdit5 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents ComboBoxEdit2 As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents lblAanvullendeFactuurdatum As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkBerekenProvisieInEx As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl43 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblGrootboekProvisieBedrag As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtCashAdministratie As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblYobAdministratie As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl44 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl45 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents CheckEdit1 As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents tabLanden As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents UsrLanden1 As usrLanden
+    Friend WithEvents lblAanbetalingsbedrag As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtAanbetalingsbedrag As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents LabelControl42 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbFacturenVanaf As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents lblVolwassenJaar As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblKindJaar As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblTm2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblBabyJaar As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblTm1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtKindJaren As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtBabyJaren As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblKind As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblBaby As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtDagboekVerkoop As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtRekeningVerkoop As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl50 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tabCubilis As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GrpCubilisInstellingen As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtCubilisWachtwoord As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtCubilisGebruiker As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl53 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl52 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkCubilis As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents lblPrijsType As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents ComboBoxEdit3 As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents tabReserveringen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents gpVrijveldNamen As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtVrijveld5Naam As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents lblVrijveld5 As DevExpress.XtraEditors.LabelControl
+End Class

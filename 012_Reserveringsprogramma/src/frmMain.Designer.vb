@@ -1,0 +1,51 @@
+Partial Class frmMain
+    Inherits DevExpress.XtraBars.Ribbon.RibbonForm
+
+    Friend WithEvents Form1_Fill_Panel As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents NavBarControl1 As DevExpress.XtraNavBar.NavBarControl
+    Friend WithEvents grpStamgegevens As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents grpReserveringen As DevExpress.XtraNavBar.NavBarGroup
+    Friend WithEvents NavBarGroupControlContainer2 As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents NavBarGroupControlContainer1 As DevExpress.XtraNavBar.NavBarGroupControlContainer
+    Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents btnBestand As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuGaNaarReserveringen As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuOpties As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuHelp As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarButtonItem5 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuBeeld As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuLinks As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuBoven As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuInstellingen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuStijl As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents BarCheckItem1 As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents mnuInhoud As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuHelpTutorials As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuHelpZoeken As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents treeReserveringen As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents treeStamgegevens As DevExpress.XtraTreeList.TreeList
+    Friend WithEvents TreeListColumn1 As DevExpress.XtraTreeList.Columns.TreeListColumn
+    Friend WithEvents RepositoryItemImageComboBox1 As DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox
+    Friend WithEvents RepositoryItemImageEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemImageEdit
+    Friend WithEvents mnuRapporten As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuKlanten As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuAdressenlijst As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuReserveringen As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuAlleReserveringen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuOpenstaandeReserveringen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuOpenstaandMetBetaling As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuOpenstaandZonderBetaling As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuNietGefactureerdeReserveringen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuFacturen As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents mnuAlleFacturen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuOpenstaandeFacturen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuVervallenFacturen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem6 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem18 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnubtnNieuw As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents mnuNieuw As DevExpress.XtraBars.PopupMenu
+    Friend WithEvents btnNieuwKlant As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnNieuwAccommodatie As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnNieuwReservering As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnNieuwKosten As DevExpress.XtraBars.BarButtonItem
+End Class

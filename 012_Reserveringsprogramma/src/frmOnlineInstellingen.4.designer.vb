@@ -1,0 +1,4 @@
+Partial Class frmOnlineInstellingen
+    Inherits DevExpress.XtraEditors.XtraForm
+
+End Class

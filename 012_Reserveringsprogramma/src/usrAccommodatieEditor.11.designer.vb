@@ -1,0 +1,53 @@
+Partial Class usrAccommodatieEditor
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    Friend WithEvents txtHotek As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl43 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl45 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtHcontrolMarginDeparture As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl44 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtTapKeyMargingArrival As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl46 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtSlagbomen As DevExpress.XtraEditors.TokenEdit
+    Friend WithEvents tabAirbnb As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LabelControl47 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl48 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkAirbnbIsPercentage As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents txtAirbnbPrijsverhogenMet As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl49 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents btnListings As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents txtAirbnbRoomid As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents SimpleButton4 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton3 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents SimpleButton5 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents tabBedTypes As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GridControlBedtypes As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewBedtypes As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents chkUitgeschakeld As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl50 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkHotekDoors As DevExpress.XtraEditors.CheckedComboBoxEdit
+    Friend WithEvents BarButtonItem2 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents chkHControlSendPhone As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl51 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkHcontrolSendPlates As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents TileView1 As DevExpress.XtraGrid.Views.Tile.TileView
+    Friend WithEvents colOrderNumber As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colId As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents LayoutViewColumn1 As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colAccommodatie As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colAfbeelding As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colNaam As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colBeschrijving As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colAccommodatieRecord As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colValidateWhenSaving As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colIsLoaded As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colIsNew As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colIsDirty As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colTableName As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colProviderName As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colNullExceptionMessage As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colInvalidTypeExceptionMessage As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents colLengthExceptionMessage As DevExpress.XtraGrid.Columns.TileViewColumn
+    Friend WithEvents tabKamers As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents btnAddRoom As DevExpress.XtraEditors.SimpleButton
+End Class

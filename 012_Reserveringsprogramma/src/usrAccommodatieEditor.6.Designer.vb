@@ -1,0 +1,52 @@
+Partial Class usrAccommodatieEditor
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    Friend WithEvents pnlMain As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents GroupAccommodatie As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtNaam As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelNaam As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GroupMemo As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents tabOmschrijvingen As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPage1 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtOmschrijving As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelOmschrijving As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMemo As System.Windows.Forms.RichTextBox
+    Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
+    Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents OmschrijvingenPanel As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents XtraTabControl1 As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tabPrijzen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabKenmerken As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabAfbeeldingen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabOnline As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GridControl1 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents AccommodatieAfbeeldingBindingSource As System.Windows.Forms.BindingSource
+    Friend WithEvents RepositoryItemPictureEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemPictureEdit
+    Friend WithEvents RepositoryItemImageEdit1 As DevExpress.XtraEditors.Repository.RepositoryItemImageEdit
+    Friend WithEvents tabLandOnline As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tabLandOnlineOmschrijving As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents BarButtonItem1 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents PanelOnlineOmschrijving As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents OnlineOmschrijving As usrAccommodatieText
+    Friend WithEvents Bar1 As DevExpress.XtraBars.Bar
+    Friend WithEvents StandaloneBarDockControl2 As DevExpress.XtraBars.StandaloneBarDockControl
+    Friend WithEvents btnAfbeeldingToevoegen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnAfbeeldingVerwijderen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnAfbeeldingWijzigen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents tabIcal As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tabTalen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabMemo As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LabelControl5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMaxAantalPersonen As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents lblMinaantalPersonen As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMinAantalPersonen As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents chkOnlineTonen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl6 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblGrootboekOmschrijving As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DxErrorProvider1 As DevExpress.XtraEditors.DXErrorProvider.DXErrorProvider
+    Friend WithEvents tabSettings As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents lblKleur As DevExpress.XtraEditors.LabelControl
+End Class

@@ -1,0 +1,51 @@
+Partial Class usrAccommodatieEditor
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    Friend WithEvents LabelControl24 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtSocialDescription As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents txtSocialTitle As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl23 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents XtraTabPage5 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents btnUitvinken As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnAanvinken As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LabelControl25 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GridControlAccommodaties As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewAccommodaties As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents tabSeoLanden As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPage7 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents PanelControl1 As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents LabelControl26 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbLand As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents XtraTabPage8 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtHcontrolSecret As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl27 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtHcontrolEmailLogin As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl28 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtHcontrolPassword As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl29 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tabpageIcal As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents TokenEdit1 As DevExpress.XtraEditors.TokenEdit
+    Friend WithEvents cmbTorType As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl30 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl32 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl31 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtIcalUrl As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents tabLegionella As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LabelControl54 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtLegionellaApiKey As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl55 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtLocationId As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents tabWebhotelier As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LabelControl33 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbWebhoteliers As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents txtAdres As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents ComboBoxEdit1 As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl13 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtTorToeslag As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents tabAtLeisure As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents cmbAtlPrijstype As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl34 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl36 As DevExpress.XtraEditors.LabelControl
+End Class

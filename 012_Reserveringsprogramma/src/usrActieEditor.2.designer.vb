@@ -1,0 +1,50 @@
+Partial Class usrActieEditor
+	Inherits DevExpress.XtraEditors.XtraUserControl
+
+	Friend WithEvents gpActie As DevExpress.XtraEditors.GroupControl
+	Friend WithEvents txtNaam As DevExpress.XtraEditors.TextEdit
+	Friend WithEvents LabelNaam As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents XtraTabControl1 As DevExpress.XtraTab.XtraTabControl
+	Friend WithEvents XtraTabPage1 As DevExpress.XtraTab.XtraTabPage
+	Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtActieEinde As DevExpress.XtraEditors.DateEdit
+	Friend WithEvents LabelControl5 As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtActieStart As DevExpress.XtraEditors.DateEdit
+	Friend WithEvents GridControl1 As DevExpress.XtraGrid.GridControl
+	Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+	Friend WithEvents XtraTabPage3 As DevExpress.XtraTab.XtraTabPage
+	Friend WithEvents GridControl3 As DevExpress.XtraGrid.GridControl
+	Friend WithEvents GridView3 As DevExpress.XtraGrid.Views.Grid.GridView
+	Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtAankomstTotEnMet As DevExpress.XtraEditors.DateEdit
+	Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtAankomstVanaf As DevExpress.XtraEditors.DateEdit
+	Friend WithEvents XtraTabControl2 As DevExpress.XtraTab.XtraTabControl
+	Friend WithEvents XtraTabPage2 As DevExpress.XtraTab.XtraTabPage
+	Friend WithEvents XtraTabPage4 As DevExpress.XtraTab.XtraTabPage
+	Friend WithEvents txtPerPeriode As DevExpress.XtraEditors.CalcEdit
+	Friend WithEvents lblPerPeriode As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtWeekend As DevExpress.XtraEditors.CalcEdit
+	Friend WithEvents lblPerWeekend As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents chkVastePrijs As DevExpress.XtraEditors.CheckEdit
+	Friend WithEvents txtPercentage As DevExpress.XtraEditors.TextEdit
+	Friend WithEvents LabelControl11 As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtDagPrijs As DevExpress.XtraEditors.CalcEdit
+	Friend WithEvents LabelControl7 As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtKortWeekendPrijs As DevExpress.XtraEditors.CalcEdit
+	Friend WithEvents lblkortvr As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtMidWeekPrijs As DevExpress.XtraEditors.CalcEdit
+	Friend WithEvents lblPerMidweek As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtWeekPrijs As DevExpress.XtraEditors.CalcEdit
+	Friend WithEvents lblPerWeek As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtCouponcode As DevExpress.XtraEditors.TextEdit
+	Friend WithEvents chkCouponcode As DevExpress.XtraEditors.CheckEdit
+	Friend WithEvents txtLangeMidweek As DevExpress.XtraEditors.CalcEdit
+	Friend WithEvents lblPerLangMidweek As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents txtKortweekendZa As DevExpress.XtraEditors.CalcEdit
+	Friend WithEvents lblkortza As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents OmschrijvingPanel As DevExpress.XtraEditors.PanelControl
+	Friend WithEvents txtOmschrijving As DevExpress.XtraEditors.TextEdit
+	Friend WithEvents LabelControl13 As DevExpress.XtraEditors.LabelControl
+	Friend WithEvents tabOmschrijvingen As DevExpress.XtraTab.XtraTabControl
+End Class

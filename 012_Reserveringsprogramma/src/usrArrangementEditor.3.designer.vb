@@ -1,0 +1,49 @@
+Partial Class usrArrangementEditor
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    Friend WithEvents layoutViewField_colLengthExceptionMessage As DevExpress.XtraGrid.Views.Layout.LayoutViewField
+    Friend WithEvents LayoutViewCard1 As DevExpress.XtraGrid.Views.Layout.LayoutViewCard
+    Friend WithEvents XtraTabPage6 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents SchedulerStorage1 As DevExpress.XtraScheduler.SchedulerStorage
+    Friend WithEvents tabAccommodaties As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents btnUitvinken As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnAanvinken As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LabelControl7 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GridControlAccommodaties As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewAccommodaties As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents btnKostenUitvinken As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnKostenAanvinken As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GridControlExtraKosten As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewExtraKosten As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
+    Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents Bar1 As DevExpress.XtraBars.Bar
+    Friend WithEvents btnAfbeeldingToevoegen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnAfbeeldingVerwijderen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnAfbeeldingWijzigen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents txtKortingHuur As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblMaxAantalNachten As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMaxAantalNachten As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents lblMinAantalNachten As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtActieStart As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents txtAankomstTotEnMet As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LabelControl5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtActieEinde As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents txtAankomstVanaf As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LabelControl6 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMinAantalNachten As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents grpActief As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LabelControl8 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkAankomstdagen As DevExpress.XtraEditors.CheckedListBoxControl
+    Friend WithEvents LabelControl9 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbPrijstype As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents tabPrijzen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
+End Class

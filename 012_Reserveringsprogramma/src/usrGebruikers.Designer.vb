@@ -1,0 +1,81 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class usrGebruikers
+    Inherits Reserveringsprogramma.MasterSlaveControlGrid
+
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overloads Overrides Sub Dispose(ByVal disposing As Boolean)
+        If disposing Then
+            If (Me.components IsNot Nothing) Then
+                Me.Panel1.Controls.Clear()
+                Me.components.Dispose()
+            End If
+
+            Garrofen.ReserveringsProgramma.Controllers.GebruikerLijstController.InstanceGet.RemoveObserver(Me)
+            If _controller IsNot Nothing Then
+                _controller.Dispose()
+                _controller = Nothing
+            End If
+
+            If _control IsNot Nothing Then
+                _control.Dispose()
+                _control = Nothing
+            End If
+        End If
+        MyBase.Dispose(disposing)
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    'Vereist door de Windows Form-ontwerper
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.Panel1 = New DevExpress.XtraEditors.PanelControl()
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainer1.SuspendLayout()
+        CType(Me.pnlSlave, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlSlave.SuspendLayout()
+        CType(Me.Panel1_Fill_Panel, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Panel1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.Size = New System.Drawing.Size(967, 580)
+        '
+        'pnlSlave
+        '
+        Me.pnlSlave.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.pnlSlave.Controls.Add(Me.Panel1)
+        Me.pnlSlave.Size = New System.Drawing.Size(681, 580)
+        '
+        'Panel1_Fill_Panel
+        '
+        Me.Panel1_Fill_Panel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.Panel1_Fill_Panel.Size = New System.Drawing.Size(281, 580)
+        '
+        'Panel1
+        '
+        Me.Panel1.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(681, 580)
+        Me.Panel1.TabIndex = 4
+        '
+        'usrActies
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Name = "usrActies"
+        Me.Size = New System.Drawing.Size(967, 580)
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainer1.ResumeLayout(False)
+        CType(Me.pnlSlave, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlSlave.ResumeLayout(False)
+        CType(Me.Panel1_Fill_Panel, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Panel1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+    Friend WithEvents Panel1 As DevExpress.XtraEditors.PanelControl
+End Class

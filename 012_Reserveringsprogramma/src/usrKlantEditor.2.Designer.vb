@@ -1,0 +1,49 @@
+Partial Class usrKlantEditor
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents txtPostcode As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtContactpersoon As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtMemo As System.Windows.Forms.RichTextBox
+    Friend WithEvents txtFax As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtTelefoonMob As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtTelefoon As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtBtwnummer As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtNaamRekeninghouder As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtEmail As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents DxErrorProvider1 As DevExpress.XtraEditors.DXErrorProvider.DXErrorProvider
+    Friend WithEvents txtBankrekeningNummer As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmbTaal As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents gridHistorie As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewHistorie As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents cmbLand As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents txtBIC As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtIBAN As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtWachtwoord As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtProvisie As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents txtKortingEigenGebruik As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents txtDagenEigengebruik As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents txtEmail2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents pnlMainConvertedLayout As DevExpress.XtraLayout.LayoutControl
+    Friend WithEvents LayoutControlGroup1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents GroupControl1 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LabelControl17 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lblWachtwoord As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents lblProvisie As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LabelControl6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents tabMemo As DevExpress.XtraLayout.TabbedControlGroup
+    Friend WithEvents tabMemo2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem6 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents GroupControl3 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LabelControl18 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem14 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LabelControl11 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LabelControl10 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LabelControl13 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents gpPersoonsgegevens As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents lblTaal As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LabelControl8 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LabelControl7 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LabelControl2 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LabelControl3 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LabelControl1 As DevExpress.XtraLayout.LayoutControlItem
+End Class

@@ -1,0 +1,53 @@
+Partial Class usrKlantEditor
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents LayoutControlItem25 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem26 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup9 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem27 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem28 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem29 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem30 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem31 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem32 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem33 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem34 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem35 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem36 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem37 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem38 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem39 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem40 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlGroup2 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents GridControlAccommodaties As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewAccommodaties As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents tabAccommodaties As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem16 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtHuisnummer As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlItem41 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents LayoutControlItem42 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtHuisnummerToevoeging As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LayoutControlItem43 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtKlantnummer As DevExpress.XtraEditors.ButtonEdit
+    Friend WithEvents chkOmzetTonen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LayoutControlItem44 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents BehaviorManager1 As DevExpress.Utils.Behaviors.BehaviorManager
+    Friend WithEvents chkpersoonsgegevens As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LayoutControlItem45 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents BijlagenControl1 As BijlagenControl
+    Friend WithEvents LayoutControlGroup10 As DevExpress.XtraLayout.LayoutControlGroup
+    Friend WithEvents LayoutControlItem46 As DevExpress.XtraLayout.LayoutControlItem
+    Friend WithEvents txtStraat As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents txtVrijveld5 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtVrijveld4 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtVrijveld3 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtVrijveld2 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtVrijveld1 As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtPlaats As TitleCaseTextEdit
+    Friend WithEvents txtAdres As TitleCaseTextEdit
+    Friend WithEvents txtAdres2 As TitleCaseTextEdit
+    Friend WithEvents txtBedrijfsnaam As TitleCaseTextEdit
+    Friend WithEvents txtAanhef As TitleCaseTextEdit
+    Friend WithEvents txtAchternaam As TitleCaseTextEdit
+    Friend WithEvents txtVoornaam As TitleCaseTextEdit
+End Class

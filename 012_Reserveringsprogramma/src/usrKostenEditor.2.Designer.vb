@@ -1,0 +1,49 @@
+Partial Class usrKostenEditor
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents pnlMain As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents GroupControl1 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblPrijsInclusiefBtw As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtEenheid As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents tabOmschrijvingen As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPage1 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtCode As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkAltijdToevoegen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents cmbBtwPercentage As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents OmschrijvingPanel As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents txtOmschrijving As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl6 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents gridControlPrijzen As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewPrijzen As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents GroupControl4 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtMemo As System.Windows.Forms.RichTextBox
+    Friend WithEvents txtPrijsInclusief As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents cmbPrijsSoort As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents XtraTabControl1 As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tabPrijsinformatie As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabInstellingen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents chkTeruggaveBijAnnuleren As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkOnlineTeBoeken As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents tabPrijzen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents lblGrootboekOmschrijving As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents DxErrorProvider1 As DevExpress.XtraEditors.DXErrorProvider.DXErrorProvider
+    Friend WithEvents txtPrijsMax As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents chkMax As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents cmbPrijsMax As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents chkOmzetEigenaar As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkBijHuurTellen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkInclusief As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents lblAantalcorrectie As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtSpecificatiecode As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtAantalbepaling As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents cmbGrootboekrekeningen As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl7 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtBeschrijving As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents tabAfbeelding As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents btnAfbeeldingVerwijderen As DevExpress.XtraEditors.SimpleButton
+End Class

@@ -1,0 +1,49 @@
+Partial Class usrKostenEditor
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents btnAfbeeldingLaden As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents PictureEdit1 As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents chkProvisieBerekenen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl8 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tabKeyplan As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LabelControl9 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbKeyplanType As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents LabelControl10 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtRegelnummer As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl11 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents cmbInbegrepenBijHuur As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl13 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtKortingEigenaren As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents tabSmartHOTEL As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LabelControl12 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents lblXNachten As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtXNachten As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl14 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtVoorraad As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents chkVolgensAnnuleringsPercentage As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl15 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMaxAantal As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents chkTouroperatorProvisieBerekenen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents tabGeavanceerd As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents XtraTabControl2 As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPage2 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents XtraTabPage3 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents LabelControl16 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents btnUitvinken As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnAanvinken As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents lblGeselecteerdeRijen As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GridControl1 As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridView1 As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents cmbGroup As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmbPrijsMin As DevExpress.XtraEditors.LookUpEdit
+    Friend WithEvents txtPrijsMin As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents chkMin As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkCalculateFullperiod As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents chkKortingMeenemen As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents txtChannelID As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelControl17 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtAankomstTotEnMet As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LabelControl18 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtAankomstVanaf As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents chkCanSpecifyDate As DevExpress.XtraEditors.CheckEdit
+End Class

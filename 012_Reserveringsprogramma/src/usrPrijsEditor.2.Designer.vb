@@ -1,0 +1,4 @@
+Partial Class usrPrijsEditor
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+End Class

@@ -1,0 +1,79 @@
+Imports Garrofen.ReserveringsProgramma.Controllers
+
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
+Partial Class usrPrijzen
+    Inherits MasterSlaveControlGrid
+
+    <System.Diagnostics.DebuggerNonUserCode()>
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            My.Settings.frmAccNavHorizontal = SplitContainer1.Horizontal
+            PrijsLijstController.InstanceGet.RemoveObserver(Me)
+            If disposing Then
+                If Not (components Is Nothing) Then
+                    components.Dispose()
+                    _control.Dispose()
+                    _controller.Dispose()
+                End If
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    Private components As System.ComponentModel.IContainer
+
+    Friend WithEvents Panel1 As DevExpress.XtraEditors.PanelControl
+
+    <System.Diagnostics.DebuggerStepThrough()>
+    Private Sub InitializeComponent()
+        Me.Panel1 = New DevExpress.XtraEditors.PanelControl()
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SplitContainer1.SuspendLayout()
+        CType(Me.pnlSlave, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.pnlSlave.SuspendLayout()
+        CType(Me.Panel1_Fill_Panel, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.Panel1, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'SplitContainer1
+        '
+        Me.SplitContainer1.Size = New System.Drawing.Size(967, 580)
+        '
+        'pnlSlave
+        '
+        Me.pnlSlave.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.pnlSlave.Controls.Add(Me.Panel1)
+        Me.pnlSlave.Size = New System.Drawing.Size(681, 580)
+        '
+        'Panel1_Fill_Panel
+        '
+        Me.Panel1_Fill_Panel.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.Panel1_Fill_Panel.Size = New System.Drawing.Size(281, 580)
+        '
+        'Panel1
+        '
+        Me.Panel1.BorderStyle = DevExpress.XtraEditors.Controls.BorderStyles.NoBorder
+        Me.Panel1.Dock = System.Windows.Forms.DockStyle.Fill
+        Me.Panel1.Location = New System.Drawing.Point(0, 0)
+        Me.Panel1.Name = "Panel1"
+        Me.Panel1.Size = New System.Drawing.Size(681, 580)
+        Me.Panel1.TabIndex = 4
+        '
+        'usrActies
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 13.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.Name = "usrActies"
+        Me.Size = New System.Drawing.Size(967, 580)
+        CType(Me.SplitContainer1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.SplitContainer1.ResumeLayout(False)
+        CType(Me.pnlSlave, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.pnlSlave.ResumeLayout(False)
+        CType(Me.Panel1_Fill_Panel, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.Panel1, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+
+    End Sub
+
+End Class

@@ -1,0 +1,54 @@
+Partial Class usrRateplanEditor
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    Friend WithEvents pnlMain As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents GroupAccommodatie As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtNaam As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelNaam As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tabOmschrijvingen As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents XtraTabPage1 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtOmschrijving As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents LabelOmschrijving As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents OmschrijvingenPanel As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents XtraTabControl1 As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tabOnline As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents tabLandOnline As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tabLandOnlineOmschrijving As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents PanelOnlineOmschrijving As DevExpress.XtraEditors.PanelControl
+    Friend WithEvents OnlineOmschrijving As DevExpress.XtraEditors.MemoEdit
+    Friend WithEvents XtraTabControl2 As DevExpress.XtraTab.XtraTabControl
+    Friend WithEvents tabTalen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents DxErrorProvider1 As DevExpress.XtraEditors.DXErrorProvider.DXErrorProvider
+    Friend WithEvents XtraTabPage6 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents SchedulerStorage1 As DevExpress.XtraScheduler.SchedulerStorage
+    Friend WithEvents BarManager1 As DevExpress.XtraBars.BarManager
+    Friend WithEvents barDockControlTop As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlBottom As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlLeft As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents barDockControlRight As DevExpress.XtraBars.BarDockControl
+    Friend WithEvents btnAfbeeldingToevoegen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnAfbeeldingVerwijderen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnAfbeeldingWijzigen As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents txtToeslag As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents LabelControl2 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtActieStart As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LabelControl5 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtActieEinde As DevExpress.XtraEditors.DateEdit
+    Friend WithEvents LabelControl6 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents chkToeslagIsPercentage As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl19 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tabPrijzen As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents GridControlPrijzen As DevExpress.XtraGrid.GridControl
+    Friend WithEvents GridViewPrijzen As DevExpress.XtraGrid.Views.Grid.GridView
+    Friend WithEvents tabAfbeelding As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents SimpleButton1 As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents btnAfbeeldingLaden As DevExpress.XtraEditors.SimpleButton
+    Friend WithEvents PictureEdit1 As DevExpress.XtraEditors.PictureEdit
+    Friend WithEvents chkBeschikbaarEigenWebsite As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents LabelControl1 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents XtraTabPage2 As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents cmbBetalingDatum As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmbBetalingVoorNa As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl31 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl32 As DevExpress.XtraEditors.LabelControl
+End Class

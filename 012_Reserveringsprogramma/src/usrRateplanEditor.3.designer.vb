@@ -1,0 +1,53 @@
+Partial Class usrRateplanEditor
+    Inherits DevExpress.XtraEditors.XtraUserControl
+
+    Friend WithEvents txtBetalingPeriode As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents cmbAanbetalingDatum As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents cmbAanbetalingVoorNa As DevExpress.XtraEditors.ComboBoxEdit
+    Friend WithEvents LabelControl23 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl22 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl21 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl20 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtAanbetalingspercentage As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents txtAanbetalingsperiode As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents GroupControl1 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents chkCanCombine As DevExpress.XtraEditors.CheckEdit
+    Friend WithEvents tabBookingCom As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents BookingComRateCodeTextEdit As DevExpress.XtraEditors.TextEdit
+    Friend WithEvents BookingComRateCodeLabelControl As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents tabPrice As DevExpress.XtraTab.XtraTabPage
+    Friend WithEvents txtSenior As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents LabelControl26 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtChild As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents LabelControl25 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtPerson As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents LabelControl24 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtQuadUse As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents LabelControl18 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtTripleUse As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents LabelControl17 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtSingleUse As DevExpress.XtraEditors.CalcEdit
+    Friend WithEvents LabelControl16 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents grpVertrekdagen As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents chkVertrekDagen As DevExpress.XtraEditors.CheckedListBoxControl
+    Friend WithEvents LabelControl11 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents LabelControl12 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents TimeEdit1 As DevExpress.XtraEditors.TimeEdit
+    Friend WithEvents GroupControl2 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents txtMaxZo As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl3 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMaxZa As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl4 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMaxVr As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl7 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMaxDo As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl8 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMaxWo As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl9 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMaxDi As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl10 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents txtMaxMa As DevExpress.XtraEditors.SpinEdit
+    Friend WithEvents LabelControl13 As DevExpress.XtraEditors.LabelControl
+    Friend WithEvents GroupControl3 As DevExpress.XtraEditors.GroupControl
+    Friend WithEvents LabelControl14 As DevExpress.XtraEditors.LabelControl
+End Class

@@ -1,0 +1,53 @@
+Partial Class usrReserveringenAccommodaties
+    Inherits System.Windows.Forms.UserControl
+
+    Friend WithEvents btnAankomstdagen As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents NavigateViewBackwardItem1 As DevExpress.XtraScheduler.UI.NavigateViewBackwardItem
+    Friend WithEvents NavigateViewForwardItem1 As DevExpress.XtraScheduler.UI.NavigateViewForwardItem
+    Friend WithEvents GotoTodayItem1 As DevExpress.XtraScheduler.UI.GotoTodayItem
+    Friend WithEvents NewAppointmentItem1 As DevExpress.XtraScheduler.UI.NewAppointmentItem
+    Friend WithEvents NewRecurringAppointmentItem1 As DevExpress.XtraScheduler.UI.NewRecurringAppointmentItem
+    Friend WithEvents ViewZoomInItem1 As DevExpress.XtraScheduler.UI.ViewZoomInItem
+    Friend WithEvents ViewZoomOutItem1 As DevExpress.XtraScheduler.UI.ViewZoomOutItem
+    Friend WithEvents SwitchToDayViewItem1 As DevExpress.XtraScheduler.UI.SwitchToDayViewItem
+    Friend WithEvents SwitchToWorkWeekViewItem1 As DevExpress.XtraScheduler.UI.SwitchToWorkWeekViewItem
+    Friend WithEvents SwitchToWeekViewItem1 As DevExpress.XtraScheduler.UI.SwitchToWeekViewItem
+    Friend WithEvents SwitchToMonthViewItem1 As DevExpress.XtraScheduler.UI.SwitchToMonthViewItem
+    Friend WithEvents SwitchToTimelineViewItem1 As DevExpress.XtraScheduler.UI.SwitchToTimelineViewItem
+    Friend WithEvents SwitchToGanttViewItem1 As DevExpress.XtraScheduler.UI.SwitchToGanttViewItem
+    Friend WithEvents GroupByNoneItem1 As DevExpress.XtraScheduler.UI.GroupByNoneItem
+    Friend WithEvents GroupByDateItem1 As DevExpress.XtraScheduler.UI.GroupByDateItem
+    Friend WithEvents GroupByResourceItem1 As DevExpress.XtraScheduler.UI.GroupByResourceItem
+    Friend WithEvents SchedulerBarController1 As DevExpress.XtraScheduler.UI.SchedulerBarController
+    Friend WithEvents SplitContainerControl1 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents SplitContainerControl2 As DevExpress.XtraEditors.SplitContainerControl
+    Friend WithEvents btnFilter As DevExpress.XtraBars.BarCheckItem
+    Friend WithEvents btnAutomatischeHoogte As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents BarCheckItem3 As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents btnaantalNachten As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemComboBox1 As DevExpress.XtraEditors.Repository.RepositoryItemComboBox
+    Friend WithEvents TabbedView1 As DevExpress.XtraBars.Docking2010.Views.Tabbed.TabbedView
+    Friend WithEvents DocumentManager1 As DevExpress.XtraBars.Docking2010.DocumentManager
+    Friend WithEvents DocumentGroup1 As DevExpress.XtraBars.Docking2010.Views.Tabbed.DocumentGroup
+    Friend WithEvents Planbord As DevExpress.XtraBars.Docking2010.Views.Tabbed.Document
+    Friend WithEvents Reserveringen As DevExpress.XtraBars.Docking2010.Views.Tabbed.Document
+    Friend WithEvents Gasten As DevExpress.XtraBars.Docking2010.Views.Tabbed.Document
+    Friend WithEvents btnAankomsten As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnVertrekken As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents BarButtonItem4 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnAanwezig As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents btnAlles As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents UsrFilter1 As usrFilter
+    Friend WithEvents btnIconenTonen As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents BarButtonItem7 As DevExpress.XtraBars.BarButtonItem
+    Friend WithEvents Dagrapportage2 As DevExpress.XtraBars.Docking2010.Views.Tabbed.Document
+    Friend WithEvents PrijzenBeheerTab As DevExpress.XtraBars.Docking2010.Views.Tabbed.Document
+    Friend WithEvents btnUren As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents btnPlanboardStyle As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents btnAutoHeight As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents BarSubItem1 As DevExpress.XtraBars.BarSubItem
+    Friend WithEvents btnVakanties As DevExpress.XtraBars.BarToggleSwitchItem
+    Friend WithEvents ImageCollection1 As DevExpress.Utils.DPIAwareImageCollection
+    Friend WithEvents BarEditItem1 As DevExpress.XtraBars.BarEditItem
+    Friend WithEvents RepositoryItemTextEdit3 As DevExpress.XtraEditors.Repository.RepositoryItemTextEdit
+End Class

@@ -1,0 +1,23 @@
+using Garrofen.Data.Interfaces;
+using Garrofen.Shared.Interfaces;
+using Unity;
+using Unity.Injection;
+using Unity.Lifetime;
+using Z.EntityFramework.Plus;
+
+namespace Garrofen.Data
+{
+    public class DIContainerConfiguration : IConfigureUnity
+    {
+        public void Configure(IUnityContainer container)
+        {
+            QueryIncludeOptimizedManager.AllowIncludeSubPath = true;
+
+            container.RegisterType<IUnitOfWork, UnitOfWork>(new HierarchicalLifetimeManager(),
+                new InjectionConstructor(typeof(IHaveConnectionString)));
+
+            container.RegisterType<IServicesUnitOfWork, ServicesUnitOfWork>(new HierarchicalLifetimeManager(),
+                new InjectionConstructor(typeof(IHaveServicesConnectionString)));
+        }
+    }
+}

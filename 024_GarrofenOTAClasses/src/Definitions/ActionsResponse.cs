@@ -1,0 +1,11 @@
+namespace Garrofen.OTA.Classes.Definitions {
+    using System.Runtime.Serialization;
+    
+    
+    /// <summary>
+    /// Carries only Success and ErrorMessage, inherited from BaseResponse.
+    /// </summary>
+    [DataContract()]
+    public class ActionsResponse : Garrofen.OTA.Classes.Definitions.BaseResponse {
+    }
+}

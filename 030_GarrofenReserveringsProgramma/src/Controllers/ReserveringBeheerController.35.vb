@@ -1,0 +1,52 @@
+Imports Garrofen.Gateways.Interfaces
+Imports Garrofen.Business.Interfaces
+Imports Garrofen.Models.Interfaces
+Imports Garrofen.Controllers.Interfaces
+Imports Garrofen.Data
+Imports Garrofen.Data.Models
+Imports Garrofen.Data.Enums
+Imports Garrofen.Helpers
+Imports ServiceStack
+Imports System.Diagnostics.CodeAnalysis
+
+Namespace Controllers
+    Partial Public Class ReserveringBeheerController
+        Inherits Observable(Of Reservering, ViewUpdateArgs)
+        Implements IReserveringBeheerController
+
+#Region "Private Variables"
+#End Region
+
+#Region "Constructors"
+#End Region
+
+#Region "Public Properties"
+
+#End Region
+
+#Region "Private Methods"
+
+
+#End Region
+
+    End Class
+
+    Public Class ReserveringDownloadItem
+        Public Property Contactpersoon As String
+        Public Property Aankomstdatum As Date
+        Public Property Vertrekdatum As Date
+        Public Property Accommodaties As String
+        Public Property Status As Integer
+        ''' <summary>
+        ''' Nullable, so a booking can have no approval value at all, which differs from False;
+        ''' check HasValue before reading Value.
+        ''' </summary>
+        Public Property IsApproved As Boolean?
+
+        ''' <summary>
+        ''' A field, not a property, so Windows Forms data binding does not list it as a column.
+        ''' </summary>
+        Public Id As Integer
+    End Class
+
+End Namespace

@@ -1,0 +1,286 @@
+Imports System.Data.Entity
+Imports Garrofen.Business.Interfaces
+Imports Garrofen.Business.Interfaces.Accommodations.Services
+Imports Garrofen.Business.Interfaces.Helpers
+Imports Garrofen.Data
+Imports Garrofen.Data.Interfaces
+Imports Garrofen.Data.Models
+Imports Garrofen.Data.Models.Factories
+Imports Garrofen.Data.Models.Types
+Imports Garrofen.Data.Models.Types.Enums
+Imports Garrofen.Data.Models.Types.Enums.ProductTypes
+Imports Garrofen.Models.Interfaces.Types
+Imports Garrofen.Shared.Extensions
+Imports Unity
+
+Namespace Controllers
+    Partial Public Class ReserveringBeheerController
+        Inherits Observable(Of Reservering, ViewUpdateArgs)
+        Implements IReserveringBeheerController
+        Implements IDisposable
+
+        Public Event AfterBereken As EventHandler
+
+        Public Property CanChangeDownloadStatus As Boolean = False
+        Private ReadOnly _bookkeepingConroller As IBookkeepingController
+#Region "Properties"
+        Private ReadOnly _settingsController As ISettingsController
+        Private _accommodatieLijstController As IAccommodationController
+        Private _actionController As IActionController
+        Private _rateplanController As IRateplanController
+        Private _customerController As ICustomerController
+        Private _costController As ICostsController
+        Private _vatController As IVatController
+        Private _priceController As IPriceController
+        Private _arrangementController As IArrangementController
+        Private _sleepPlaceService As ISleepPlaceService
+
+        Private varReservering As Reservering
+        Private _UnitOfWork As IUnitOfWork
+        Private _UpdateChannels As IUpdateChannelsHelper
+        Private _ReservationController As IReservationController
+        Private _calculatePrice As ICalculatePrice
+        Private _isOwner As Boolean
+
+        Private _activePercentages As Lazy(Of List(Of BtwPercentage))
+        Private _allCosts As Lazy(Of Dictionary(Of Integer, ExtraKosten))
+        ''' <summary>
+        ''' Public so that other code can read the settings. The value is loaded on first access.
+        ''' </summary>
+        Public _settings As Lazy(Of InstellingBase)
+        Private _settingsOnline As Lazy(Of InstellingenOnline)
+
+#End Region
+        Private _needsSave As Boolean = False
+        Private skipExtraKostenCheck As Boolean = False
+        Private _arrangements As New Dictionary(Of Integer, Arrangement)
+        Private _actions As New Dictionary(Of Integer, Actie)
+        Private _rateplans As New Dictionary(Of Integer, Rateplan)
+        Public Const ImportTorTekst As String = "IMPORT TOR, HANDMATIG KOPPELEN: "
+        Private _inWijzigActies As Boolean
+        Private _isExtraOrder As Boolean
+        Private _DisableAddEmptyRegel As Boolean
+        Private _InWijzigTouroperator As Boolean
+        Private _DisableBereken As Boolean
+        Private Const AutoCostAddedForRateplan As String = "Added for rateplan"
+        Private _Ingecheckedgewijzigd As Boolean?
+        Private _CustomerEarlierReservations As Integer?
+        Private Berekend As Boolean = False
+        Private _disableAccommodationCalculation As Boolean
+        Private _DisableBerekenRegel As Boolean
+        Private DisableBerekenKostenInHuurAantalBepaling As Boolean
+        Private DisableBerekenTotalen As Boolean
+        Private DisableBerekenKostenInHuurSamenvoegen As Boolean
+        Private touroperatorcosts As KeyValuePair(Of Integer, List(Of Integer))
+        Private actieAutomatischToegepast As Boolean
+        Private _accs As New Dictionary(Of Integer, Accommodatie)
+        Private DisableWerkAccommodatieRegelsBij As Boolean
+        Private _GetCurrentDiscounts As KeyValuePair(Of String, List(Of Actie)) = Nothing
+        Private _GetActions As New Dictionary(Of Integer, List(Of Actie))
+        Private _GetCurrentRateplans As New Dictionary(Of String, List(Of Rateplan))
+        Private _cachedBoekingsTabelArr As New Dictionary(Of String, List(Of Boekingstabel))
+        Private _cachedBoekingsTabel As New Dictionary(Of String, List(Of Boekingstabel))
+        Private _accPrijsCache As New Dictionary(Of String, PrijsStatus)
+        Private varFactuurnummerToekennen As Boolean
+        Private _cancellationreason As String
+        Private _VerwerkAnnulering As Boolean
+        Private _AnnuleringBedrag As Decimal?
+        Private _AnnuleringExtraKosten As ExtraKosten
+        Private _cancellationLines As List(Of CancellationLine)
+        Private _percentageAnnuleren As Decimal
+        Private _SkipEindafrekeningCheck As Boolean
+        Private _SkipAnnuleringCheck As Boolean
+        Private _skipReizigerCheckIfItWasAlreadyWrong As Boolean
+        Private _skipOutstandingCostsCheck As Boolean
+        Private varReserveringNummerGewijzigd As Boolean
+        Private varFactuurnummerGewijzigd As Boolean
+        Private _DisableBerekenKostenInHuur As Boolean
+        Private _BerekenGeblokkeerdeAccommodaties As Boolean
+        Private _DisableChannelsForDelete As Boolean
+        Private disposedValue As Boolean
+
+        ''' <summary>
+        ''' Opens its own unit of work on the EF connection string, so it ignores changes held
+        ''' unsaved in this controller's unit of work. Returns Nothing when no payment of this
+        ''' reservation has that journal entry.
+        ''' </summary>
+        Public Shared Function FindBetalingByJournaalpostId(journaalpost As Integer, reserveringId As Integer) As Betaling
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Return uow.Betaling.FindAll().Where(Function(b) b.Journaalpost = journaalpost And b.BetalingVanReservering = reserveringId).FirstOrDefault()
+            End Using
+        End Function
+
+        Public Shared Function FindBetalingForDateAndAmount(paydate As DateTime, amount As Decimal, reserveringId As Integer) As Boolean
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                ' TruncateTime runs in the database and drops the time of day on both sides, so a
+                ' payment booked at 14:30 matches a paydate of 00:00 on the same day. The amount
+                ' must match exactly. Only existence is returned, not the payment itself.
+                Return uow.Betaling.FindAll().Where(Function(b) DbFunctions.TruncateTime(b.Datum) = DbFunctions.TruncateTime(paydate) AndAlso b.Bedrag = amount AndAlso b.BetalingVanReservering = reserveringId).Any()
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' Same lookup as FindBetalingByJournaalpostId, but keyed on the external bookkeeping
+        ''' reference. Returns Nothing when there is no match.
+        ''' </summary>
+        Public Shared Function FindBetalingByExternalBookkeepingId(externalBookkeepingId As String, reserveringId As Integer) As Betaling
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Return uow.Betaling.FindAll().Where(Function(b) b.ExternalBookkeepingId = externalBookkeepingId And b.BetalingVanReservering = reserveringId).FirstOrDefault()
+            End Using
+        End Function
+
+        ''' <summary>
+        ''' Reports the flag that Notify keeps up to date.
+        ''' </summary>
+        Public Function NeedsSave() As Boolean Implements IModel.NeedsSave
+            Return NeedsSave1
+        End Function
+
+        ''' <summary>
+        ''' The flag is set before the base notification runs, so observers that check NeedsSave see
+        ''' the new value. Create and None mark the reservation as unsaved. Read, Update and Delete
+        ''' mark it as in step with the store. Any other CrudActie value leaves the flag as it was.
+        ''' </summary>
+        Public Overrides Sub Notify(observer As Reservering, viewUpdateArgs As ViewUpdateArgs)
+            Select Case viewUpdateArgs.CrudActie
+                Case CrudActie.Create
+                    NeedsSave1 = True
+                Case CrudActie.Read
+                    NeedsSave1 = False
+                Case CrudActie.Update
+                    NeedsSave1 = False
+                Case CrudActie.Delete
+                    NeedsSave1 = False
+                Case CrudActie.None
+                    NeedsSave1 = True
+            End Select
+            MyBase.Notify(observer, viewUpdateArgs)
+        End Sub
+
+        ''' <summary>
+        ''' RaiseEvent does nothing when there are no handlers, so this is safe to call with no
+        ''' subscribers. Override it to act before or instead of raising the event.
+        ''' </summary>
+        Protected Overridable Sub OnAfterBereken()
+            RaiseEvent AfterBereken(Me, EventArgs.Empty)
+        End Sub
+
+        ''' <summary>
+        ''' The first call loads every cost type through the cost controller, and later calls reuse
+        ''' that result. ToDictionary throws if two cost types share an ID. Each call returns a new
+        ''' list.
+        ''' </summary>
+        Public Function AllCosts() As List(Of ExtraKosten) Implements IReserveringBeheerController.AllCosts
+            Return _allCosts.Value.Values.ToList()
+        End Function
+
+
+#Region "Constructors"
+        ''' <summary>
+        ''' All collaborators are injected, and none of them are checked for Nothing. A missing
+        ''' updateChannels fails at once on the next assignment. Other missing collaborators fail
+        ''' only when first used.
+        ''' </summary>
+        Public Sub New(unitOfWork As IUnitOfWork, accommodationcontroller As IAccommodationController, actioncontroller As IActionController, vatController As IVatController, costController As ICostsController, customerController As ICustomerController,
+            priceController As IPriceController, bookkeepingConroller As IBookkeepingController, settingsController As ISettingsController, rateplanController As IRateplanController,
+                       updateChannels As IUpdateChannelsHelper, arrangementController As IArrangementController, sleepPlaceService As ISleepPlaceService,
+                       reservationController As IReservationController, calculatePrice As ICalculatePrice)
+
+            _bookkeepingConroller = bookkeepingConroller
+            _UnitOfWork = unitOfWork
+            _ReservationController = reservationController
+            _accommodatieLijstController = accommodationcontroller
+            _settingsController = settingsController
+            _actionController = actioncontroller
+            _vatController = vatController
+            _costController = costController
+            _customerController = customerController
+            _priceController = priceController
+            _rateplanController = rateplanController
+            _UpdateChannels = updateChannels
+            ' Both constructors set this right after the helper is obtained. Keep them in step
+            ' when changing either one.
+            _UpdateChannels.DeliverMessageDirect = False
+            _arrangementController = arrangementController
+            _sleepPlaceService = sleepPlaceService
+            _calculatePrice = calculatePrice
+
+
+            ' These Lazy values are computed on first access and then cached for the controller's
+            ' lifetime, so later database or settings changes are not seen. The lambdas read the
+            ' fields when they run, not when they are built, so the fields they use must be
+            ' assigned before first access. The default Lazy mode lets only one thread compute
+            ' each value.
+            _activePercentages = New Lazy(Of List(Of BtwPercentage))(Function()
+                                                                         Return _UnitOfWork.BtwPercentage.FindAll().ToList()
+                                                                     End Function)
+            _allCosts = New Lazy(Of Dictionary(Of Integer, ExtraKosten))(Function()
+                                                                             ' This reads _CostController, which is the same
+                                                                             ' field as _costController because VB names are
+                                                                             ' case-insensitive.
+                                                                             Dim allCostTypes = _CostController.FetchAll()
+
+                                                                             Return allCostTypes.ToDictionary(Function(a) a.ID)
+
+                                                                         End Function)
+            _settings = New Lazy(Of InstellingBase)(Function()
+                                                        Return _settingsController.GetSettings()
+                                                    End Function)
+
+            _settingsOnline = New Lazy(Of InstellingenOnline)(Function()
+                                                                  Return _settingsController.GetSettingsOnline()
+                                                              End Function)
+
+        End Sub
+
+        ''' <summary>
+        ''' This overload builds its own unit of work and takes every collaborator from the root
+        ''' Unity container. Resolve throws if a type is not registered. The Lazy setup below must
+        ''' match the injecting constructor so both paths behave alike.
+        ''' </summary>
+        Public Sub New()
+
+            _UnitOfWork = New UnitOfWork(DatabaseController.ConnectionStringEF)
+
+            ' This helper must be resolved before the next line sets a property on it.
+            _UpdateChannels = [Shared].Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
+
+            _UpdateChannels.DeliverMessageDirect = False
+            _ReservationController = [Shared].Container.RootContainer.Resolve(Of IReservationController)()
+
+            _accommodatieLijstController = [Shared].Container.RootContainer.Resolve(Of IAccommodationController)()
+            _actionController = [Shared].Container.RootContainer.Resolve(Of IActionController)()
+            _vatController = [Shared].Container.RootContainer.Resolve(Of IVatController)()
+            _costController = [Shared].Container.RootContainer.Resolve(Of ICostsController)()
+            _customerController = [Shared].Container.RootContainer.Resolve(Of ICustomerController)()
+            _priceController = [Shared].Container.RootContainer.Resolve(Of IPriceController)()
+            _bookkeepingConroller = [Shared].Container.RootContainer.Resolve(Of IBookkeepingController)()
+            _settingsController = [Shared].Container.RootContainer.Resolve(Of ISettingsController)()
+            _rateplanController = [Shared].Container.RootContainer.Resolve(Of IRateplanController)()
+            _arrangementController = [Shared].Container.RootContainer.Resolve(Of IArrangementController)()
+            _sleepPlaceService = [Shared].Container.RootContainer.Resolve(Of ISleepPlaceService)()
+
+            _settings = New Lazy(Of InstellingBase)(Function()
+                                                        Return _settingsController.GetSettings()
+                                                    End Function)
+
+            _settingsOnline = New Lazy(Of InstellingenOnline)(Function()
+                                                                  Return _settingsController.GetSettingsOnline()
+                                                              End Function)
+
+            _activePercentages = New Lazy(Of List(Of BtwPercentage))(Function()
+                                                                         Return _UnitOfWork.BtwPercentage.FindAll().ToList()
+                                                                     End Function)
+            _allCosts = New Lazy(Of Dictionary(Of Integer, ExtraKosten))(Function()
+                                                                             Dim allCostTypes = _CostController.FetchAll()
+
+                                                                             Return allCostTypes.ToDictionary(Function(a) a.ID)
+
+                                                                         End Function)
+        End Sub
+
+#End Region
+
+    End Class
+
+End Namespace

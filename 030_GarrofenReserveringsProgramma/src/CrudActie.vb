@@ -1,0 +1,10 @@
+''' <summary>
+''' None is 0, so an unset CrudActie field defaults to None.
+''' </summary>
+Public Enum CrudActie
+	None
+	Create
+	Read
+	Update
+	Delete
+End Enum

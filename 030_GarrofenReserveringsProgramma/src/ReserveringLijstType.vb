@@ -1,0 +1,16 @@
+''' <summary>
+''' Numbered from 0 in declaration order, so inserting members shifts later values.
+''' </summary>
+Public Enum ReserveringLijstType
+    AankomstlijstKlanten
+    VertreklijstKlanten
+    Aanwezigheidslijst
+    AlleReserveringen
+    ReserveringenOpenstaand
+    OpenstaandMetBetaling
+    ReserveringenZonderBetaling
+    NietGefactureerd
+    ReserveringenVervallen
+    ReserveringenVervallenAanbetaling
+    ReserveringenVervallenRestbetaling
+End Enum

@@ -1,0 +1,9 @@
+Public Class VertrekKostenLijst
+    Inherits KostenAantallenReport
+
+    Public Sub New()
+        ' The type is set before Initialize runs, so setup uses departure costs.
+        Me._lijst = Garrofen.Business.Interfaces.AnalyseType.KostenVertrekkers
+        Initialize()
+    End Sub
+End Class

@@ -1,0 +1,14 @@
+namespace Garrofen.Business.Interfaces.Models
+{
+    public enum AnalyseGroupType
+    {
+        Customers, 
+        Reservations, 
+        Invoices, 
+        Accommodations, 
+        Costs, 
+        Tasks,
+        Owners,
+        Payments
+    }
+}

@@ -1,0 +1,8 @@
+namespace Garrofen.Business.Interfaces.Models
+{
+    public enum LetterLayoutType
+    {
+        WithReservation,
+        WithCustomer
+    }
+}

@@ -1,0 +1,8 @@
+namespace Garrofen.Business.Interfaces.Requests;
+
+public enum SendType
+{
+    Pdf,
+    Excel,
+    Csv
+}

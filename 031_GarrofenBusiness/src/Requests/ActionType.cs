@@ -1,0 +1,8 @@
+namespace Garrofen.Business.Requests
+{
+    public enum ActionType
+    {
+        Action,
+        Discount,
+    }
+}

@@ -1,0 +1,11 @@
+using Garrofen.Messaging.Interfaces;
+
+namespace Garrofen.Business.Requests
+{
+    /// <summary>
+    /// Carries no parameters.
+    /// </summary>
+    public class CleanLoginsRequest : IRequest
+    {
+    }
+}

@@ -1,0 +1,15 @@
+using System.Collections.Generic;
+using Garrofen.Api.Services;
+using Garrofen.Messaging.Interfaces;
+
+namespace Garrofen.Business.Requests
+{
+    /// <summary>
+    /// Access is keyed by the reservation guid together with a check value.
+    /// </summary>
+    public class GetAttachments : IRespondWith<List<Attachment>>
+    {
+        public string ResGuid { get; set; }
+        public string ResCheck { get; set; }
+    }
+}

@@ -1,0 +1,16 @@
+using Garrofen.Messaging.Interfaces;
+
+namespace Garrofen.Business.Requests
+{
+    /// <summary>
+    /// Bulk import that carries the raw XML payload as it was received.
+    /// </summary>
+    public class ImportReservationsFromCubilisRequest : IRequest
+    {
+        public string Xml { get; set; }
+
+        public ImportReservationsFromCubilisRequest()
+        {
+        }
+    }
+}

@@ -1,0 +1,13 @@
+using Garrofen.Messaging.Interfaces;
+using Garrofen.Data.Models;
+
+namespace Garrofen.Business.Requests
+{
+    /// <summary>
+    /// Pushes recent reservations for the channel given in updateChannel.
+    /// </summary>
+    public class UpdateRecentReservationInWebhotelierRequest : IRequest
+    {
+        public UpdateChannels updateChannel { get; set; }
+    }
+}

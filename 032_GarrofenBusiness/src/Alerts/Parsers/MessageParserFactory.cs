@@ -1,0 +1,23 @@
+using Garrofen.Business.Interfaces.Models;
+
+namespace Garrofen.Business.Alerts.Parsers
+{
+    class MessageParserFactory : IMessageParserFactory
+    {
+        /// <summary>
+        /// A new instance per call; any type without its own parser gets the default.
+        /// </summary>
+        public IAlertMessageParser Create(AlertType type)
+        {
+            if (type == AlertType.Bookingcom)
+            {
+                return new BookingComAlertParser();
+            }
+            else if (type == AlertType.AccomodationAccess)
+            {
+                return new AccommodationAccessSyncParser();
+            }
+            return new DefaultAlertParser();
+        }
+    }
+}

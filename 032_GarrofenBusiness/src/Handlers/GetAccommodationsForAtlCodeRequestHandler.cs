@@ -1,0 +1,36 @@
+using System.Collections.Generic;
+using System.Linq;
+using Garrofen.Business.Helpers;
+using Garrofen.Business.Interfaces.Requests;
+using Garrofen.Data;
+using Garrofen.Data.Interfaces;
+using Garrofen.Data.Models;
+using Garrofen.Messaging.Interfaces;
+using ServiceStack.Logging;
+
+namespace Garrofen.Business.Handlers
+{
+    /// <summary>
+    /// Returns the accommodations whose ATLCode matches the message, leaving out deleted ones and
+    /// those not available online.
+    /// </summary>
+    public class GetAccommodationsForAtlCodeRequestHandler : IHandle<GetAccommodationsForAtlCode, List<Accommodatie>>
+    {
+        private readonly ILog _log;
+        private readonly IUnitOfWork _unitOfWork;
+
+        public GetAccommodationsForAtlCodeRequestHandler(IUnitOfWork unitOfWork)
+        {
+            _unitOfWork = unitOfWork;
+            _log = LogManager.GetLogger(GetType());
+        }
+
+        public List<Accommodatie> Handle(GetAccommodationsForAtlCode message)
+        {
+            _log.Info("GetAccommodationsForAtlCodeRequestHandler", message);
+            // An unmatched code gives an empty list. The entities come back untracked, so edits
+            // are not written back.
+            return _unitOfWork.Accommodatie.AsNoTracking().Where(a => a.IsDeleted == null && a.ATLCode == message.AtlCode && a.OnlineBeschikbaar == true).Select(a => a).ToList();
+        }
+    }
+}

@@ -1,0 +1,96 @@
+  using Garrofen.Business.Interfaces;
+  using Garrofen.Business.Interfaces.Models.Reports;
+  using Garrofen.Business.Requests;
+  using Garrofen.Business.Helpers;
+  using Garrofen.Business.Services;
+  using Garrofen.Data.Interfaces;
+  using Garrofen.Data.Models;
+  using Garrofen.Dto;
+  using Garrofen.Messaging.Interfaces;
+  using Garrofen.ReserveringsProgramma.Controllers;
+  using ServiceStack.Logging;
+  using System;
+  using System.Collections.Generic;
+  using System.Linq;
+  using System.Threading.Tasks;
+  
+  namespace Garrofen.Business.Handlers
+  {
+      public partial class GetReservationProspectHandler : 
+          IHandleAsync<GetReservationProspectRequest, Tuple<Reservering, List<ExtraKosten>, List<DateTime>, List<int>, List<Rateplan>, List<AccommodationWithPetCount>>>
+      {
+          private IReserveringBeheerController _controller;
+          private readonly IUnitOfWork _UnitOfWork;
+          private ILog _log;
+          private readonly ICostsController _CostController;
+          private readonly IActionController _actionController;
+          private readonly IProvideFreeAccommodation _provideFreeAccommodation;
+          private readonly IAccommodationController _accommodationController;
+          private readonly ISettingsController _settingsController;
+          private readonly ICustomerController _customerController;
+          private readonly IDispatcher _dispatcher;
+  
+          public GetReservationProspectHandler(IUnitOfWork unitOfWork,
+              IReserveringBeheerController controller,
+              ICostsController costController,
+              IActionController actionController,
+              IAccommodationController accommodationController,
+              IProvideFreeAccommodation provideFreeAccommodation,
+              ISettingsController settingsController,
+              ICustomerController customerController,
+              IDispatcher dispatcher
+              )
+          {
+              _customerController = customerController;
+              _settingsController = settingsController;
+              _accommodationController = accommodationController;
+              _provideFreeAccommodation = provideFreeAccommodation;
+              _actionController = actionController;
+              _CostController = costController;
+              _UnitOfWork = unitOfWork;
+              _controller = controller;
+              // The logger is named after the runtime type, so a subclass logs under its own name.
+              _log = LogManager.GetLogger(GetType());
+              _dispatcher = dispatcher;
+          }
+  
+          /// <summary>
+          /// Builds an empty proposal that carries a message, in the same tuple shape as a full
+          /// answer, so it can be returned wherever a normal result is expected.
+          /// </summary>
+          public Tuple<Reservering, List<ExtraKosten>, List<DateTime>, List<int>, List<Rateplan>, List<AccommodationWithPetCount>> NullResult(string message)
+          {
+              var reservering = new Reservering();
+              // The message travels as the description of the only reservation line, because the
+              // result tuple has no separate message slot.
+              var reserveringsRegel = reservering.ReserveringRegel.AddNew();
+              reserveringsRegel.Omschrijving = message;
+  
+              // Every list is empty rather than null, so callers can enumerate the parts of an
+              // empty proposal without null checks.
+              return new Tuple<Reservering, List<ExtraKosten>, List<DateTime>, List<int>, List<Rateplan>, List<AccommodationWithPetCount>>(reservering, new List<ExtraKosten>(), new List<DateTime>(), new List<int>(), new List<Rateplan>(), new List<AccommodationWithPetCount>());
+          }
+
+          /// <summary>
+          /// Filters the package lines that are valid for this stay, person count and stock,
+          /// through the shared unit of work.
+          /// </summary>
+          public async Task<List<ValueTuple<int, ReserveringRegel>>> GetValid(DateTime aankomstdatum, DateTime vertrekdatum, ReserveringRegel[] reserveringRegels, int aantalPersonen, List<CostOutstanding> voorraad)
+          {
+              var result = await ArrangementHelper.GetValid(aankomstdatum, vertrekdatum, reserveringRegels, aantalPersonen, voorraad, _UnitOfWork, true);
+              // Only the ID of the first item is kept, paired with its reservation line, so
+              // callers get plain IDs rather than the loaded entities.
+              return result.Select(x => new ValueTuple<int, ReserveringRegel>(x.Item1.ID, x.Item2)).ToList();
+          }
+  
+          /// <summary>
+          /// Blocking counterpart of GetValid with the same arguments and the same ID-and-line
+          /// projection, for callers that cannot await.
+          /// </summary>
+          public List<ValueTuple<int, ReserveringRegel>> GetValidSynced(DateTime aankomstdatum, DateTime vertrekdatum, ReserveringRegel[] reserveringRegels, int aantalPersonen, List<CostOutstanding> voorraad)
+          {
+              var result = ArrangementHelper.GetValidSynced(aankomstdatum, vertrekdatum, reserveringRegels, aantalPersonen, voorraad, _UnitOfWork, true);
+              return result.Select(x => new ValueTuple<int, ReserveringRegel>(x.Item1.ID, x.Item2)).ToList();
+          }
+      }
+  }

@@ -1,0 +1,412 @@
+using Garrofen.Business.Interfaces;
+using Garrofen.Business.Interfaces.Helpers;
+using Garrofen.Business.Requests;
+using Garrofen.Business.Services;
+using Garrofen.Data.Interfaces;
+using Garrofen.Data.Models;
+using Garrofen.Dto;
+using Garrofen.Gateways.Interfaces.SendGrid;
+using Garrofen.Messaging.Interfaces;
+using Garrofen.ReserveringsProgramma.Controllers;
+using Garrofen.Shared.Interfaces;
+using ServiceStack.Logging;
+using ServiceStack.Redis;
+using System;
+using System.Collections.Generic;
+using System.Data.Entity;
+using System.Diagnostics;
+using System.Globalization;
+using System.IO;
+using System.Linq;
+using System.Net.Mail;
+using System.Text;
+using System.Threading.Tasks;
+
+namespace Garrofen.Business.Handlers
+{
+	public partial class SubmitReservationRequestHandler : IHandleAsync<SubmitReservationRequest, SubmitReservationResult>
+	{
+		private readonly IAccommodationController _accommodationController;
+		private readonly IReserveringBeheerController _controller;
+		private readonly IProvideFreeAccommodation _provideFreeAccommodation;
+		private readonly IUnitOfWork _UnitOfWork;
+		private readonly IDispatcher _dispatcher;
+		private readonly ICustomerController _customerController;
+		private readonly ILog _Logger;
+		private readonly ISettingsController _settingsController;
+		private readonly ICostsController _costController;
+		private readonly ICountryController _countryController;
+		private readonly IActionController _actionController;
+		private readonly ICreatePaymentProvider _paymentCreator;
+		private readonly IRedisClient _redisClient;
+		private readonly IAuditHelper _auditHelper;
+		private readonly ISendGridGateway _sendGridGateway;
+		
+		public SubmitReservationRequestHandler(IReserveringBeheerController controller, ICustomerController customerController, IUnitOfWork unitOfWork,
+            IDispatcher dispatcher, ISettingsController settingsController, ICostsController costController, ICountryController countryController, IActionController actionController, 
+            IAccommodationController accommodationController, IProvideFreeAccommodation provideFreeAccommodation, ICreatePaymentProvider paymentcreator, 
+            IAuditHelper auditHelper, ISendGridGateway sendGridGateway, IRedisClient redisClient)
+        {
+            _auditHelper = auditHelper;
+            _sendGridGateway = sendGridGateway;
+            _actionController = actionController;
+            _countryController = countryController;
+            _costController = costController;
+            _settingsController = settingsController;
+            _Logger = LogManager.GetLogger(GetType());
+
+            _customerController = customerController;
+            _controller = controller;
+			_UnitOfWork = unitOfWork;
+            _dispatcher = dispatcher;
+            _accommodationController = accommodationController;
+            _provideFreeAccommodation = provideFreeAccommodation;
+            _paymentCreator = paymentcreator;
+			_redisClient = redisClient;
+        }
+
+        private static void AssignTravelerPropertiesToReiziger(Klant klant, Traveler traveler, ReserveringReiziger reiziger)
+        {
+            reiziger.Naam = traveler.FullName;
+
+            reiziger.Geboortedatum = traveler.BirthDate?.Date;
+            reiziger.Geboortejaar = traveler.BirthDate?.Year ?? 0;
+            reiziger.Email = traveler.Email;
+            reiziger.Telefoon = traveler.Phone;
+            reiziger.Adres = traveler.Address;
+            reiziger.Postcode = traveler.PostalCode;
+            reiziger.Plaats = traveler.City;
+            reiziger.Land = traveler.CountryId == 0 ? klant.Land : traveler.CountryId;
+            reiziger.Kenteken = traveler.LicencePlate;
+            reiziger.Geslacht = traveler.Gender;
+            reiziger.IdKaart = traveler.IdCardNumber;
+            reiziger.IdKaartDatum = traveler.IdCardDate;
+            reiziger.IdKaartType = traveler.IdCardType;
+            reiziger.Aankomst = traveler.Arrival;
+            reiziger.Vertrek = traveler.Departure;
+
+        }
+        private async Task<PaymentResult> StartPayment(SubmitReservationRequest message, Data.Models.InstellingBase settings, Data.Models.Klant klant, Data.Models.InstellingenOnline instellingenOnline)
+        {
+            try
+            {
+                // An unset provider setting falls back to enum value 1; when Create returns null
+                // or the amount is zero or less, an empty PaymentResult is returned and no payment
+                // is started.
+                var provider = _paymentCreator.Create((PaymentProvider)settings.OnlineBetalenProvider.GetValueOrDefault(1));
+                var paymentResult = new PaymentResult();
+                if (provider != null && message.TargetPayAmountToPay > 0)
+                {
+                    var apiKey = provider.GetApiKey(settings);
+                    // Reading Code straight off FirstOrDefaultAsync throws when the customer's
+                    // Taal has no matching language row; that exception lands in the catch below
+                    // and comes back as a PaymentError.
+                    var language = (await _UnitOfWork.Taal.AsNoTracking().FirstOrDefaultAsync(x => x.ID == klant.Taal)).Code;
+                    paymentResult = await provider.StartPayment(apiKey,
+                        message.TargetPayPaymentMethod,
+                        message.TargetPayAmountToPay,
+                        message.TargetPayDescription,
+                        message.TargetPayReturnUrl,
+                        message.TargetPayReportUrl,
+                        message.TargetPayIdealBankId,
+                        language,
+                        instellingenOnline.CurrencyMyReservation
+                    );
+                    // A provider error is logged but still returned to the caller, so the caller
+                    // must check PaymentError or Success itself.
+                    if (!paymentResult.PaymentError.IsNullOrEmptyOrWhiteSpace())
+                    {
+                        _Logger.Error($"PaymentProvider error - StartPayment failed for Database {_UnitOfWork.DatabaseName}, PaymentID {paymentResult.PaymentID}, Method {paymentResult.Method}, error: {paymentResult.PaymentError}");
+                    }
+                }
+                return paymentResult;
+            }
+            catch (Exception ex)
+            {
+                // Any exception, including a provider or database failure, is turned into a
+                // failed, non-pending result instead of propagating, so callers never see a thrown
+                // payment error from here.
+                return new PaymentResult
+                {
+                    PaymentError = ex.Message,
+                    Success = false,
+                    Pending = false
+                };
+            }
+            
+        }
+
+        /// <summary>
+        /// Finds the customer by OpenId first, then by KlantId, and creates a new customer only
+        /// when neither is set. Sets message.KlantId as a side effect when an OpenId match is
+        /// found.
+        /// </summary>
+        private async Task<Klant> GetKlant(SubmitReservationRequest message)
+        {
+            Klant klant;
+
+            if (!string.IsNullOrWhiteSpace(message.OpenId))
+            {
+                var klantByOpenId = await _UnitOfWork.Klant.FindWhere(k => k.Openid == message.OpenId).FirstOrDefaultAsync();
+                if (klantByOpenId != null)
+                {
+                    // Writing the found ID back into the request makes the KlantId check below
+                    // take the fetch branch instead of creating a duplicate customer.
+                    message.KlantId = klantByOpenId.ID;
+                    klant = klantByOpenId;
+                }
+            }
+
+            // A KlantId supplied in the request without an OpenId match is trusted as is and
+            // fetched below without further checks.
+            if (message.KlantId == null)
+            {
+                _Logger.Info("Create klant");
+                klant = _customerController.CreateCustomer();
+                _Logger.Info("klant created");
+
+                klant.Aanhef = message.CustomerSalutation;
+                klant.Voornaam = message.CustomerFirstName;
+                klant.Tussenvoegsel = message.CustomerMiddleName;
+                // Achternaam is cut to at most 50 characters; Contactpersoon below uses the full,
+                // untruncated last name. A null CustomerLastName throws here.
+                klant.Achternaam = message.CustomerLastName.Substring(0, Math.Min(message.CustomerLastName.Length, 50));
+                var contactpersoon = new[]
+                    {message.CustomerSalutation, message.CustomerFirstName, message.CustomerMiddleName, message.CustomerLastName};
+                // Empty parts are skipped so no double spaces appear, e.g. "Dhr.", "Jan", "",
+                // "Jansen" gives "Dhr. Jan Jansen".
+                klant.Contactpersoon = string.Join(" ", contactpersoon.Where(s => !string.IsNullOrEmpty(s)));
+                klant.Straat = message.CustomerStreet;
+                klant.Huisnummer = message.CustomerHousenumber;
+                klant.HuisnummerToevoeging = message.CustomerHousenumberAddition;
+                var adres = new[] { message.CustomerStreet, message.CustomerHousenumber, message.CustomerHousenumberAddition };
+                klant.Adres = string.Join(" ", adres.Where(s => !string.IsNullOrEmpty(s)));
+                klant.Woonplaats = message.CustomerCity;
+
+                Garrofen.Data.Models.Land land = null;
+                // Country lookup order: a positive numeric ID wins, then a two-letter code, and
+                // anything else (including a null code) goes to FetchByCode.
+                if (message.CustomerCountry > 0)
+                {
+                    land = await _countryController.FetchById(message.CustomerCountry);
+                }
+                else if (message.CountryCode?.Trim().Length == 2)
+                {
+                    land = await _countryController.FetchByTwoCharacterCodeAsync(message.CountryCode);
+                }
+                else
+                {
+                    land = await _countryController.FetchByCode(message.CountryCode);
+                }
+                // A customer is never saved without a country; the exception reports both the code
+                // and the ID that were tried.
+                if(land == null)
+                {
+                    throw new Exception(string.Format("Country not found (for countrycode {0} or ID {1})", message.CountryCode, message.CustomerCountry));
+                }
+
+                klant.Land = land.ID;
+                klant.Email = message.CustomerEmail;
+                klant.TelefoonThuis = message.CustomerPhone;
+                klant.TelefoonMobiel = message.CustomerMobile;
+                klant.Postcode = message.CustomerPostalCode;
+
+                // The country's own language overrides any LanguageId sent in the request, and the
+                // request object is changed so later steps see the same language.
+                if (land.TaalID.HasValue)
+                {
+                    message.LanguageId = land.TaalID.Value;
+                }
+
+                if (message.LanguageId > 0)
+                    klant.Taal = message.LanguageId;
+                else if (!message.LanguageCode.IsNullOrEmptyOrWhiteSpace())
+                {
+                    // FirstOrDefaultAsync yields 0 when no language has this code, so 0 means "not
+                    // found" and the customer's language is left unchanged.
+                    var taalId = await _UnitOfWork.Taal.AsNoTracking().Where(x => x.Code == message.LanguageCode).Select(x => x.ID).FirstOrDefaultAsync();
+                    if(taalId != 0)
+                    {
+                        klant.Taal = taalId;
+                    }
+                }
+
+
+                klant.Mailen = message.SubscribeToNewsletter;
+
+                _Logger.Debug("klant update");
+                // The returned instance replaces the local one, so the caller gets the saved
+                // customer.
+                klant = await _customerController.UpdateCustomerAsync(klant);
+                _Logger.Debug("klant updated");
+            }
+            else
+                klant = _customerController.FetchByID(message.KlantId.Value);
+
+            return klant;
+        }
+
+
+		/// <summary>
+		/// Sends the guest confirmation and the staff summary. Each send has its own try/catch, so
+		/// a failure of one never stops the other and neither failure reaches the caller.
+		/// </summary>
+		public async Task SendOnlineMail(Klant klant, Reservering reservering, InstellingenOnline instellingenOnline){
+			// All templates are loaded and the first whose Land equals the customer's Taal is
+			// used. With no match the subject and body stay empty and an empty mail is still sent.
+			var emailTemplate = _UnitOfWork.EmailTemplate.AsNoTracking().Select(t => t);
+            var mvrOnderwerp = string.Empty;
+            var mvrBericht = string.Empty;
+            foreach (var mail in emailTemplate)
+                if (mail.Land == klant.Taal)
+                {
+                    mvrOnderwerp = mail.OnlineOnderwerp;
+                    mvrBericht = mail.OnlineText;
+                    break;
+                }
+
+	        // Only the first visible accommodation line is named in the mails; hidden lines are
+	        // skipped.
+	        var acc = reservering.ReserveringRegel.Where(r => r.Accommodatie.HasValue && !r.HideOnPrint).FirstOrDefault();
+
+			// Dates and amounts are always formatted in Dutch culture, whatever the customer's
+			// language.
+			var culture = CultureInfo.CreateSpecificCulture("nl-NL");
+			var country = await _countryController.FetchById(klant.Land);
+
+	        mvrBericht = ReplaceFieldsInMailMessage(mvrBericht, klant, reservering, country, acc, culture);
+			try
+            {
+                await SendMailToCustomer(klant, mvrOnderwerp, mvrBericht, instellingenOnline);
+            }
+            catch (Exception e)
+            {
+                _Logger.Fatal("Fout bij versturen mail naar klant", e);
+            }
+
+            try
+            {
+                await SendMailToGarrofenUser(klant, reservering, mvrOnderwerp, mvrBericht, instellingenOnline, country, acc, culture);
+            }
+            catch (Exception e)
+            {
+                _Logger.Fatal("Fout bij versturen mail naar Garrofen gebruiker", e);
+            }
+		}
+
+	    private string ReplaceFieldsInMailMessage(string mvrBericht, Garrofen.Data.Models.Klant klant, Garrofen.Data.Models.Reservering reservering, Garrofen.Data.Models.Land country, Garrofen.Data.Models.ReserveringRegel acc, CultureInfo culture)
+	    {
+	        // Placeholders are replaced literally and case-sensitively; a placeholder that is
+	        // absent from the template is simply left alone.
+	        mvrBericht = mvrBericht.Replace("<Contactpersoon>", klant.Contactpersoon);
+	        mvrBericht = mvrBericht.Replace("<Adres>",        klant.Adres);
+	        mvrBericht = mvrBericht.Replace("<Postcode>",     klant.Postcode);
+	        mvrBericht = mvrBericht.Replace("<Plaats>",       klant.Woonplaats);
+	        mvrBericht = mvrBericht.Replace("<Land>",         country.Landnaam);
+	        mvrBericht = mvrBericht.Replace("<Email>",        klant.Email);
+	        mvrBericht = mvrBericht.Replace("<Telefoon>",     klant.TelefoonThuis);
+	        mvrBericht = mvrBericht.Replace("<Mobiel>",       klant.TelefoonMobiel);
+
+	        if (acc != null)
+	        {
+	            mvrBericht = mvrBericht.Replace("<Accommodatie>", acc.Omschrijving);
+	        }
+	        else
+	        {
+	            // Without an accommodation line the placeholder is cleared rather than left
+	            // visible to the guest.
+	            mvrBericht = mvrBericht.Replace("<Accommodatie>", string.Empty);
+            }
+
+            mvrBericht = mvrBericht.Replace("<AantalPersonen>",
+	            reservering.AantalPersonen.ToString());
+	        mvrBericht = mvrBericht.Replace("<Reserveringnummer>",
+	            reservering.Reserveringnummer.GetValueOrDefault().ToString());
+	        mvrBericht = mvrBericht.Replace("<AankomstDatum>",
+	            reservering.Aankomstdatum.ToString(culture.DateTimeFormat.ShortDatePattern));
+	        mvrBericht = mvrBericht.Replace("<VertrekDatum>",
+	            reservering.Vertrekdatum.ToString(culture.DateTimeFormat.ShortDatePattern));
+	        mvrBericht = mvrBericht.Replace("<Totaalbedrag>",
+	            reservering.TotaalInclusiefBtw.GetValueOrDefault().ToString("€ #0.00", culture));
+	        return mvrBericht;
+	    }
+
+	    private async Task SendMailToCustomer(Klant klant, string mvrOnderwerp, string mvrBericht, InstellingenOnline mvrInstelling)
+	    {
+            using (var mvrMail = new MailMessage())
+            {
+                // With no own address, or when sending in name of the business, mail goes from the
+                // no-reply address with the business name as display name, so the guest sees the
+                // business while the sender domain stays fixed.
+                if (string.IsNullOrWhiteSpace(mvrInstelling.EmailAdres) || mvrInstelling.InNameOf)
+                {
+                    mvrMail.From = new MailAddress("noreply@garrofen.example", mvrInstelling.EmailNaam);
+                    if (!string.IsNullOrWhiteSpace(mvrInstelling.EmailAdres))
+                        mvrMail.ReplyToList.Add(new MailAddress(mvrInstelling.EmailAdres, mvrInstelling.EmailNaam));
+                }
+                else
+                {
+                    mvrMail.From = new MailAddress(mvrInstelling.EmailAdres, mvrInstelling.EmailNaam);
+                }
+
+                // In the branch above the business address can be added to ReplyToList twice, once
+                // with and once without a display name.
+                if (!string.IsNullOrWhiteSpace(mvrInstelling.EmailAdres))
+                    mvrMail.ReplyToList.Add(new MailAddress(mvrInstelling.EmailAdres));
+
+                // A missing or invalid customer e-mail makes MailAddress throw; SendOnlineMail
+                // catches and logs this.
+                mvrMail.To.Add(new MailAddress(klant.Email, klant.Contactpersoon));
+
+                mvrMail.Subject = mvrOnderwerp;
+                mvrMail.Body = mvrBericht;
+                mvrMail.BodyEncoding = Encoding.UTF8;
+                mvrMail.SubjectEncoding = Encoding.UTF8;
+                await _sendGridGateway.SendMailAsync(mvrMail);
+            }
+	    }
+
+	    private async Task SendMailToGarrofenUser(Klant klant, Reservering reservering, string mvrOnderwerp, string mvrBericht, InstellingenOnline mvrInstelling, Garrofen.Data.Models.Land country, ReserveringRegel acc, CultureInfo culture)
+	    {
+            using (var mvrMail = new MailMessage())
+            {
+                // Without a configured business address the staff mail has no recipient.
+                mvrMail.From = new MailAddress("info@garrofen.example", "Garrofen webservices");
+                if (!string.IsNullOrWhiteSpace(mvrInstelling.EmailAdres))
+                    mvrMail.To.Add(new MailAddress(mvrInstelling.EmailAdres, mvrInstelling.EmailNaam));
+
+                // Reply-To is the guest, so staff can answer the booking directly from this mail.
+                if (!string.IsNullOrWhiteSpace(klant.Email))
+                    mvrMail.ReplyToList.Add(klant.Email);
+
+                mvrMail.Subject = "Online boeking Garrofen.example: " + mvrOnderwerp;
+
+                mvrMail.Body = $"Er is een nieuwe reservering gemaakt via {reservering.Bron}.{Environment.NewLine}{Environment.NewLine}Gegevens gast:{Environment.NewLine}";
+                mvrMail.Body += $"Naam: {klant.Contactpersoon}{Environment.NewLine}";
+                mvrMail.Body += $"Adres: {klant.Adres}{Environment.NewLine}";
+                mvrMail.Body += $"Postcode: {klant.Postcode}{Environment.NewLine}";
+                mvrMail.Body += $"Plaats: {klant.Woonplaats}{Environment.NewLine}";
+                mvrMail.Body += $"Land: {country.Landnaam}{Environment.NewLine}";
+                mvrMail.Body += $"Email: {klant.Email}{Environment.NewLine}";
+                mvrMail.Body += $"Telefoon: {klant.TelefoonThuis}{Environment.NewLine}";
+                mvrMail.Body += $"Mobiel: {klant.TelefoonMobiel}{Environment.NewLine}{Environment.NewLine}";
+                mvrMail.Body += $"Gegevens reservering: {Environment.NewLine}";
+
+                if (acc != null)
+	                mvrMail.Body += $"Accommodatie: {acc.Omschrijving}{Environment.NewLine}";
+                
+                mvrMail.Body += $"Aantal personen: {reservering.AantalPersonen.ToString()}{Environment.NewLine}";
+                mvrMail.Body += $"Aankomst: {reservering.Aankomstdatum.ToString(culture.DateTimeFormat.ShortDatePattern)}{Environment.NewLine}";
+                mvrMail.Body += $"Vertrek: {reservering.Vertrekdatum.ToString(culture.DateTimeFormat.ShortDatePattern)}{Environment.NewLine}";
+                mvrMail.Body += $"Totaalbedrag: {reservering.TotaalInclusiefBtw.GetValueOrDefault().ToString("€ #0.00", culture)}{Environment.NewLine}{Environment.NewLine}";
+                // The guest text is appended as filled in, so staff see exactly what the guest
+                // received.
+                mvrMail.Body += $"Het volgende bericht is naar de gast verstuurd:{Environment.NewLine}------------------------------------------------------{Environment.NewLine}{mvrBericht}";
+
+                mvrMail.BodyEncoding = Encoding.UTF8;
+                mvrMail.SubjectEncoding = Encoding.UTF8;
+                await _sendGridGateway.SendMailAsync(mvrMail);
+            }
+	    }
+    }
+}

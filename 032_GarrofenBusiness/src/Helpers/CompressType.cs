@@ -1,0 +1,15 @@
+using PhotoSauce.MagicScaler;
+using PhotoSauce.MagicScaler.Interpolators.Convolvers;
+
+namespace Garrofen.Business.Helpers
+{
+    /// <summary>
+    /// Output image formats for compressing files.
+    /// </summary>
+    public enum CompressType
+    {
+        WebP,
+        Jpeg,
+        Png
+    }
+}

@@ -1,0 +1,16 @@
+using Garrofen.Business.Interfaces;
+using Garrofen.Business.Interfaces.Helpers;
+using Garrofen.Data.Interfaces;
+
+namespace Garrofen.Business.Helpers
+{
+    /// <summary>
+    /// Adds no behaviour; all channel logic comes from the shared base class.
+    /// </summary>
+    public class ManageChannelSmartHotel : ManageChannelManagerBase, IManageChannelManager
+    {
+        public ManageChannelSmartHotel(IUnitOfWork unitOfWork, IChannelHelper channelHelper, ISettingsController settings): base(unitOfWork, channelHelper, settings)
+        {
+        }
+    }
+}

@@ -1,0 +1,14 @@
+using Garrofen.Data.Models;
+
+namespace Garrofen.Business.Mappers;
+
+public static class ReserveringregelMapper
+{
+    /// <summary>
+    /// Always returns null, whatever is passed in.
+    /// </summary>
+    public static ReserveringregelPlaceholder Map(ReserveringRegel reserveringRegel)
+    {
+        return null;
+    }
+}
