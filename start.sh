@@ -1,0 +1,12 @@
+#!/usr/bin/env bash
+# Builds and starts the desktop program (012) under mono; under xvfb-run when there is no display.
+set -euo pipefail
+cd "$(dirname "$0")"
+exe=012_Reserveringsprogramma/src/bin/Debug/net48/Reserveringsprogramma.exe
+[ -f "$exe" ] || dotnet build Garrofen.sln -nologo -v:q
+export MONO_IOMAP=all
+if [ -z "${DISPLAY:-}" ]; then
+  exec xvfb-run -a mono "$exe" "$@"
+else
+  exec mono "$exe" "$@"
+fi
