@@ -1,0 +1,8 @@
+
+namespace Garrofen.Data.Interfaces
+{
+    public interface IBusinessEntity
+    {
+        int ID { get; set; }
+    }
+}

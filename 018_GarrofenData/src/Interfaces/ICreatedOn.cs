@@ -1,0 +1,9 @@
+using System;
+
+namespace Garrofen.Data.Interfaces
+{
+    public interface ICreatedOn
+    {
+        DateTime? CreatedOn { get; set; }
+    }
+}

@@ -1,0 +1,8 @@
+
+namespace Garrofen.Data.Interfaces
+{
+    public interface IHaveServicesConnectionString
+    {
+        string ConnectionString { get; }
+    }
+}

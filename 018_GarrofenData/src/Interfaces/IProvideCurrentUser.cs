@@ -1,0 +1,8 @@
+
+namespace Garrofen.Data.Interfaces
+{
+    public interface IProvideCurrentUser
+    {
+        string CurrentUsername { get; }
+    }
+}

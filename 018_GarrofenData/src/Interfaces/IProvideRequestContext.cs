@@ -1,0 +1,8 @@
+
+namespace Garrofen.Data.Interfaces
+{
+    public interface IProvideRequestContext
+    {
+        string GetContextValue(string key);
+    }
+}
