@@ -6,7 +6,6 @@ using Garrofen.Messaging.Interfaces;
 using Garrofen.OTA.Classes;
 using LinqKit;
 using ServiceStack.FluentValidation;
-using ServiceStack.FluentValidation.Results;
 using ServiceStack.Logging;
 
 namespace Garrofen.Business.Handlers.OTA

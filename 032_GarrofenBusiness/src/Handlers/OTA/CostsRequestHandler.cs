@@ -5,7 +5,6 @@ using Garrofen.Data.Interfaces;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.OTA.Classes;
 using ServiceStack.FluentValidation;
-using ServiceStack.FluentValidation.Results;
 using ServiceStack.Logging;
 
 namespace Garrofen.Business.Handlers.OTA
