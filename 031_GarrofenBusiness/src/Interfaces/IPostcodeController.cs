@@ -1,7 +1,6 @@
 using System;
 using PostcodeAPI;
 using PostcodeAPI.Model;
-using PostcodeAPI.Services;
 
 namespace Garrofen.Business.Interfaces
 {

@@ -1,4 +1,3 @@
-using PostcodeAPI.net45;
 using System;
 using System.Data.Entity;
 using Garrofen.Data.Models;

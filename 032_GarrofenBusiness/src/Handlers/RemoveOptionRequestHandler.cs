@@ -12,6 +12,7 @@ using Garrofen.Messaging.Interfaces;
 using Garrofen.ReserveringsProgramma.Controllers;
 using ServiceStack;
 using ServiceStack.Logging;
+using TaskResult = Garrofen.Business.Interfaces.Helpers.TaskResult;
 
 namespace Garrofen.Business.Handlers
 {

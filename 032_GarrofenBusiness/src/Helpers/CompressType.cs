@@ -1,5 +1,4 @@
 using PhotoSauce.MagicScaler;
-using PhotoSauce.MagicScaler.Interpolators.Convolvers;
 
 namespace Garrofen.Business.Helpers
 {

@@ -1,6 +1,5 @@
 using ServiceStack;
 using ServiceStack.Caching;
-using ServiceStack.Messaging;
 
 using Unity;
 

@@ -3,7 +3,6 @@ using Garrofen.Gateways.Interfaces.ChannelManagers;
 using Garrofen.Shared;
 using ServiceStack;
 using ServiceStack.Caching;
-using ServiceStack.Configuration;
 using ServiceStack.Logging;
 using System;
 using System.Collections.Generic;

@@ -1,0 +1,5 @@
+// Stand-in for PhotoSauce.MagicScaler (not served here): only the members this project calls.
+namespace PhotoSauce.MagicScaler
+{
+    public enum ChromaSubsampleMode { Default, Subsample420, Subsample422, Subsample444 }
+}
