@@ -11,7 +11,6 @@ using Garrofen.Data.Models;
 using Garrofen.Models;
 using Z.EntityFramework.Extensions;
 using Z.EntityFramework.Plus;
-using Garrofen.MyBase;
 
 namespace Garrofen.Data
 {

@@ -1,0 +1,18 @@
+using System;
+using Garrofen.Data.Models;
+
+namespace Garrofen.Models
+{
+    /// <summary>
+    /// Links an accommodation to a commission agreement from ValidFrom on (table
+    /// AccommodationCommissionAgreement).
+    /// </summary>
+    public class AccommodationCommisionAgreement
+    {
+        public int ID { get; set; }
+        public int AccommodationID { get; set; }
+        public int CommissionAgreementID { get; set; }
+        public DateTime? ValidFrom { get; set; }
+        public virtual Accommodatie Accommodation { get; set; }
+    }
+}

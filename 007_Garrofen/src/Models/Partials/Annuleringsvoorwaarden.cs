@@ -1,0 +1,9 @@
+namespace Garrofen.Models.Partials
+{
+    /// <summary>
+    /// One cancellation condition, the parsed form of Instelling.Annuleringsvoorwaarden.
+    /// </summary>
+    public class Annuleringsvoorwaarden
+    {
+    }
+}
