@@ -1,5 +1,4 @@
 using Garrofen.Models;
-using DevExpress.Utils;
 using System;
 using System.Collections.Generic;
 using System.Linq;
@@ -932,7 +931,7 @@ namespace Garrofen.Shared
 
                 var newRange = new Range();
                 newRange.AddTable((BoekTabel)part.Clone());
-                running.AddConnection(part.Datum, part.EindDatum, newRange, forPersons: false);
+                running.AddConnection(part.Datum, part.EindDatum, newRange, twoWay: false);
             }
 
             var dist = new Dijkstra.DistanceCalculator();

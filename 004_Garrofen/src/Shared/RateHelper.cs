@@ -16,7 +16,7 @@ namespace Garrofen.Shared
         /// We need a new restriction, not change the original one, hence the new copy
         /// </summary>
 
-        public static Boekingstabel AdjustBoekingsTabelRestrictionsAccoringToRateplan(Rateplan rateplan, Boekingstabel boekingstabel)
+        public static Boekingstabel AdjustBoekingsTabelRestrictionsAccoringToRateplan(Data.Models.Rateplan rateplan, Boekingstabel boekingstabel)
         {
             // If either argument is missing, the argument itself is returned, not a copy. Callers
             // must not assume they always get a new instance.
