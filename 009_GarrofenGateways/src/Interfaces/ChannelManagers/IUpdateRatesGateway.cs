@@ -1,5 +1,6 @@
 using Garrofen.Data.Models;
 using Garrofen.Shared;
+using Rateplan = Garrofen.Data.Models.Rateplan;
 using System.Collections.Generic;
 using System.Threading.Tasks;
 
