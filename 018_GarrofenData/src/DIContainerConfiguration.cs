@@ -15,6 +15,10 @@ namespace Garrofen.Data
 
             container.RegisterType<IUnitOfWork, UnitOfWork>(new HierarchicalLifetimeManager(),
                 new InjectionConstructor(typeof(IHaveConnectionString)));
+            // Same instance as IUnitOfWork within a container, so a committer saves what the
+            // handlers changed.
+            container.RegisterFactory<IUnitOfWorkCore>(c => (UnitOfWork)c.Resolve<IUnitOfWork>());
+            container.RegisterFactory<ICommitUnitOfWork>(c => (UnitOfWork)c.Resolve<IUnitOfWork>());
 
             container.RegisterType<IServicesUnitOfWork, ServicesUnitOfWork>(new HierarchicalLifetimeManager(),
                 new InjectionConstructor(typeof(IHaveServicesConnectionString)));

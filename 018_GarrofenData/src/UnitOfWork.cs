@@ -14,7 +14,7 @@ using Z.EntityFramework.Plus;
 
 namespace Garrofen.Data
 {
-    public class UnitOfWork : IUnitOfWork
+    public class UnitOfWork : IUnitOfWorkCore, ICommitUnitOfWork
     {
         private DbContext _context;
         private string _hash;
@@ -450,6 +450,11 @@ namespace Garrofen.Data
         public async Task<int> CommitAsync()
         {
             return await CommitAsync(false);
+        }
+
+        public Task<int> SaveChangesAsync()
+        {
+            return CommitAsync();
         }
 
         /// <summary>
