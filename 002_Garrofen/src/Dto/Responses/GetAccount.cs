@@ -1,4 +1,3 @@
-using Garrofen.Models.Entities;
 using Newtonsoft.Json;
 using System;
 using System.Collections.Generic;

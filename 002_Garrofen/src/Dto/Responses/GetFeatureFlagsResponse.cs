@@ -1,4 +1,3 @@
-using Garrofen.Models.Entities;
 using System.Collections.Generic;
 using System.Runtime.Serialization;
 

@@ -1,4 +1,3 @@
-using Garrofen.Dto.Server.Requests;
 using System.Collections.Generic;
 using System.Runtime.Serialization;
 

@@ -1,4 +1,3 @@
-using Garrofen.Dto.Server.Requests;
 using System.Runtime.Serialization;
 
 namespace Garrofen.Dto.Responses

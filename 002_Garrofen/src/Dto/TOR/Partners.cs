@@ -1,4 +1,3 @@
-using Garrofen.DTO.TOR;
 using Newtonsoft.Json;
 using Newtonsoft.Json.Converters;
 
