@@ -442,7 +442,7 @@ namespace SmartHotelClasses.Classes
                     // expected to be a single weekday flag.
                     foreach (AankomstDagen day in Enum.GetValues(typeof(AankomstDagen)))
                     {
-                        if (day != AankomstDagen.Geen)
+                        if (day != AankomstDagen.none)
                         {
                             // Only weekdays that really fall in the range are considered, so no
                             // message gets a weekday flag for a day outside Start–End.
