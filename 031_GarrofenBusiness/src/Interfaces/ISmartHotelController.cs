@@ -1,4 +1,3 @@
-using Garrofen.Business.ChannelManager;
 using System.Threading.Tasks;
 
 namespace Garrofen.Business.Interfaces

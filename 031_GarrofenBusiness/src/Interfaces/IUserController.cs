@@ -1,5 +1,4 @@
 using Garrofen.Business.Interfaces.Models;
-using Garrofen.Gateways.Interfaces.Timezone;
 
 namespace Garrofen.Business.Interfaces;
 

@@ -1,5 +1,4 @@
 using System.Collections.Generic;
-using Garrofen.Dto.CPV2;
 using Garrofen.Messaging.Interfaces;
 
 namespace Garrofen.Business.Interfaces.Requests
