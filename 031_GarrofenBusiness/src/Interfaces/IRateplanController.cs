@@ -2,7 +2,6 @@ using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;
 using Garrofen.Data.Models;
-using Garrofen.Dto;
 
 namespace Garrofen.Business.Interfaces
 {
