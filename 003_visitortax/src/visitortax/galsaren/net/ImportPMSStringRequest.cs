@@ -1,0 +1,7 @@
+namespace visitortax.galsaren.net
+{
+    [System.ServiceModel.MessageContractAttribute(IsWrapped=false)]
+    public partial class ImportPMSStringRequest
+    {
+    }
+}

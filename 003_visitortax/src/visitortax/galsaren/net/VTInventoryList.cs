@@ -1,0 +1,10 @@
+namespace visitortax.galsaren.net
+{
+    /// <summary>
+    /// Part of the visitor-tax service contract that this program neither fills nor reads; its content is read past.
+    /// </summary>
+    [System.Xml.Serialization.XmlTypeAttribute(Namespace="http://interface.galsaren.net/visitortax")]
+    public partial class VTInventoryList
+    {
+    }
+}
