@@ -1,4 +1,3 @@
-using Garrofen.Business.Interfaces.Helpers.JsonArgs;
 using ServiceStack;
 
 namespace Garrofen.Web.Api.ServiceModel

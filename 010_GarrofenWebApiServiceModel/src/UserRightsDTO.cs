@@ -1,5 +1,4 @@
 using Garrofen.Business.Interfaces.Models;
-using Garrofen.Web.WebAPI.ServiceModels.Helpers;
 using ServiceStack;
 using ServiceStack.Auth;
 using System.Collections.Generic;

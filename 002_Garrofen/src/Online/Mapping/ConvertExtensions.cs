@@ -19,7 +19,7 @@ namespace Garrofen.Online.Mapping
                 Code = taal.Code
             };
         }
-        public static List<Dto.ReviewQuestion> ToDto(this List<Business.Models.ReviewQuestion> questions)
+        public static List<Dto.ReviewQuestion> ToDto(this List<global::ReviewQuestion> questions)
         {
             var rList = new List<Dto.ReviewQuestion>();
 
@@ -54,7 +54,7 @@ namespace Garrofen.Online.Mapping
             return rList;
         }
 
-        public static List<Dto.Review> ToDto(this List<Business.Models.Review> reviews)
+        public static List<Dto.Review> ToDto(this List<global::Review> reviews)
         {
             var rList = new List<Dto.Review>();
 
@@ -66,7 +66,7 @@ namespace Garrofen.Online.Mapping
 
             return rList;
         }
-        public static List<Api.Responses.ReviewResult> ToDto(this List<Business.Models.ReviewResult> results)
+        public static List<Api.Responses.ReviewResult> ToDto(this List<global::ReviewResult> results)
         {
             var rList = new List<Api.Responses.ReviewResult>();
             foreach (var q in results)

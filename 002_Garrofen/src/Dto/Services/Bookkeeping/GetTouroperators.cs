@@ -1,4 +1,3 @@
-using Garrofen.Models.TouroperatorsSeeding;
 using Newtonsoft.Json;
 using ServiceStack;
 using System.Collections.Generic;
