@@ -30,7 +30,6 @@ using Garrofen.Online.Models;
 using Garrofen.OTA.Classes.Definitions;
 using DrareNex.Services.Common.AtLeisure.Models;
 using LinqKit;
-using Mews.Api.Models.Requests;
 
 #endregion
 

@@ -18,7 +18,6 @@ namespace Garrofen.Business.Handlers
     using Garrofen.Messaging.Interfaces;
     using Gateways.Interfaces.FileStorage;
     using JetBrains.Annotations;
-    using NotifyNL.Sendpool.SDK.Model.Request;
     using ServiceStack;
     using ServiceStack.Caching;
     using ServiceStack.Text;

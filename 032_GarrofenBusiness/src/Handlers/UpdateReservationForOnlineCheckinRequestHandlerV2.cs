@@ -10,7 +10,6 @@ namespace Garrofen.Business.Handlers
     using Garrofen.Data.Models;
     using Garrofen.Messaging.Interfaces;
     using Garrofen.ReserveringsProgramma.Controllers;
-    using NotifyNL.Sendpool.SDK.Model;
     using ServiceStack;
     using ServiceStack.FluentValidation;
     using ServiceStack.Logging;
