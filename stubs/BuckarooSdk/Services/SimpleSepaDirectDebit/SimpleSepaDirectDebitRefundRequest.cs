@@ -1,0 +1,7 @@
+// Stand-in for the Buckaroo .NET SDK (not served here): only the members this project calls.
+namespace BuckarooSdk.Services.SimpleSepaDirectDebit
+{
+    public class SimpleSepaDirectDebitRefundRequest
+    {
+    }
+}
