@@ -1,0 +1,7 @@
+namespace DevExpress.Utils
+{
+    public class BaseToolTipItem
+    {
+        public override string ToString() { return ""; }
+    }
+}

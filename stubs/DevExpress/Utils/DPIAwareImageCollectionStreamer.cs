@@ -1,0 +1,11 @@
+using System;
+
+namespace DevExpress.Utils
+{
+    [Serializable]
+    public class DPIAwareImageCollectionStreamer
+    {
+        public DPIAwareImageCollectionStreamer() { }
+        public DPIAwareImageCollectionStreamer(DPIAwareImageCollection owner) { }
+    }
+}

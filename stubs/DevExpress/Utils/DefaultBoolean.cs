@@ -1,0 +1,4 @@
+namespace DevExpress.Utils
+{
+    public enum DefaultBoolean { True, False, Default }
+}

@@ -1,0 +1,12 @@
+using System;
+
+namespace DevExpress.Utils
+{
+    // Serialized images of an ImageCollection as a designer stores them in resources.
+    [Serializable]
+    public class ImageCollectionStreamer
+    {
+        public ImageCollectionStreamer() { }
+        public ImageCollectionStreamer(ImageCollection owner) { }
+    }
+}

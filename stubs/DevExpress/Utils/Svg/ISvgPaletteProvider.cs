@@ -1,0 +1,7 @@
+namespace DevExpress.Utils.Svg
+{
+    public interface ISvgPaletteProvider
+    {
+        string SkinName { get; }
+    }
+}

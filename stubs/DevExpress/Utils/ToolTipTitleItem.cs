@@ -1,0 +1,4 @@
+namespace DevExpress.Utils
+{
+    public class ToolTipTitleItem : ToolTipItem { }
+}

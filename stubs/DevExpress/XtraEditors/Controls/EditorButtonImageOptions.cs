@@ -1,0 +1,4 @@
+namespace DevExpress.XtraEditors.Controls
+{
+    public class EditorButtonImageOptions : DevExpress.Utils.ImageOptions { }
+}

@@ -1,0 +1,12 @@
+using System;
+
+namespace DevExpress.XtraEditors.Controls
+{
+    public class ProcessNewValueEventArgs : EventArgs
+    {
+        public ProcessNewValueEventArgs(object displayValue) { DisplayValue = displayValue; }
+        public object DisplayValue { get; set; }
+        public bool Handled { get; set; }
+    }
+    public delegate void ProcessNewValueEventHandler(object sender, ProcessNewValueEventArgs e);
+}

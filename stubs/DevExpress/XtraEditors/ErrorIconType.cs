@@ -1,0 +1,4 @@
+namespace DevExpress.XtraEditors
+{
+    public enum ErrorIconType { Default, None, Information, Warning, Critical }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraEditors
+{
+    public class GroupCaptionImageOptions : DevExpress.Utils.ImageOptions { }
+}

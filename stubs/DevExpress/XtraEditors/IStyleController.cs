@@ -1,0 +1,7 @@
+namespace DevExpress.XtraEditors
+{
+    public interface IStyleController
+    {
+        DevExpress.Utils.AppearanceObject Appearance { get; }
+    }
+}

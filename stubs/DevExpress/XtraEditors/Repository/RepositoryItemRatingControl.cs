@@ -1,0 +1,9 @@
+namespace DevExpress.XtraEditors.Repository
+{
+    public class RepositoryItemRatingControl : RepositoryItem
+    {
+        public int ItemCount { get; set; } = 5;
+        public RatingItemFillPrecision FillPrecision { get; set; }
+        public override BaseEdit CreateEditor() { return new RatingControl(); }
+    }
+}

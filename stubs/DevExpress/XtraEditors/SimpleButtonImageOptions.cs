@@ -1,0 +1,7 @@
+namespace DevExpress.XtraEditors
+{
+    public class SimpleButtonImageOptions : DevExpress.Utils.ImageOptions
+    {
+        public ImageLocation ImageToTextAlignment { get; set; }
+    }
+}
