@@ -1,0 +1,4 @@
+namespace DevExpress.XtraBars.Ribbon.Gallery
+{
+    public enum ShowScrollBar { Auto, Show, Hide }
+}

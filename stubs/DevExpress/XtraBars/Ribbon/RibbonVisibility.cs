@@ -1,0 +1,4 @@
+namespace DevExpress.XtraBars.Ribbon
+{
+    public enum RibbonVisibility { Auto, Visible, Hidden }
+}

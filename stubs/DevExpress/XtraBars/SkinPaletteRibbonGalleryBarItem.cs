@@ -1,0 +1,4 @@
+namespace DevExpress.XtraBars
+{
+    public class SkinPaletteRibbonGalleryBarItem : BarSubItem { }
+}

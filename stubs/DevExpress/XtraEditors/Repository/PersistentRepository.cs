@@ -1,0 +1,11 @@
+using System.ComponentModel;
+
+namespace DevExpress.XtraEditors.Repository
+{
+    public class PersistentRepository : Component
+    {
+        public PersistentRepository() { }
+        public PersistentRepository(IContainer container) { container?.Add(this); }
+        public RepositoryItemCollection Items { get; } = new RepositoryItemCollection();
+    }
+}

@@ -1,0 +1,10 @@
+using DevExpress.XtraEditors.Controls;
+
+namespace DevExpress.XtraTab.Buttons
+{
+    public class CustomHeaderButton : EditorButton
+    {
+        public CustomHeaderButton() { }
+        public CustomHeaderButton(ButtonPredefines kind) : base(kind) { }
+    }
+}
