@@ -1,0 +1,64 @@
+using System;
+using System.ComponentModel;
+using System.Globalization;
+using DevExpress.Data;
+using DevExpress.XtraGrid.Views.Base;
+
+namespace DevExpress.XtraGrid.Columns
+{
+    /// <summary>A column of a view: the field it shows, its caption, position, width, sorting, format and unbound type.</summary>
+    public class GridColumn : Component
+    {
+        bool visible; int visibleIndex = -1; ColumnSortOrder sortOrder; int sortIndex = -1; int groupIndex = -1;
+        public ColumnView View { get; internal set; }
+        public string Name { get; set; }
+        public string FieldName { get; set; } = "";
+        public string Caption { get; set; } = "";
+        public string CustomizationCaption { get; set; }
+        public string ToolTip { get; set; }
+        public object Tag { get; set; }
+        public int Width { get; set; } = 75;
+        public int MinWidth { get; set; }
+        public int MaxWidth { get; set; }
+        public int AbsoluteIndex { get { return View == null ? -1 : View.Columns.IndexOf(this); } }
+        public string UnboundExpression { get; set; }
+        public UnboundColumnType UnboundType { get; set; }
+        public ColumnSortMode SortMode { get; set; }
+        public ColumnFilterMode FilterMode { get; set; }
+        public ColumnGroupInterval GroupInterval { get; set; }
+        public string DisplayFormatString { get { return DisplayFormat.FormatString; } }
+        public GridColumnFormat DisplayFormat { get; } = new GridColumnFormat();
+        public OptionsColumn OptionsColumn { get; } = new OptionsColumn();
+        public string GetCaption() { return string.IsNullOrEmpty(Caption) ? FieldName : Caption; }
+        public string GetTextCaption() { return GetCaption(); }
+
+        public bool Visible
+        {
+            get { return visible; }
+            set { if (visible == value) return; visible = value; if (value && visibleIndex < 0) visibleIndex = View == null ? 0 : View.VisibleColumnsInOrder.Length; if (!value) visibleIndex = -1; Changed(); }
+        }
+        public int VisibleIndex
+        {
+            get { return visibleIndex; }
+            set { visibleIndex = value; visible = value >= 0; Changed(); }
+        }
+        public ColumnSortOrder SortOrder { get { return sortOrder; } set { sortOrder = value; Changed(); } }
+        public int SortIndex { get { return sortIndex; } set { sortIndex = value; if (value < 0) sortOrder = ColumnSortOrder.None; else if (sortOrder == ColumnSortOrder.None) sortOrder = ColumnSortOrder.Ascending; Changed(); } }
+        public int GroupIndex { get { return groupIndex; } set { groupIndex = value; Changed(); } }
+
+        void Changed() { View?.ColumnChanged(); }
+
+        /// <summary>Formats a value with DisplayFormat ("{0:d}", "n2" or a plain format string).</summary>
+        internal string FormatValue(object value)
+        {
+            if (value == null || value is DBNull) return "";
+            var f = DisplayFormat.FormatString;
+            if (string.IsNullOrEmpty(f)) return Convert.ToString(value, CultureInfo.CurrentCulture);
+            if (f.Contains("{0")) return string.Format(CultureInfo.CurrentCulture, f, value);
+            return value is IFormattable fm ? fm.ToString(f, CultureInfo.CurrentCulture) : value.ToString();
+        }
+
+        public void BestFit() { }
+        public override string ToString() { return GetCaption(); }
+    }
+}

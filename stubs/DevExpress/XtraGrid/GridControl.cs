@@ -1,0 +1,179 @@
+using System;
+using System.Collections.Generic;
+using System.ComponentModel;
+using System.Linq;
+using System.Windows.Forms;
+using DevExpress.XtraGrid.Columns;
+using DevExpress.XtraGrid.Views.Base;
+
+namespace DevExpress.XtraGrid
+{
+    /// <summary>Shows the rows of its DataSource through the visible columns of its main view (in a plain DataGridView).</summary>
+    public class GridControl : UserControl, ISupportInitialize
+    {
+        public const int InvalidRowHandle = int.MinValue;
+        public const int NewItemRowHandle = int.MinValue + 1;
+        public const int AutoFilterRowHandle = int.MinValue + 2;
+
+        readonly DataGridView table = new DataGridView();
+        object dataSource; string dataMember; BaseView mainView; bool filling;
+
+        public GridControl()
+        {
+            ViewCollection = new ViewRepositoryCollection(this);
+            LevelTree = new GridLevelNode();
+            table.Dock = DockStyle.Fill;
+            table.ReadOnly = true;
+            table.AllowUserToAddRows = false;
+            table.AllowUserToDeleteRows = false;
+            table.RowHeadersVisible = false;
+            table.SelectionMode = DataGridViewSelectionMode.FullRowSelect;
+            table.AutoGenerateColumns = false;
+            table.VirtualMode = true;
+            table.CellValueNeeded += (s, e) => e.Value = CellText(e.RowIndex, e.ColumnIndex);
+            table.CurrentCellChanged += (s, e) => { if (!filling && table.CurrentCell != null && View != null) { View.FocusedRowHandle = table.CurrentCell.RowIndex; FocusColumn(table.CurrentCell.ColumnIndex); } };
+            table.SelectionChanged += (s, e) => { if (!filling && View != null && table.SelectedRows.Count > 1) View.SetSelection(table.SelectedRows.Cast<DataGridViewRow>().Select(r => r.Index)); };
+            table.CellClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(e.RowIndex, 1); };
+            table.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(e.RowIndex, 2); };
+            table.KeyDown += (s, e) => { OnKeyDown(e); mainView?.RaiseKeyDown(e); };
+            table.KeyUp += (s, e) => { OnKeyUp(e); mainView?.RaiseKeyUp(e); };
+            table.KeyPress += (s, e) => { OnKeyPress(e); mainView?.RaiseKeyPress(e); };
+            table.MouseDown += (s, e) => { OnMouseDown(e); mainView?.RaiseMouse(0, e); };
+            table.MouseUp += (s, e) => { OnMouseUp(e); mainView?.RaiseMouse(1, e); };
+            table.MouseMove += (s, e) => { mainView?.RaiseMouse(2, e); };
+            table.CellBeginEdit += (s, e) => { if (View != null && !View.RaiseShowingEditor()) e.Cancel = true; };
+            table.CellValuePushed += (s, e) => { var c = ColumnAt(e.ColumnIndex); if (c != null) View.SetRowCellValue(e.RowIndex, c, Parse(c, e.Value)); };
+            table.RowValidated += (s, e) => { if (!filling && View != null && View.FocusedRowHandle == e.RowIndex && table.IsCurrentRowDirty) View.UpdateCurrentRow(); };
+            Controls.Add(table);
+        }
+
+        ColumnView View { get { return mainView as ColumnView; } }
+
+        public object DataSource
+        {
+            get { return dataSource; }
+            set { dataSource = value; RefreshDataSource(); mainView?.RaiseDataSourceChanged(); DataSourceChanged?.Invoke(this, EventArgs.Empty); }
+        }
+        public string DataMember { get { return dataMember; } set { dataMember = value; RefreshDataSource(); } }
+        public event EventHandler DataSourceChanged;
+        public event EventHandler<ViewOperationEventArgs> ViewRegistered;
+        public event EventHandler<ViewOperationEventArgs> ViewRemoved;
+
+        public BaseView MainView
+        {
+            get { return mainView; }
+            set { mainView = value; if (value != null) { value.GridControl = this; if (!ViewCollection.Contains(value)) ViewCollection.Add(value); RefreshDataSource(); } }
+        }
+        public BaseView DefaultView { get { return mainView; } }
+        public BaseView FocusedView { get { return mainView; } set { } }
+        public ViewRepositoryCollection ViewCollection { get; private set; }
+        public ViewRepositoryCollection Views { get { return ViewCollection; } }
+        public GridLevelNode LevelTree { get; private set; }
+        public bool UseEmbeddedNavigator { get; set; }
+        public bool ShowOnlyPredefinedDetails { get; set; }
+
+        internal void AttachView(BaseView view) { if (!ViewCollection.Contains(view)) ViewCollection.Add(view); if (mainView == null) mainView = view; }
+        internal void RaiseViewRegistered(BaseView view) { ViewRegistered?.Invoke(this, new ViewOperationEventArgs(view)); }
+        internal void RaiseViewRemoved(BaseView view) { ViewRemoved?.Invoke(this, new ViewOperationEventArgs(view)); }
+
+        public void RefreshDataSource() { mainView?.RefreshData(); }
+        public void BeginUpdate() { mainView?.BeginUpdate(); }
+        public void EndUpdate() { mainView?.EndUpdate(); }
+        public void BeginInit() { }
+        public void EndInit() { RefreshDataSource(); }
+        public void ForceInitialize() { RefreshDataSource(); }
+
+        GridColumn[] shown = new GridColumn[0];
+
+        /// <summary>Rebuilds the table's columns from the main view's visible columns and its row count.</summary>
+        internal void RefreshView()
+        {
+            var view = View;
+            if (view == null) return;
+            filling = true;
+            try
+            {
+                var cols = view.VisibleColumnsInOrder;
+                if (!cols.SequenceEqual(shown))
+                {
+                    table.Rows.Clear();
+                    table.Columns.Clear();
+                    foreach (var c in cols)
+                        table.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = c.GetCaption(), Width = Math.Max(20, c.Width), Name = c.Name ?? c.FieldName, ReadOnly = !c.OptionsColumn.AllowEdit });
+                    shown = cols;
+                }
+                table.ReadOnly = !view.Editable;
+                table.MultiSelect = view.MultiSelect;
+                table.RowCount = cols.Length == 0 ? 0 : view.RowCount;
+                table.Invalidate();
+            }
+            finally { filling = false; }
+        }
+
+        internal void ShowFocus(ColumnView view)
+        {
+            if (view != View || filling || table.ColumnCount == 0) return;
+            int h = view.FocusedRowHandle;
+            if (h < 0 || h >= table.RowCount) return;
+            filling = true;
+            try { table.CurrentCell = table.Rows[h].Cells[Math.Max(0, table.CurrentCell?.ColumnIndex ?? 0)]; }
+            catch (InvalidOperationException) { }
+            finally { filling = false; }
+        }
+
+        object CellText(int row, int col)
+        {
+            var c = ColumnAt(col);
+            return c == null ? null : View.GetRowCellDisplayText(row, c);
+        }
+        GridColumn ColumnAt(int index) { return index >= 0 && index < shown.Length ? shown[index] : null; }
+        void FocusColumn(int index)
+        {
+            var c = ColumnAt(index);
+            if (c == null || c == View.FocusedColumn) return;
+            var old = View.FocusedColumn; View.FocusedColumn = c; View.RaiseFocusedColumnChanged(old);
+        }
+
+        static object Parse(GridColumn c, object text)
+        {
+            var old = c.View.GetFocusedRowCellValue(c);
+            if (old == null || text == null || old.GetType() == text.GetType()) return text;
+            try { return Convert.ChangeType(text, old.GetType(), System.Globalization.CultureInfo.CurrentCulture); } catch (FormatException) { return old; }
+        }
+
+        void RowClicked(int row, int clicks)
+        {
+            var view = View;
+            if (view == null) return;
+            var pos = table.PointToClient(Cursor.Position);
+            var me = new MouseEventArgs(MouseButtons.Left, clicks, pos.X, pos.Y, 0);
+            if (view is Views.Grid.GridView gv) gv.RaiseRowClick(new Views.Grid.RowClickEventArgs(me, row));
+            if (clicks == 2) view.RaiseDoubleClick(me); else view.RaiseClick(me);
+        }
+
+        public void ShowPrintPreview() { }
+        public void ShowRibbonPrintPreview() { }
+        public void Print() { }
+        public void ExportToXlsx(string filePath) { Export(filePath, ","); }
+        public void ExportToXls(string filePath) { Export(filePath, ","); }
+        public void ExportToCsv(string filePath) { Export(filePath, ","); }
+        public void ExportToText(string filePath) { Export(filePath, "\t"); }
+        public void ExportToPdf(string filePath) { Export(filePath, "\t"); }
+        public void ExportToHtml(string filePath) { Export(filePath, "\t"); }
+
+        /// <summary>Writes the visible columns and rows as delimited text.</summary>
+        void Export(string filePath, string sep)
+        {
+            var view = View;
+            using (var w = new System.IO.StreamWriter(filePath))
+            {
+                if (view == null) return;
+                var cols = view.VisibleColumnsInOrder;
+                w.WriteLine(string.Join(sep, cols.Select(c => Quote(c.GetCaption(), sep))));
+                for (int h = 0; h < view.RowCount; h++)
+                    w.WriteLine(string.Join(sep, cols.Select(c => Quote(view.GetRowCellDisplayText(h, c), sep))));
+            }
+        }
+        static string Quote(string s, string sep) { s = s ?? ""; return s.Contains(sep) || s.Contains("\"") ? "\"" + s.Replace("\"", "\"\"") + "\"" : s; }
+    }
+}
