@@ -44,6 +44,16 @@ namespace DevExpress.XtraGrid
             table.CellBeginEdit += (s, e) => { if (View != null && !View.RaiseShowingEditor()) e.Cancel = true; };
             table.CellValuePushed += (s, e) => { var c = ColumnAt(e.ColumnIndex); if (c != null) View.SetRowCellValue(e.RowIndex, c, Parse(c, e.Value)); };
             table.RowValidated += (s, e) => { if (!filling && View != null && View.FocusedRowHandle == e.RowIndex && table.IsCurrentRowDirty) View.UpdateCurrentRow(); };
+            table.CellFormatting += (s, e) =>
+            {
+                var c = ColumnAt(e.ColumnIndex);
+                if (c == null || !(View is Views.Grid.GridView gv)) return;
+                var a = gv.CellAppearance(e.RowIndex, c);
+                if (!a.BackColor.IsEmpty) e.CellStyle.BackColor = a.BackColor;
+                if (!a.ForeColor.IsEmpty) e.CellStyle.ForeColor = a.ForeColor;
+                if (a.Font != null) e.CellStyle.Font = a.Font;
+            };
+            table.MouseClick += (s, e) => { if (e.Button == MouseButtons.Right && View is Views.Grid.GridView gv) gv.RaisePopupMenu(e.Location); };
             Controls.Add(table);
         }
 
@@ -70,6 +80,17 @@ namespace DevExpress.XtraGrid
         public ViewRepositoryCollection Views { get { return ViewCollection; } }
         public GridLevelNode LevelTree { get; private set; }
         public bool UseEmbeddedNavigator { get; set; }
+        public DevExpress.XtraEditors.ControlNavigator EmbeddedNavigator { get; } = new DevExpress.XtraEditors.ControlNavigator();
+        public DevExpress.XtraEditors.Repository.RepositoryItemCollection RepositoryItems { get; } = new DevExpress.XtraEditors.Repository.RepositoryItemCollection();
+        public object MenuManager { get; set; }
+        public DevExpress.Utils.ToolTipController ToolTipController { get; set; }
+
+        /// <summary>Row and column under a point of the shown table.</summary>
+        internal Views.Grid.ViewInfo.GridHitInfo HitTest(ColumnView view, System.Drawing.Point pt)
+        {
+            var hit = table.HitTest(pt.X, pt.Y);
+            return new Views.Grid.ViewInfo.GridHitInfo { HitPoint = pt, RowHandle = hit.RowIndex >= 0 ? hit.RowIndex : InvalidRowHandle, Column = ColumnAt(hit.ColumnIndex) };
+        }
         public bool ShowOnlyPredefinedDetails { get; set; }
 
         internal void AttachView(BaseView view) { if (!ViewCollection.Contains(view)) ViewCollection.Add(view); if (mainView == null) mainView = view; }
@@ -99,7 +120,7 @@ namespace DevExpress.XtraGrid
                     table.Rows.Clear();
                     table.Columns.Clear();
                     foreach (var c in cols)
-                        table.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = c.GetCaption(), Width = Math.Max(20, c.Width), Name = c.Name ?? c.FieldName, ReadOnly = !c.OptionsColumn.AllowEdit });
+                        table.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = c.GetCaption(), Width = Math.Max(20, c.Width), Name = c.Name ?? c.FieldName, ReadOnly = !c.OptionsColumn.AllowEdit || c.OptionsColumn.ReadOnly });
                     shown = cols;
                 }
                 table.ReadOnly = !view.Editable;

@@ -1,6 +1,7 @@
 using System;
 using System.ComponentModel;
 using System.Globalization;
+using System.Linq;
 using DevExpress.Data;
 using DevExpress.XtraGrid.Views.Base;
 
@@ -29,6 +30,15 @@ namespace DevExpress.XtraGrid.Columns
         public string DisplayFormatString { get { return DisplayFormat.FormatString; } }
         public GridColumnFormat DisplayFormat { get; } = new GridColumnFormat();
         public OptionsColumn OptionsColumn { get; } = new OptionsColumn();
+        public OptionsColumnFilter OptionsFilter { get; } = new OptionsColumnFilter();
+        public DevExpress.Utils.AppearanceObject AppearanceCell { get; } = new DevExpress.Utils.AppearanceObject();
+        public DevExpress.Utils.AppearanceObject AppearanceHeader { get; } = new DevExpress.Utils.AppearanceObject();
+        public DevExpress.XtraEditors.Repository.RepositoryItem ColumnEdit { get; set; }
+        public DevExpress.XtraEditors.Repository.RepositoryItem RealColumnEdit { get { return ColumnEdit ?? new DevExpress.XtraEditors.Repository.RepositoryItem(); } }
+        public string FieldNameSortGroup { get; set; } = "";
+        public FixedStyle Fixed { get; set; }
+        public void Group() { GroupIndex = View == null ? 0 : View.Columns.Count(c => c.GroupIndex >= 0); }
+        public void UnGroup() { GroupIndex = -1; }
         public string GetCaption() { return string.IsNullOrEmpty(Caption) ? FieldName : Caption; }
         public string GetTextCaption() { return GetCaption(); }
 

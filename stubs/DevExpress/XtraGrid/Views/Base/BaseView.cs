@@ -46,6 +46,7 @@ namespace DevExpress.XtraGrid.Views.Base
         protected internal void RaiseFocus(bool got) { (got ? GotFocus : LostFocus)?.Invoke(this, EventArgs.Empty); }
 
         public abstract int RowCount { get; }
+        public virtual int DataRowCount { get { return RowCount; } }
         public abstract object GetRow(int rowHandle);
         public abstract void RefreshData();
 

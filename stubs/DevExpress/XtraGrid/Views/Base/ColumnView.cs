@@ -26,6 +26,20 @@ namespace DevExpress.XtraGrid.Views.Base
         public ColumnView() { Columns = new GridColumnCollection(this); SortInfo = new GridColumnSortInfoCollection(this); }
 
         public GridColumnCollection Columns { get; private set; }
+        public ColumnViewOptionsBehavior OptionsBehavior { get; } = new ColumnViewOptionsBehavior();
+        public ColumnViewOptionsFilter OptionsFilter { get; } = new ColumnViewOptionsFilter();
+        public ColumnViewOptionsFind OptionsFind { get; } = new ColumnViewOptionsFind();
+        public ColumnViewOptionsSelection OptionsSelection { get; } = new ColumnViewOptionsSelection();
+        public ColumnViewOptionsCustomization OptionsCustomization { get; } = new ColumnViewOptionsCustomization();
+        public ColumnViewOptionsMenu OptionsMenu { get; } = new ColumnViewOptionsMenu();
+        public ColumnViewOptionsPrint OptionsPrint { get; } = new ColumnViewOptionsPrint();
+        public ColumnViewOptionsClipboard OptionsClipboard { get; } = new ColumnViewOptionsClipboard();
+        public ColumnViewOptionsEditForm OptionsEditForm { get; } = new ColumnViewOptionsEditForm();
+        public OptionsLayoutGrid OptionsLayout { get; } = new OptionsLayoutGrid();
+        public object Images { get; set; }
+        public DevExpress.XtraEditors.BaseEdit ActiveEditor { get; internal set; }
+        public BaseGridController DataController { get; } = new BaseGridController();
+        public int ViewRowHandleToDataSourceIndex(int rowHandle) { return GetDataSourceRowIndex(rowHandle); }
         public GridColumnSortInfoCollection SortInfo { get; private set; }
         public GridColumn FocusedColumn { get; set; }
         public bool ActiveFilterEnabled { get; set; } = true;
@@ -116,7 +130,7 @@ namespace DevExpress.XtraGrid.Views.Base
                 int r;
                 if (c.SortMode == ColumnSortMode.Custom && CustomColumnSort != null)
                 {
-                    var e = new CustomColumnSortEventArgs(c, va, vb, a, b, c.SortOrder);
+                    var e = new CustomColumnSortEventArgs(c, va, vb, a, b, c.SortOrder, source[a], source[b]);
                     CustomColumnSort(this, e);
                     r = e.Handled ? e.Result : CriteriaOperator.Cmp(va, vb);
                 }
@@ -130,7 +144,7 @@ namespace DevExpress.XtraGrid.Views.Base
 
         // ---- rows and handles ----
         public override int RowCount { get { return handles.Count; } }
-        public int DataRowCount { get { return handles.Count; } }
+        public override int DataRowCount { get { return handles.Count; } }
         public bool IsValidRowHandle(int rowHandle) { return rowHandle >= 0 && rowHandle < handles.Count; }
         public bool IsDataRow(int rowHandle) { return IsValidRowHandle(rowHandle); }
         public bool IsGroupRow(int rowHandle) { return false; }
@@ -347,8 +361,12 @@ namespace DevExpress.XtraGrid.Views.Base
         public virtual void SaveLayoutToRegistry(string path) { }
         public virtual void RestoreLayoutFromRegistry(string path) { }
 
-        internal virtual bool Editable { get { return true; } }
-        internal virtual bool MultiSelect { get { return false; } }
+        internal bool Editable { get { return OptionsBehavior.Editable && !OptionsBehavior.ReadOnly; } }
+        internal bool MultiSelect { get { return OptionsSelection.MultiSelect; } }
+        public void ExportToXls(string filePath, object options = null) { GridControl?.ExportToXls(filePath); }
+        public void ExportToXlsx(string filePath, object options = null) { GridControl?.ExportToXlsx(filePath); }
+        public void ExportToCsv(string filePath, object options = null) { GridControl?.ExportToCsv(filePath); }
+        public void ExportToPdf(string filePath) { GridControl?.ExportToPdf(filePath); }
         internal void ColumnChanged() { if (updating == 0 && GridControl != null) RefreshData(); }
     }
 }

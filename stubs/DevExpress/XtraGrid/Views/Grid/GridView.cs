@@ -1,16 +1,115 @@
 using System;
+using System.Collections;
+using System.Collections.Generic;
+using System.Drawing;
 using System.Linq;
+using DevExpress.Utils;
+using DevExpress.XtraGrid.Columns;
 using DevExpress.XtraGrid.Views.Base;
+using DevExpress.XtraGrid.Views.Grid.ViewInfo;
 
 namespace DevExpress.XtraGrid.Views.Grid
 {
-    /// <summary>A table view of the grid's rows.</summary>
+    /// <summary>A table view of the grid's rows: styling events, master-detail relations, group helpers.</summary>
     public class GridView : ColumnView
     {
+        readonly HashSet<int> expanded = new HashSet<int>();
+
         public GridView() { }
         public GridView(GridControl ownerGrid) { GridControl = ownerGrid; }
 
+        public GridOptionsView OptionsView { get; } = new GridOptionsView();
+        public GridOptionsDetail OptionsDetail { get; } = new GridOptionsDetail();
+        public GridViewAppearances Appearance { get; } = new GridViewAppearances();
+        public int DetailHeight { get; set; } = 350;
+        public int FixedLineWidth { get; set; } = 2;
+        public int LevelIndent { get; set; } = -1;
+        public int ColumnPanelRowHeight { get; set; } = -1;
+        public int FooterPanelHeight { get; set; } = -1;
+        public int GroupRowHeight { get; set; } = -1;
+        public int PreviewIndent { get; set; } = -1;
+        public int RowHeight { get; set; } = -1;
+        public int ViewCaptionHeight { get; set; } = -1;
+        public int IndicatorWidth { get; set; } = -1;
+        public string NewItemRowText { get; set; } = "";
+        public string GroupFormat { get; set; } = "";
+        public DrawFocusRectStyle FocusRectStyle { get; set; }
+        public ScrollVisibility HorzScrollVisibility { get; set; }
+        public ScrollVisibility VertScrollVisibility { get; set; }
+        public ScrollStyleFlags ScrollStyle { get; set; } = ScrollStyleFlags.Default;
+        public GridColumn AutoFillColumn { get; set; }
+        public int TopRowIndex { get; set; }
+        public Rectangle ViewRect { get { return GridControl == null ? Rectangle.Empty : GridControl.ClientRectangle; } }
+        public int GroupCount
+        {
+            get { return Columns.Count(c => c.GroupIndex >= 0); }
+            set { }
+        }
+        public GridColumnReadOnlyCollection GroupedColumns { get { return new GridColumnReadOnlyCollection(Columns.Where(c => c.GroupIndex >= 0).OrderBy(c => c.GroupIndex).ToList()); } }
+
         public event EventHandler<RowClickEventArgs> RowClick;
-        internal void RaiseRowClick(RowClickEventArgs e) { RowClick?.Invoke(this, e); }
+        public event EventHandler<RowStyleEventArgs> RowStyle;
+        public event EventHandler<RowCellStyleEventArgs> RowCellStyle;
+        public event EventHandler<RowCellCustomDrawEventArgs> CustomDrawCell;
+        public event EventHandler<RowCellClickEventArgs> RowCellClick;
+        public event EventHandler<PopupMenuShowingEventArgs> PopupMenuShowing;
+
+        internal void RaiseRowClick(RowClickEventArgs e)
+        {
+            RowClick?.Invoke(this, e);
+            if (RowCellClick != null && FocusedColumn != null) RowCellClick(this, new RowCellClickEventArgs(e, e.RowHandle, FocusedColumn, GetRowCellValue(e.RowHandle, FocusedColumn)));
+        }
+        internal void RaisePopupMenu(Point p) { PopupMenuShowing?.Invoke(this, new PopupMenuShowingEventArgs(CalcHitInfo(p), p)); }
+
+        /// <summary>Colours of a cell: the RowStyle handlers first, then RowCellStyle.</summary>
+        internal AppearanceObject CellAppearance(int rowHandle, GridColumn column)
+        {
+            var a = new AppearanceObject();
+            RowStyle?.Invoke(this, new RowStyleEventArgs(rowHandle, a));
+            RowCellStyle?.Invoke(this, new RowCellStyleEventArgs(rowHandle, column, GetRowCellValue(rowHandle, column), a));
+            return a;
+        }
+
+        public GridHitInfo CalcHitInfo(Point pt) { return GridControl == null ? new GridHitInfo { HitPoint = pt } : GridControl.HitTest(this, pt); }
+        public GridHitInfo CalcHitInfo(int x, int y) { return CalcHitInfo(new Point(x, y)); }
+        public void BestFitColumns() { }
+        public void BestFitColumns(bool fast) { }
+        public void MakeRowVisible(int rowHandle) { }
+        public void MakeRowVisible(int rowHandle, bool invalidate) { }
+        public RowVisibleState IsRowVisible(int rowHandle) { return IsValidRowHandle(rowHandle) ? RowVisibleState.Visible : RowVisibleState.Hidden; }
+        public int GetNextVisibleRow(int rowVisibleIndex) { return rowVisibleIndex + 1 < RowCount ? rowVisibleIndex + 1 : GridControl.InvalidRowHandle; }
+        public int GetPrevVisibleRow(int rowVisibleIndex) { return rowVisibleIndex > 0 ? rowVisibleIndex - 1 : GridControl.InvalidRowHandle; }
+
+        // groups: rows are shown flat (sorted by the grouped columns), so there are no group rows
+        public void ExpandAllGroups() { }
+        public void CollapseAllGroups() { }
+        public void ExpandGroupRow(int rowHandle) { }
+        public void CollapseGroupRow(int rowHandle) { }
+        public int GetChildRowCount(int rowHandle) { return 0; }
+        public int GetChildRowHandle(int rowHandle, int childIndex) { return GridControl.InvalidRowHandle; }
+        public int GetParentRowHandle(int rowHandle) { return GridControl.InvalidRowHandle; }
+        public string GetGroupRowDisplayText(int rowHandle) { return ""; }
+        public object GetGroupRowValue(int rowHandle) { return null; }
+        public int GetRowLevel(int rowHandle) { return 0; }
+
+        // master-detail: relations are the grid's level nodes
+        IList<GridLevelNode> Levels { get { return GridControl == null ? new GridLevelNode[0] : (IList<GridLevelNode>)GridControl.LevelTree.Nodes; } }
+        public int GetRelationCount(int rowHandle) { return Levels.Count; }
+        public string GetRelationName(int rowHandle, int relationIndex) { return relationIndex < Levels.Count ? Levels[relationIndex].RelationName : null; }
+        public bool IsMasterRowEmptyEx(int rowHandle, int relationIndex)
+        {
+            var name = GetRelationName(rowHandle, relationIndex);
+            var child = name == null ? null : GetRowCellValue(rowHandle, name) as IEnumerable;
+            return child == null || !child.GetEnumerator().MoveNext();
+        }
+        public bool IsMasterRowEmpty(int rowHandle) { return Enumerable.Range(0, Levels.Count).All(i => IsMasterRowEmptyEx(rowHandle, i)); }
+        public void SetMasterRowExpanded(int rowHandle, bool expand) { if (expand) expanded.Add(rowHandle); else expanded.Remove(rowHandle); }
+        public void SetMasterRowExpanded(int rowHandle, bool expand, int relationIndex) { SetMasterRowExpanded(rowHandle, expand); }
+        public bool GetMasterRowExpanded(int rowHandle) { return expanded.Contains(rowHandle); }
+        public void CollapseAllDetails() { expanded.Clear(); }
+        public void ExpandAllDetails() { for (int h = 0; h < RowCount; h++) expanded.Add(h); }
+
+        /// <summary>Loads the row (rows are always loaded here) and hands it to the callback.</summary>
+        public void EnsureRowLoaded(int rowHandle, Action<object> rowLoaded) { rowLoaded?.Invoke(GetRow(rowHandle)); }
     }
 }
