@@ -1,0 +1,10 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraGrid.Views.Layout
+{
+    /// <summary>The card template of a layout view.</summary>
+    public class LayoutViewCard : DevExpress.XtraLayout.LayoutControlGroup
+    {
+    }
+}

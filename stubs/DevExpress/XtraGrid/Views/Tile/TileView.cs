@@ -1,0 +1,31 @@
+using System;
+using System.ComponentModel;
+using System.Collections;
+using System.Collections.Generic;
+using DevExpress.XtraGrid.Views.Base;
+
+namespace DevExpress.XtraGrid.Views.Tile
+{
+    /// <summary>A view that shows each row as a tile built from its template elements.</summary>
+    public class TileView : ColumnView
+    {
+        public TileViewOptionsTiles OptionsTiles { get; } = new TileViewOptionsTiles();
+        public TileViewAppearances Appearance { get; } = new TileViewAppearances();
+        public List<TileViewItemElement> TileTemplate { get; } = new List<TileViewItemElement>();
+        public ArrayList TileColumns { get; } = new ArrayList();
+        public ArrayList TileRows { get; } = new ArrayList();
+        public int DetailHeight { get; set; }
+        public event EventHandler<TileViewItemClickEventArgs> ItemClick;
+        public event EventHandler<TileViewItemClickEventArgs> ItemDoubleClick;
+        protected internal override void RaiseClick(EventArgs e)
+        {
+            base.RaiseClick(e);
+            ItemClick?.Invoke(this, new TileViewItemClickEventArgs(FocusedRowHandle));
+        }
+        protected internal override void RaiseDoubleClick(EventArgs e)
+        {
+            base.RaiseDoubleClick(e);
+            ItemDoubleClick?.Invoke(this, new TileViewItemClickEventArgs(FocusedRowHandle));
+        }
+    }
+}
