@@ -321,6 +321,10 @@ namespace DevExpress.XtraGrid.Views.Base
         /// <summary>Writes the columns' layout (visibility, position, width, sorting, grouping) and the filter.</summary>
         public virtual void SaveLayoutToXml(string xmlFile) { using (var s = File.Create(xmlFile)) SaveLayoutToStream(s); }
         public virtual void SaveLayoutToStream(Stream stream) { LayoutXml().Save(stream); }
+        public virtual void SaveLayoutToStream(Stream stream, DevExpress.Utils.OptionsLayoutBase options) { SaveLayoutToStream(stream); }
+        public virtual void SaveLayoutToXml(string xmlFile, DevExpress.Utils.OptionsLayoutBase options) { SaveLayoutToXml(xmlFile); }
+        public virtual void RestoreLayoutFromStream(Stream stream, DevExpress.Utils.OptionsLayoutBase options) { RestoreLayoutFromStream(stream); }
+        public virtual void RestoreLayoutFromXml(string xmlFile, DevExpress.Utils.OptionsLayoutBase options) { RestoreLayoutFromXml(xmlFile); }
 
         XDocument LayoutXml()
         {
