@@ -54,6 +54,16 @@ namespace DevExpress.XtraGrid
                 if (a.Font != null) e.CellStyle.Font = a.Font;
             };
             table.MouseClick += (s, e) => { if (e.Button == MouseButtons.Right && View is Views.Grid.GridView gv) gv.RaisePopupMenu(e.Location); };
+            table.CellPainting += (s, e) =>
+            {
+                var c = ColumnAt(e.ColumnIndex);
+                if (c == null || e.RowIndex < 0 || !(View is Views.Grid.GridView gv)) return;
+                var a = gv.CellAppearance(e.RowIndex, c);
+                if (a.Font == null) a.Font = e.CellStyle.Font;
+                if (a.ForeColor.IsEmpty) a.ForeColor = e.CellStyle.ForeColor;
+                if (a.BackColor.IsEmpty) a.BackColor = e.CellStyle.BackColor;
+                e.Handled = gv.RaiseCustomDrawCell(new RowCellCustomDrawEventArgs(e.RowIndex, c, gv.GetRowCellValue(e.RowIndex, c), Convert.ToString(e.FormattedValue), e.CellBounds, e.Graphics, a, () => e.Paint(e.ClipBounds, DataGridViewPaintParts.All)));
+            };
             Controls.Add(table);
         }
 
@@ -89,7 +99,7 @@ namespace DevExpress.XtraGrid
         internal Views.Grid.ViewInfo.GridHitInfo HitTest(ColumnView view, System.Drawing.Point pt)
         {
             var hit = table.HitTest(pt.X, pt.Y);
-            return new Views.Grid.ViewInfo.GridHitInfo { HitPoint = pt, RowHandle = hit.RowIndex >= 0 ? hit.RowIndex : InvalidRowHandle, Column = ColumnAt(hit.ColumnIndex) };
+            return new Views.Grid.ViewInfo.GridHitInfo { View = view, HitPoint = pt, RowHandle = hit.RowIndex >= 0 ? hit.RowIndex : InvalidRowHandle, Column = ColumnAt(hit.ColumnIndex) };
         }
         public bool ShowOnlyPredefinedDetails { get; set; }
 

@@ -24,6 +24,7 @@ namespace DevExpress.XtraPivotGrid
         public PivotGroupInterval GroupInterval { get; set; }
         public PivotSummaryType SummaryType { get; set; }
         public object Tag { get; set; }
+    public bool RunningTotal { get; set; }
         public PivotGridFieldOptionsEx Options { get; } = new PivotGridFieldOptionsEx();
         public DevExpress.XtraGrid.Columns.GridColumnFormat CellFormat { get; } = new DevExpress.XtraGrid.Columns.GridColumnFormat();
         public DevExpress.XtraGrid.Columns.GridColumnFormat ValueFormat { get; } = new DevExpress.XtraGrid.Columns.GridColumnFormat();

@@ -134,6 +134,21 @@ namespace DevExpress.XtraTreeList
         public void MoveFirst() { FocusedNode = Nodes.FirstNode; }
         public void SelectNode(TreeListNode node) { FocusedNode = node; }
         public void SetFocusedNode(TreeListNode node) { FocusedNode = node; }
+        public TreeListState State { get { return TreeListState.Regular; } }
+        public void ClearSelection() { SelectedNode = null; }
+        public TreeListNode FindNode(Predicate<TreeListNode> match) { return GetNodeList().FirstOrDefault(n => match(n)); }
+        public void CloseEditor() { }
+        public void EndCurrentEdit() { }
+        /// <summary>Writes the nodes (indented by level) and their visible column values as delimited text.</summary>
+        public void ExportToXlsx(string filePath, object options = null)
+        {
+            var cols = Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex).ToList();
+            using (var w = new System.IO.StreamWriter(filePath))
+            {
+                w.WriteLine(string.Join(",", cols.Select(c => c.ToString())));
+                foreach (var n in GetNodeList()) w.WriteLine(new string(' ', n.Level * 2) + string.Join(",", cols.Select(c => n.GetDisplayText(c))));
+            }
+        }
         public void CheckAll() { foreach (var n in GetNodeList()) n.Checked = true; }
         public void UncheckAll() { foreach (var n in GetNodeList()) n.Checked = false; }
 

@@ -8,6 +8,7 @@ namespace DevExpress.XtraTreeList
     public class TreeListHitInfo
     {
         public TreeListNode Node { get; set; }
+    public HitInfoType HitInfoType { get { return Node == null ? HitInfoType.Empty : HitInfoType.Cell; } }
         public DevExpress.XtraTreeList.Columns.TreeListColumn Column { get; set; }
         public System.Drawing.Point HitPoint { get; set; }
         public bool InRow { get { return Node != null; } }

@@ -37,6 +37,8 @@ namespace DevExpress.XtraGrid.Columns
         public DevExpress.XtraEditors.Repository.RepositoryItem RealColumnEdit { get { return ColumnEdit ?? new DevExpress.XtraEditors.Repository.RepositoryItem(); } }
         public string FieldNameSortGroup { get; set; } = "";
         public FixedStyle Fixed { get; set; }
+        public OptionsColumnEditForm OptionsEditForm { get; } = new OptionsColumnEditForm();
+        public Type UnboundDataType { get; set; }
         public void Group() { GroupIndex = View == null ? 0 : View.Columns.Count(c => c.GroupIndex >= 0); }
         public void UnGroup() { GroupIndex = -1; }
         public string GetCaption() { return string.IsNullOrEmpty(Caption) ? FieldName : Caption; }

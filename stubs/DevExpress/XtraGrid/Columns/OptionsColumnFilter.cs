@@ -13,5 +13,7 @@ namespace DevExpress.XtraGrid.Columns
         public bool ImmediateUpdateAutoFilter { get; set; } = true;
         public DevExpress.Utils.DefaultBoolean FilterBySortField { get; set; }
         public bool ShowEmptyDateFilter { get; set; }
+    public DevExpress.Utils.DefaultBoolean AllowFilterModeChanging { get; set; }
+    public ExcelFilterDefaultTab PopupExcelFilterDefaultTab { get; set; }
     }
 }

@@ -88,6 +88,8 @@ namespace DevExpress.XtraTreeList.Nodes
         }
 
         public bool HasAsParent(TreeListNode node) { for (var p = ParentNode; p != null; p = p.ParentNode) if (p == node) return true; return false; }
+        public void Collapse() { TreeNode.Collapse(); }
+        public void Expand() { TreeNode.Expand(); }
         public void ExpandAll() { TreeNode.ExpandAll(); }
         public void CheckAll() { Checked = true; foreach (var n in Nodes.All()) n.Checked = true; }
         public void UncheckAll() { Checked = false; foreach (var n in Nodes.All()) n.Checked = false; }

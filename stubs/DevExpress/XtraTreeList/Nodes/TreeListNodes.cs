@@ -18,8 +18,7 @@ namespace DevExpress.XtraTreeList.Nodes
         public TreeListNode FirstNode { get { return Count > 0 ? this[0] : null; } }
         public TreeListNode LastNode { get { return Count > 0 ? this[Count - 1] : null; } }
         internal void Attach(TreeListNode node) { inner.Add(node.TreeNode); }
-        public TreeListNode Add(object[] nodeData) { return tree.AppendNode(nodeData, owner); }
-        public TreeListNode Add(params object[][] nodeData) { return tree.AppendNode(nodeData.Length > 0 ? nodeData[0] : new object[0], owner); }
+        public TreeListNode Add(object nodeData) { return tree.AppendNode(nodeData, owner); }
         public void Remove(TreeListNode node) { inner.Remove(node.TreeNode); }
         public void Clear() { inner.Clear(); }
         public int IndexOf(TreeListNode node) { return inner.IndexOf(node.TreeNode); }

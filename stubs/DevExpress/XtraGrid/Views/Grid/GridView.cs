@@ -59,7 +59,13 @@ namespace DevExpress.XtraGrid.Views.Grid
             RowClick?.Invoke(this, e);
             if (RowCellClick != null && FocusedColumn != null) RowCellClick(this, new RowCellClickEventArgs(e, e.RowHandle, FocusedColumn, GetRowCellValue(e.RowHandle, FocusedColumn)));
         }
-        internal void RaisePopupMenu(Point p) { PopupMenuShowing?.Invoke(this, new PopupMenuShowingEventArgs(CalcHitInfo(p), p)); }
+        internal void RaisePopupMenu(Point p)
+        {
+            var hit = CalcHitInfo(p);
+            var e = new PopupMenuShowingEventArgs(hit, p, new DevExpress.XtraGrid.Menu.GridViewMenu(this)) { MenuType = hit.InRow ? GridMenuType.Row : GridMenuType.Column };
+            PopupMenuShowing?.Invoke(this, e);
+            if (e.Allow && e.Menu != null && e.Menu.Items.Count > 0 && GridControl != null) e.Menu.Show(GridControl, p);
+        }
 
         /// <summary>Colours of a cell: the RowStyle handlers first, then RowCellStyle.</summary>
         internal AppearanceObject CellAppearance(int rowHandle, GridColumn column)
@@ -68,6 +74,13 @@ namespace DevExpress.XtraGrid.Views.Grid
             RowStyle?.Invoke(this, new RowStyleEventArgs(rowHandle, a));
             RowCellStyle?.Invoke(this, new RowCellStyleEventArgs(rowHandle, column, GetRowCellValue(rowHandle, column), a));
             return a;
+        }
+
+        internal bool RaiseCustomDrawCell(RowCellCustomDrawEventArgs e)
+        {
+            if (CustomDrawCell == null) return false;
+            CustomDrawCell(this, e);
+            return e.Handled;
         }
 
         public GridHitInfo CalcHitInfo(Point pt) { return GridControl == null ? new GridHitInfo { HitPoint = pt } : GridControl.HitTest(this, pt); }

@@ -14,5 +14,7 @@ namespace DevExpress.XtraGrid.Views.Layout
         public int CardHorzInterval { get; set; }
         public int CardVertInterval { get; set; }
         public int DetailHeight { get; set; }
+    public System.Drawing.Size CardMinSize { get; set; }
+    public System.Collections.Generic.List<DevExpress.XtraLayout.BaseLayoutItem> HiddenItems { get; } = new System.Collections.Generic.List<DevExpress.XtraLayout.BaseLayoutItem>();
     }
 }

@@ -14,6 +14,8 @@ namespace DevExpress.XtraGrid.Views.Tile
         public List<TileViewItemElement> TileTemplate { get; } = new List<TileViewItemElement>();
         public ArrayList TileColumns { get; } = new ArrayList();
         public ArrayList TileRows { get; } = new ArrayList();
+    public ArrayList TileSpans { get; } = new ArrayList();
+    public TileViewOptionsDragDrop OptionsDragDrop { get; } = new TileViewOptionsDragDrop();
         public int DetailHeight { get; set; }
         public event EventHandler<TileViewItemClickEventArgs> ItemClick;
         public event EventHandler<TileViewItemClickEventArgs> ItemDoubleClick;

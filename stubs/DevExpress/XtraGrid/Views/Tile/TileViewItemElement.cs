@@ -9,6 +9,8 @@ namespace DevExpress.XtraGrid.Views.Tile
     public class TileViewItemElement
     {
         public GridColumn Column { get; set; }
+    public string Name { get; set; }
+    public int AnchorElementIndex { get; set; } = -1;
         public string Text { get; set; } = "";
         public int RowIndex { get; set; }
         public int ColumnIndex { get; set; }

@@ -9,6 +9,7 @@ namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
     public class GridHitInfo
     {
         public Point HitPoint { get; set; }
+    public DevExpress.XtraGrid.Views.Base.BaseView View { get; set; }
         public int RowHandle { get; set; } = DevExpress.XtraGrid.GridControl.InvalidRowHandle;
         public GridColumn Column { get; set; }
         public bool InRow { get { return RowHandle >= 0; } }

@@ -1,0 +1,14 @@
+using System;
+using System.ComponentModel;
+using DevExpress.Utils.Menu;
+using DevExpress.XtraGrid.Views.Grid;
+
+namespace DevExpress.XtraGrid.Menu
+{
+    /// <summary>A context menu of a grid view.</summary>
+    public class GridViewMenu : DXPopupMenu
+    {
+        public GridViewMenu(GridView view) { View = view; }
+        public GridView View { get; private set; }
+    }
+}
