@@ -35,13 +35,14 @@ namespace DevExpress.XtraGrid
             table.SelectionChanged += (s, e) => { if (!filling && View != null && table.SelectedRows.Count > 1) View.SetSelection(table.SelectedRows.Cast<DataGridViewRow>().Select(r => r.Index)); };
             table.CellClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(e.RowIndex, 1); };
             table.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(e.RowIndex, 2); };
-            table.KeyDown += (s, e) => { OnKeyDown(e); mainView?.RaiseKeyDown(e); };
+            table.KeyDown += (s, e) => { ProcessGridKey?.Invoke(this, e); if (e.Handled) return; OnKeyDown(e); mainView?.RaiseKeyDown(e); };
             table.KeyUp += (s, e) => { OnKeyUp(e); mainView?.RaiseKeyUp(e); };
             table.KeyPress += (s, e) => { OnKeyPress(e); mainView?.RaiseKeyPress(e); };
             table.MouseDown += (s, e) => { OnMouseDown(e); mainView?.RaiseMouse(0, e); };
             table.MouseUp += (s, e) => { OnMouseUp(e); mainView?.RaiseMouse(1, e); };
             table.MouseMove += (s, e) => { mainView?.RaiseMouse(2, e); };
             table.CellBeginEdit += (s, e) => { if (View != null && !View.RaiseShowingEditor()) e.Cancel = true; };
+            table.CellBeginEdit += (s, e) => { if (!e.Cancel) View?.RaiseShownEditor(); };
             table.CellValuePushed += (s, e) => { var c = ColumnAt(e.ColumnIndex); if (c != null) View.SetRowCellValue(e.RowIndex, c, Parse(c, e.Value)); };
             table.RowValidated += (s, e) => { if (!filling && View != null && View.FocusedRowHandle == e.RowIndex && table.IsCurrentRowDirty) View.UpdateCurrentRow(); };
             table.CellFormatting += (s, e) =>
@@ -76,6 +77,7 @@ namespace DevExpress.XtraGrid
         }
         public string DataMember { get { return dataMember; } set { dataMember = value; RefreshDataSource(); } }
         public event EventHandler DataSourceChanged;
+        public event KeyEventHandler ProcessGridKey;
         public event EventHandler<ViewOperationEventArgs> ViewRegistered;
         public event EventHandler<ViewOperationEventArgs> ViewRemoved;
 

@@ -70,6 +70,14 @@ namespace DevExpress.XtraGrid.Views.Base
         public event EventHandler ColumnFilterChanged;
         public event EventHandler EndSorting;
         public event CancelEventHandler ShowingEditor;
+        public event EventHandler ShownEditor;
+        public event EventHandler RowCountChanged;
+        public event EventHandler AsyncCompleted;
+        public event EventHandler Layout;
+        public event EventHandler<DevExpress.Utils.LayoutUpgradeEventArgs> LayoutUpgrade;
+        public event EventHandler<RowDeletingEventArgs> RowDeleting;
+        public event EventHandler<RowDeletedEventArgs> RowDeleted;
+        public event EventHandler<DevExpress.XtraEditors.Controls.InvalidValueExceptionEventArgs> InvalidValueException;
 
         public override void BeginUpdate() { updating++; }
         public override void EndUpdate() { if (updating > 0 && --updating == 0) RefreshData(); }
@@ -89,6 +97,7 @@ namespace DevExpress.XtraGrid.Views.Base
             var sorted = Columns.Where(c => c.GroupIndex >= 0).OrderBy(c => c.GroupIndex)
                 .Concat(Columns.Where(c => c.GroupIndex < 0 && c.SortOrder != ColumnSortOrder.None).OrderBy(c => c.SortIndex < 0 ? int.MaxValue : c.SortIndex)).ToList();
             if (sorted.Count > 0) rows.Sort((a, b) => CompareRows(a, b, sorted));
+            bool countChanged = rows.Count != handles.Count;
             handles = rows;
             selected.RemoveWhere(h => h >= handles.Count);
             int newFocus = focusedRow == null ? (handles.Count > 0 ? 0 : GridControl.InvalidRowHandle) : GetRowHandleOf(focusedRow);
@@ -96,6 +105,8 @@ namespace DevExpress.XtraGrid.Views.Base
             if (GridControl != null) GridControl.RefreshView();
             SetFocus(newFocus, focusedRow);
             EndSorting?.Invoke(this, EventArgs.Empty);
+            if (countChanged) RowCountChanged?.Invoke(this, EventArgs.Empty);
+            AsyncCompleted?.Invoke(this, EventArgs.Empty);
         }
 
         int GetRowHandleOf(object row)
@@ -284,17 +295,22 @@ namespace DevExpress.XtraGrid.Views.Base
         public override bool PostEditor() { return true; }
         public void CloseEditor() { }
         public void HideEditor() { }
-        public void ShowEditor() { if (ShowingEditor != null) ShowingEditor(this, new CancelEventArgs()); }
+        public void ShowEditor() { if (RaiseShowingEditor()) ShownEditor?.Invoke(this, EventArgs.Empty); }
         internal bool RaiseShowingEditor() { var e = new CancelEventArgs(); ShowingEditor?.Invoke(this, e); return !e.Cancel; }
+        internal void RaiseShownEditor() { ShownEditor?.Invoke(this, EventArgs.Empty); }
         internal void RaiseFocusedColumnChanged(GridColumn old) { FocusedColumnChanged?.Invoke(this, new FocusedColumnChangedEventArgs(old, FocusedColumn)); }
 
         public void DeleteRow(int rowHandle)
         {
             if (!IsValidRowHandle(rowHandle)) return;
             var row = source[handles[rowHandle]];
+            var deleting = new RowDeletingEventArgs(rowHandle, row);
+            RowDeleting?.Invoke(this, deleting);
+            if (deleting.Cancel) return;
             if (row is System.Data.DataRowView rv) rv.Delete();
             else if (!source.IsFixedSize && !source.IsReadOnly) source.Remove(row);
             RefreshData();
+            RowDeleted?.Invoke(this, new RowDeletedEventArgs(rowHandle, row));
         }
         public void DeleteSelectedRows() { foreach (var h in GetSelectedRows().OrderByDescending(x => x)) DeleteRow(h); }
         public void AddNewRow()
@@ -328,7 +344,7 @@ namespace DevExpress.XtraGrid.Views.Base
 
         XDocument LayoutXml()
         {
-            return new XDocument(new XElement("Layout", new XAttribute("Filter", filter),
+            return new XDocument(new XElement("Layout", new XAttribute("Filter", filter), new XAttribute("Version", OptionsLayout.LayoutVersion ?? ""),
                 Columns.Select(c => new XElement("Column",
                     new XAttribute("Name", c.Name ?? ""), new XAttribute("FieldName", c.FieldName ?? ""),
                     new XAttribute("Visible", c.Visible), new XAttribute("VisibleIndex", c.VisibleIndex),
@@ -357,10 +373,13 @@ namespace DevExpress.XtraGrid.Views.Base
                     c.GroupIndex = (int)x.Attribute("GroupIndex");
                 }
                 filter = (string)doc.Root.Attribute("Filter") ?? "";
+                var version = (string)doc.Root.Attribute("Version") ?? "";
+                if (version != (OptionsLayout.LayoutVersion ?? "")) LayoutUpgrade?.Invoke(this, new DevExpress.Utils.LayoutUpgradeEventArgs(version));
                 criteria = CriteriaOperator.Parse(filter);
             }
             finally { updating--; }
             RefreshData();
+            Layout?.Invoke(this, EventArgs.Empty);
         }
         public virtual void SaveLayoutToRegistry(string path) { }
         public virtual void RestoreLayoutFromRegistry(string path) { }

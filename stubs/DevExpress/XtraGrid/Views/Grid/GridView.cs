@@ -53,6 +53,19 @@ namespace DevExpress.XtraGrid.Views.Grid
         public event EventHandler<RowCellCustomDrawEventArgs> CustomDrawCell;
         public event EventHandler<RowCellClickEventArgs> RowCellClick;
         public event EventHandler<PopupMenuShowingEventArgs> PopupMenuShowing;
+        public event EventHandler<RowObjectCustomDrawEventArgs> CustomDrawGroupRow;
+        public event EventHandler<RowIndicatorCustomDrawEventArgs> CustomDrawRowIndicator;
+        public event EventHandler<CustomRowCellEditEventArgs> CustomRowCellEdit;
+        public event EventHandler EndGrouping;
+
+        /// <summary>The editor a cell uses: the column's, unless a CustomRowCellEdit handler picks another.</summary>
+        public DevExpress.XtraEditors.Repository.RepositoryItem GetRowCellRepositoryItem(int rowHandle, GridColumn column)
+        {
+            var e = new CustomRowCellEditEventArgs(rowHandle, column, column?.ColumnEdit);
+            CustomRowCellEdit?.Invoke(this, e);
+            return e.RepositoryItem;
+        }
+        internal void RaiseEndGrouping() { EndGrouping?.Invoke(this, EventArgs.Empty); }
 
         internal void RaiseRowClick(RowClickEventArgs e)
         {

@@ -19,6 +19,22 @@ namespace DevExpress.XtraGrid.Views.Tile
         public int DetailHeight { get; set; }
         public event EventHandler<TileViewItemClickEventArgs> ItemClick;
         public event EventHandler<TileViewItemClickEventArgs> ItemDoubleClick;
+    public event EventHandler<BeforeItemDropEventArgs> BeforeItemDrop;
+    public event EventHandler EditFormHidden;
+    /// <summary>Moves a tile to another position when no BeforeItemDrop handler takes the drop.</summary>
+    public void MoveItem(int rowHandle, int targetIndex)
+    {
+        var e = new BeforeItemDropEventArgs(rowHandle, rowHandle, targetIndex);
+        BeforeItemDrop?.Invoke(this, e);
+        if (!e.Handled && SourceRows is IList list && !list.IsFixedSize && !list.IsReadOnly)
+        {
+            var row = GetRow(rowHandle);
+            list.Remove(row);
+            list.Insert(Math.Min(targetIndex, list.Count), row);
+            RefreshData();
+        }
+    }
+    public void CloseEditForm() { EditFormHidden?.Invoke(this, EventArgs.Empty); }
         protected internal override void RaiseClick(EventArgs e)
         {
             base.RaiseClick(e);
