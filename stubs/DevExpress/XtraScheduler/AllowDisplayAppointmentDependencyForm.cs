@@ -1,0 +1,8 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>When the dependency form shows.</summary>
+    public enum AllowDisplayAppointmentDependencyForm { Auto, Always, Never }
+}

@@ -1,0 +1,32 @@
+using System;
+using System.ComponentModel;
+using System.Collections.Generic;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>An appointment: interval, subject, resource, label and status, and the data row it came from.</summary>
+    public class Appointment
+    {
+        public DateTime Start { get; set; }
+        public DateTime End { get; set; }
+        public TimeSpan Duration { get { return End - Start; } set { End = Start + value; } }
+        public string Subject { get; set; } = "";
+        public string Description { get; set; } = "";
+        public string Location { get; set; } = "";
+        public bool AllDay { get; set; }
+        public object ResourceId { get; set; } = EmptyResourceId.Id;
+        public AppointmentResourceIdCollection ResourceIds { get { var c = new AppointmentResourceIdCollection(); c.Add(ResourceId); return c; } }
+        public object LabelKey { get; set; }
+        public object StatusKey { get; set; }
+        public int LabelId { get { return LabelKey == null ? 0 : Convert.ToInt32(LabelKey); } set { LabelKey = value; } }
+        public int StatusId { get { return StatusKey == null ? 0 : Convert.ToInt32(StatusKey); } set { StatusKey = value; } }
+        public object Id { get; internal set; }
+        public AppointmentType Type { get; set; }
+        public Dictionary<string, object> CustomFields { get; } = new Dictionary<string, object>();
+        internal object Row { get; set; }
+        public object GetRow(ISchedulerStorageBase storage) { return Row; }
+        public object GetSourceObject(ISchedulerStorageBase storage) { return Row; }
+        public Appointment Copy() { var a = (Appointment)MemberwiseClone(); return a; }
+        public bool IsRecurring { get { return Type == AppointmentType.Pattern || Type == AppointmentType.Occurrence; } }
+    }
+}

@@ -1,0 +1,10 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>The appointments of a storage.</summary>
+    public class AppointmentCollection : AppointmentBaseCollection
+    {
+    }
+}

@@ -1,0 +1,11 @@
+using System;
+using System.ComponentModel;
+using System.Collections.ObjectModel;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>Statuses appointments can carry.</summary>
+    public class AppointmentStatusCollection : Collection<object>
+    {
+    }
+}

@@ -1,0 +1,11 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler.Drawing
+{
+    /// <summary>Appearance of a drawn scheduler element.</summary>
+    public class AppearanceObjectEx : DevExpress.Utils.AppearanceObject
+    {
+        public DevExpress.Utils.AppearanceObject HeaderCaption { get; } = new DevExpress.Utils.AppearanceObject();
+    }
+}

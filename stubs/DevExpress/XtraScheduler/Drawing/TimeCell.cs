@@ -1,0 +1,10 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler.Drawing
+{
+    /// <summary>A drawn time cell.</summary>
+    public class TimeCell : SelectableIntervalViewInfo
+    {
+    }
+}

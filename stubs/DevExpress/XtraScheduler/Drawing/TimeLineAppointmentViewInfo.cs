@@ -1,0 +1,11 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler.Drawing
+{
+    /// <summary>How an appointment is drawn in a timeline.</summary>
+    public class TimeLineAppointmentViewInfo : AppointmentViewInfo
+    {
+        public TimeLineAppointmentViewInfo(Appointment appointment) : base(appointment) { }
+    }
+}

@@ -1,0 +1,11 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>A month view.</summary>
+    public class MonthView : SchedulerViewBase
+    {
+        public MonthView(SchedulerControl control) : base(control, 35) { }
+    }
+}

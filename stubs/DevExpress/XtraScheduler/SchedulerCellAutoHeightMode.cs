@@ -1,0 +1,8 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>How cells grow.</summary>
+    public enum SchedulerCellAutoHeightMode { Fixed, Rows, Limited }
+}

@@ -1,0 +1,22 @@
+using DevExpress.XtraScheduler.Drawing;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>A view of a scheduler: how many days it shows and its display options.</summary>
+    public abstract class SchedulerViewBase
+    {
+        protected SchedulerViewBase(SchedulerControl control, int visibleDays) { Control = control; VisibleDays = visibleDays; ViewInfo = new SchedulerViewInfoBase(this); }
+        public SchedulerControl Control { get; private set; }
+        public int VisibleDays { get; set; }
+        public bool Enabled { get; set; } = true;
+        public string DisplayName { get; set; }
+        public bool ShowMoreButtons { get; set; } = true;
+        public int ResourcesPerPage { get; set; }
+        public NavigationButtonVisibility NavigationButtonVisibility { get; set; }
+        public AppointmentDisplayOptions AppointmentDisplayOptions { get; } = new AppointmentDisplayOptions();
+        public SchedulerViewAppearance Appearance { get; } = new SchedulerViewAppearance();
+        public SchedulerViewInfoBase ViewInfo { get; private set; }
+        public void LayoutChanged() { Control?.Invalidate(); }
+        public TimeInterval GetVisibleIntervals() { return new TimeInterval(Control.Start, Control.Start.AddDays(VisibleDays)); }
+    }
+}

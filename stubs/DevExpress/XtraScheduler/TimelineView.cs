@@ -1,0 +1,17 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>A timeline view: resources as lines, time scales as columns.</summary>
+    public class TimelineView : SchedulerViewBase
+    {
+        public TimelineView(SchedulerControl control) : base(control, 14) { }
+        public TimeScaleCollection Scales { get; } = new TimeScaleCollection();
+        public SchedulerCellsAutoHeightOptions CellsAutoHeightOptions { get; } = new SchedulerCellsAutoHeightOptions();
+        public bool TimelineScrollBarVisible { get; set; } = true;
+        public int GroupSeparatorWidth { get; set; }
+        public SelectionBarOptions SelectionBar { get; } = new SelectionBarOptions();
+        public TimeIndicatorDisplayOptions TimeIndicatorDisplayOptions { get; } = new TimeIndicatorDisplayOptions();
+    }
+}

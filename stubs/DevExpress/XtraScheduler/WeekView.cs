@@ -1,0 +1,11 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>A week view.</summary>
+    public class WeekView : SchedulerViewBase
+    {
+        public WeekView(SchedulerControl control) : base(control, 7) { }
+    }
+}

@@ -1,0 +1,12 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraScheduler
+{
+    /// <summary>A year view.</summary>
+    public class YearView : SchedulerViewBase
+    {
+        public YearView(SchedulerControl control) : base(control, 365) { }
+        public bool UseOptimizedScrolling { get; set; }
+    }
+}
