@@ -1,0 +1,4 @@
+namespace DevExpress.XtraPrinting.Drawing
+{
+    public enum DirectionMode { Horizontal, ForwardDiagonal, Vertical, BackwardDiagonal }
+}

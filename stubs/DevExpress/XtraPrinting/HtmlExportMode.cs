@@ -1,0 +1,4 @@
+namespace DevExpress.XtraPrinting
+{
+    public enum HtmlExportMode { SingleFile, SingleFilePageByPage, DifferentFiles }
+}

@@ -1,0 +1,7 @@
+namespace DevExpress.XtraPrinting.Shape
+{
+    public abstract class ShapeBase
+    {
+        public int LineWidth { get; set; } = 1;
+    }
+}

@@ -1,0 +1,13 @@
+namespace DevExpress.XtraPrinting
+{
+    public class XlsxExportOptions
+    {
+        public XlsxExportOptions() { }
+        public XlsxExportOptions(TextExportMode textExportMode, bool showGridLines, bool exportHyperlinks)
+        { TextExportMode = textExportMode; ShowGridLines = showGridLines; ExportHyperlinks = exportHyperlinks; }
+        public TextExportMode TextExportMode { get; set; }
+        public bool ShowGridLines { get; set; }
+        public bool ExportHyperlinks { get; set; }
+        public string SheetName { get; set; }
+    }
+}

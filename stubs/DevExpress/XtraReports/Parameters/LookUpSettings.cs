@@ -1,0 +1,7 @@
+namespace DevExpress.XtraReports.Parameters
+{
+    public abstract class LookUpSettings
+    {
+        public string FilterString { get; set; }
+    }
+}

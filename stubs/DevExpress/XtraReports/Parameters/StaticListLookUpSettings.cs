@@ -1,0 +1,7 @@
+namespace DevExpress.XtraReports.Parameters
+{
+    public class StaticListLookUpSettings : LookUpSettings
+    {
+        public LookUpValueCollection LookUpValues { get; } = new LookUpValueCollection();
+    }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports
+{
+    public enum ScriptLanguage { CSharp, VisualBasic, JScript }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports.UI
+{
+    public enum GroupUnion { None, WholePage, WithFirstDetail }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports.UI
+{
+    public enum LineDirection { Horizontal, Vertical, Slant, BackSlant }
+}

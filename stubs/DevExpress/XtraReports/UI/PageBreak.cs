@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports.UI
+{
+    public enum PageBreak { None, BeforeBand, AfterBand, BeforeBandExceptFirstEntry, AfterBandExceptLastEntry }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports.UI
+{
+    public class ReportFooterBand : Band { }
+}

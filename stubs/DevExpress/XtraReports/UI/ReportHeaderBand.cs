@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports.UI
+{
+    public class ReportHeaderBand : Band { }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports.UI
+{
+    public enum SummaryFunc { Sum, Avg, Count, Max, Min, Median, RunningSum, Percentage, DCount, DAvg, DSum, RecordNumber }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports.UI
+{
+    public enum SummaryRunning { None, Group, Page, Report }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports.UI
+{
+    public enum ValueSuppressType { Leave, Suppress, SuppressAndShrink, MergeByValue, MergeByTag }
+}

@@ -1,0 +1,11 @@
+using System.Collections.ObjectModel;
+using System.Linq;
+
+namespace DevExpress.XtraReports.UI
+{
+    public class XRControlStyleSheet : Collection<XRControlStyle>
+    {
+        public XRControlStyle this[string name] => this.FirstOrDefault(s => s.Name == name);
+        public void AddRange(XRControlStyle[] styles) { foreach (var s in styles) Add(s); }
+    }
+}
