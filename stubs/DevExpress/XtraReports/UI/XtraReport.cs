@@ -47,6 +47,9 @@ namespace DevExpress.XtraReports.UI
         internal void RaiseDataSourceDemanded() { OnDataSourceDemanded(EventArgs.Empty); }
         protected virtual void OnDataSourceDemanded(EventArgs e) { DataSourceDemanded?.Invoke(this, e); }
 
+        protected virtual void OnParametersRequestBeforeShow(ParametersRequestEventArgs e) { ParametersRequestBeforeShow?.Invoke(this, e); }
+        protected virtual void OnParametersRequestSubmit(ParametersRequestEventArgs e) { ParametersRequestSubmit?.Invoke(this, e); }
+
         // Builds the document: asks for data, then evaluates all bands.
         public void CreateDocument() => CreateDocument(false);
         public void CreateDocument(bool buildPagesInBackground)
@@ -85,9 +88,9 @@ namespace DevExpress.XtraReports.UI
             if (!RequestParameters || visible.Count == 0) return true;
             var infos = visible.Select(p => new ParameterInfo(p, ParameterEditors.Create(p))).ToArray();
             var args = new ParametersRequestEventArgs(infos);
-            ParametersRequestBeforeShow?.Invoke(this, args);
+            OnParametersRequestBeforeShow(args);
             if (!ParameterEditors.ShowDialog(DisplayName ?? Name, infos)) return false;
-            ParametersRequestSubmit?.Invoke(this, args);
+            OnParametersRequestSubmit(args);
             return true;
         }
 

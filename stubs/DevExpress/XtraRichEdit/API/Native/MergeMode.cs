@@ -1,0 +1,4 @@
+namespace DevExpress.XtraRichEdit.API.Native
+{
+    public enum MergeMode { NewParagraph, NewSection, JoinTables }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraRichEdit
+{
+    public delegate void CalculateDocumentVariableEventHandler(object sender, CalculateDocumentVariableEventArgs e);
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraRichEdit
+{
+    public enum DocumentLayoutUnit { Document, Twip, Pixel, Point }
+}

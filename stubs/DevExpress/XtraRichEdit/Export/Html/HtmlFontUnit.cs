@@ -1,0 +1,4 @@
+namespace DevExpress.XtraRichEdit.Export.Html
+{
+    public enum HtmlFontUnit { Point, Pixel }
+}

@@ -1,0 +1,7 @@
+namespace DevExpress.XtraRichEdit
+{
+    public class FieldOptions
+    {
+        public bool UseCurrentCultureDateTimeFormat { get; set; }
+    }
+}

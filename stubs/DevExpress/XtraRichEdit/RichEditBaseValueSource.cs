@@ -1,0 +1,4 @@
+namespace DevExpress.XtraRichEdit
+{
+    public enum RichEditBaseValueSource { Auto, Document, Control }
+}

@@ -1,0 +1,7 @@
+namespace DevExpress.XtraRichEdit
+{
+    public class RichEditBehaviorOptions
+    {
+        public RichEditBaseValueSource FontSource { get; set; }
+    }
+}

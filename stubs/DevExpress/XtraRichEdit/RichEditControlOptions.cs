@@ -1,0 +1,4 @@
+namespace DevExpress.XtraRichEdit
+{
+    public class RichEditControlOptions : RichEditDocumentServerOptions { }
+}

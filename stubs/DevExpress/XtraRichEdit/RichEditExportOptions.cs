@@ -1,0 +1,7 @@
+namespace DevExpress.XtraRichEdit
+{
+    public class RichEditExportOptions
+    {
+        public HtmlDocumentExporterOptions Html { get; } = new HtmlDocumentExporterOptions();
+    }
+}

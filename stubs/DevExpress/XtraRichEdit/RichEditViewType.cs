@@ -1,0 +1,4 @@
+namespace DevExpress.XtraRichEdit
+{
+    public enum RichEditViewType { Simple, Draft, PrintLayout }
+}
