@@ -73,7 +73,7 @@ namespace DevExpress.XtraExport
             using (var w = new StreamWriter(zip.CreateEntry(name).Open(), new UTF8Encoding(false))) w.Write(text);
         }
 
-        // Sheets by name with their rows of cell values (string, double or bool).
+        // Sheets by name with their rows of cell values (string, double, DateTime or bool).
         public static List<KeyValuePair<string, List<List<object>>>> Read(Stream stream)
         {
             var result = new List<KeyValuePair<string, List<List<object>>>>();
@@ -81,6 +81,13 @@ namespace DevExpress.XtraExport
             {
                 Func<string, XDocument> load = n => { var e = zip.GetEntry(n); if (e == null) return null; using (var s = e.Open()) return XDocument.Load(s); };
                 var shared = load("xl/sharedStrings.xml")?.Root.Elements(S + "si").Select(si => string.Concat(si.Descendants(S + "t").Select(t => t.Value))).ToList() ?? new List<string>();
+                // cells whose style has a date number format hold dates
+                var styles = load("xl/styles.xml")?.Root;
+                var dateFormats = new HashSet<int>(new[] { 14, 15, 16, 17, 18, 19, 20, 21, 22, 45, 46, 47 });
+                if (styles != null)
+                    foreach (var nf in styles.Descendants(S + "numFmt"))
+                        if (System.Text.RegularExpressions.Regex.IsMatch(System.Text.RegularExpressions.Regex.Replace((string)nf.Attribute("formatCode") ?? "", "\\[[^\\]]*\\]|\"[^\"]*\"", ""), "[dmyhs]", System.Text.RegularExpressions.RegexOptions.IgnoreCase)) dateFormats.Add((int)nf.Attribute("numFmtId"));
+                var xfs = styles?.Element(S + "cellXfs")?.Elements(S + "xf").Select(x => dateFormats.Contains((int?)x.Attribute("numFmtId") ?? 0)).ToList() ?? new List<bool>();
                 var rels = load("xl/_rels/workbook.xml.rels").Root.Elements().ToDictionary(e => (string)e.Attribute("Id"), e => (string)e.Attribute("Target"));
                 foreach (var sheet in load("xl/workbook.xml").Root.Descendants(S + "sheet"))
                 {
@@ -99,7 +106,8 @@ namespace DevExpress.XtraExport
                             var t = (string)c.Attribute("t"); var v = (string)c.Element(S + "v");
                             cells[col] = t == "s" ? shared[int.Parse(v)] : t == "inlineStr" ? string.Concat(c.Descendants(S + "t").Select(x => x.Value))
                                 : t == "b" ? (object)(v == "1") : t == "str" || t == "e" ? v
-                                : v == null ? null : (object)double.Parse(v, CultureInfo.InvariantCulture);
+                                : v == null ? null : (int?)c.Attribute("s") is int st && st < xfs.Count && xfs[st] ? (object)DateTime.FromOADate(double.Parse(v, CultureInfo.InvariantCulture))
+                                : (object)double.Parse(v, CultureInfo.InvariantCulture);
                         }
                     }
                     result.Add(new KeyValuePair<string, List<List<object>>>((string)sheet.Attribute("name"), rows));

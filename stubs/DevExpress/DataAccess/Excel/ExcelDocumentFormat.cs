@@ -1,0 +1,4 @@
+namespace DevExpress.DataAccess.Excel
+{
+    public enum ExcelDocumentFormat { Xls, Xlsx, Xlsm, Csv }
+}

@@ -1,0 +1,7 @@
+namespace DevExpress.Spreadsheet
+{
+    public class DataSourceImportOptions
+    {
+        public bool ImportFormulas { get; set; }
+    }
+}

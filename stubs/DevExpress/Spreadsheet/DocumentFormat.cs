@@ -1,0 +1,4 @@
+namespace DevExpress.Spreadsheet
+{
+    public enum DocumentFormat { Undefined, Xlsx, Xls, Xlsm, Csv, Text }
+}

@@ -1,0 +1,7 @@
+namespace DevExpress.SpreadsheetSource
+{
+    public interface IWorksheet
+    {
+        string Name { get; }
+    }
+}

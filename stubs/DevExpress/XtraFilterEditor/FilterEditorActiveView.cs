@@ -1,0 +1,4 @@
+namespace DevExpress.XtraFilterEditor
+{
+    public enum FilterEditorActiveView { Visual, Text, TreeAndMemoEditor }
+}
