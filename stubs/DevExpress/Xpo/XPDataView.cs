@@ -1,4 +1,3 @@
-using System.Collections.Generic;
 using System.ComponentModel;
 
 namespace DevExpress.Xpo
@@ -8,6 +7,5 @@ namespace DevExpress.Xpo
     {
         public XPDataView() { }
         public XPDataView(IContainer container) { container?.Add(this); }
-        public List<object[]> Rows { get; } = new List<object[]>();
     }
 }

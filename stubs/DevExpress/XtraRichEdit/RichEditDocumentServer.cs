@@ -15,9 +15,20 @@ namespace DevExpress.XtraRichEdit
         public Document Document { get; }
         public RichEditDocumentServerOptions Options { get; } = new RichEditDocumentServerOptions();
         public bool Modified { get; set; }
-        public string Text { get { return text; } set { text = value ?? ""; } }
-        public string RtfText { get { return RichText.ToRtf(text); } set { text = RichText.FromRtf(value); } }
-        public string HtmlText { get { return RichText.ToHtml(text); } set { text = RichText.FromHtml(value); } }
+        public string Text { get { return Shown; } set { text = value ?? ""; } }
+        public string RtfText { get { return RichText.ToRtf(Shown); } set { text = RichText.FromRtf(value); } }
+        public string HtmlText { get { return RichText.ToHtml(Shown); } set { text = RichText.FromHtml(value); } }
+
+        // With ViewMergedData the document shows its fields merged with the active record.
+        string Shown
+        {
+            get
+            {
+                var mm = Options.MailMerge;
+                if (!mm.ViewMergedData || mm.DataSource == null) return text;
+                return DocumentIO.Merge(text, Document, Options, new MailMergeOptions { DataSource = mm.DataSource, DataMember = mm.DataMember, FirstRecordIndex = mm.ActiveRecord, LastRecordIndex = mm.ActiveRecord });
+            }
+        }
 
         public void CreateNewDocument() { text = ""; Modified = false; }
         public void LoadDocument(Stream stream, DocumentFormat format) { text = DocumentIO.Read(stream, format); Options.DocumentSaveOptions.CurrentFormat = format; Modified = false; }

@@ -1,0 +1,7 @@
+namespace DevExpress.XtraPrinting.Localization
+{
+    public static class PreviewLocalizer
+    {
+        public static string GetString(PreviewStringId id) => id.ToString();
+    }
+}
