@@ -1757,5 +1757,29 @@ Namespace My.Resources
                 Return ResourceManager.GetString("ZonderAccommodatie", resourceCulture)
             End Get
         End Property
+
+        Friend Shared ReadOnly Property GeenKostenIngevuldOpRegelX0() As String
+            Get
+                Return ResourceManager.GetString("GeenKostenIngevuldOpRegelX0", resourceCulture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property IsVerplicht() As String
+            Get
+                Return ResourceManager.GetString("IsVerplicht", resourceCulture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property UHeeftGeenRechtenOmAccommodatiesAanmaken() As String
+            Get
+                Return ResourceManager.GetString("UHeeftGeenRechtenOmAccommodatiesAanmaken", resourceCulture)
+            End Get
+        End Property
+
+        Friend Shared ReadOnly Property UHeeftGeenRechtenOmAccommodatiesAanTePassen() As String
+            Get
+                Return ResourceManager.GetString("UHeeftGeenRechtenOmAccommodatiesAanTePassen", resourceCulture)
+            End Get
+        End Property
     End Class
 End Namespace
