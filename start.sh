@@ -4,7 +4,9 @@ set -euo pipefail
 cd "$(dirname "$0")"
 exe=012_Reserveringsprogramma/src/bin/Debug/net48/Reserveringsprogramma.exe
 [ -f "$exe" ] || dotnet build Garrofen.sln -nologo -v:q
+bash stubs/SqlServer/mariadb.sh
 export MONO_IOMAP=all
+mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe garrofen_services garrofen
 if [ -z "${DISPLAY:-}" ]; then
   exec xvfb-run -a mono "$exe" "$@"
 else

@@ -12,8 +12,11 @@ if [ ${#need[@]} -gt 0 ]; then
   DEBIAN_FRONTEND=noninteractive apt-get install -y -qq "${need[@]}" >/dev/null
 fi
 
+bash stubs/SqlServer/mariadb.sh
 export MONO_IOMAP=all
 dotnet build Garrofen.sln -nologo -v:q
+# the tests' database starts fresh each run (README "SQL Server stand-in")
+mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe --fresh garrofen_test garrofen_services garrofen
 out=$(mktemp)
 set +e
 dotnet test Garrofen.sln --no-build -nologo 2>&1 | tee "$out"

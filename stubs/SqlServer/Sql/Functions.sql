@@ -1,0 +1,9 @@
+-- What SQL Server answers and MariaDB lacks: getdate() (UnitOfWork/ServicesUnitOfWork run "SELECT getdate()" on every save)
+-- and the EF canonical functions that MySql.Data.Entity sends as plain calls (DbFunctions.TruncateTime, AddDays, ...).
+-- Each statement ends with two dollar signs.
+CREATE FUNCTION getdate() RETURNS DATETIME(3) NOT DETERMINISTIC RETURN NOW(3)$$
+CREATE FUNCTION TruncateTime(d DATETIME(6)) RETURNS DATETIME(6) DETERMINISTIC RETURN CAST(DATE(d) AS DATETIME(6))$$
+CREATE FUNCTION AddDays(d DATETIME(6), n INT) RETURNS DATETIME(6) DETERMINISTIC RETURN d + INTERVAL n DAY$$
+CREATE FUNCTION AddHours(d DATETIME(6), n INT) RETURNS DATETIME(6) DETERMINISTIC RETURN d + INTERVAL n HOUR$$
+CREATE FUNCTION AddMinutes(d DATETIME(6), n INT) RETURNS DATETIME(6) DETERMINISTIC RETURN d + INTERVAL n MINUTE$$
+CREATE FUNCTION AddMilliseconds(d DATETIME(6), n INT) RETURNS DATETIME(6) DETERMINISTIC RETURN d + INTERVAL n * 1000 MICROSECOND$$
