@@ -1,6 +1,9 @@
 using System;
+using System.Collections.Generic;
 using System.Data.Entity;
 using System.IO;
+using System.Linq;
+using System.Text.RegularExpressions;
 using MySql.Data.MySqlClient;
 
 namespace SqlServerStandIn
@@ -29,12 +32,64 @@ namespace SqlServerStandIn
             }
         }
 
+        /// <summary>The statements of an embedded script (Sql/NAME), each ending with two dollar signs.</summary>
+        static IEnumerable<string> Statements(string script)
+        {
+            using (var reader = new StreamReader(typeof(MariaDbSetup).Assembly.GetManifestResourceStream(script)))
+                return reader.ReadToEnd().Split(new[] { "$$" }, StringSplitOptions.None).Where(s => s.Trim() != "").ToList();
+        }
+
         public static void RunScripts(MySqlConnection connection, params string[] scripts)
         {
-            foreach (var name in scripts)
-                using (var reader = new StreamReader(typeof(MariaDbSetup).Assembly.GetManifestResourceStream(name)))
-                    foreach (var statement in reader.ReadToEnd().Split(new[] { "$$" }, StringSplitOptions.None))
-                        if (statement.Trim() != "") new MySqlCommand(statement, connection).ExecuteNonQuery();
+            foreach (var statement in scripts.SelectMany(Statements))
+                new MySqlCommand(statement, connection).ExecuteNonQuery();
+        }
+
+        /// <summary>Name, type and nullability of a table's columns, in their order.</summary>
+        static List<string[]> Columns(MySqlConnection connection, string table)
+        {
+            var command = new MySqlCommand("SELECT COLUMN_NAME, COLUMN_TYPE, IS_NULLABLE FROM information_schema.COLUMNS " +
+                "WHERE TABLE_SCHEMA = DATABASE() AND LOWER(TABLE_NAME) = LOWER(@t) ORDER BY ORDINAL_POSITION", connection);
+            command.Parameters.AddWithValue("@t", table);
+            var columns = new List<string[]>();
+            using (var reader = command.ExecuteReader())
+                while (reader.Read()) columns.Add(new[] { reader.GetString(0), reader.GetString(1), reader.GetString(2) });
+            return columns;
+        }
+
+        /// <summary>
+        /// Replaces the tables Database.Create() made for the mapped views with the views of Sql/Views.sql, fitted to the model:
+        /// a column of a joined table that the model lacks reads NULL, and the view gives exactly the columns of the table it
+        /// replaces (a column its SELECT lacks reads NULL, or a zero value where the model does not allow NULL).
+        /// </summary>
+        public static void CreateViews(MySqlConnection connection)
+        {
+            foreach (var statement in Statements("Views.sql"))
+            {
+                var definition = Regex.Match(statement, @"CREATE VIEW (\w+) AS\s+(.*)$", RegexOptions.Singleline);
+                var view = definition.Groups[1].Value;
+                var select = definition.Groups[2].Value;
+                foreach (Match join in Regex.Matches(select, @"\b(?:FROM|JOIN)\s+(\w+)\s+(?:AS\s+)?(\w+)", RegexOptions.IgnoreCase))
+                {
+                    var known = new HashSet<string>(Columns(connection, join.Groups[1].Value).Select(c => c[0]), StringComparer.OrdinalIgnoreCase);
+                    if (known.Count > 0)
+                        select = Regex.Replace(select, @"\b" + join.Groups[2].Value + @"\.(\w+)\b", c => known.Contains(c.Groups[1].Value) ? c.Value : "NULL");
+                }
+                var given = new HashSet<string>(StringComparer.OrdinalIgnoreCase);
+                using (var reader = new MySqlCommand("SELECT * FROM (" + select + ") AS s LIMIT 0", connection).ExecuteReader())
+                    for (var i = 0; i < reader.FieldCount; i++) given.Add(reader.GetName(i));
+                var columns = Columns(connection, view).Select(c => (given.Contains(c[0]) ? "s.`" + c[0] + "`" : ZeroValue(c)) + " AS `" + c[0] + "`");
+                new MySqlCommand("DROP TABLE `" + view + "`", connection).ExecuteNonQuery();
+                new MySqlCommand("CREATE VIEW `" + view + "` AS SELECT " + string.Join(", ", columns) + " FROM (" + select + ") AS s", connection).ExecuteNonQuery();
+            }
+        }
+
+        static string ZeroValue(string[] column)
+        {
+            if (column[2] == "YES") return "NULL";
+            if (column[1] == "char(36)") return "'" + Guid.Empty + "'";
+            if (column[1].StartsWith("datetime") || column[1] == "date") return "'1000-01-01'";
+            return Regex.IsMatch(column[1], "char|text") ? "''" : "0";
         }
 
         static void Main(string[] args)
