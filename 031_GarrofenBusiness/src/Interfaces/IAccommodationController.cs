@@ -1,7 +1,5 @@
 using Garrofen.Airbnb.Models;
-using Garrofen.Data.Gateways.Airbnb;
 using Garrofen.Data.Models;
-using Garrofen.Data.Repositories;
 using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;

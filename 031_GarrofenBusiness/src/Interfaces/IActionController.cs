@@ -1,5 +1,4 @@
 using Garrofen.Data.Models;
-using Garrofen.Data.Repositories;
 using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;

@@ -1,7 +1,8 @@
 using Garrofen.Data.Models;
-using Garrofen.Data.Repositories;
 using Garrofen.Dto;
 using Garrofen.OTA.Classes.Definitions;
+using Arrangement = Garrofen.Data.Models.Arrangement;
+using Reservation = Garrofen.OTA.Classes.Definitions.Reservation;
 using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;

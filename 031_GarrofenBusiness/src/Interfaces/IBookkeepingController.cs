@@ -1,6 +1,5 @@
 using Garrofen.Business.Requests;
 using Garrofen.Data.Models;
-using Garrofen.Data.Repositories;
 using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;

@@ -5,7 +5,6 @@ using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Models;
-using Garrofen.Data.Repositories;
 using Garrofen.Dto;
 using Garrofen.Models;
 using ServiceStack.Auth;

@@ -1,4 +1,3 @@
-using Garrofen.Api.Requests;
 using Garrofen.Business.Interfaces.Models;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Business.Interfaces.Requests.Reservations;
@@ -6,7 +5,6 @@ using Garrofen.Business.Requests;
 using Garrofen.Data;
 using Garrofen.Data.Models;
 using Garrofen.Dto;
-using Garrofen.Dto.Mapping;
 using Garrofen.Gateways.Interfaces;
 using Garrofen.Gateways.Interfaces.ChannelManagers;
 using Garrofen.Lightspeed;
@@ -20,6 +18,8 @@ using System.Threading.Tasks;
 using Garrofen.Api.Responses;
 using Garrofen.Api.Services;
 using ExtraDataForReservation = Garrofen.Business.Interfaces.Requests.Reservations.ExtraDataForReservation;
+using Rateplan = Garrofen.Data.Models.Rateplan;
+using Reservation = Garrofen.OTA.Classes.Definitions.Reservation;
 
 namespace Garrofen.Business.Interfaces
 {

@@ -3,6 +3,7 @@ using System.Collections.Generic;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.OTA.Classes.Definitions;
+using Arrangement = Garrofen.Data.Models.Arrangement;
 
 namespace Garrofen.Business.Requests
 {

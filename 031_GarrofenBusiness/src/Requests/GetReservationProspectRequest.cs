@@ -5,6 +5,7 @@ using Garrofen.Data.Models;
 using Garrofen.Dto;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.Models;
+using Rateplan = Garrofen.Data.Models.Rateplan;
 
 
 namespace Garrofen.Business.Requests

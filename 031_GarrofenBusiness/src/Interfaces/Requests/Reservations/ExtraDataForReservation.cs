@@ -1,5 +1,7 @@
 using Garrofen.Data.Models;
 using Garrofen.OTA.Classes.Definitions;
+using Rateplan = Garrofen.Data.Models.Rateplan;
+using Arrangement = Garrofen.Data.Models.Arrangement;
 using System;
 using System.Collections.Generic;
 
