@@ -17,7 +17,6 @@ namespace Garrofen.Business.Handlers
     using Garrofen.Extensions;
     using Garrofen.Messaging.Interfaces;
     using Gateways.Interfaces.FileStorage;
-    using JetBrains.Annotations;
     using ServiceStack;
     using ServiceStack.Caching;
     using ServiceStack.Text;

@@ -9,8 +9,6 @@ using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Data.Models;
 using FluentValidation;
 using Garrofen.Dto.Mandrill;
-using static Mandrill.Enums;
-using Handlebars;
 using Mandrill;
 
 
