@@ -1,0 +1,13 @@
+namespace DevExpress.XtraEditors.Controls
+{
+    public class ImageListBoxItem : ListBoxItem
+    {
+        public ImageListBoxItem() { }
+        public ImageListBoxItem(object value) : base(value) { }
+        public ImageListBoxItem(object value, int imageIndex) : base(value) { ImageIndex = imageIndex; }
+        public ImageListBoxItem(object value, string description, int imageIndex) : this(value, imageIndex) { Description = description; }
+        public int ImageIndex { get; set; } = -1;
+        public string Description { get; set; }
+        public override string ToString() { return string.IsNullOrEmpty(Description) ? base.ToString() : Description; }
+    }
+}

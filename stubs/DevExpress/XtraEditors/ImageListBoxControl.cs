@@ -1,0 +1,13 @@
+using System.Collections;
+using DevExpress.XtraEditors.Controls;
+
+namespace DevExpress.XtraEditors
+{
+    public class ImageListBoxControl : BaseListBoxControl
+    {
+        public ImageListBoxControl() { Items.CollectionChanged += (s, e) => Fill(); }
+        public ImageListBoxItemCollection Items { get; } = new ImageListBoxItemCollection();
+        public object ImageList { get; set; }
+        protected override IList UnboundItems() { return new ArrayList(Items); }
+    }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraEditors
+{
+    public enum NavigatorButtonType { Custom, First, PrevPage, Prev, Next, NextPage, Last, Append, Remove, Edit, EndEdit, CancelEdit }
+}

@@ -1,0 +1,7 @@
+namespace DevExpress.XtraLayout
+{
+    public class EmptySpaceItem : BaseLayoutItem
+    {
+        public EmptySpaceItem() { TextVisible = false; }
+    }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraLayout
+{
+    public class LayoutControlItemImageOptions : DevExpress.Utils.ImageOptions { }
+}

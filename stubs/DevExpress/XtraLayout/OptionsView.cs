@@ -1,0 +1,8 @@
+namespace DevExpress.XtraLayout
+{
+    public class OptionsView
+    {
+        public bool UseDefaultDragAndDropRendering { get; set; } = true;
+        public bool AlwaysScrollActiveControlIntoView { get; set; } = true;
+    }
+}

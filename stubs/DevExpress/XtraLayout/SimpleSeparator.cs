@@ -1,0 +1,4 @@
+namespace DevExpress.XtraLayout
+{
+    public class SimpleSeparator : BaseLayoutItem { }
+}
