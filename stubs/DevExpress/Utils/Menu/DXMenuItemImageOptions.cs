@@ -1,0 +1,4 @@
+namespace DevExpress.Utils.Menu
+{
+    public class DXMenuItemImageOptions : ImageOptions { }
+}
