@@ -14,13 +14,15 @@ namespace DevExpress.XtraEditors
         {
             box = CreateTextBox();
             box.BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle;
-            box.TextChanged += (s, e) => { if (!InDisplayUpdate) SetEditValueFromUser(Properties.ParseEditValue(box.Text, EditValue)); };
+            box.TextChanged += (s, e) => { if (!InDisplayUpdate && ParseWhileTyping) SetEditValueFromUser(Properties.ParseEditValue(box.Text, EditValue)); };
             box.Leave += (s, e) => UpdateDisplay();
             Inner = box;
             Size = new System.Drawing.Size(100, 20);
         }
 
         protected virtual TextBox CreateTextBox() { return new TextBox(); }
+        /// Whether each keystroke updates the value (else leaving the editor does).
+        protected virtual bool ParseWhileTyping { get { return true; } }
         protected override RepositoryItem CreateRepositoryItem() { return new RepositoryItemTextEdit(); }
         public new RepositoryItemTextEdit Properties { get { return (RepositoryItemTextEdit)base.Properties; } }
         protected TextBox TextBox { get { return box; } }

@@ -1,0 +1,10 @@
+using DevExpress.XtraEditors.Repository;
+
+namespace DevExpress.XtraEditors
+{
+    // Editor shown through an HTML template; here a text editor that keeps the template.
+    public class HtmlContentControl : ButtonEdit
+    {
+        public HtmlTemplate HtmlTemplate { get; } = new HtmlTemplate();
+    }
+}
