@@ -21,6 +21,7 @@ namespace DevExpress.Utils.Menu
             strip.Closed += (s, e) => CloseUp?.Invoke(this, EventArgs.Empty);
             strip.Show(control, pos);
         }
+        public void Show(Control control, Point pos) { Show(null, control, pos); }
         public void Hide() { if (strip != null && strip.Visible) strip.Close(); }
 
         /// Adds tool strip items for menu items, with separators before groups.

@@ -1,8 +1,0 @@
-namespace DevExpress.XtraEditors
-{
-    public class HtmlTemplate
-    {
-        public string Template { get; set; }
-        public string Styles { get; set; }
-    }
-}
