@@ -1,0 +1,7 @@
+namespace DevExpress.XtraEditors.Repository
+{
+    public class RepositoryItemGridLookUpEdit : RepositoryItemGridLookUpEditBase
+    {
+        public override BaseEdit CreateEditor() { return new GridLookUpEdit(); }
+    }
+}

@@ -1,0 +1,8 @@
+namespace DevExpress.XtraEditors.Repository
+{
+    public class RepositoryItemSearchLookUpEdit : RepositoryItemGridLookUpEditBase
+    {
+        public bool ShowClearButton { get; set; } = true;
+        public override BaseEdit CreateEditor() { return new SearchLookUpEdit(); }
+    }
+}
