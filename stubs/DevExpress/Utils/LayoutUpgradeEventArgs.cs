@@ -1,12 +1,13 @@
 using System;
-using System.ComponentModel;
 
 namespace DevExpress.Utils
 {
-    /// <summary>A restored layout whose version differs from the current one.</summary>
+    // A saved layout of an older version is being restored.
     public class LayoutUpgradeEventArgs : EventArgs
     {
         public LayoutUpgradeEventArgs(string previousVersion) { PreviousVersion = previousVersion; }
         public string PreviousVersion { get; private set; }
+        public bool NewHiddenItems { get; set; }
     }
+    public delegate void LayoutUpgradeEventHandler(object sender, LayoutUpgradeEventArgs e);
 }
