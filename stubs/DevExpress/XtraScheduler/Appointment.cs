@@ -24,6 +24,8 @@ namespace DevExpress.XtraScheduler
         public AppointmentType Type { get; set; }
         public Dictionary<string, object> CustomFields { get; } = new Dictionary<string, object>();
         internal object Row { get; set; }
+    /// <summary>A custom field's value, else the named property of the data row.</summary>
+    public object GetProperty(string name) { object v; return CustomFields.TryGetValue(name, out v) ? v : DevExpress.Data.DataValues.Get(Row, name); }
         public object GetRow(ISchedulerStorageBase storage) { return Row; }
         public object GetSourceObject(ISchedulerStorageBase storage) { return Row; }
         public Appointment Copy() { var a = (Appointment)MemberwiseClone(); return a; }

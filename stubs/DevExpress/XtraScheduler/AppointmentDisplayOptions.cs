@@ -18,5 +18,6 @@ namespace DevExpress.XtraScheduler
         public AppointmentSnapToCellsMode SnapToCellsMode { get; set; }
         public PercentCompleteDisplayType PercentCompleteDisplayType { get; set; }
         public int AppointmentHeight { get; set; }
+    public bool ShowClippedText { get; set; }
     }
 }

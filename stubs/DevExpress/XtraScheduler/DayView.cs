@@ -6,6 +6,7 @@ namespace DevExpress.XtraScheduler
     /// <summary>A day view.</summary>
     public class DayView : SchedulerViewBase
     {
+        public override SchedulerViewType Type { get { return SchedulerViewType.Day; } }
         public DayView(SchedulerControl control) : base(control, 1) { }
         public TimeRulerCollection TimeRulers { get; } = new TimeRulerCollection();
     }

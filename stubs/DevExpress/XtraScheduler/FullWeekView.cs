@@ -6,6 +6,7 @@ namespace DevExpress.XtraScheduler
     /// <summary>A full week view.</summary>
     public class FullWeekView : SchedulerViewBase
     {
+        public override SchedulerViewType Type { get { return SchedulerViewType.FullWeek; } }
         public FullWeekView(SchedulerControl control) : base(control, 7) { }
         public TimeRulerCollection TimeRulers { get; } = new TimeRulerCollection();
     }

@@ -14,6 +14,8 @@ namespace DevExpress.XtraScheduler
         public object ParentId { get; set; }
         public bool Visible { get; set; } = true;
         internal object Row { get; set; }
+    public System.Collections.Generic.Dictionary<string, object> CustomFields { get; } = new System.Collections.Generic.Dictionary<string, object>();
+    public bool IsDisposed { get; internal set; }
         public object GetRow(ISchedulerStorageBase storage) { return Row; }
         public object GetSourceObject(ISchedulerStorageBase storage) { return Row; }
         public override string ToString() { return Caption; }

@@ -9,6 +9,12 @@ namespace DevExpress.XtraScheduler
     public class ResourceBaseCollection : Collection<Resource>
     {
         public Resource GetResourceById(object id) { return this.FirstOrDefault(r => Equals(r.Id, id) || (r.Id != null && id != null && r.Id.ToString() == id.ToString())); }
-        public void AddRange(System.Collections.Generic.IEnumerable<Resource> items) { foreach (var r in items) Add(r); }
+        public void Sort(System.Collections.Generic.IComparer<Resource> comparer)
+    {
+        var sorted = this.OrderBy(r => r, comparer).ToList();
+        Clear();
+        foreach (var r in sorted) Add(r);
+    }
+    public void AddRange(System.Collections.Generic.IEnumerable<Resource> items) { foreach (var r in items) Add(r); }
     }
 }

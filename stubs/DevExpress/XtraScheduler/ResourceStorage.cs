@@ -13,6 +13,8 @@ namespace DevExpress.XtraScheduler
         public ResourceMappingInfo Mappings { get; } = new ResourceMappingInfo();
         public ResourceCollection Items { get; } = new ResourceCollection();
         public string DataMember { get; set; }
+        public ColorSavingType ColorSaving { get; set; }
+        public ResourceCustomFieldMappingCollection CustomFieldMappings { get; } = new ResourceCustomFieldMappingCollection();
         public bool AutoReload { get; set; } = true;
         public int Count { get { return Items.Count; } }
         public Resource this[int index] { get { return Items[index]; } }
@@ -31,6 +33,7 @@ namespace DevExpress.XtraScheduler
                 if (color is System.Drawing.Color c) r.Color = c;
                 else if (color != null) r.Color = System.Drawing.Color.FromArgb(Convert.ToInt32(color));
                 r.ParentId = Get(row, Mappings.ParentId);
+                foreach (var cf in CustomFieldMappings) r.CustomFields[cf.Name] = Get(row, cf.Member);
                 Items.Add(r);
             }
         }

@@ -4,5 +4,5 @@ using System.ComponentModel;
 namespace DevExpress.XtraScheduler
 {
     /// <summary>How cells grow.</summary>
-    public enum SchedulerCellAutoHeightMode { Fixed, Rows, Limited }
+    public enum SchedulerCellAutoHeightMode { None, Fixed, Rows, Limited }
 }

@@ -43,7 +43,22 @@ namespace DevExpress.XtraScheduler
         public TimeInterval SelectedInterval { get; private set; }
         public Resource SelectedResource { get; private set; }
         public AppointmentBaseCollection SelectedAppointments { get; } = new AppointmentBaseCollection();
-        public DateTime LimitInterval { get; set; }
+        public SchedulerAppearance Appearance { get; } = new SchedulerAppearance();
+        public DateNavigationBarOptions DateNavigationBar { get; } = new DateNavigationBarOptions();
+        public SchedulerOptionsFlyout OptionsFlyout { get; } = new SchedulerOptionsFlyout();
+        public DevExpress.Utils.OptionsLayoutBase OptionsLayout { get; } = new DevExpress.Utils.OptionsLayoutBase();
+        public SchedulerOptionsRangeControl OptionsRangeControl { get; } = new SchedulerOptionsRangeControl();
+        readonly System.ComponentModel.Design.ServiceContainer services = new System.ComponentModel.Design.ServiceContainer();
+        public void AddService(Type serviceType, object serviceInstance) { services.AddService(serviceType, serviceInstance); }
+        public void RemoveService(Type serviceType) { services.RemoveService(serviceType); }
+        protected override object GetService(Type service) { return services.GetService(service) ?? base.GetService(service); }
+        /// <summary>Opens the edit form for a new appointment over the selected interval and resource.</summary>
+        public void CreateAppointment(bool allDay, bool recurring)
+        {
+            var a = new Appointment { Start = SelectedInterval.Start, End = SelectedInterval.End, AllDay = allDay, Type = recurring ? AppointmentType.Pattern : AppointmentType.Normal, ResourceId = SelectedResource?.Id ?? EmptyResourceId.Id };
+            ShowEditAppointmentForm(a);
+        }
+        public void ShowPrintOptionsForm() { }
 
         public SchedulerViewType ActiveViewType
         {

@@ -72,6 +72,12 @@ namespace DevExpress.XtraScheduler
         }
         internal void RaiseAppointmentsChanged(Appointment a) { AppointmentsChanged?.Invoke(this, new PersistentObjectsEventArgs(new[] { a })); }
 
+        /// <summary>Colour of an appointment label (its index in Appointments.Labels).</summary>
+        public System.Drawing.Color GetLabelColor(object labelId)
+        {
+            int i = labelId == null ? -1 : Convert.ToInt32(labelId);
+            return i >= 0 && i < Appointments.Labels.Count && Appointments.Labels[i] is System.Drawing.Color c ? c : System.Drawing.Color.Empty;
+        }
         public object GetObjectRow(Appointment appointment) { return appointment?.Row; }
         public object GetObjectRow(Resource resource) { return resource?.Row; }
         public Appointment CreateAppointment(AppointmentType type) { return new Appointment { Type = type }; }

@@ -8,5 +8,6 @@ namespace DevExpress.XtraScheduler
     {
         public bool UseAsyncMode { get; set; }
         public bool ShowRemindersForm { get; set; } = true;
+    public bool SelectOnRightClick { get; set; }
     }
 }

@@ -10,6 +10,7 @@ namespace DevExpress.XtraScheduler
         public SchedulerPopupMenu() { }
         public SchedulerPopupMenu(SchedulerMenuItemId id) { Id = id; }
         public SchedulerMenuItemId Id { get; set; }
+    public DevExpress.Utils.ImageOptions ImageOptions { get; } = new DevExpress.Utils.ImageOptions();
         public SchedulerMenuItem GetMenuItemById(SchedulerMenuItemId id) { foreach (var i in Items) if (i is SchedulerMenuItem s && s.Id == id) return s; return null; }
     }
 }

@@ -10,6 +10,7 @@ namespace DevExpress.XtraScheduler
         public AppearanceObject Appointment { get; } = new AppearanceObject();
         public AppearanceObject HeaderPanel { get; } = new AppearanceObject();
         public AppearanceObject ResourceHeaderCaption { get; } = new AppearanceObject();
-        public AppearanceObject SelectionBar { get; } = new AppearanceObject();
+        public AppearanceObject ResourceHeaderCaptionLine { get; } = new AppearanceObject();
+    public AppearanceObject SelectionBar { get; } = new AppearanceObject();
     }
 }

@@ -16,6 +16,16 @@ namespace DevExpress.XtraScheduler
         public AppointmentDisplayOptions AppointmentDisplayOptions { get; } = new AppointmentDisplayOptions();
         public SchedulerViewAppearance Appearance { get; } = new SchedulerViewAppearance();
         public SchedulerViewInfoBase ViewInfo { get; private set; }
+        public abstract SchedulerViewType Type { get; }
+        internal ResourceBaseCollection VisibleResources { get { return GetFilteredResources(); } }
+        /// <summary>The storage's resources the filter handlers keep.</summary>
+        public ResourceBaseCollection GetFilteredResources()
+        {
+            var c = new ResourceBaseCollection();
+            if (Control?.DataStorage != null) c.AddRange(Control.DataStorage.VisibleResources());
+            return c;
+        }
+        public ResourceBaseCollection GetResources() { return GetFilteredResources(); }
         public void LayoutChanged() { Control?.Invalidate(); }
         public TimeInterval GetVisibleIntervals() { return new TimeInterval(Control.Start, Control.Start.AddDays(VisibleDays)); }
     }

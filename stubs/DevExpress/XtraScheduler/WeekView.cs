@@ -6,6 +6,7 @@ namespace DevExpress.XtraScheduler
     /// <summary>A week view.</summary>
     public class WeekView : SchedulerViewBase
     {
+        public override SchedulerViewType Type { get { return SchedulerViewType.Week; } }
         public WeekView(SchedulerControl control) : base(control, 7) { }
     }
 }

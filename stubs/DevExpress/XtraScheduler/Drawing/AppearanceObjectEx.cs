@@ -6,6 +6,7 @@ namespace DevExpress.XtraScheduler.Drawing
     /// <summary>Appearance of a drawn scheduler element.</summary>
     public class AppearanceObjectEx : DevExpress.Utils.AppearanceObject
     {
-        public DevExpress.Utils.AppearanceObject HeaderCaption { get; } = new DevExpress.Utils.AppearanceObject();
+        public System.Drawing.FontStyle FontStyleDelta { get; set; }
+    public DevExpress.Utils.AppearanceObject HeaderCaption { get; } = new DevExpress.Utils.AppearanceObject();
     }
 }

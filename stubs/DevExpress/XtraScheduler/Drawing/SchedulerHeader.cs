@@ -7,5 +7,8 @@ namespace DevExpress.XtraScheduler.Drawing
     public class SchedulerHeader : SelectableIntervalViewInfo
     {
         public string Caption { get; set; }
+    public DevExpress.Utils.AppearanceObject CaptionAppearance { get; } = new DevExpress.Utils.AppearanceObject();
+    public DevExpress.Utils.AppearanceObject Appearance { get; } = new DevExpress.Utils.AppearanceObject();
+    public ViewInfoPainter Paint { get; } = new ViewInfoPainter();
     }
 }

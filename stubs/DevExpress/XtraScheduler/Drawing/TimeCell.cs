@@ -6,5 +6,6 @@ namespace DevExpress.XtraScheduler.Drawing
     /// <summary>A drawn time cell.</summary>
     public class TimeCell : SelectableIntervalViewInfo
     {
+        public DevExpress.Utils.AppearanceObject Appearance { get; } = new DevExpress.Utils.AppearanceObject();
     }
 }

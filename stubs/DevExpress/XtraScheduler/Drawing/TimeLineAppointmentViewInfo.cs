@@ -7,5 +7,6 @@ namespace DevExpress.XtraScheduler.Drawing
     public class TimeLineAppointmentViewInfo : AppointmentViewInfo
     {
         public TimeLineAppointmentViewInfo(Appointment appointment) : base(appointment) { }
+    public System.Collections.Generic.List<SelectableIntervalViewInfo> StatusItems { get; } = new System.Collections.Generic.List<SelectableIntervalViewInfo>();
     }
 }

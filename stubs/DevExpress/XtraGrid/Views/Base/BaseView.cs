@@ -48,6 +48,7 @@ namespace DevExpress.XtraGrid.Views.Base
         public abstract int RowCount { get; }
         public virtual int DataRowCount { get { return RowCount; } }
         public abstract object GetRow(int rowHandle);
+        public virtual object GetRowCellValue(int rowHandle, DevExpress.XtraGrid.Columns.GridColumn column) { return null; }
         public abstract void RefreshData();
 
         public virtual void BeginInit() { }

@@ -224,7 +224,7 @@ namespace DevExpress.XtraGrid.Views.Base
         }
 
         // ---- values ----
-        public object GetRowCellValue(int rowHandle, GridColumn column)
+        public override object GetRowCellValue(int rowHandle, GridColumn column)
         {
             return column == null || !IsValidRowHandle(rowHandle) ? null : GetListSourceRowCellValue(handles[rowHandle], column);
         }

@@ -12,5 +12,7 @@ namespace DevExpress.XtraGrid.Views.Grid.ViewInfo
         public GridColumn Column { get; set; }
         public Rectangle Bounds { get; set; }
         public object CellValue { get; set; }
+    public GridRowCellState State { get; set; }
+    public Rectangle CellButtonRect { get; set; }
     }
 }
