@@ -1,21 +1,22 @@
 using System;
-using System.ComponentModel;
 using System.Drawing;
 
 namespace DevExpress.Utils.Drawing
 {
-    /// <summary>Drawing helpers over a Graphics.</summary>
-    public class GraphicsCache
+    // Wraps a Graphics for custom-draw handlers.
+    public class GraphicsCache : IDisposable
     {
-        public GraphicsCache(Graphics graphics) { Graphics = graphics; }
+        public GraphicsCache(Graphics g) { Graphics = g; }
+        public GraphicsCache(System.Windows.Forms.PaintEventArgs e) { Graphics = e.Graphics; }
         public Graphics Graphics { get; private set; }
-        public Brush GetSolidBrush(Color color) { return new SolidBrush(color); }
-        public void FillRectangle(Brush brush, Rectangle rect) { Graphics.FillRectangle(brush, rect); }
-        public void FillRectangle(Color color, Rectangle rect) { using (var b = new SolidBrush(color)) Graphics.FillRectangle(b, rect); }
-        public void DrawString(string text, Font font, Brush brush, Rectangle rect, StringFormat format) { Graphics.DrawString(text, font, brush, rect, format); }
-        public void DrawString(string text, Font font, Brush brush, Rectangle rect) { Graphics.DrawString(text, font, brush, rect); }
-        public void DrawString(string text, Font font, Brush brush, float x, float y) { Graphics.DrawString(text, font, brush, x, y); }
-        public void DrawImage(Image image, Rectangle rect) { if (image != null) Graphics.DrawImage(image, rect); }
-        public void DrawImage(Image image, int x, int y, int width, int height) { if (image != null) Graphics.DrawImage(image, x, y, width, height); }
+        public Brush GetSolidBrush(Color c) { return new SolidBrush(c); }
+        public Pen GetPen(Color c) { return new Pen(c); }
+        public Pen GetPen(Color c, int width) { return new Pen(c, width); }
+        public void FillRectangle(Brush b, Rectangle r) { Graphics.FillRectangle(b, r); }
+        public void FillRectangle(Color c, Rectangle r) { using (var b = new SolidBrush(c)) Graphics.FillRectangle(b, r); }
+        public void DrawRectangle(Pen p, Rectangle r) { Graphics.DrawRectangle(p, r); }
+        public void DrawString(string s, Font f, Brush b, Rectangle r, StringFormat sf) { Graphics.DrawString(s, f, b, r, sf); }
+        public void DrawImage(Image img, Rectangle r) { if (img != null) Graphics.DrawImage(img, r); }
+        public void Dispose() { }
     }
 }

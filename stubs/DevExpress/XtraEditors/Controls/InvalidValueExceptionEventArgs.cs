@@ -1,13 +1,16 @@
 using System;
-using System.ComponentModel;
 
 namespace DevExpress.XtraEditors.Controls
 {
-    /// <summary>An invalid value; set ErrorText and ExceptionMode.</summary>
+    public enum ExceptionMode { DisplayError, ThrowException, NoAction, Ignore }
+
     public class InvalidValueExceptionEventArgs : EventArgs
     {
         public InvalidValueExceptionEventArgs(string errorText, object value) { ErrorText = errorText; Value = value; }
         public string ErrorText { get; set; }
-        public object Value { get; set; }
+        public object Value { get; private set; }
+        public ExceptionMode ExceptionMode { get; set; }
+        public string WindowCaption { get; set; }
     }
+    public delegate void InvalidValueExceptionEventHandler(object sender, InvalidValueExceptionEventArgs e);
 }

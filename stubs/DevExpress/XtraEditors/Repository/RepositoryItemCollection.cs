@@ -1,12 +1,11 @@
-using System;
-using System.ComponentModel;
-using System.Collections.ObjectModel;
+using System.Collections.Generic;
+using System.Linq;
 
 namespace DevExpress.XtraEditors.Repository
 {
-    /// <summary>The in-place editors a control owns.</summary>
-    public class RepositoryItemCollection : Collection<RepositoryItem>
+    public class RepositoryItemCollection : List<RepositoryItem>
     {
-        public void AddRange(RepositoryItem[] items) { foreach (var i in items) Add(i); }
+        public RepositoryItem this[string name] { get { return this.FirstOrDefault(r => r.Name == name); } }
+        public new void AddRange(IEnumerable<RepositoryItem> items) { foreach (var i in items) if (!Contains(i)) Add(i); }
     }
 }
