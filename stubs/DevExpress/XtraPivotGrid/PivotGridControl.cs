@@ -12,7 +12,7 @@ using DevExpress.Data.Filtering;
 namespace DevExpress.XtraPivotGrid
 {
     /// <summary>Groups the rows of its DataSource by its row and column fields and totals its data fields; shows the result in a plain table.</summary>
-    public class PivotGridControl : UserControl, ISupportInitialize
+    public class PivotGridControl : UserControl, ISupportInitialize, IListSource
     {
         readonly DataGridView table = new DataGridView();
         object dataSource; int updating;
@@ -45,6 +45,27 @@ namespace DevExpress.XtraPivotGrid
         public object MenuManager { get; set; }
 
         public event EventHandler<CustomFieldDataEventArgs> CustomUnboundFieldData;
+        internal event EventHandler DataComputed;
+
+        bool IListSource.ContainsListCollection { get { return false; } }
+
+        /// <summary>The summary as chart data: one row per column combination (Series), row combination (Arguments) and first data field total (Values).</summary>
+        System.Collections.IList IListSource.GetList()
+        {
+            var list = new List<PivotChartDataSourceRow>();
+            if (dataSource == null) return list;
+            var r = Compute();
+            if (r.DataFields.Count == 0) return list;
+            foreach (var rk in r.RowKeys)
+                foreach (var ck in r.ColumnKeys)
+                    list.Add(new PivotChartDataSourceRow
+                    {
+                        Series = string.Join(" | ", ck.Values.Select((v, i) => FieldText(r.ColumnFields[i], v))),
+                        Arguments = string.Join(" | ", rk.Values.Select((v, i) => FieldText(r.RowFields[i], v))),
+                        Values = r.GetCellValue(rk, ck, 0)
+                    });
+            return list;
+        }
         public event EventHandler<PivotFieldDisplayTextEventArgs> FieldValueDisplayText;
         public event EventHandler<PivotCellDisplayTextEventArgs> CustomCellDisplayText;
         public event EventHandler<PopupMenuShowingEventArgs> PopupMenuShowing;
@@ -118,6 +139,7 @@ namespace DevExpress.XtraPivotGrid
                 for (int d = 0; d < r.DataFields.Count; d++) line.Add(CellText(r.DataFields[d], r.GetCellValue(rk, null, d)));
                 if (table.Columns.Count > 0) table.Rows.Add(line.Take(table.Columns.Count).ToArray());
             }
+            DataComputed?.Invoke(this, EventArgs.Empty);
         }
 
         internal string FieldText(PivotGridField f, object value)

@@ -5,7 +5,7 @@ using System.Collections.Generic;
 namespace DevExpress.XtraScheduler
 {
     /// <summary>An appointment: interval, subject, resource, label and status, and the data row it came from.</summary>
-    public class Appointment
+    public class Appointment : IPersistentObject
     {
         public DateTime Start { get; set; }
         public DateTime End { get; set; }

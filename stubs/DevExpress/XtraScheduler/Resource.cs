@@ -5,7 +5,7 @@ using System.Drawing;
 namespace DevExpress.XtraScheduler
 {
     /// <summary>A resource (row of the scheduler): id, caption, colour, and the data row it came from.</summary>
-    public class Resource
+    public class Resource : IPersistentObject
     {
         public object Id { get; set; }
         public string Caption { get; set; } = "";

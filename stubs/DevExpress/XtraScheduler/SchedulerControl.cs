@@ -194,6 +194,14 @@ namespace DevExpress.XtraScheduler
                 var cd = new CustomDrawObjectEventArgs(g, rr, new SchedulerHeader { Caption = resources[i].Caption, Resource = resources[i] });
                 CustomDrawResourceHeader?.Invoke(this, cd);
                 if (!cd.Handled) { g.DrawRectangle(Pens.Gray, rr); TextRenderer.DrawText(g, resources[i].Caption, Font, rr, ForeColor, TextFormatFlags.Left | TextFormatFlags.VerticalCenter); }
+                for (int d = 0; d < DayCount; d++)
+                {
+                    var line = new SelectableIntervalViewInfo { Resource = resources[i], ParentLine = resources[i].Row };
+                    var cell = new TimeCell { Resource = resources[i], Interval = new TimeInterval(start.AddDays(d), start.AddDays(d + 1)), Bounds = new Rectangle(ResourceWidth + (int)(d * dayWidth), rr.Y, (int)dayWidth, RowHeight), ParentCell = line, ParentLine = resources[i].Row };
+                    var tc = new CustomDrawObjectEventArgs(g, cell.Bounds, cell);
+                    CustomDrawTimeCell?.Invoke(this, tc);
+                    if (!tc.Handled) g.DrawRectangle(Pens.Gainsboro, cell.Bounds);
+                }
                 foreach (var a in appointments.Where(x => SameResource(x, resources[i])))
                 {
                     var vi = new AppointmentViewInfo(a) { Bounds = AppointmentBounds(a, i, dayWidth) };

@@ -11,5 +11,7 @@ namespace DevExpress.XtraScheduler.Drawing
         public Resource Resource { get; set; }
         public Rectangle Bounds { get; set; }
         public bool Selected { get; set; }
+    public SelectableIntervalViewInfo ParentCell { get; set; }
+    public object ParentLine { get; set; }
     }
 }

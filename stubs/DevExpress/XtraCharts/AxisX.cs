@@ -1,0 +1,10 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraCharts
+{
+    /// <summary>The argument axis.</summary>
+    public class AxisX : AxisBase
+    {
+    }
+}

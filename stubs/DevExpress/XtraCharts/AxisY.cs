@@ -1,0 +1,10 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraCharts
+{
+    /// <summary>The value axis.</summary>
+    public class AxisY : AxisBase
+    {
+    }
+}

@@ -1,0 +1,10 @@
+using System;
+using System.ComponentModel;
+
+namespace DevExpress.XtraCharts
+{
+    /// <summary>The plot area of a chart.</summary>
+    public class Diagram
+    {
+    }
+}
