@@ -1,0 +1,10 @@
+using DevExpress.XtraBars;
+
+namespace DevExpress.XtraCharts.UI
+{
+    /// <summary>Toolbar of chart commands.</summary>
+    public class ChartTypeBar : Bar
+    {
+        public ChartControl Control { get; set; }
+    }
+}

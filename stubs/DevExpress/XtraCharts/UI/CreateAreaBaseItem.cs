@@ -1,0 +1,7 @@
+namespace DevExpress.XtraCharts.UI
+{
+    /// <summary>Drop-down of chart CreateAreaBaseItem choices.</summary>
+    public class CreateAreaBaseItem : ChartCommandBarItem
+    {
+    }
+}

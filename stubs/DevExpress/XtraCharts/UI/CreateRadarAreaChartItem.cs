@@ -1,0 +1,8 @@
+namespace DevExpress.XtraCharts.UI
+{
+    /// <summary>Gallery item for RadarArea charts.</summary>
+    public class CreateRadarAreaChartItem : ChartCommandGalleryItem
+    {
+        public CreateRadarAreaChartItem() : base("RadarArea") { }
+    }
+}

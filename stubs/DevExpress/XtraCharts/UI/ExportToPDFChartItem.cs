@@ -1,0 +1,8 @@
+namespace DevExpress.XtraCharts.UI
+{
+    /// <summary>Exports the chart (written as a PNG image by this stand-in).</summary>
+    public class ExportToPDFChartItem : ChartExportChartItem
+    {
+        public ExportToPDFChartItem() : base(System.Drawing.Imaging.ImageFormat.Png, "png") { }
+    }
+}

@@ -1,0 +1,7 @@
+namespace DevExpress.XtraCharts.UI
+{
+    /// <summary>Chart command RunWizardChartItem.</summary>
+    public class RunWizardChartItem : ChartCommandBarItem
+    {
+    }
+}

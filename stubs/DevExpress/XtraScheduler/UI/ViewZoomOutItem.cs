@@ -1,0 +1,8 @@
+namespace DevExpress.XtraScheduler.UI
+{
+    /// <summary>Shows more days.</summary>
+    public class ViewZoomOutItem : SchedulerCommandBarItem
+    {
+        protected override void Execute(SchedulerControl control) { control.ActiveView.VisibleDays = control.ActiveView.VisibleDays * 2; control.Invalidate(); }
+    }
+}
