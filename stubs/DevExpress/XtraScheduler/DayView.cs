@@ -7,7 +7,8 @@ namespace DevExpress.XtraScheduler
     public class DayView : SchedulerViewBase
     {
         public override SchedulerViewType Type { get { return SchedulerViewType.Day; } }
-        public DayView(SchedulerControl control) : base(control, 1) { }
+        public DayView(SchedulerControl control) : this(control, 1) { }
+        protected DayView(SchedulerControl control, int days) : base(control, days) { }
         public TimeRulerCollection TimeRulers { get; } = new TimeRulerCollection();
     }
 }

@@ -4,10 +4,9 @@ using System.ComponentModel;
 namespace DevExpress.XtraScheduler
 {
     /// <summary>A full week view.</summary>
-    public class FullWeekView : SchedulerViewBase
+    public class FullWeekView : DayView
     {
         public override SchedulerViewType Type { get { return SchedulerViewType.FullWeek; } }
         public FullWeekView(SchedulerControl control) : base(control, 7) { }
-        public TimeRulerCollection TimeRulers { get; } = new TimeRulerCollection();
     }
 }

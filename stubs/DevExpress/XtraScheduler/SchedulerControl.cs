@@ -51,7 +51,7 @@ namespace DevExpress.XtraScheduler
         readonly System.ComponentModel.Design.ServiceContainer services = new System.ComponentModel.Design.ServiceContainer();
         public void AddService(Type serviceType, object serviceInstance) { services.AddService(serviceType, serviceInstance); }
         public void RemoveService(Type serviceType) { services.RemoveService(serviceType); }
-        protected override object GetService(Type service) { return services.GetService(service) ?? base.GetService(service); }
+        public new object GetService(Type serviceType) { return services.GetService(serviceType) ?? base.GetService(serviceType); }
         /// <summary>Opens the edit form for a new appointment over the selected interval and resource.</summary>
         public void CreateAppointment(bool allDay, bool recurring)
         {

@@ -4,10 +4,9 @@ using System.ComponentModel;
 namespace DevExpress.XtraScheduler
 {
     /// <summary>A work week view.</summary>
-    public class WorkWeekView : SchedulerViewBase
+    public class WorkWeekView : DayView
     {
         public override SchedulerViewType Type { get { return SchedulerViewType.WorkWeek; } }
         public WorkWeekView(SchedulerControl control) : base(control, 5) { }
-        public TimeRulerCollection TimeRulers { get; } = new TimeRulerCollection();
     }
 }
