@@ -106,8 +106,6 @@ namespace DevExpress.XtraGrid
         public bool ShowOnlyPredefinedDetails { get; set; }
 
         internal void AttachView(BaseView view) { if (!ViewCollection.Contains(view)) ViewCollection.Add(view); if (mainView == null) mainView = view; }
-        internal void RaiseViewRegistered(BaseView view) { ViewRegistered?.Invoke(this, new ViewOperationEventArgs(view)); }
-        internal void RaiseViewRemoved(BaseView view) { ViewRemoved?.Invoke(this, new ViewOperationEventArgs(view)); }
 
         public void RefreshDataSource() { mainView?.RefreshData(); }
         public void BeginUpdate() { mainView?.BeginUpdate(); }

@@ -3,7 +3,7 @@ using DevExpress.XtraGrid.Views.Base;
 
 namespace DevExpress.XtraGrid
 {
-    /// <summary>The views a GridControl owns; adding or removing one raises ViewRegistered/ViewRemoved.</summary>
+    /// <summary>The views a GridControl owns (main view and level templates).</summary>
     public class ViewRepositoryCollection : Collection<BaseView>
     {
         readonly GridControl grid;
@@ -13,8 +13,6 @@ namespace DevExpress.XtraGrid
         {
             base.InsertItem(index, item);
             if (item.GridControl != grid) item.GridControl = grid;
-            grid.RaiseViewRegistered(item);
         }
-        protected override void RemoveItem(int index) { var v = this[index]; base.RemoveItem(index); grid.RaiseViewRemoved(v); }
     }
 }

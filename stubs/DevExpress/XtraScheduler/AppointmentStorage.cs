@@ -45,6 +45,16 @@ namespace DevExpress.XtraScheduler
                 Items.Add(a);
             }
         }
+        /// <summary>Writes an appointment's interval and resource back to its data row through the mappings.</summary>
+        internal void WriteBack(Appointment a)
+        {
+            if (a.Row == null) return;
+            if (!string.IsNullOrEmpty(Mappings.Start)) DataValues.Set(a.Row, Mappings.Start, a.Start);
+            if (!string.IsNullOrEmpty(Mappings.End)) DataValues.Set(a.Row, Mappings.End, a.End);
+            if (!string.IsNullOrEmpty(Mappings.ResourceId) && a.ResourceId != EmptyResourceId.Id) DataValues.Set(a.Row, Mappings.ResourceId, a.ResourceId);
+            owner.RaiseAppointmentsChanged(a);
+        }
+
         static object Get(object row, string member) { return string.IsNullOrEmpty(member) ? null : DataValues.Get(row, member); }
 
         public void Add(Appointment appointment) { Items.Add(appointment); owner.RaiseAppointmentsChanged(appointment); }

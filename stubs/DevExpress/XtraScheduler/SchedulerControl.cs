@@ -145,10 +145,39 @@ namespace DevExpress.XtraScheduler
             return new Rectangle(ResourceWidth + (int)(from * dayWidth), HeaderHeight + row * RowHeight + 2, Math.Max(2, (int)((to - from) * dayWidth)), RowHeight - 4);
         }
 
+        Appointment dragged; Point dragFrom;
+
+        /// <summary>Dropping a dragged appointment moves it by whole days (and to the resource under the mouse) when the Allow handlers and AppointmentDrag agree.</summary>
+        protected override void OnMouseUp(MouseEventArgs e)
+        {
+            base.OnMouseUp(e);
+            var source = dragged; dragged = null;
+            if (source == null || e.Button != MouseButtons.Left || Math.Abs(e.X - dragFrom.X) + Math.Abs(e.Y - dragFrom.Y) < 5) return;
+            if (OptionsCustomization.AllowAppointmentDrag == UsedAppointmentType.None || !Allow(AllowAppointmentDrag, source)) return;
+            var hit = HitTest(e.Location);
+            float dayWidth = Math.Max(1f, (Width - ResourceWidth) / (float)DayCount);
+            var shift = TimeSpan.FromDays(Math.Round((e.X - dragFrom.X) / dayWidth));
+            var resource = hit.Resource;
+            bool otherResource = resource != null && !SameResource(source, resource);
+            if (otherResource && (OptionsCustomization.AllowAppointmentDragBetweenResources == UsedAppointmentType.None || !Allow(AllowAppointmentDragBetweenResources, source))) resource = null;
+            var edited = source.Copy();
+            edited.Start = source.Start + shift; edited.End = source.End + shift;
+            if (resource != null) edited.ResourceId = resource.Id;
+            var args = new AppointmentDragEventArgs(source, edited, hit.Interval, resource);
+            AppointmentDrag?.Invoke(this, args);
+            if (!args.Allow) return;
+            source.Start = edited.Start; source.End = edited.End; source.ResourceId = edited.ResourceId;
+            storage?.Appointments.WriteBack(source);
+            AppointmentDrop?.Invoke(this, args);
+            Invalidate();
+        }
+
         protected override void OnMouseDown(MouseEventArgs e)
         {
             base.OnMouseDown(e);
             var hit = HitTest(e.Location);
+            dragged = e.Button == MouseButtons.Left ? hit.ViewInfo?.Appointment : null;
+            dragFrom = e.Location;
             SelectedResource = hit.Resource;
             SelectedInterval = hit.Interval;
             SelectedAppointments.Clear();
