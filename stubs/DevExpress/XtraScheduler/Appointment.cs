@@ -5,7 +5,7 @@ using System.Collections.Generic;
 namespace DevExpress.XtraScheduler
 {
     /// <summary>An appointment: interval, subject, resource, label and status, and the data row it came from.</summary>
-    public class Appointment
+    public class Appointment : IPersistentObject
     {
         public DateTime Start { get; set; }
         public DateTime End { get; set; }
@@ -24,6 +24,8 @@ namespace DevExpress.XtraScheduler
         public AppointmentType Type { get; set; }
         public Dictionary<string, object> CustomFields { get; } = new Dictionary<string, object>();
         internal object Row { get; set; }
+    /// <summary>A custom field's value, else the named property of the data row.</summary>
+    public object GetProperty(string name) { object v; return CustomFields.TryGetValue(name, out v) ? v : DevExpress.Data.DataValues.Get(Row, name); }
         public object GetRow(ISchedulerStorageBase storage) { return Row; }
         public object GetSourceObject(ISchedulerStorageBase storage) { return Row; }
         public Appointment Copy() { var a = (Appointment)MemberwiseClone(); return a; }
