@@ -1,0 +1,8 @@
+namespace DevExpress.XtraReports.UserDesigner
+{
+    public interface ICommandHandler
+    {
+        void HandleCommand(ReportCommand command, object[] args);
+        bool CanHandleCommand(ReportCommand command, ref bool useNextHandler);
+    }
+}

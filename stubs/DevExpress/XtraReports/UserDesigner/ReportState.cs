@@ -1,0 +1,4 @@
+namespace DevExpress.XtraReports.UserDesigner
+{
+    public enum ReportState { None, Opening, Opened, Changed, Saved, Closing }
+}
