@@ -18,7 +18,7 @@ namespace DevExpress.XtraPrinting
             PrintingSystem.SetDocument(new[] { rows });
         }
 
-        public void ShowPreviewDialog() { CreateDocument(); PrintPreviewText.Show(PrintingSystem); }
+        public void ShowPreviewDialog() { CreateDocument(); using (var f = new Preview.PrintPreviewRibbonFormEx { PrintingSystem = PrintingSystem }) f.ShowDialog(); }
         public void Print() { CreateDocument(); PrintingSystem.Print(); }
         public void Dispose() { }
     }

@@ -61,7 +61,7 @@ namespace DevExpress.XtraRichEdit
             using (var dlg = new PrintDialog { UseEXDialog = true })
                 if (dlg.ShowDialog(FindForm()) == DialogResult.OK) Printing().Print(dlg.PrinterSettings.PrinterName);
         }
-        public void ShowPrintPreview() => PrintPreviewText.Show(Printing());
+        public void ShowPrintPreview() { using (var f = new DevExpress.XtraPrinting.Preview.PrintPreviewRibbonFormEx { PrintingSystem = Printing() }) f.ShowDialog(FindForm()); }
         public IEnumerable<string[]> GetPrintRows() => DocumentIO.Rows(base.Text);
         public void BeginUpdate() => SuspendLayout();
         public void EndUpdate() => ResumeLayout();

@@ -1,6 +1,7 @@
 using System;
 using System.Windows.Forms;
 using DevExpress.XtraPrinting;
+using DevExpress.XtraPrinting.Preview;
 
 namespace DevExpress.XtraReports.UI
 {
@@ -8,6 +9,7 @@ namespace DevExpress.XtraReports.UI
     public class ReportPrintTool : IDisposable
     {
         readonly XtraReport report;
+        PrintPreviewRibbonFormEx previewForm;
         public ReportPrintTool(XtraReport report) : this(report, true) { }
         public ReportPrintTool(XtraReport report, bool createDocument) { this.report = report; if (createDocument) report.CreateDocument(); }
         public PrintingSystem PrintingSystem => report.PrintingSystem;
@@ -18,7 +20,8 @@ namespace DevExpress.XtraReports.UI
         public void ShowPreview() => report.ShowPreview();
         public DialogResult ShowPreviewDialog() => report.ShowPreviewDialog();
         public void ShowRibbonPreview() => report.ShowPreview();
-        public DialogResult ShowRibbonPreviewDialog() => report.ShowPreviewDialog();
-        public void Dispose() { }
+        public DialogResult ShowRibbonPreviewDialog() => report.ShowPreviewDialog(PreviewRibbonForm);
+        public PrintPreviewRibbonFormEx PreviewRibbonForm => previewForm ?? (previewForm = new PrintPreviewRibbonFormEx());
+        public void Dispose() { previewForm?.Dispose(); }
     }
 }

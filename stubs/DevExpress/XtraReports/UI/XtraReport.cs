@@ -7,6 +7,7 @@ using System.Linq;
 using System.Windows.Forms;
 using DevExpress.Drawing;
 using DevExpress.XtraPrinting;
+using DevExpress.XtraPrinting.Preview;
 using DevExpress.XtraReports.Parameters;
 
 namespace DevExpress.XtraReports.UI
@@ -94,8 +95,17 @@ namespace DevExpress.XtraReports.UI
             return true;
         }
 
-        public void ShowPreview() { if (RequestParameterValues()) { CreateDocument(); PrintPreviewText.CreateForm(PrintingSystem).Show(); } }
-        public DialogResult ShowPreviewDialog() { if (!RequestParameterValues()) return DialogResult.Cancel; CreateDocument(); return PrintPreviewText.Show(PrintingSystem); }
+        public void ShowPreview() { if (RequestParameterValues()) { CreateDocument(); new PrintPreviewRibbonFormEx { PrintingSystem = PrintingSystem }.Show(); } }
+        public DialogResult ShowPreviewDialog() => ShowPreviewDialog(new PrintPreviewRibbonFormEx());
+
+        // Asks for the parameters, creates the document and shows it in the given preview window.
+        internal DialogResult ShowPreviewDialog(PrintPreviewRibbonFormEx form)
+        {
+            if (!RequestParameterValues()) return DialogResult.Cancel;
+            CreateDocument();
+            form.PrintingSystem = PrintingSystem;
+            return form.ShowDialog();
+        }
         public void ShowRibbonPreview() => ShowPreview();
         public DialogResult ShowRibbonPreviewDialog() => ShowPreviewDialog();
 

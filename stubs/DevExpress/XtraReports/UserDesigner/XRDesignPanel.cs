@@ -59,6 +59,13 @@ namespace DevExpress.XtraReports.UserDesigner
             return n;
         }
 
+        // The plain designer has two panes: the report explorer (tree) and the property grid.
+        public void SetPaneVisibility(DesignDockPanelType panes, bool visible)
+        {
+            if ((panes & DesignDockPanelType.ReportExplorer) != 0) tree.Visible = visible;
+            if ((panes & DesignDockPanelType.PropertyGrid) != 0) grid.Visible = visible;
+        }
+
         public void AddCommandHandler(ICommandHandler handler) => handlers.Add(handler);
         public void RemoveCommandHandler(ICommandHandler handler) => handlers.Remove(handler);
 

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraPrinting.Preview
+{
+    public class PrintPreviewRibbonFormEx : PrintPreviewRibbonFormExBase { }
+}

@@ -1,0 +1,7 @@
+namespace DevExpress.XtraPrinting.Preview
+{
+    public class PrintPreviewStaticItem : DevExpress.XtraBars.BarStaticItem
+    {
+        public string Type { get; set; }
+    }
+}

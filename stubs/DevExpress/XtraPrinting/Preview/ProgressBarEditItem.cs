@@ -1,0 +1,4 @@
+namespace DevExpress.XtraPrinting.Preview
+{
+    public class ProgressBarEditItem : DevExpress.XtraBars.BarEditItem { }
+}
