@@ -17,6 +17,9 @@ namespace DevExpress.XtraPrinting
         public event EventHandler DocumentChanged;
 
         public int PageCount => Pages.Count;
+        // Vertical positions where a link's document starts a new page.
+        public List<float> PageBreaks { get; } = new List<float>();
+        public void InsertPageBreak(float position) => PageBreaks.Add(position);
         public string Text => PlainDocumentWriter.ToText(Pages);
 
         public void SetDocument(IEnumerable<List<string[]>> pages)

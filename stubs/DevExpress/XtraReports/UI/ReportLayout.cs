@@ -25,6 +25,8 @@ namespace DevExpress.XtraReports.UI
             root.Add(List("Parameters", report.Parameters.Cast<object>(), p => Props(new XElement("Item"), p, "Name", "Description", "Visible", "ValueInfo", "MultiValue", "AllowNull")
                 .Also(e => e.SetAttributeValue("Type", ((Parameter)p).Type?.FullName))));
             root.Add(List("CalculatedFields", report.CalculatedFields.Cast<object>(), f => Props(new XElement("Item"), f, "Name", "Expression", "DataMember", "DisplayName", "FieldType")));
+            root.Add(List("LocalizationItems", report.LocalizationItems.Where(l => l.Component != null).Cast<object>(), l => Props(new XElement("Item"), l, "Culture", "PropertyName", "Value")
+                .Also(e => e.SetAttributeValue("Component", ((LocalizationItem)l).Component == report ? "" : ((LocalizationItem)l).Component.Name))));
             var doc = new XDocument(root);
             doc.Save(stream);
         }
@@ -93,6 +95,13 @@ namespace DevExpress.XtraReports.UI
                 report.Parameters.Add(prm);
             }
             foreach (var f in Items(root, "CalculatedFields")) { var cf = new CalculatedField(); SetProps(cf, f); report.CalculatedFields.Add(cf); }
+            report.LocalizationItems.Clear();
+            foreach (var l in Items(root, "LocalizationItems"))
+            {
+                var name = (string)l.Attribute("Component");
+                var component = string.IsNullOrEmpty(name) ? report : report.FindControl(name, false);
+                if (component != null) report.LocalizationItems.Add(new LocalizationItem(component, (string)l.Attribute("Culture"), (string)l.Attribute("PropertyName"), (string)l.Attribute("Value")));
+            }
         }
 
         static System.Collections.Generic.IEnumerable<XElement> Items(XElement e, string list) => e.Element(list)?.Elements() ?? Enumerable.Empty<XElement>();

@@ -40,6 +40,19 @@ namespace DevExpress.XtraReports.UI
         public bool ShowPrintStatusDialog { get; set; }
         public ReportUnit ReportUnit { get; set; }
         public float Dpi { get; set; } = 100;
+        public List<LocalizationItem> LocalizationItems { get; } = new List<LocalizationItem>();
+        // The culture the document is formatted in (set by ApplyLocalization); the thread's culture when Nothing.
+        public System.Globalization.CultureInfo ReportCulture { get; set; }
+
+        // Sets the localized property values stored for the culture (or its parent language) and formats in it.
+        public void ApplyLocalization(System.Globalization.CultureInfo culture)
+        {
+            ReportCulture = culture;
+            foreach (var name in new[] { culture.Parent.Name, culture.Name }.Where(n => n != "").Distinct())
+                foreach (var item in LocalizationItems.Where(i => i.Culture == name && i.Component != null))
+                    item.Component.GetType().GetProperty(item.PropertyName)?.SetValue(item.Component, item.Value);
+        }
+        public void ApplyLocalization(string cultureName) => ApplyLocalization(System.Globalization.CultureInfo.GetCultureInfo(cultureName));
 
         public event EventHandler DataSourceDemanded;
         public event EventHandler<ParametersRequestEventArgs> ParametersRequestBeforeShow;
@@ -55,8 +68,15 @@ namespace DevExpress.XtraReports.UI
         public void CreateDocument() => CreateDocument(false);
         public void CreateDocument(bool buildPagesInBackground)
         {
-            RaiseDataSourceDemanded();
-            PrintingSystem.SetDocument(new ReportRenderer(this).Render());
+            var thread = System.Threading.Thread.CurrentThread;
+            var saved = thread.CurrentCulture;
+            if (ReportCulture != null) thread.CurrentCulture = ReportCulture;
+            try
+            {
+                RaiseDataSourceDemanded();
+                PrintingSystem.SetDocument(new ReportRenderer(this).Render());
+            }
+            finally { thread.CurrentCulture = saved; }
         }
 
         void EnsureDocument() { if (PrintingSystem.PageCount == 0) CreateDocument(); }
