@@ -26,8 +26,8 @@ namespace DevExpress.XtraPivotGrid
         public object Tag { get; set; }
     public bool RunningTotal { get; set; }
         public PivotGridFieldOptionsEx Options { get; } = new PivotGridFieldOptionsEx();
-        public DevExpress.XtraGrid.Columns.GridColumnFormat CellFormat { get; } = new DevExpress.XtraGrid.Columns.GridColumnFormat();
-        public DevExpress.XtraGrid.Columns.GridColumnFormat ValueFormat { get; } = new DevExpress.XtraGrid.Columns.GridColumnFormat();
+        public DevExpress.Utils.FormatInfo CellFormat { get; } = new DevExpress.Utils.FormatInfo();
+        public DevExpress.Utils.FormatInfo ValueFormat { get; } = new DevExpress.Utils.FormatInfo();
         public string GetCaption() { return string.IsNullOrEmpty(Caption) ? FieldName : Caption; }
         public override string ToString() { return GetCaption(); }
 

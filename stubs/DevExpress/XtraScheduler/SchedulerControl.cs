@@ -43,7 +43,22 @@ namespace DevExpress.XtraScheduler
         public TimeInterval SelectedInterval { get; private set; }
         public Resource SelectedResource { get; private set; }
         public AppointmentBaseCollection SelectedAppointments { get; } = new AppointmentBaseCollection();
-        public DateTime LimitInterval { get; set; }
+        public SchedulerAppearance Appearance { get; } = new SchedulerAppearance();
+        public DateNavigationBarOptions DateNavigationBar { get; } = new DateNavigationBarOptions();
+        public SchedulerOptionsFlyout OptionsFlyout { get; } = new SchedulerOptionsFlyout();
+        public DevExpress.Utils.OptionsLayoutBase OptionsLayout { get; } = new DevExpress.Utils.OptionsLayoutBase();
+        public SchedulerOptionsRangeControl OptionsRangeControl { get; } = new SchedulerOptionsRangeControl();
+        readonly System.ComponentModel.Design.ServiceContainer services = new System.ComponentModel.Design.ServiceContainer();
+        public void AddService(Type serviceType, object serviceInstance) { services.AddService(serviceType, serviceInstance); }
+        public void RemoveService(Type serviceType) { services.RemoveService(serviceType); }
+        public new object GetService(Type serviceType) { return services.GetService(serviceType) ?? base.GetService(serviceType); }
+        /// <summary>Opens the edit form for a new appointment over the selected interval and resource.</summary>
+        public void CreateAppointment(bool allDay, bool recurring)
+        {
+            var a = new Appointment { Start = SelectedInterval.Start, End = SelectedInterval.End, AllDay = allDay, Type = recurring ? AppointmentType.Pattern : AppointmentType.Normal, ResourceId = SelectedResource?.Id ?? EmptyResourceId.Id };
+            ShowEditAppointmentForm(a);
+        }
+        public void ShowPrintOptionsForm() { }
 
         public SchedulerViewType ActiveViewType
         {
@@ -130,10 +145,39 @@ namespace DevExpress.XtraScheduler
             return new Rectangle(ResourceWidth + (int)(from * dayWidth), HeaderHeight + row * RowHeight + 2, Math.Max(2, (int)((to - from) * dayWidth)), RowHeight - 4);
         }
 
+        Appointment dragged; Point dragFrom;
+
+        /// <summary>Dropping a dragged appointment moves it by whole days (and to the resource under the mouse) when the Allow handlers and AppointmentDrag agree.</summary>
+        protected override void OnMouseUp(MouseEventArgs e)
+        {
+            base.OnMouseUp(e);
+            var source = dragged; dragged = null;
+            if (source == null || e.Button != MouseButtons.Left || Math.Abs(e.X - dragFrom.X) + Math.Abs(e.Y - dragFrom.Y) < 5) return;
+            if (OptionsCustomization.AllowAppointmentDrag == UsedAppointmentType.None || !Allow(AllowAppointmentDrag, source)) return;
+            var hit = HitTest(e.Location);
+            float dayWidth = Math.Max(1f, (Width - ResourceWidth) / (float)DayCount);
+            var shift = TimeSpan.FromDays(Math.Round((e.X - dragFrom.X) / dayWidth));
+            var resource = hit.Resource;
+            bool otherResource = resource != null && !SameResource(source, resource);
+            if (otherResource && (OptionsCustomization.AllowAppointmentDragBetweenResources == UsedAppointmentType.None || !Allow(AllowAppointmentDragBetweenResources, source))) resource = null;
+            var edited = source.Copy();
+            edited.Start = source.Start + shift; edited.End = source.End + shift;
+            if (resource != null) edited.ResourceId = resource.Id;
+            var args = new AppointmentDragEventArgs(source, edited, hit.Interval, resource);
+            AppointmentDrag?.Invoke(this, args);
+            if (!args.Allow) return;
+            source.Start = edited.Start; source.End = edited.End; source.ResourceId = edited.ResourceId;
+            storage?.Appointments.WriteBack(source);
+            AppointmentDrop?.Invoke(this, args);
+            Invalidate();
+        }
+
         protected override void OnMouseDown(MouseEventArgs e)
         {
             base.OnMouseDown(e);
             var hit = HitTest(e.Location);
+            dragged = e.Button == MouseButtons.Left ? hit.ViewInfo?.Appointment : null;
+            dragFrom = e.Location;
             SelectedResource = hit.Resource;
             SelectedInterval = hit.Interval;
             SelectedAppointments.Clear();
@@ -179,6 +223,14 @@ namespace DevExpress.XtraScheduler
                 var cd = new CustomDrawObjectEventArgs(g, rr, new SchedulerHeader { Caption = resources[i].Caption, Resource = resources[i] });
                 CustomDrawResourceHeader?.Invoke(this, cd);
                 if (!cd.Handled) { g.DrawRectangle(Pens.Gray, rr); TextRenderer.DrawText(g, resources[i].Caption, Font, rr, ForeColor, TextFormatFlags.Left | TextFormatFlags.VerticalCenter); }
+                for (int d = 0; d < DayCount; d++)
+                {
+                    var line = new SelectableIntervalViewInfo { Resource = resources[i], ParentLine = resources[i].Row };
+                    var cell = new TimeCell { Resource = resources[i], Interval = new TimeInterval(start.AddDays(d), start.AddDays(d + 1)), Bounds = new Rectangle(ResourceWidth + (int)(d * dayWidth), rr.Y, (int)dayWidth, RowHeight), ParentCell = line, ParentLine = resources[i].Row };
+                    var tc = new CustomDrawObjectEventArgs(g, cell.Bounds, cell);
+                    CustomDrawTimeCell?.Invoke(this, tc);
+                    if (!tc.Handled) g.DrawRectangle(Pens.Gainsboro, cell.Bounds);
+                }
                 foreach (var a in appointments.Where(x => SameResource(x, resources[i])))
                 {
                     var vi = new AppointmentViewInfo(a) { Bounds = AppointmentBounds(a, i, dayWidth) };

@@ -1,25 +1,52 @@
 using System;
-using System.ComponentModel;
-using System.Collections.ObjectModel;
+using System.Drawing;
 using System.Windows.Forms;
 
 namespace DevExpress.Utils.Menu
 {
-    /// <summary>A context menu; shows its items in a ContextMenuStrip.</summary>
-    public class DXPopupMenu : DXMenuItem
+    // A context menu of DXMenuItems; Show builds a Windows Forms context menu at a point of a control.
+    public class DXPopupMenu : DXSubMenuItem, IDXDropDownControl
     {
-        public Collection<DXMenuItem> Items { get; } = new Collection<DXMenuItem>();
-        public void Show(Control control, System.Drawing.Point location)
+        ContextMenuStrip strip;
+        public DXPopupMenu() { }
+        public DXPopupMenu(EventHandler beforePopup) { if (beforePopup != null) BeforePopup += beforePopup; }
+        public event EventHandler CloseUp;
+        public bool Visible { get { return strip != null && strip.Visible; } }
+
+        public void Show(object manager, Control control, Point pos)
         {
-            var strip = new ContextMenuStrip();
-            foreach (var item in Items)
+            RaiseBeforePopup();
+            strip = new ContextMenuStrip();
+            Fill(strip.Items, Items);
+            strip.Closed += (s, e) => CloseUp?.Invoke(this, EventArgs.Empty);
+            strip.Show(control, pos);
+        }
+        public void Show(Control control, Point pos) { Show(null, control, pos); }
+        public void Hide() { if (strip != null && strip.Visible) strip.Close(); }
+
+        /// Adds tool strip items for menu items, with separators before groups.
+        public static void Fill(ToolStripItemCollection target, DXMenuItemCollection items)
+        {
+            foreach (var item in items)
             {
                 if (!item.Visible) continue;
-                if (item.BeginGroup && strip.Items.Count > 0) strip.Items.Add(new ToolStripSeparator());
-                var i = item;
-                strip.Items.Add(new ToolStripMenuItem(i.Caption, i.Image, (s, e) => i.PerformClick()) { Enabled = i.Enabled });
+                if (item.BeginGroup && target.Count > 0) target.Add(new ToolStripSeparator());
+                var mi = new ToolStripMenuItem(item.Caption, item.ImageOptions.GetImage()) { Enabled = item.Enabled, ShortcutKeys = item.Shortcut };
+                var check = item as DXMenuCheckItem;
+                if (check != null) mi.Checked = check.Checked;
+                var sub = item as DXSubMenuItem;
+                if (sub != null && !(sub is DXPopupMenu) && sub.Items.Count > 0)
+                {
+                    mi.DropDownItems.Add(new ToolStripSeparator());
+                    mi.DropDownOpening += (s, e) => { sub.RaiseBeforePopup(); mi.DropDownItems.Clear(); Fill(mi.DropDownItems, sub.Items); };
+                }
+                else
+                {
+                    var it = item;
+                    mi.Click += (s, e) => it.GenerateClickEvent();
+                }
+                target.Add(mi);
             }
-            strip.Show(control, location);
         }
     }
 }
