@@ -104,46 +104,46 @@ namespace Garrofen.Business.Helpers
                 // A field not listed below leaves the compared value at 0.
                 switch (condVeld)
                 {
-                    case Garrofen.Data.Models.ConditieVeld.Aantal_personen:
+                    case Garrofen.Data.Models.ConditieVeld.AantalPersonen:
                         valueToCompare = values.NumberOfPersons;
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Aantal_nachten:
+                    case Garrofen.Data.Models.ConditieVeld.AantalNachten:
                         valueToCompare = values.NumberOfNights;
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Boekdatum_reservering:
+                    case Garrofen.Data.Models.ConditieVeld.DatumReservering:
                         // Dates compare as yyyyMMdd integers, so ConditieWaarde must hold a date
                         // in that same form, and later dates compare greater.
                         valueToCompare = Convert.ToInt32(string.Format("{0:yyyyMMdd}", values.ReservationDate));
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Aankomstdatum:
+                    case Garrofen.Data.Models.ConditieVeld.DatumAankomst:
                         valueToCompare = Convert.ToInt32(string.Format("{0:yyyyMMdd}", values.ArrivalDate));
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Vertrekdatum:
+                    case Garrofen.Data.Models.ConditieVeld.DatumVertrek:
                         valueToCompare = Convert.ToInt32(string.Format("{0:yyyyMMdd}", values.DepartureDate));
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Aantal_huisdieren:
+                    case Garrofen.Data.Models.ConditieVeld.AantalHuisdieren:
                         valueToCompare = values.NumberOfPets;
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Aantal_kinderen:
+                    case Garrofen.Data.Models.ConditieVeld.AantalKinderen:
                         valueToCompare = values.NumberOfChilds;
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Aantal_volwassen:
+                    case Garrofen.Data.Models.ConditieVeld.AantalVolwassen:
                         valueToCompare = values.NumberOfAdults;
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Aantal_senioren:
+                    case Garrofen.Data.Models.ConditieVeld.AantalSenior:
                         valueToCompare = values.NumberOfSeniors;
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Aantal_baby_s:
+                    case Garrofen.Data.Models.ConditieVeld.AantalBaby:
                         valueToCompare = values.NumberOfBabies;
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Aantal_jongeren:
+                    case Garrofen.Data.Models.ConditieVeld.AantalJongeren:
                         valueToCompare = values.NumberOfYouths;
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Aankomst_dag_van_de_week:
+                    case Garrofen.Data.Models.ConditieVeld.AankomstDag:
                         // DayOfWeek numbers run from Sunday 0 to Saturday 6.
                         valueToCompare = Convert.ToInt32(values.ArrivalDate.DayOfWeek);
                         break;
-                    case Garrofen.Data.Models.ConditieVeld.Vertrek_dag_van_de_week:
+                    case Garrofen.Data.Models.ConditieVeld.VertrekDag:
                         valueToCompare = Convert.ToInt32(values.DepartureDate.DayOfWeek);
                         break;
                 }
@@ -153,7 +153,7 @@ namespace Garrofen.Business.Helpers
                     // The first three types return true on a match, which accepts the whole list
                     // without checking later entries; without a match they move on to the next
                     // entry.
-                    case Garrofen.Data.Models.ConditieType.Anders:
+                    case Garrofen.Data.Models.ConditieType.OfKleinerDan:
                         if (valueToCompare < condValue)
                         {
                             // Indien 'Anders', dan meteen de functie verlaten en de ExtraKosten alsnog toe
@@ -161,13 +161,13 @@ namespace Garrofen.Business.Helpers
                             return true;
                         }
                         break;
-                    case Garrofen.Data.Models.ConditieType.Gelijk:
+                    case Garrofen.Data.Models.ConditieType.OfGelijkAan:
                         if (valueToCompare == condValue)
                         {
                             return true;
                         }
                         break;
-                    case Garrofen.Data.Models.ConditieType.Indien:
+                    case Garrofen.Data.Models.ConditieType.OfGroterDan:
                         if (valueToCompare > condValue)
                         {
                             return true;
@@ -175,7 +175,7 @@ namespace Garrofen.Business.Helpers
                         break;
                     // Strictly less passes: a value of 3 against a ConditieWaarde of 3 returns
                     // false.
-                    case Garrofen.Data.Models.ConditieType.Minder_dan:
+                    case Garrofen.Data.Models.ConditieType.KleinerDan:
                         if (valueToCompare >= condValue)
                         {
                             return false;
@@ -185,7 +185,7 @@ namespace Garrofen.Business.Helpers
                             hasConditionComplied = true;
                         }
                         break;
-                    case Garrofen.Data.Models.ConditieType.Gelijk_aan:
+                    case Garrofen.Data.Models.ConditieType.GelijkAan:
                         if (valueToCompare != condValue)
                         {
                             return false;
@@ -196,7 +196,7 @@ namespace Garrofen.Business.Helpers
                         }
                         break;
                     // Strictly greater passes; an equal value returns false.
-                    case Garrofen.Data.Models.ConditieType.Meer_dan:
+                    case Garrofen.Data.Models.ConditieType.GroterDan:
                         if (valueToCompare <= condValue)
                         {
                             return false;
@@ -210,7 +210,7 @@ namespace Garrofen.Business.Helpers
 
             }
 
-            // True only when some entry passed Minder_dan, Gelijk_aan or Meer_dan and nothing
+            // True only when some entry passed KleinerDan, GelijkAan or GroterDan and nothing
             // returned earlier.
             return hasConditionComplied;
         }
