@@ -1,0 +1,18 @@
+using System.Xml.Serialization;
+
+namespace CubilisClasses
+{
+    /// <summary>
+    /// The hotel account (ID and MessagePassword) the message is sent for.
+    /// </summary>
+    [XmlType(AnonymousType = true, Namespace = "http://www.opentravel.org/OTA/2003/05")]
+    public class OTA_HotelResRQPOSSourceRequestorID
+    {
+        [XmlAttribute]
+        public string Type { get; set; }
+        [XmlAttribute]
+        public string ID { get; set; }
+        [XmlAttribute]
+        public string MessagePassword { get; set; }
+    }
+}

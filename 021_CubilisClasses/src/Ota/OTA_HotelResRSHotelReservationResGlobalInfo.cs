@@ -1,0 +1,20 @@
+using System.Xml.Serialization;
+
+namespace CubilisClasses
+{
+    /// <summary>
+    /// Data of the whole reservation.
+    /// </summary>
+    [XmlType(AnonymousType = true, Namespace = "http://www.opentravel.org/OTA/2003/05")]
+    public class OTA_HotelResRSHotelReservationResGlobalInfo
+    {
+        [XmlArrayItem("Comment", IsNullable = false)]
+        public OTA_HotelResRSComment[] Comments { get; set; }
+        [XmlElement("TimeSpan")]
+        public OTA_HotelResRSHotelReservationResGlobalInfoTimeSpan[] TimeSpan { get; set; }
+        [XmlElement("Total")]
+        public OTA_HotelResRSTotal[] Total { get; set; }
+        [XmlElement]
+        public OTA_HotelResRSHotelReservationResGlobalInfoProfiles Profiles { get; set; }
+    }
+}
