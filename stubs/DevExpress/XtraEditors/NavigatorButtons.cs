@@ -1,21 +1,39 @@
-using System;
-using System.ComponentModel;
+using System.Collections.Generic;
 
 namespace DevExpress.XtraEditors
 {
-    /// <summary>The buttons of a navigator.</summary>
+    // The standard and custom buttons of a navigator.
     public class NavigatorButtons
     {
-        public NavigatorButton First { get; } = new NavigatorButton(NavigatorButtonType.First);
-        public NavigatorButton PrevPage { get; } = new NavigatorButton(NavigatorButtonType.PrevPage);
-        public NavigatorButton Prev { get; } = new NavigatorButton(NavigatorButtonType.Prev);
-        public NavigatorButton Next { get; } = new NavigatorButton(NavigatorButtonType.Next);
-        public NavigatorButton NextPage { get; } = new NavigatorButton(NavigatorButtonType.NextPage);
-        public NavigatorButton Last { get; } = new NavigatorButton(NavigatorButtonType.Last);
-        public NavigatorButton Append { get; } = new NavigatorButton(NavigatorButtonType.Append);
-        public NavigatorButton Remove { get; } = new NavigatorButton(NavigatorButtonType.Remove);
-        public NavigatorButton Edit { get; } = new NavigatorButton(NavigatorButtonType.Edit);
-        public NavigatorButton EndEdit { get; } = new NavigatorButton(NavigatorButtonType.EndEdit);
-        public NavigatorButton CancelEdit { get; } = new NavigatorButton(NavigatorButtonType.CancelEdit);
+        public NavigatorButtons()
+        {
+            First = new NavigatorButtonBase(NavigatorButtonType.First); PrevPage = new NavigatorButtonBase(NavigatorButtonType.PrevPage);
+            Prev = new NavigatorButtonBase(NavigatorButtonType.Prev); Next = new NavigatorButtonBase(NavigatorButtonType.Next);
+            NextPage = new NavigatorButtonBase(NavigatorButtonType.NextPage); Last = new NavigatorButtonBase(NavigatorButtonType.Last);
+            Append = new NavigatorButtonBase(NavigatorButtonType.Append); Remove = new NavigatorButtonBase(NavigatorButtonType.Remove);
+            Edit = new NavigatorButtonBase(NavigatorButtonType.Edit); EndEdit = new NavigatorButtonBase(NavigatorButtonType.EndEdit);
+            CancelEdit = new NavigatorButtonBase(NavigatorButtonType.CancelEdit);
+        }
+        public NavigatorButtonBase First { get; private set; }
+        public NavigatorButtonBase PrevPage { get; private set; }
+        public NavigatorButtonBase Prev { get; private set; }
+        public NavigatorButtonBase Next { get; private set; }
+        public NavigatorButtonBase NextPage { get; private set; }
+        public NavigatorButtonBase Last { get; private set; }
+        public NavigatorButtonBase Append { get; private set; }
+        public NavigatorButtonBase Remove { get; private set; }
+        public NavigatorButtonBase Edit { get; private set; }
+        public NavigatorButtonBase EndEdit { get; private set; }
+        public NavigatorButtonBase CancelEdit { get; private set; }
+        public NavigatorCustomButtons CustomButtons { get; } = new NavigatorCustomButtons();
+        public object ImageList { get; set; }
+        public IEnumerable<NavigatorButtonBase> All
+        {
+            get
+            {
+                foreach (var b in new[] { First, PrevPage, Prev, Next, NextPage, Last, Append, Remove, Edit, EndEdit, CancelEdit }) yield return b;
+                foreach (var b in CustomButtons) yield return b;
+            }
+        }
     }
 }
