@@ -11,7 +11,11 @@ namespace DevExpress.XtraPrinting.Control
         readonly TextBox view = new TextBox { Multiline = true, ReadOnly = true, ScrollBars = ScrollBars.Both, WordWrap = false, Dock = DockStyle.Fill, BackColor = Color.White, Font = new Font(FontFamily.GenericMonospace, 9f) };
         PrintingSystem printingSystem;
 
-        public PrintControl() { Controls.Add(view); }
+        public PrintControl() { Controls.Add(view); DockManager = new DevExpress.XtraBars.Docking.DockManager { Form = this }; }
+
+        // The manager of the control's side panels.
+        [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
+        public DevExpress.XtraBars.Docking.DockManager DockManager { get; }
 
         [Browsable(false), DesignerSerializationVisibility(DesignerSerializationVisibility.Hidden)]
         public PrintingSystem PrintingSystem
