@@ -27,6 +27,8 @@ namespace DevExpress.XtraEditors
         public event ItemCheckingEventHandler ItemChecking;
         public bool CheckOnClick { get { return Box.CheckOnClick; } set { Box.CheckOnClick = value; } }
         public string CheckMember { get; set; } = "";
+        public bool ReadOnly { get; set; }
+        public System.Collections.Generic.List<DevExpress.XtraEditors.TableLayout.ItemTemplateBase> Templates { get; } = new System.Collections.Generic.List<DevExpress.XtraEditors.TableLayout.ItemTemplateBase>();
         public CheckStyles CheckStyle { get; set; }
         public DevExpress.Utils.HorzAlignment GlyphAlignment { get; set; }
         protected override IList UnboundItems() { return new ArrayList(Items); }
@@ -70,6 +72,7 @@ namespace DevExpress.XtraEditors
         void OnBoxItemCheck(object sender, System.Windows.Forms.ItemCheckEventArgs e)
         {
             if (syncing) return;
+            if (ReadOnly) { e.NewValue = e.CurrentValue; return; }
             var index = e.Index;
             var state = e.NewValue;
             e.NewValue = e.CurrentValue;
@@ -77,6 +80,12 @@ namespace DevExpress.XtraEditors
         }
 
         void BeginInvokeIfCreated(Action a) { if (IsHandleCreated) BeginInvoke(a); else a(); }
+
+        public override string GetItemText(int index)
+        {
+            var item = GetItem(index);
+            return Templates.Count > 0 && !(item is CheckedListBoxItem) ? Templates[0].GetText(item) : base.GetItemText(index);
+        }
 
         protected override void AfterFill()
         {

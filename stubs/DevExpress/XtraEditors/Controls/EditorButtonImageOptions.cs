@@ -1,4 +1,7 @@
 namespace DevExpress.XtraEditors.Controls
 {
-    public class EditorButtonImageOptions : DevExpress.Utils.ImageOptions { }
+    public class EditorButtonImageOptions : DevExpress.Utils.ImageOptions
+    {
+        public DevExpress.XtraEditors.ImageAlignToText ImageToTextAlignment { get; set; }
+    }
 }

@@ -15,6 +15,7 @@ namespace DevExpress.XtraEditors.Repository
             DisplayFormat.FormatType = FormatType.DateTime; DisplayFormat.FormatString = "d";
             EditFormat.FormatType = FormatType.DateTime; EditFormat.FormatString = "d";
         }
+        public string EditMask { get { return Mask.EditMask; } set { Mask.EditMask = value; DisplayFormat.FormatString = value; EditFormat.FormatString = value; } }
         public RepositoryItemTimeEdit CalendarTimeProperties { get; } = new RepositoryItemTimeEdit();
         public RepositoryItemTimeEdit VistaTimeProperties { get { return CalendarTimeProperties; } }
         public DefaultBoolean CalendarTimeEditing { get; set; }

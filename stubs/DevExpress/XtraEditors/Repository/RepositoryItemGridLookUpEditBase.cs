@@ -7,8 +7,17 @@ namespace DevExpress.XtraEditors.Repository
     {
         GridView view;
         public GridView View { get { return view ?? (view = new GridView()); } set { view = value; } }
-        public DevExpress.XtraGrid.Views.Base.BaseView PopupView { get { return View; } set { view = value as GridView ?? view; } }
+        public GridView PopupView { get { return View; } set { view = value; } }
         public bool AutoComplete { get; set; }
+
+        /// Adds a view column for each property of the first DataSource row.
+        public void PopulateViewColumns()
+        {
+            var rows = GetRows();
+            if (rows.Count == 0) return;
+            foreach (System.ComponentModel.PropertyDescriptor p in System.ComponentModel.TypeDescriptor.GetProperties(rows[0]))
+                if (View.Columns[p.Name] == null) View.Columns.AddVisible(p.Name);
+        }
         public bool ImmediatePopup { get; set; }
         public bool ShowAddNewButton { get; set; }
         public override void Assign(RepositoryItem item)

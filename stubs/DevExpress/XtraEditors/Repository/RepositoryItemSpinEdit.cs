@@ -11,6 +11,8 @@ namespace DevExpress.XtraEditors.Repository
         public decimal MaxValue { get; set; }
         public decimal Increment { get; set; } = 1;
         public bool IsFloatValue { get; set; } = true;
+        public string EditMask { get { return Mask.EditMask; } set { Mask.EditMask = value; } }
+        public bool UseMaskAsDisplayFormat { get { return Mask.UseMaskAsDisplayFormat; } set { Mask.UseMaskAsDisplayFormat = value; } }
         public override BaseEdit CreateEditor() { return new SpinEdit(); }
 
         /// The value kept within bounds, whole unless IsFloatValue.

@@ -42,7 +42,7 @@ namespace DevExpress.XtraEditors.Repository
             if (editValue == null || editValue == DBNull.Value) return NullText ?? "";
             var f = editValue as IFormattable;
             if (f != null && Mask.UseMaskAsDisplayFormat && !string.IsNullOrEmpty(Mask.EditMask)
-                && (Mask.MaskType == MaskType.Numeric || Mask.MaskType == MaskType.DateTime || Mask.MaskType == MaskType.DateTimeAdvancingCaret))
+                && (Mask.MaskType == MaskType.Numeric || Mask.MaskType == MaskType.DateTime || Mask.MaskType == MaskType.DateTimeAdvancingCaret || Mask.MaskType == MaskType.None))
             {
                 try { return f.ToString(Mask.EditMask, CultureInfo.CurrentCulture); } catch (FormatException) { }
             }
