@@ -28,6 +28,7 @@ namespace DevExpress.XtraEditors
         public bool CheckOnClick { get { return Box.CheckOnClick; } set { Box.CheckOnClick = value; } }
         public string CheckMember { get; set; } = "";
         public bool ReadOnly { get; set; }
+        public CheckMode CheckMode { get; set; }
         public System.Collections.Generic.List<DevExpress.XtraEditors.TableLayout.ItemTemplateBase> Templates { get; } = new System.Collections.Generic.List<DevExpress.XtraEditors.TableLayout.ItemTemplateBase>();
         public CheckStyles CheckStyle { get; set; }
         public DevExpress.Utils.HorzAlignment GlyphAlignment { get; set; }
@@ -53,6 +54,8 @@ namespace DevExpress.XtraEditors
             var c = new ItemCheckingEventArgs(index, state, old);
             ItemChecking?.Invoke(this, c);
             if (c.Cancel) { Show(index); return; }
+            if (CheckMode == CheckMode.Single && c.NewValue == CheckState.Checked)
+                for (int i = 0; i < ItemCount; i++) if (i != index && GetItemChecked(i)) SetItemChecked(i, false);
             if (DataSource == null) Items[index].CheckState = c.NewValue;
             else if (!string.IsNullOrEmpty(CheckMember)) DataMember.SetValue(GetItem(index), CheckMember, c.NewValue == CheckState.Checked);
             else if (c.NewValue == CheckState.Checked) boundChecked.Add(index); else boundChecked.Remove(index);

@@ -1,6 +1,6 @@
 namespace DevExpress.XtraEditors.Controls
 {
-    public class EditorButtonImageOptions : DevExpress.Utils.ImageOptions
+    public class EditorButtonImageOptions : DevExpress.Utils.ImageCollectionImageOptions
     {
         public DevExpress.XtraEditors.ImageAlignToText ImageToTextAlignment { get; set; }
     }

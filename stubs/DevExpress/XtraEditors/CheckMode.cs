@@ -1,0 +1,4 @@
+namespace DevExpress.XtraEditors
+{
+    public enum CheckMode { Multiple, Single }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.XtraEditors.ViewInfo
+{
+    public enum ScrollBarVisibility { Auto, Visible, Hidden }
+}
