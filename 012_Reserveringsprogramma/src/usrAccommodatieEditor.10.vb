@@ -228,7 +228,7 @@ Partial Public Class usrAccommodatieEditor
         GridViewEindafrekeningRegels.CloseEditor()
     End Sub
 
-    Private Sub SchedulerControl2_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles SchedulerControl2.PopupMenuShowing
+    Private Sub SchedulerControl2_PopupMenuShowing(sender As Object, e As DevExpress.XtraScheduler.PopupMenuShowingEventArgs) Handles SchedulerControl2.PopupMenuShowing
 
         ' Check that the generic menu is displayed.
         e.Menu.Items.Clear()

@@ -281,7 +281,7 @@ Partial Public Class usrArrangementEditor
     End Sub
 
 
-    Private Sub SchedulerControl2_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles SchedulerControl2.PopupMenuShowing
+    Private Sub SchedulerControl2_PopupMenuShowing(sender As Object, e As DevExpress.XtraScheduler.PopupMenuShowingEventArgs) Handles SchedulerControl2.PopupMenuShowing
         ' Items are cleared for every menu. Only the default menu gets the Disabled submenu back;
         ' all other calendar menus end up empty.
         e.Menu.Items.Clear()

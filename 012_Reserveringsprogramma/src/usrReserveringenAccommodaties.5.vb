@@ -40,7 +40,7 @@ Partial Public Class usrReserveringenAccommodaties
 
 #Region " Methods "
 
-    Private Sub SchedulerControl1_PopupMenuShowing(sender As Object, e As PopupMenuShowingEventArgs) Handles SchedulerControl1.PopupMenuShowing
+    Private Sub SchedulerControl1_PopupMenuShowing(sender As Object, e As DevExpress.XtraScheduler.PopupMenuShowingEventArgs) Handles SchedulerControl1.PopupMenuShowing
         Dim mnueditres, mnueditaccom As SchedulerMenuItem
 
         ' Any exception ends menu building here. Items already added stay in the menu and nothing

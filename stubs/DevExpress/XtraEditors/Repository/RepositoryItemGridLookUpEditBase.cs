@@ -7,7 +7,7 @@ namespace DevExpress.XtraEditors.Repository
     {
         GridView view;
         public GridView View { get { return view ?? (view = new GridView()); } set { view = value; } }
-        public DevExpress.XtraGrid.Views.Base.BaseView PopupView { get { return View; } set { view = value as GridView ?? view; } }
+        public DevExpress.XtraGrid.Views.Base.ColumnView PopupView { get { return View; } set { view = value as GridView ?? view; } }
         public bool AutoComplete { get; set; }
         public bool ImmediatePopup { get; set; }
         public bool ShowAddNewButton { get; set; }
