@@ -54,7 +54,17 @@ namespace DevExpress.XtraGrid.Columns
             get { return visibleIndex; }
             set { visibleIndex = value; visible = value >= 0; Changed(); }
         }
-        public ColumnSortOrder SortOrder { get { return sortOrder; } set { sortOrder = value; Changed(); } }
+        public ColumnSortOrder SortOrder
+        {
+            get { return sortOrder; }
+            set
+            {
+                sortOrder = value;
+                if (value == ColumnSortOrder.None) sortIndex = -1;
+                else if (sortIndex < 0) sortIndex = View == null ? 0 : View.Columns.Count(c => c != this && c.sortIndex >= 0);
+                Changed();
+            }
+        }
         public int SortIndex { get { return sortIndex; } set { sortIndex = value; if (value < 0) sortOrder = ColumnSortOrder.None; else if (sortOrder == ColumnSortOrder.None) sortOrder = ColumnSortOrder.Ascending; Changed(); } }
         public int GroupIndex { get { return groupIndex; } set { groupIndex = value; Changed(); } }
 

@@ -368,8 +368,8 @@ namespace DevExpress.XtraGrid.Views.Base
                     c.Visible = (bool)x.Attribute("Visible");
                     c.VisibleIndex = (int)x.Attribute("VisibleIndex");
                     c.Width = (int)x.Attribute("Width");
-                    c.SortOrder = (ColumnSortOrder)Enum.Parse(typeof(ColumnSortOrder), (string)x.Attribute("SortOrder"));
                     c.SortIndex = (int)x.Attribute("SortIndex");
+                    c.SortOrder = (ColumnSortOrder)Enum.Parse(typeof(ColumnSortOrder), (string)x.Attribute("SortOrder"));
                     c.GroupIndex = (int)x.Attribute("GroupIndex");
                 }
                 filter = (string)doc.Root.Attribute("Filter") ?? "";
