@@ -9,7 +9,7 @@ using DevExpress.XtraGrid.Views.Base;
 namespace DevExpress.XtraGrid
 {
     /// <summary>Shows the rows of its DataSource through the visible columns of its main view (in a plain DataGridView).</summary>
-    public class GridControl : UserControl, ISupportInitialize
+    public class GridControl : UserControl, ISupportInitialize, DevExpress.XtraEditors.INavigatableControl
     {
         public const int InvalidRowHandle = int.MinValue;
         public const int NewItemRowHandle = int.MinValue + 1;
@@ -31,7 +31,14 @@ namespace DevExpress.XtraGrid
             table.AutoGenerateColumns = false;
             table.VirtualMode = true;
             table.CellValueNeeded += (s, e) => e.Value = CellText(e.RowIndex, e.ColumnIndex);
-            table.CurrentCellChanged += (s, e) => { if (!filling && table.CurrentCell != null && View != null) { View.FocusedRowHandle = table.CurrentCell.RowIndex; FocusColumn(table.CurrentCell.ColumnIndex); } };
+            table.CurrentCellChanged += (s, e) =>
+            {
+                if (filling || table.CurrentCell == null || View == null) return;
+                // the table moves its current cell by itself when shown or refilled: keep the view's focused row then
+                if (!table.Focused) { if (table.IsHandleCreated) table.BeginInvoke((Action)(() => ShowFocus(View))); return; }
+                View.FocusedRowHandle = table.CurrentCell.RowIndex;
+                FocusColumn(table.CurrentCell.ColumnIndex);
+            };
             table.SelectionChanged += (s, e) => { if (!filling && View != null && table.SelectedRows.Count > 1) View.SetSelection(table.SelectedRows.Cast<DataGridViewRow>().Select(r => r.Index)); };
             table.CellClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(e.RowIndex, 1); };
             table.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(e.RowIndex, 2); };
@@ -66,9 +73,18 @@ namespace DevExpress.XtraGrid
                 e.Handled = gv.RaiseCustomDrawCell(new RowCellCustomDrawEventArgs(e.RowIndex, c, gv.GetRowCellValue(e.RowIndex, c), Convert.ToString(e.FormattedValue), e.CellBounds, e.Graphics, a, () => e.Paint(e.ClipBounds, DataGridViewPaintParts.All)));
             };
             Controls.Add(table);
+            EmbeddedNavigator.NavigatableControl = this;
+            Controls.Add(EmbeddedNavigator);
         }
 
         ColumnView View { get { return mainView as ColumnView; } }
+
+        protected override void OnLoad(EventArgs e)
+        {
+            base.OnLoad(e);
+            RefreshView();
+            if (View != null) ShowFocus(View);
+        }
 
         public object DataSource
         {
@@ -91,8 +107,32 @@ namespace DevExpress.XtraGrid
         public ViewRepositoryCollection ViewCollection { get; private set; }
         public ViewRepositoryCollection Views { get { return ViewCollection; } }
         public GridLevelNode LevelTree { get; private set; }
-        public bool UseEmbeddedNavigator { get; set; }
-        public DevExpress.XtraEditors.ControlNavigator EmbeddedNavigator { get; } = new DevExpress.XtraEditors.ControlNavigator();
+        public DevExpress.XtraEditors.ControlNavigator EmbeddedNavigator { get; } = new DevExpress.XtraEditors.ControlNavigator { Dock = DockStyle.Bottom, Visible = false };
+
+        /// <summary>Shows the navigator under the rows; its buttons act on the main view unless a ButtonClick handler takes them.</summary>
+        public bool UseEmbeddedNavigator
+        {
+            get { return EmbeddedNavigator.Visible; }
+            set { EmbeddedNavigator.Visible = value; }
+        }
+
+        void DevExpress.XtraEditors.INavigatableControl.DoAction(DevExpress.XtraEditors.NavigatorButtonType type)
+        {
+            var view = View;
+            if (view == null) return;
+            switch (type)
+            {
+                case DevExpress.XtraEditors.NavigatorButtonType.First: view.MoveFirst(); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.Last: view.MoveLast(); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.Next: view.MoveNext(); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.Prev: view.MovePrev(); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.NextPage: view.MoveBy(10); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.PrevPage: view.MoveBy(-10); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.Append: view.AddNewRow(); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.Remove: view.DeleteRow(view.FocusedRowHandle); break;
+                case DevExpress.XtraEditors.NavigatorButtonType.EndEdit: view.UpdateCurrentRow(); break;
+            }
+        }
         public DevExpress.XtraEditors.Repository.RepositoryItemCollection RepositoryItems { get; } = new DevExpress.XtraEditors.Repository.RepositoryItemCollection();
         public object MenuManager { get; set; }
         public DevExpress.Utils.ToolTipController ToolTipController { get; set; }
@@ -147,7 +187,7 @@ namespace DevExpress.XtraGrid
             int h = view.FocusedRowHandle;
             if (h < 0 || h >= table.RowCount) return;
             filling = true;
-            try { table.CurrentCell = table.Rows[h].Cells[Math.Max(0, table.CurrentCell?.ColumnIndex ?? 0)]; }
+            try { table.CurrentCell = table.Rows[h].Cells[Math.Max(0, table.CurrentCell?.ColumnIndex ?? 0)]; table.Invalidate(); }
             catch (InvalidOperationException) { }
             finally { filling = false; }
         }
