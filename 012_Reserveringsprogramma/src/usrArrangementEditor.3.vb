@@ -464,7 +464,7 @@ Partial Public Class usrArrangementEditor
         End If
     End Sub
 
-    Private Sub GridViewExtraKosten_RowUpdated(sender As Object, e As RowObjectEventArgs)
+    Private Sub GridViewExtraKosten_RowUpdated(sender As Object, e As RowObjectEventArgs) Handles GridViewExtraKosten.RowUpdated
 
         GridViewExtraKosten.CloseEditor()
     End Sub
