@@ -67,7 +67,7 @@ Public MustInherit Class Observable(Of Tobversable As New, TviewUpdateArgs As Vi
                             ' Invoke is synchronous, so Notify waits until the view has finished
                             ' on its UI thread.
                             If ob.InvokeRequired Then
-                                ob.Invoke(New MethodInvoker(Sub() ob.UpdateView(del, viewUpdateArgs)))
+                                ob.Invoke(New MethodInvoker(Sub() ob.UpdateView(del, viewUpdateArgs)), Nothing)
                             Else
                                 ob.UpdateView(del, viewUpdateArgs)
                             End If

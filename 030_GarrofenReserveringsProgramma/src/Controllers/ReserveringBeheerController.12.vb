@@ -214,7 +214,7 @@ Partial Public Class ReserveringBeheerController
     End Sub
 
 
-    Public Function AddReserveringRegel(Optional regelsoort As RegelSoort = RegelSoort.Factuur) As Integer Implements IReserveringBeheerController.AddReserveringRegel
+    Public Function AddReserveringRegel(Optional regelsoort As RegelSoort = RegelSoort.Tekst) As Integer Implements IReserveringBeheerController.AddReserveringRegel
         Dim intMaxRegelnummer As Integer
         If varReservering.ReserveringRegel.Count > 0 Then
             intMaxRegelnummer = varReservering.ReserveringRegel.Max(Function(r) r.Regelnummer)
