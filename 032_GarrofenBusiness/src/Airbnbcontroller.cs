@@ -1,7 +1,6 @@
 using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;
-using Garrofen.Airbnb.Classes;
 using Garrofen.Airbnb.Models;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Requests;

@@ -1,17 +1,13 @@
 using System.Data.Entity;
 using Garrofen.Business.Interfaces;
-using Garrofen.Data.Methodes;
 using Garrofen.Data.Models;
 using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Business.Requests;
-using Garrofen.Data.Methodes.Accomodatie;
-using Garrofen.Data.Methodes.ParkDetails;
-using Garrofen.Data.Methodes.Platformen;
 using Garrofen.Messaging.Interfaces;
-using Garrofen.Shared.Extensions;
+using static Garrofen.Shared.Extensions;
 using Garrofen.Business.Helpers;
 
 namespace Garrofen.Business

@@ -4,14 +4,9 @@ using System.Linq;
 using System.Threading.Tasks;
 using System.Timers;
 using Garrofen.Business.Interfaces;
-using Garrofen.Business.Interfaces.Exceptions;
 using Garrofen.Business.Interfaces.Models.Reports;
-using Garrofen.Business.Interfaces.Requests.Front;
 using Garrofen.Business.Interfaces.Requests.OTA_Client;
-using Garrofen.Business.Interfaces.Requests.Wordpress;
 using Garrofen.Data.Models;
-using Garrofen.Data.Models.ModelEnum;
-using Garrofen.Dto.RequestDto.Reservations;
 using Garrofen.Messaging.Interfaces;
 
 namespace Garrofen.Business

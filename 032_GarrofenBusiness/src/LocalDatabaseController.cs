@@ -6,7 +6,6 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Data.Models;
-using Garrofen.Messaging.Internal;
 using Garrofen.Messaging.Interfaces;
 using Microsoft.Extensions.Configuration;
 

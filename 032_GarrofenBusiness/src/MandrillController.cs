@@ -5,10 +5,7 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Requests.Mandrill;
 using Garrofen.Messaging.Interfaces;
 using Attachment = System.Net.Mail.Attachment;
-using Garrofen.Shared.Common;
-using Garrofen.Shared.Core;
 using System.Net.Http;
-using Garrofen.Business.Interfaces.Models.Front;
 
 namespace Garrofen.Business
 {

@@ -1,6 +1,5 @@
 using System.Collections.Generic;
 using System.Threading.Tasks;
-using Garrofen.Data.Methodes;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.Business.Interfaces;

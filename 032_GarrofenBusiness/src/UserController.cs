@@ -2,7 +2,6 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Models;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Business.Requests;
-using Garrofen.Data.Methodes;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
 using System;

@@ -1,5 +1,4 @@
 using Garrofen.Gateways.Interfaces.StorageTable;
-using Garrofen.Shared.Exceptions;
 using Microsoft.Azure.Cosmos.Table;
 using Microsoft.Extensions.Configuration;
 using Garrofen.Data.Gateways;

@@ -2,7 +2,6 @@ using System.Security;
 using Garrofen.Business.Handlers;
 using Garrofen.Business.Interfaces;
 using Garrofen.Messaging.Interfaces;
-using Garrofen.Shared.Helpers;
 
 namespace Garrofen.Business.Controllers
 {

@@ -1,6 +1,5 @@
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Requests;
-using Garrofen.Business.ServiceLayer;
 using Garrofen.Messaging.Interfaces;
 using System;
 using System.Collections.Generic;

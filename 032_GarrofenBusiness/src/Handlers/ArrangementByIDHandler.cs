@@ -3,20 +3,14 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Data.Models.Arrangement;
-using Garrofen.Dto.Vakantieveiling.MPW;
 using Garrofen.Gateways.Interfaces;
-using Garrofen.Lightspeed.Models.Tax;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.Models;
-using Garrofen.Models.Common;
-using Garrofen.Models.Enums;
 using ServiceStack.Logging;
 using System.Diagnostics.Eventing.Reader;
 using System.Linq;
-using Garrofen.Data.Extentions;
 using Z.EntityFramework.Plus;
 using System.Data.SqlClient;
-using Garrofen.Dto.Vakantieveiling.PriceSchemeBookings;
 
 namespace Garrofen.Business.Handlers
 {

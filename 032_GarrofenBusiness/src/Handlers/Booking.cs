@@ -5,16 +5,13 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
-using Garrofen.Business.Models;
 using Garrofen.Business.Requests;
-using Garrofen.Data.Entities.Finance;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Gateways.Interfaces.SendGrid;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.OTA.Classes;
 using Garrofen.ReserveringsProgramma.Controllers;
-using Garrofen.Services.DbModel.Models;
 using Garrofen.Shared;
 using ServiceStack.Logging;
 

@@ -2,10 +2,8 @@ using System.Data.Entity;
 using Garrofen.Business.Interfaces.Accommodations;
 using Garrofen.Business.Interfaces.Accommodations.Services;
 using Garrofen.Business.Interfaces.Models;
-using Garrofen.Business.Interfaces.Reservations.Reservation;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
-using Garrofen.Dto.Backoffice.Models;
 
 namespace Garrofen.Business.Handlers
 {

@@ -1,6 +1,5 @@
 using System.Linq;
 using Garrofen.Business.Helpers;
-using Garrofen.Core.Helpers;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;

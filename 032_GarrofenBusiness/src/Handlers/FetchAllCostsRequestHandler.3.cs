@@ -8,17 +8,11 @@ using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Gateways.Interfaces;
 using Garrofen.Models;
-using Garrofen.Models.Factories;
-using Garrofen.Models.ViewModels.Beschikbaar;
-using Garrofen.Models.ViewModels.Boekingen;
-using Garrofen.Models.ViewModels.Klant;
 using Garrofen.Services.DbModel;
-using Garrofen.Shared.Extensions;
-using Garrofen.Shared.Resources;
+using static Garrofen.Shared.Extensions;
 using Microsoft.WindowsAzure.Storage.Blob;
 using ServiceStack;
 using ServiceStack.Text;
-using Garrofen.Data.BaseTypes.ProviderSpecific;
 using Garrofen.Messaging.Interfaces;
 
 namespace Garrofen.Business.Handlers {

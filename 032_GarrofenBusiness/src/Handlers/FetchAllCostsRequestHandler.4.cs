@@ -5,7 +5,6 @@ using Garrofen.Messaging.Interfaces;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
-using Garrofen.Messaging.Exceptions;
 using Garrofen.Data;
 using System;
 using System.Data.Entity;

@@ -13,7 +13,7 @@ using ServiceStack.Caching;
 
 namespace Garrofen.Business.Handlers
 {
-    public class FetchAllCostsRequestHandler : IHandleAsync<FetchAllCostsRequest, List<ExtraKosten>>,
+    public partial class FetchAllCostsRequestHandler : IHandleAsync<FetchAllCostsRequest, List<ExtraKosten>>,
                                           IHandle<FetchAllCostsRequest, List<ExtraKosten>>
     {
         private readonly ILog _log;
@@ -242,18 +242,18 @@ namespace Garrofen.Business.Handlers
                     || t.ChannelManagerCode.ToLower() == message.Touroperator.ToLower()).FirstOrDefault();
                 if (to != null)
                 {
-                    // Each matching operator cost overrides AltijdToevoegen: Forbidden sets it
-                    // false, any type other than Normal sets it true, and Normal leaves the stored
+                    // Each matching operator cost overrides AltijdToevoegen: RemoveFromReservation sets it
+                    // false, any type other than None sets it true, and None leaves the stored
                     // value. These writes change the objects returned by the cache client.
                     for (var index = result.Count - 1; index >= 0; index--)
                     {
                         foreach (var toc in to.Costs)
                         {
-                            if (toc.CostID == result[index].ID && toc.TourOperatorCostType == TourOperatorCostType.Forbidden)
+                            if (toc.CostID == result[index].ID && toc.TourOperatorCostType == TourOperatorCostType.RemoveFromReservation)
                             {
                                 result[index].AltijdToevoegen = false;
                             }
-                            else if (toc.CostID == result[index].ID && toc.TourOperatorCostType != TourOperatorCostType.Normal)
+                            else if (toc.CostID == result[index].ID && toc.TourOperatorCostType != TourOperatorCostType.None)
                             {
                                 result[index].AltijdToevoegen = true;
                             }

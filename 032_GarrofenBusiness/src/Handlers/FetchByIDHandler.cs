@@ -1,22 +1,13 @@
 namespace Garrofen.Business.Handlers
 {
-    using Garrofen.Business.Bookings;
     using Garrofen.Business.Helpers;
     using Garrofen.Business.Interfaces;
     using Garrofen.Business.Interfaces.Helpers;
-    using Garrofen.Business.Interfaces.Helpers.DossierProviders;
-    using Garrofen.Business.Interfaces.Helpers.Reporting;
     using Garrofen.Business.Interfaces.Models;
-    using Garrofen.Business.Models.Sorting;
     using Garrofen.Business.Requests;
     using Garrofen.Data.Interfaces;
     using Garrofen.Data.Models;
-    using Garrofen.Data.Models.Klanten;
-    using Garrofen.Data.Models.Properties;
-    using Garrofen.Data.Transaction;
-    using Garrofen.Extensions;
     using Garrofen.Messaging.Interfaces;
-    using Gateways.Interfaces.FileStorage;
     using ServiceStack;
     using ServiceStack.Caching;
     using ServiceStack.Text;

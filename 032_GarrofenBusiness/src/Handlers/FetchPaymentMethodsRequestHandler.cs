@@ -1,5 +1,4 @@
 using ServiceStack.Logging;
-using Garrofen.Business.Function;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;

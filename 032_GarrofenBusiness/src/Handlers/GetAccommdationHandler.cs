@@ -1,7 +1,5 @@
 using Garrofen.Business.Helpers;
-using Garrofen.Business.Models;
 using Garrofen.Business.Requests;
-using Garrofen.Data.Enums;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;

@@ -6,16 +6,11 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
-using Garrofen.Business.Interfaces.Exceptions;
-using Garrofen.Business.Queries;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
-using Garrofen.Data.Queries;
 using Garrofen.Dto;
-using Garrofen.Dto.Enums;
 using ServiceStack.Logging;
-using Garrofen.Dto.FlightAttendants;
 using Garrofen.Business.Exceptions;
 
 namespace Garrofen.Business.Handlers

@@ -3,7 +3,6 @@ using Garrofen.Business.Helpers.MoreLinq;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Models;
 using Garrofen.Business.Interfaces.Requests;
-using Garrofen.Data.Enums;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Dto;

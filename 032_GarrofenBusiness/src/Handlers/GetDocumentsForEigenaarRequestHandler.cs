@@ -4,7 +4,6 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces.Requests;
-using Garrofen.Data.Enums;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;

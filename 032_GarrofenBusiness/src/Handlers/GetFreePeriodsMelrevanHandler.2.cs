@@ -8,6 +8,7 @@ namespace Garrofen.Business.Handlers
     using Garrofen.Business.Helpers.MoreLinq;
     using Garrofen.Business.Requests;
     using Garrofen.Data.Models;
+    using Rateplan = Garrofen.Data.Models.Rateplan;
     using Garrofen.Data.Models.Constants;
     using Garrofen.Messaging.Interfaces;
     using Garrofen.Shared;

@@ -1,5 +1,4 @@
 using Garrofen.Business.Requests;
-using Garrofen.Data.Interfaces.UnitOfWork;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.Shared;
 using Garrofen.Data.Models;
@@ -17,7 +16,7 @@ namespace Garrofen.Business.Handlers
         /// bed, plus the age groups the place suits. There is no filter, so each call reads the
         /// whole table.
         /// </summary>
-        public async Task<List<SleepPlaceWithBabyCountWithoutBed>> GetSleeplacesWithBabyCountWithoutQueryBinder()
+        internal async Task<List<SleepPlaceWithBabyCountWithoutBed>> GetSleeplacesWithBabyCountWithoutQueryBinder()
         {
             // This is an inner join, so a sleeping place whose AccommodatieID matches no
             // accommodation is left out of the result. AsNoTracking on both sides keeps these

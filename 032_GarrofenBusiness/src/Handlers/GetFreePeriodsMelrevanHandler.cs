@@ -6,8 +6,6 @@ using System.Threading.Tasks;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Requests;
-using Garrofen.Common;
-using Garrofen.Common.Models;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Gateways.Interfaces;
@@ -18,7 +16,7 @@ using ServiceStack.Logging;
 
 namespace Garrofen.Business.Handlers
 {
-    public class GetFreePeriodsMelrevanHandler : IHandleAsync<GetFreePeriodsMelrevanRequest,List<BoekingsTabelWithCost>>
+    public partial class GetFreePeriodsMelrevanHandler : IHandleAsync<GetFreePeriodsMelrevanRequest,List<BoekingsTabelWithCost>>
     {
         private readonly ILog _logger;
         private readonly IUnitOfWork _UnitOfWork;

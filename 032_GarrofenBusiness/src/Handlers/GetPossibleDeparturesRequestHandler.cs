@@ -1,9 +1,6 @@
-using Garrofen.Business.Enumerators;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Requests;
-using Garrofen.Business.Statics;
-using Garrofen.Data.Context;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Dto;
@@ -17,7 +14,6 @@ using System.Threading.Tasks;
 using System.Data.Entity;
 using Z.EntityFramework.Plus;
 using ServiceStack;
-using Garrofen.Services.DbModel.Settings;
 
 namespace Garrofen.Business.Handlers
 {

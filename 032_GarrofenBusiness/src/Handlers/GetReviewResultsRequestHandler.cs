@@ -1,12 +1,7 @@
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Data.Interfaces;
-using Garrofen.Domain.Enums;
 using Garrofen.Messaging.Interfaces;
-using Garrofen.Models.FilterModels;
-using Garrofen.Models.Mail;
-using Garrofen.Models.Models;
-using Garrofen.StEnD.Extensions;
 using ServiceStack.Logging;
 using System;
 using System.Collections.Generic;

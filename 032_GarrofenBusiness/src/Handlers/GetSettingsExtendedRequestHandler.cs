@@ -13,7 +13,6 @@ using Garrofen.Gateways.Interfaces;
 using Garrofen.Messaging.Interfaces;
 using ServiceStack.Logging;
 using ServiceStack.Caching;
-using Garrofen.Dto.Models;
 using ServiceStack.Text;
 
 

@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Text;
 using System.Threading.Tasks;
-using Garrofen.Business.Business.Models;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Models;

@@ -7,7 +7,6 @@ using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Models;
 using Garrofen.Business.Requests;
-using Garrofen.Business.Responses;
 using Garrofen.Business.Services;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;

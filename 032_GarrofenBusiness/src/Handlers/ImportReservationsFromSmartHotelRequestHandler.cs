@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Business.Controllers;
-using Garrofen.Business.Extensions;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Properties;

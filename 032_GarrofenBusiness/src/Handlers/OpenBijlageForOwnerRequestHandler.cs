@@ -3,7 +3,6 @@ using System.Data.Entity;
 using System.IO;
 using System.Linq;
 using System.Threading.Tasks;
-using Garrofen.Business.Constants;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;

@@ -17,7 +17,6 @@ using Garrofen.Business.Requests;
 using Garrofen.Gateways.Interfaces.StorageBlob;
 using Garrofen.Business.Interfaces.DocumentsGenerateCommand;
 using Microsoft.Extensions.Configuration;
-using Garrofen.Business.Interfaces.Models.Settings;
 
 namespace Garrofen.Business.Handlers
 {

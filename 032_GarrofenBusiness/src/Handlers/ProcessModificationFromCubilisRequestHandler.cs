@@ -1,7 +1,6 @@
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Requests;
 using Garrofen.Business.Services;
-using Garrofen.Business.Services.Builders.SendGridBuilders;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Dto;

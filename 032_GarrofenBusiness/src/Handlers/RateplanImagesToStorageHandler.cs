@@ -10,7 +10,6 @@ using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Dto;
 using Garrofen.Messaging.Interfaces;
-using Garrofen.Shared.Integrations;
 using ServiceStack.Logging;
 using EntityState = System.Data.Entity.EntityState;
 

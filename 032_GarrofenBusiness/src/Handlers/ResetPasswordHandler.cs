@@ -2,7 +2,6 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;
 using Garrofen.Messaging.Interfaces;
-using Garrofen.Security;
 using Garrofen.Shared;
 using ServiceStack.Logging;
 using System;

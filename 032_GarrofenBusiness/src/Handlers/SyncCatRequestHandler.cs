@@ -12,7 +12,6 @@ using System.Linq;
 using Garrofen.Data.Models;
 using Garrofen.Gateways.Interfaces.SendGrid;
 using Garrofen.Business.Interfaces;
-using Garrofen.Data.Enumerables;
 using Garrofen.Events;
 using Garrofen.Events.Accommodations;
 using Z.EntityFramework.Plus;

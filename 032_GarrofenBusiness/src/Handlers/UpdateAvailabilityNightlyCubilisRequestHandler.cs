@@ -11,7 +11,7 @@ using Garrofen.Business.Helpers;
 
 namespace Garrofen.Business.Handlers
 {
-    public class UpdateAvailabilityNightlyCubilisRequestHandler: Messaging.Interfaces.IHandleAsync<UpdateAvailabilityNightlyCubilisRequest>
+    public class UpdateAvailabilityNightlyCubilisRequestHandler: Garrofen.Messaging.Interfaces.IHandleAsync<UpdateAvailabilityNightlyCubilisRequest>
     {
         private readonly ServiceStack.Logging.ILog _logger;
         private readonly IUnitOfWork _unitOfWork;

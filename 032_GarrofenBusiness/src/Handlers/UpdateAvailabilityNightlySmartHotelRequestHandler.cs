@@ -10,7 +10,7 @@ using Garrofen.Business.Helpers;
 
 namespace Garrofen.Business.Handlers
 {
-    public class UpdateAvailabilityNightlySmartHotelRequestHandler : Messaging.Interfaces.IHandleAsync<UpdateAvailabilityNightlySmartHotelRequest>
+    public class UpdateAvailabilityNightlySmartHotelRequestHandler : Garrofen.Messaging.Interfaces.IHandleAsync<UpdateAvailabilityNightlySmartHotelRequest>
     {
         private readonly ServiceStack.Logging.ILog _logger;
         private readonly IManageChannelManager _manager;

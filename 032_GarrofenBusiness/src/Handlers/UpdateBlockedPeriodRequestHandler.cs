@@ -7,7 +7,6 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models;
 using Garrofen.Business.Requests;
-using Garrofen.Business.Services.Controllers;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Dto;

@@ -4,7 +4,6 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Requests;
-using Garrofen.Business.Services.Controllers;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Dto;

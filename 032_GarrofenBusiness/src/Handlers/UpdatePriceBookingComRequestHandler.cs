@@ -3,7 +3,6 @@ using System.Collections.Generic;
 using System.Data.Entity;
 using System.Linq;
 using System.Threading.Tasks;
-using Garrofen.Business.Handlers.Base;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Requests;

@@ -11,14 +11,11 @@ using Garrofen.Data.Models;
 using Garrofen.Business.Handlers;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Requests;
-using Garrofen.Business.QueryFilters;
 using PostcodeAPI;
 using Garrofen.Models;
 using ServiceStack.Logging;
-using Garrofen.Business.Validators;
 using Garrofen.Business.Helpers;
 using Garrofen.Legionella;
-using Garrofen.Models.Boekingsplan;
 
 namespace Garrofen.Business.Handlers
 {
@@ -29,13 +26,13 @@ namespace Garrofen.Business.Handlers
         private readonly ISettingsController _settings;
         private readonly ServiceStack.Logging.ILog _logger;
         private readonly IUnitOfWork _unitOfWork;
-        private readonly Messaging.Interfaces.IDispatcher _dispatcher;
+        private readonly Garrofen.Messaging.Interfaces.IDispatcher _dispatcher;
         
         private string _token;
         private AtLeisureClasses.Accommodation[] _accommodations;
 
 
-        public UpdatePricesNightlyAtlRequestHandler(ISettingsController settings, IUnitOfWork unitOfWork, Messaging.Interfaces.IDispatcher dispatcher)
+        public UpdatePricesNightlyAtlRequestHandler(ISettingsController settings, IUnitOfWork unitOfWork, Garrofen.Messaging.Interfaces.IDispatcher dispatcher)
         {
             _unitOfWork = unitOfWork;
             _settings = settings;

@@ -1,4 +1,3 @@
-using Garrofen.Business.Extensions;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Requests;

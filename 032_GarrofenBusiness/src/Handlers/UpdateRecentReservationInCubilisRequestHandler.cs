@@ -12,7 +12,6 @@ using Garrofen.ReserveringsProgramma.Webservices.ReserveringenWebReference;
 using Garrofen.Shared;
 using System.Data.Entity;
 using Garrofen.Data;
-using Garrofen.Shared.Extentions;
 using ServiceStack.Logging;
 
 namespace Garrofen.Business.Handlers

@@ -4,7 +4,6 @@ namespace Garrofen.Business.Handlers
     using Garrofen.Business.Interfaces.Helpers;
     using Garrofen.Business.Interfaces.Models;
     using Garrofen.Business.Interfaces.Models.Reports;
-    using Garrofen.Business.Mapping;
     using Garrofen.Business.Requests;
     using Garrofen.Data.Interfaces;
     using Garrofen.Data.Models;

@@ -5,17 +5,14 @@ using System.Collections.Generic;
 using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Data.Models;
-using Garrofen.Business.Interfaces.Factories;
 using Garrofen.Data.Interfaces;
 using ServiceStack;
 using Garrofen.ReserveringsProgramma.Webservices.ReserveringenWebReference;
 using System.Data.Entity;
 using Newtonsoft.Json;
 using System.Net.Http;
-using Garrofen.Business.Interfaces.Models.Gateway;
 using System.Net.Http.Headers;
 using Garrofen.ReserveringsProgramma.Controllers;
-using Garrofen.Helpers.Extensions;
 using Garrofen.Business.Interfaces.Helpers;
 
 namespace Garrofen.Business.Helpers

@@ -5,7 +5,6 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
-using Garrofen.Data.Models.Extensions;
 using Garrofen.ReserveringsProgramma.Controllers;
 using Garrofen.Shared;
 using Garrofen.Business.Interfaces.Models.Reports;

@@ -2,6 +2,7 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
+using Rateplan = Garrofen.Data.Models.Rateplan;
 using Garrofen.Events;
 using Garrofen.Events.Accommodations;
 using Garrofen.Gateways.Interfaces.Account;

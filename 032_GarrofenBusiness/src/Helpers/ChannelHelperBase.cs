@@ -8,6 +8,7 @@ using System.Data.Entity.Validation;
 using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Data.Models;
+using Rateplan = Garrofen.Data.Models.Rateplan;
 using Garrofen.Data.Interfaces;
 using Garrofen.Shared;
 using ServiceStack.Logging;

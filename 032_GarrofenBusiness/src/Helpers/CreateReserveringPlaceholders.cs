@@ -1,10 +1,8 @@
-using Garrofen.Business.ExternalInterfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Data.Interfaces;
 using Garrofen.Models;
 using Garrofen.ReserveringsProgramma.Controllers;
-using Garrofen.Reserveringsprogramma.Controllers;
 using ServiceStack.Text;
 using System;
 using System.Collections.Generic;

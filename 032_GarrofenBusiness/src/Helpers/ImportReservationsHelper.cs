@@ -1,5 +1,4 @@
 using AtLeisureClasses;
-using AtLeisureClasses.Dto;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Data.Interfaces;
@@ -7,16 +6,13 @@ using Garrofen.Data.Models;
 using Garrofen.Gateways.Interfaces.ChannelManagers;
 using Garrofen.ReserveringsProgramma.Controllers;
 using Garrofen.Shared;
-using CubilisClasses.Dto;
 using ServiceStack;
 using ServiceStack.Logging;
-using SmartHotelClasses.Dto;
 using System;
 using System.Collections.Generic;
 using System.Data.Entity;
 using System.Linq;
 using System.Threading.Tasks;
-using WebhotelierClasses.Dto;
 
 namespace Garrofen.Business.Helpers
 {

@@ -8,7 +8,6 @@ using System.Linq;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Data.Models;
 using FluentValidation;
-using Garrofen.Dto.Mandrill;
 using Mandrill;
 
 

@@ -13,12 +13,10 @@ using Garrofen.Data.Interfaces;
 
 using Garrofen.Gateways.Interfaces;
 
-using Garrofen.Dto.Requests;
 using Garrofen.Dto.Responses;
 
 using Garrofen.Business.Services;
 using Garrofen.Business.Exceptions;
-using Garrofen.Business.Manual.v1;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Shared;
 

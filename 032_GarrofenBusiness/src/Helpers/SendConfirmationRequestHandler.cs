@@ -1,7 +1,6 @@
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Requests;
-using Garrofen.Business.Interfaces.Requests.Email;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Events;

@@ -9,13 +9,13 @@ using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Data;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
+using Rateplan = Garrofen.Data.Models.Rateplan;
 using Garrofen.ReserveringsProgramma.Controllers;
 using Garrofen.ReserveringsProgramma.Webservices.ReserveringenWebReference;
 using Garrofen.Shared;
 using RestSharp;
 using ServiceStack;
 using ServiceStack.Text;
-using Logger = Shared.Logger.Logger;
 using RateHelper = Garrofen.Shared.RateHelper;
 
 /// <summary>

@@ -5,6 +5,7 @@ using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Data;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
+using Rateplan = Garrofen.Data.Models.Rateplan;
 using Garrofen.ReserveringsProgramma.Controllers;
 using Garrofen.ReserveringsProgramma.Webservices.ReserveringenWebReference;
 using Garrofen.Shared;
@@ -13,7 +14,6 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Threading.Tasks;
-using Logger = Shared.Logger.Logger;
 
 /// <summary>
 /// Channel that accepts every call without sending anything: allotment and prices are ignored and a

@@ -5,7 +5,6 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Business.Helpers.MoreLinq;
 using Garrofen.Business.Interfaces.Helpers;
-using Garrofen.Data.Dto.CM;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Events;

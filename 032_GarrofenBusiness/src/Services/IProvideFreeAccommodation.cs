@@ -1,6 +1,4 @@
 using Garrofen.Business.Interfaces.Accommodations;
-using Garrofen.Shared.Controllers.Logic.DependencyResolver;
-using Garrofen.Shared.Logic.Helpers;
 using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;

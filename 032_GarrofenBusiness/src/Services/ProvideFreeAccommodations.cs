@@ -5,7 +5,6 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Business.Interfaces;
 using Garrofen.Data.Models;
-using Garrofen.Data.Queries;
 using Nager.Date;
 using Unity;
 

@@ -1,4 +1,5 @@
 using Garrofen.Data.Models;
+using Rateplan = Garrofen.Data.Models.Rateplan;
 using Garrofen.Gateways.ChannelManagers.BookingCom.Dto;
 using Garrofen.Gateways.Interfaces.Account;
 using Garrofen.Gateways.Interfaces.ChannelManagers;

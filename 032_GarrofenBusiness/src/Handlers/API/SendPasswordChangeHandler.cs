@@ -3,7 +3,6 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Business.Properties;
 using Garrofen.Data.Interfaces;
-using Garrofen.Messaging.Files;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.Shared;
 using ServiceStack.Logging;

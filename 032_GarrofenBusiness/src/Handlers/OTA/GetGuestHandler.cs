@@ -9,8 +9,6 @@ using Garrofen.Messaging.Interfaces;
 using Garrofen.OTA.Classes;
 using Garrofen.OTA.Classes.Definitions;
 using Z.EntityFramework.Plus;
-using Condition = Garrofen.Dto.Condition;
-using Feature = Garrofen.OTA.Classes.Definitions.Feature;
 
 namespace Garrofen.Business.Handlers.OTA
 {

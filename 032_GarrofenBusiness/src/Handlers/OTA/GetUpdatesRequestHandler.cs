@@ -9,8 +9,6 @@ using Garrofen.Data.Interfaces;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.OTA.Classes;
 using Garrofen.OTA.Classes.Definitions;
-using Condition = Garrofen.Dto.Condition;
-using Feature = Garrofen.OTA.Classes.Definitions.Feature;
 
 namespace Garrofen.Business.Handlers.OTA
 {

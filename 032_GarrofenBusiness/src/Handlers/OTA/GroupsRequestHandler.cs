@@ -1,13 +1,10 @@
 using System;
 using System.Linq;
 using System.Threading.Tasks;
-using AtLeisureClasses.Definitons;
-using AtLeisureClasses.Models;
 using Garrofen.Business.Interfaces;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
-using Garrofen.Models.AtLeisure;
 using Garrofen.OTA.Classes;
 using Garrofen.OTA.Classes.Definitions;
 using ServiceStack;

@@ -4,7 +4,7 @@ namespace Garrofen.Business.Handlers.OTA
     using System.Threading.Tasks;
     using Garrofen.Data.Interfaces;
     using Data.Models;
-    using Messaging.Interfaces;
+    using Garrofen.Messaging.Interfaces;
     using Garrofen.OTA.Classes;
     using Garrofen.OTA.Classes.Definitions;
     using ServiceStack.Logging;

@@ -5,7 +5,6 @@ using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Messaging.Interfaces;
-using Garrofen.Models.Enums;
 
 namespace Garrofen.Business.Handlers.Reports
 {

@@ -1,4 +1,3 @@
-using Garrofen.Business.Interfaces.Models.Common;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Data.Interfaces;

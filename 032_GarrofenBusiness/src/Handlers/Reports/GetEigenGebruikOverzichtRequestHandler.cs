@@ -1,6 +1,5 @@
 using System.Collections.Generic;
 using System.Data.Entity;
-using Garrofen.Business.Interfaces.Exceptions;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Business.Interfaces.Requests;

@@ -1,10 +1,8 @@
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Requests;
-using Garrofen.Business.Reports;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
-using Garrofen.Reserveringsprogramma.Controllers.Reports;
 using DevExpress.XtraReports.UI;
 using ServiceStack.Logging;
 using System;

@@ -1,5 +1,4 @@
 using Garrofen.Business.Interfaces.Helpers;
-using Garrofen.Business.Interfaces.Handlers.Reports;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Data.Interfaces;

@@ -3,11 +3,9 @@ namespace Garrofen.Business.Handlers.Taken
     using Garrofen.Business.Helpers;
     using Garrofen.Business.Interfaces;
     using Garrofen.Business.Interfaces.Helpers;
-    using Garrofen.Business.Interfaces.Helpers.DossierProviders;
     using Garrofen.Business.Interfaces.Requests;
     using Garrofen.Data.Interfaces;
     using Garrofen.Data.Models;
-    using Garrofen.Extensions;
     using Garrofen.Messaging.Interfaces;
     using ServiceStack.Caching;
     using ServiceStack.Logging;
