@@ -1,3 +1,4 @@
+using Garrofen.Data.Helpers;
 using Garrofen.Data.Interfaces;
 using Garrofen.Shared.Interfaces;
 using Unity;

@@ -6,6 +6,7 @@ using System.Data.Entity.Infrastructure;
 using System.Data.SqlClient;
 using System.Linq;
 using System.Threading.Tasks;
+using Garrofen.Data.Helpers;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Models;

@@ -1,6 +1,6 @@
 using System.Threading.Tasks;
 
-namespace Garrofen.Data.Interfaces
+namespace Garrofen.Data.Helpers
 {
     /// <summary>
     /// Saves the container's shared unit of work; given to handlers that only read through
