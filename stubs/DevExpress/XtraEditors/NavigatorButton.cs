@@ -1,15 +1,8 @@
-using System;
-using System.ComponentModel;
-
 namespace DevExpress.XtraEditors
 {
-    /// <summary>A navigator button.</summary>
-    public class NavigatorButton
+    // A standard navigator button.
+    public class NavigatorButton : NavigatorButtonBase
     {
-        public NavigatorButton(NavigatorButtonType buttonType) { ButtonType = buttonType; }
-        public NavigatorButtonType ButtonType { get; private set; }
-        public bool Visible { get; set; } = true;
-        public bool Enabled { get; set; } = true;
-        public string Hint { get; set; }
+        public NavigatorButton(NavigatorButtonType buttonType) : base(buttonType) { }
     }
 }

@@ -1,11 +1,15 @@
-using System;
-using System.ComponentModel;
+using System.Windows.Forms;
 
 namespace DevExpress.XtraLayout
 {
-    /// <summary>An item of a layout: a control with its caption.</summary>
+    // Places one control of the layout control, with a caption label when TextVisible.
     public class LayoutControlItem : BaseLayoutItem
     {
-        public System.Windows.Forms.Control Control { get; set; }
+        public LayoutControlItem() { }
+        public LayoutControlItem(LayoutControl layout, Control control) { Control = control; }
+        public Control Control { get; set; }
+        public System.Drawing.ContentAlignment ControlAlignment { get; set; }
+        public DevExpress.Utils.DefaultBoolean AllowHtmlStringInCaption { get; set; }
+        public LayoutControlItemImageOptions ImageOptions { get; } = new LayoutControlItemImageOptions();
     }
 }
