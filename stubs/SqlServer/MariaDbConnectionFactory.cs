@@ -14,6 +14,17 @@ namespace SqlServerStandIn
     {
         public const int DefaultPort = 3307;
 
+        /// <summary>
+        /// MariaDB names the charset of its metadata and session values utf8mb3 (system variables, SHOW WARNINGS,
+        /// information_schema), a name Connector/NET 6.9 does not know, so every such result failed to read: it is utf8.
+        /// </summary>
+        static MariaDbConnectionFactory()
+        {
+            var map = (System.Collections.IDictionary)typeof(MySqlConnection).Assembly.GetType("MySql.Data.MySqlClient.CharSetMap")
+                .GetField("mapping", System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.Static).GetValue(null);
+            map["utf8mb3"] = map["utf8"];
+        }
+
         public DbConnection CreateConnection(string nameOrConnectionString)
         {
             return new MySqlConnection(ToMySql(nameOrConnectionString));

@@ -63,6 +63,8 @@ namespace SqlServerStandIn
         {
             // National types would get utf8mb3 columns, whose name Connector/NET 6.9 does not know; plain ones take the utf8mb4 default.
             var script = Regex.Replace(Inner.CreateDatabaseScript(providerManifestToken, storeItemCollection), @"\bn(varchar|char)\b", "$1");
+            // Long strings as text, so wide rows stay under MariaDB's 65535-byte row limit (SQL Server keeps them off-row).
+            script = Regex.Replace(script, @"\bvarchar\s*\((\d+)\)", m => int.Parse(m.Groups[1].Value) > 768 ? "longtext" : m.Value);
             script = Regex.Replace(script, @"\b" + MariaDbProviderManifest.RowVersion + @"\b", "binary(8)");
             foreach (var set in storeItemCollection.GetItems<EntityContainer>().SelectMany(c => c.BaseEntitySets.OfType<EntitySet>()))
                 foreach (var column in set.ElementType.Properties.Where(p => p.TypeName == MariaDbProviderManifest.RowVersion))

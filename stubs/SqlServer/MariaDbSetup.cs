@@ -4,6 +4,8 @@ using System.Data.Entity;
 using System.IO;
 using System.Linq;
 using System.Text.RegularExpressions;
+using Garrofen.Data.Models;
+using Garrofen.Services.DbModel;
 using MySql.Data.MySqlClient;
 
 namespace SqlServerStandIn
@@ -98,6 +100,16 @@ namespace SqlServerStandIn
             foreach (var name in args)
             {
                 if (name == "--fresh") { fresh = true; continue; }
+                var connectionString = ConnectionString(name);
+                if (name.EndsWith("_services"))
+                    Create(new GarrofenServicesContext(connectionString), fresh);
+                else if (Create(new GarrofenContext(connectionString), fresh))
+                    using (var connection = new MySqlConnection(MariaDbConnectionFactory.ToMySql(connectionString)))
+                    {
+                        connection.Open();
+                        CreateViews(connection);
+                        RunScripts(connection, "Triggers.sql");
+                    }
                 fresh = false;
             }
         }
