@@ -47,15 +47,15 @@ namespace SqlServerStandIn
                 new MySqlCommand(statement, connection).ExecuteNonQuery();
         }
 
-        /// <summary>Name, type and nullability of a table's columns, in their order.</summary>
+        /// <summary>Name, type, nullability and default or generation (EXTRA) of a table's columns, in their order.</summary>
         static List<string[]> Columns(MySqlConnection connection, string table)
         {
-            var command = new MySqlCommand("SELECT COLUMN_NAME, COLUMN_TYPE, IS_NULLABLE FROM information_schema.COLUMNS " +
+            var command = new MySqlCommand("SELECT COLUMN_NAME, COLUMN_TYPE, IS_NULLABLE, CONCAT(EXTRA, IFNULL(COLUMN_DEFAULT, '')) FROM information_schema.COLUMNS " +
                 "WHERE TABLE_SCHEMA = DATABASE() AND LOWER(TABLE_NAME) = LOWER(@t) ORDER BY ORDINAL_POSITION", connection);
             command.Parameters.AddWithValue("@t", table);
             var columns = new List<string[]>();
             using (var reader = command.ExecuteReader())
-                while (reader.Read()) columns.Add(new[] { reader.GetString(0), reader.GetString(1), reader.GetString(2) });
+                while (reader.Read()) columns.Add(new[] { reader.GetString(0), reader.GetString(1), reader.GetString(2), reader.GetString(3) });
             return columns;
         }
 
@@ -86,6 +86,19 @@ namespace SqlServerStandIn
             }
         }
 
+        /// <summary>Runs Sql/Seed.sql; each INSERT also sets the NOT NULL columns it leaves out (no default, not generated).</summary>
+        public static void Seed(MySqlConnection connection)
+        {
+            foreach (var statement in Statements("Seed.sql"))
+            {
+                var insert = Regex.Match(statement, @"INSERT INTO (\w+) \(([^)]*)\)\s*VALUES \((.*)\)\s*$", RegexOptions.Singleline);
+                var given = new HashSet<string>(insert.Groups[2].Value.Split(',').Select(c => c.Trim()), StringComparer.OrdinalIgnoreCase);
+                var missing = Columns(connection, insert.Groups[1].Value).Where(c => c[2] == "NO" && c[3] == "" && !given.Contains(c[0])).ToList();
+                new MySqlCommand("INSERT INTO " + insert.Groups[1].Value + " (" + insert.Groups[2].Value + string.Concat(missing.Select(c => ", `" + c[0] + "`")) +
+                    ") VALUES (" + insert.Groups[3].Value + string.Concat(missing.Select(c => ", " + ZeroValue(c))) + ")", connection).ExecuteNonQuery();
+            }
+        }
+
         static string ZeroValue(string[] column)
         {
             if (column[2] == "YES") return "NULL";
@@ -109,6 +122,7 @@ namespace SqlServerStandIn
                         connection.Open();
                         CreateViews(connection);
                         RunScripts(connection, "Triggers.sql");
+                        Seed(connection);
                     }
                 fresh = false;
             }
