@@ -22,12 +22,17 @@ namespace DevExpress.XtraPrinting
             if (pages.Count == 0) pages = new List<List<string[]>> { new List<string[]>() };
             var objects = new List<string> { "<< /Type /Catalog /Pages 2 0 R >>", null, "<< /Type /Font /Subtype /Type1 /BaseFont /Helvetica /Encoding /WinAnsiEncoding >>" };
             var kids = new List<string>();
-            foreach (var page in pages)
+            // a page of the document longer than a sheet continues on the next sheet (70 lines each)
+            var sheets = pages.SelectMany(p =>
+            {
+                var lines = p.SelectMany(r => Line(r).Split('\n')).ToList();
+                return Enumerable.Range(0, Math.Max(1, (lines.Count + 69) / 70)).Select(i => lines.Skip(i * 70).Take(70).ToList());
+            });
+            foreach (var sheet in sheets)
             {
                 var content = new StringBuilder("BT /F1 9 Tf 11 TL 40 800 Td\n");
-                foreach (var row in page)
-                    foreach (var text in Line(row).Split('\n'))
-                        content.Append("(" + text.Replace("\\", "\\\\").Replace("(", "\\(").Replace(")", "\\)").Replace("\r", "") + ") Tj T*\n");
+                foreach (var text in sheet)
+                    content.Append("(" + text.Replace("\\", "\\\\").Replace("(", "\\(").Replace(")", "\\)").Replace("\r", "") + ") Tj T*\n");
                 content.Append("ET");
                 objects.Add("<< /Length " + Ansi.GetByteCount(content.ToString()) + " >>\nstream\n" + content + "\nendstream");
                 objects.Add("<< /Type /Page /Parent 2 0 R /MediaBox [0 0 595 842] /Resources << /Font << /F1 3 0 R >> >> /Contents " + objects.Count + " 0 R >>");
