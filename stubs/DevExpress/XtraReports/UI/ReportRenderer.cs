@@ -294,6 +294,12 @@ namespace DevExpress.XtraReports.UI
                     }
                 }
                 else if (c is XRPageBreak) { flush(); page.AddRange(rows); rows.Clear(); NewPage(); }
+                else if (c is XRChart chart)
+                {
+                    flush();
+                    ApplyBindings(chart, frame);
+                    if (chart.Visible && chart.RaiseBeforePrint()) rows.AddRange(chart.PrintRows(RowsOf(chart.DataSource ?? frame.Level.DataSource, chart.DataMember, false)));
+                }
                 else if (c is XRSubreport sr)
                 {
                     flush();
@@ -341,7 +347,7 @@ namespace DevExpress.XtraReports.UI
                     default: return Format(pages.Count, pi.TextFormatString);
                 }
             }
-            if (c is XRPictureBox || c is XRLine || c is XRShape || c.GetType().Name == "XRChart") return null;
+            if (c is XRPictureBox || c is XRLine || c is XRShape) return null;
             var text = c.Text ?? "";
             if (!bound && text.IndexOf('[') >= 0)
                 text = Placeholder.Replace(text, m =>
