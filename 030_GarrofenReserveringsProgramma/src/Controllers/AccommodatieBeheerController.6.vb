@@ -17,7 +17,6 @@ Partial Public Class AccommodatieBeheerController
 
     Private _Prijzen As List(Of Prijs) = New List(Of Prijs)
     Private varKortingenToDelete As List(Of KortingJaar) = New List(Of KortingJaar)
-    Public Property Accommomodatie As Accommodatie
     Public Sub CopyKenmerken(vanAccommodatie As Boolean, accommodaties As List(Of Integer))
 
         ' With vanAccommodatie, accommodaties(0) is the source and an empty list throws. Otherwise

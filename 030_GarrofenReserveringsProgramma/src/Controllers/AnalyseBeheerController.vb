@@ -72,16 +72,16 @@ Namespace Controllers
                     .OrderBy(Function(a) a.SortOrderFavorite) _
                     .ToList()
         End Function
-        Public Function GetAnalyse(id As Integer) As Models.Analyse
+        Public Function GetAnalyse(id As Integer) As Data.Models.Analyse
             Return _UnitOfWork.Analyse.FindById(id)
         End Function
-        Public Sub SaveAnalyse(analyse As Models.Analyse)
+        Public Sub SaveAnalyse(analyse As Data.Models.Analyse)
             _UnitOfWork.Analyse.Update(analyse)
             _UnitOfWork.Commit()
         End Sub
         Public Sub RemoveFavorite(tag As AnalyseItem)
             ' Tag must still exist in the database, otherwise FirstOrDefault returns Nothing.
-            Dim analyse As Models.Analyse = _UnitOfWork.Analyse.FindWhere(Function(a) a.ID = tag.ID).FirstOrDefault()
+            Dim analyse As Data.Models.Analyse = _UnitOfWork.Analyse.FindWhere(Function(a) a.ID = tag.ID).FirstOrDefault()
             analyse.IsFavorite = False
             _UnitOfWork.Analyse.Update(analyse)
             _UnitOfWork.Commit()
@@ -149,7 +149,7 @@ Namespace Controllers
             ' An existing base-layout analysis of this type is renamed and marked as favourite
             ' instead of adding another one.
             If analyse Is Nothing Then
-                analyse = New Models.Analyse() With {
+                analyse = New Data.Models.Analyse() With {
                     .Type = tag,
                     .IsFavorite = True,
                     .Naam = name,
@@ -167,7 +167,7 @@ Namespace Controllers
 
             _UnitOfWork.Commit()
         End Sub
-        Public Function DeleteAnalyse(analyse As Models.Analyse) As Boolean
+        Public Function DeleteAnalyse(analyse As Data.Models.Analyse) As Boolean
             ' ID 0 means the analysis was never stored, so there is nothing to delete.
             If analyse.ID = 0 Then
                 Return False

@@ -14,7 +14,7 @@ Namespace Controllers
             ' skipped. A positive user argument always overrides the current user.
             If GebruikerBeheerController.CurrentUser Is Nothing Then user = 1 'installatieprocedure
 
-            Dim a As New Models.Audit
+            Dim a As New Data.Models.Audit
             a.Actie = actie
             a.Datum = DateTime.Now
             a.Gebruiker = If(user > 0, user, GebruikerBeheerController.CurrentUser.ID)
@@ -38,7 +38,7 @@ Namespace Controllers
 
         End Sub
 
-        Public Shared Function GetAuditRecords(ByVal type As BusinessType, ByVal id As Integer) As List(Of Models.Audit)
+        Public Shared Function GetAuditRecords(ByVal type As BusinessType, ByVal id As Integer) As List(Of Data.Models.Audit)
 
             Dim tz As String
             Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
@@ -85,7 +85,7 @@ Namespace Controllers
 
         End Function
 
-        Public Shared Function GetAuditRecord(ByVal id As Integer) As Models.Audit
+        Public Shared Function GetAuditRecord(ByVal id As Integer) As Data.Models.Audit
 
             Dim tz As String
             Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
@@ -101,7 +101,7 @@ Namespace Controllers
                 Catch
                 End Try
 
-                Dim result As Models.Audit = (From a In uow.Audit.IncludeOptimizedByPath("Gebruiker1")
+                Dim result As Data.Models.Audit = (From a In uow.Audit.IncludeOptimizedByPath("Gebruiker1")
                                               Where a.ID = id).
                         FirstOrDefault
 
@@ -129,7 +129,7 @@ Namespace Controllers
 
             If GebruikerBeheerController.CurrentUser Is Nothing Then user = 1 'installatieprocedure
 
-            Dim a As New Models.Audit
+            Dim a As New Data.Models.Audit
             a.Actie = actie
             a.Datum = DateTime.Now
             a.Gebruiker = If(user > 0, user, GebruikerBeheerController.CurrentUser.ID)

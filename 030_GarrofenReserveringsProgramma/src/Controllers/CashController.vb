@@ -47,7 +47,7 @@ Namespace Controllers
 #End Region
 
 #Region "Raise Events"
-        Protected Sub OnProgressChanged(omschrijving As String, progress As Integer, foutmelding As String, status As Status)
+        Protected Sub OnProgressChanged(omschrijving As String, progress As Integer, foutmelding As String, status As Sync.Status)
             ' Progress must lie between 0 and 100 inclusive. Callers cap computed values with
             ' Math.Min for this reason.
             If (progress > 100) OrElse (progress < 0) Then

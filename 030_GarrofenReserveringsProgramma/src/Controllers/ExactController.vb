@@ -539,15 +539,15 @@ Public Class ExactController
 
     End Sub
 
-    Public Sub TransactionBegin()
+    Public Sub TransactionBegin() Implements IBoekhoudController.TransactionBegin
 
     End Sub
 
-    Public Sub TransactionCommit()
+    Public Sub TransactionCommit() Implements IBoekhoudController.TransactionCommit
 
     End Sub
 
-    Public Sub TransactionRollBack()
+    Public Sub TransactionRollBack() Implements IBoekhoudController.TransactionRollBack
 
 
     End Sub
@@ -1637,7 +1637,7 @@ Public Class ExactController
     ''' status is then thrown as "Import gestopt", which is how a failure stops a run. foutmelding
     ''' must not be Nothing in that case, and a message containing "(503)" lets the run continue.
     ''' </summary>
-    Protected Sub OnProgressChanged(ByVal omschrijving As String, ByVal progress As Integer, ByVal foutmelding As String, ByVal status As Status)
+    Protected Sub OnProgressChanged(ByVal omschrijving As String, ByVal progress As Integer, ByVal foutmelding As String, ByVal status As Sync.Status)
         If progress > 100 OrElse progress < 0 Then
             Throw New ArgumentException("progress heeft een ongeldige waarde, deze mag niet kleiner zijn dan 0 en niet groter dan 100", "progress")
         End If

@@ -8,6 +8,7 @@ Namespace Controllers
     ''' Business request handlers and SnelStartSync through the container.
     ''' </summary>
     Public Interface IReserveringBeheerController
+        Inherits IModel
         Sub AddArrangment(arrangmentAccommodatie As ArrangementAccommodatie)
         Function AddBetaling() As Integer
         Function AddNormalCreditCardStartPayment(paymentId As String, reservationId As Integer, amount As Decimal, token As String, confirm3DSecureUrl As String) As Data.Models.ReserveringPaymentStatus

@@ -7,7 +7,7 @@ Namespace Controllers
 ''' every change, and saves and deletes are also passed on to the list controller.
 ''' </summary>
 Public Class LayoutBriefBeheerController
-    Inherits Controllers.Observable(Of Data.Models.LayoutBrief, ViewUpdateArgs)
+    Inherits Observable(Of Data.Models.LayoutBrief, ViewUpdateArgs)
     Implements IDisposable
 
     Private _UnitOfWork As UnitOfWork = New UnitOfWork(DatabaseController.ConnectionStringEF)

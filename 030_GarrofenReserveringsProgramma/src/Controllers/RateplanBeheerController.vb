@@ -6,15 +6,15 @@ Imports Garrofen.Shared
 Imports Unity
 Imports Z.EntityFramework.Plus
 Namespace Controllers
-Public Class RateplanBeheerController : Inherits Observable(Of Rateplan, ViewUpdateArgs) : Implements IDisposable
+Public Class RateplanBeheerController : Inherits Observable(Of Data.Models.Rateplan, ViewUpdateArgs) : Implements IDisposable
 
-    Public Property Rateplan As Rateplan
+    Public Property Rateplan As Data.Models.Rateplan
     Private _UnitOfWork As New UnitOfWork(DatabaseController.ConnectionStringEF)
     Private ReadOnly _updateChannels As IUpdateChannelsHelper
     Public Sub Create()
         ' The new plan is valid from today until the same date one year later and is not stored
         ' until Update.
-        Rateplan = New Rateplan With {.Vanaf = Date.Now.Date, .TotenMet = Date.Now.Date.AddYears(1), .BeschikbaarEigenwebsite = True}
+        Rateplan = New Data.Models.Rateplan With {.Vanaf = Date.Now.Date, .TotenMet = Date.Now.Date.AddYears(1), .BeschikbaarEigenwebsite = True}
         Notify(Rateplan, New ViewUpdateArgs(True, CrudActie.Create, "Create", ""))
     End Sub
     Public Sub GotoFirst()
@@ -219,7 +219,7 @@ Public Class RateplanBeheerController : Inherits Observable(Of Rateplan, ViewUpd
         Rateplan.Afbeelding = afbeelding
         Notify(Rateplan, New ViewUpdateArgs(False, CrudActie.None, "WijzigAfbeelding()", afbeelding))
     End Sub
-    Public Shared Function GetRateplan(id As Integer) As Rateplan
+    Public Shared Function GetRateplan(id As Integer) As Data.Models.Rateplan
         ' This uses its own unit of work, which is disposed on return, and loads no related
         ' collections.
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
@@ -419,7 +419,7 @@ Public Class RateplanBeheerController : Inherits Observable(Of Rateplan, ViewUpd
         Return x
     End Function
 
-    Public Sub SetRateplan(Rateplan As Rateplan)
+    Public Sub SetRateplan(Rateplan As Data.Models.Rateplan)
 
         Me.Rateplan = Rateplan
         ' Views are notified only for a stored plan; Nothing or a new plan is set silently.
@@ -458,7 +458,7 @@ Public Class RateplanBeheerController : Inherits Observable(Of Rateplan, ViewUpd
     End Sub
 
 
-    Public Overrides Function GetObservableObject() As Rateplan
+    Public Overrides Function GetObservableObject() As Data.Models.Rateplan
         Return Rateplan
     End Function
 

@@ -1,4 +1,4 @@
-#If (HOTELS = 1) Or (RECREATIE = 1) Then
+﻿#If (HOTELS = 1) Or (RECREATIE = 1) Then
 Imports Garrofen.Business.Interfaces
 Imports Garrofen.Data
 Imports Garrofen.Data.Interfaces
@@ -11,15 +11,6 @@ Namespace Controllers
         Inherits Observable(Of Reservering, ViewUpdateArgs)
         Implements IReserveringBeheerController, IDisposable
 
-        Private varReservering As Reservering
-        Private _UnitOfWork As IUnitOfWork
-        Private _DisableBereken As Boolean
-        ''' <summary>
-        ''' Marks cost lines generated for a rate plan. WijzigRateplan removes only lines that have
-        ''' Autoregel set and exactly this Calculation text.
-        ''' </summary>
-        Private Const AutoCostAddedForRateplan As String = "Added for rateplan"
-        Private DisableBerekenTotalen As Boolean
 
         Public Sub WijzigVertrekDatumMetTijd(ByVal datum As Date)
             Dim vrtkdtm As Date = varReservering.Vertrekdatum
@@ -311,7 +302,6 @@ Namespace Controllers
         End Sub
 
 #If HOTELS = 1 Then
-        Private _Ingecheckedgewijzigd As Boolean?
         Public Sub WijzigIngechecked(ByVal ingechecked As Boolean, ByVal overrideDelegate As Func(Of String, Boolean)) Implements IReserveringBeheerController.WijzigIngechecked
 
             'Als alle accommodaties in deze reservering ook al bezet zijn komt er nu een dubbele reservering,

@@ -10,7 +10,7 @@ Imports DevExpress.Data.Extensions
 
 Namespace Controllers
 Partial Public Class ReserveringBeheerController
-    Inherits Garrofen.Shared.Observable(Of Reservering, ViewUpdateArgs)
+    Inherits Observable(Of Reservering, ViewUpdateArgs)
     Implements IReserveringBeheerController, IDisposable
 
 

@@ -7,7 +7,7 @@ Imports Garrofen.Data.Interfaces
 
 Namespace Controllers
 Partial Public Class ReserveringBeheerController
-    Inherits [Shared].Mvc.Observable(Of Data.Models.Reservering, ViewUpdateArgs)
+    Inherits Observable(Of Data.Models.Reservering, ViewUpdateArgs)
     Implements IReserveringBeheerController, IDisposable
 
     ''' <summary>

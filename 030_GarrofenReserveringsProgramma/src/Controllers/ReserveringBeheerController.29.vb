@@ -40,9 +40,9 @@ Partial Public Class ReserveringBeheerController
                 ' invoice number.
                 varNieuweReservering.ID = 0
                 varNieuweReservering.Betaling.Clear()
-                varNieuweReservering.FactuurNummerRecord = New Models.FactuurNummer
+                varNieuweReservering.FactuurNummerRecord = New Data.Models.FactuurNummer
                 varNieuweReservering.FactuurNummerId = Nothing
-                varNieuweReservering.ReserveringNummerRecord = New Models.ReserveringNummer
+                varNieuweReservering.ReserveringNummerRecord = New Data.Models.ReserveringNummer
                 varNieuweReservering.ReserveringNummerId = Nothing
                 varNieuweReservering.Annuleringdatum = varReservering.Annuleringdatum
                 If _settings.Value.BepaalAnulleringFactuurDatum = Data.Models.Enums.BepalingAnnuleringsFactuurDatum.ZelfDeZelfdeDatumAlsEersteReservering Then

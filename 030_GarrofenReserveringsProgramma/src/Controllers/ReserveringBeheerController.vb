@@ -62,6 +62,10 @@ Namespace Controllers
         Private _DisableAddEmptyRegel As Boolean
         Private _InWijzigTouroperator As Boolean
         Private _DisableBereken As Boolean
+        ''' <summary>
+        ''' Marks cost lines generated for a rate plan. WijzigRateplan removes only lines that have
+        ''' Autoregel set and exactly this Calculation text.
+        ''' </summary>
         Private Const AutoCostAddedForRateplan As String = "Added for rateplan"
         Private _Ingecheckedgewijzigd As Boolean?
         Private _CustomerEarlierReservations As Integer?

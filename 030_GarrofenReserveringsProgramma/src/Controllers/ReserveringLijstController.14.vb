@@ -12,7 +12,7 @@ Imports Garrofen.Shared.Interfaces
 Namespace Controllers
 
     Partial Public NotInheritable Class ReserveringLijstController
-        Inherits Garrofen.Models.Observable(Of List(Of ReserveringLijstItem), ViewUpdateArgs)
+        Inherits Observable(Of List(Of ReserveringLijstItem), ViewUpdateArgs)
 
         Private Shared _groep As String
 

@@ -8,7 +8,7 @@ Imports Garrofen.Data.Models
 
 Namespace Controllers
     Partial Public NotInheritable Class ReserveringLijstController
-        Inherits Global.Garrofen.Controllers.Observable(Of List(Of ReserveringLijstItem), ViewUpdateArgs)
+        Inherits Observable(Of List(Of ReserveringLijstItem), ViewUpdateArgs)
 
 
 #Region "Toeristenbelasting aangifte"

@@ -6,6 +6,7 @@ Namespace Koppeling
     ''' customers with Garrofen and reports its progress.
     ''' </summary>
     Public Interface IBoekhoudController
+        Inherits IDisposable
         Event ProgressChanged As EventHandler(Of ProgressChangedEventArgs)
         Function GetGrootboekRekeningOmschrijving(nummer As Integer) As String
         Function ImportKlanten(laatsteExport As Date, facturen As List(Of Data.Models.Reservering)) As List(Of Data.Models.Klant)

@@ -54,7 +54,7 @@ Namespace Koppeling
       ' Date.MinValue blocks nothing.
       OnProgressChanged("Betalingen exporteren naar SnelStart", 15, "", New Status(ImportStatus.Gelukt))
 
-      ReserveringLijstController.BetalingenVoorExportSnelStart(laatsteExport, DirectCast(InstellingenBeheerController.InstanceGet.GetObservableObject, Models.InstellingBase).BlokkerenTotEnMet.GetValueOrDefault(Date.MinValue))
+      ReserveringLijstController.BetalingenVoorExportSnelStart(laatsteExport, DirectCast(InstellingenBeheerController.InstanceGet.GetObservableObject, Data.Models.InstellingBase).BlokkerenTotEnMet.GetValueOrDefault(Date.MinValue))
     End Sub
 
 #Region "BetalingenImporterenUitSnelStart"
@@ -88,44 +88,44 @@ Namespace Koppeling
 
 #Region "Facturen"
 
-    Private Sub FactuurVerrekenenMetEindafrekening(eindafrekening As Models.Reservering, factuur As Models.Reservering)
+    Private Sub FactuurVerrekenenMetEindafrekening(eindafrekening As Data.Models.Reservering, factuur As Data.Models.Reservering)
 
     End Sub
 
-    Private Sub FacturenTegenElkaarWegboeken(factuur As Models.Reservering, creditering As Models.Reservering)
+    Private Sub FacturenTegenElkaarWegboeken(factuur As Data.Models.Reservering, creditering As Data.Models.Reservering)
     End Sub
 
 #Region "Facturen migreren"
 
 
-    Private Function VerzamelFactuurWijzigenInSnelStart(ByVal factuur As Models.Reservering) As Models.Reservering
+    Private Function VerzamelFactuurWijzigenInSnelStart(ByVal factuur As Data.Models.Reservering) As Data.Models.Reservering
       Return factuur
 
     End Function
 
 
-    Private Function FactuurWijzigenInSnelStart(ByVal factuur As Models.Reservering) As Models.Reservering
+    Private Function FactuurWijzigenInSnelStart(ByVal factuur As Data.Models.Reservering) As Data.Models.Reservering
       Return factuur
 
     End Function
 
-    Private Function VerzamelFactuurOpslaanInSnelStart(ByVal factuur As Models.Reservering) As Models.Reservering
+    Private Function VerzamelFactuurOpslaanInSnelStart(ByVal factuur As Data.Models.Reservering) As Data.Models.Reservering
       Return factuur
 
     End Function
 
-    Private Function FactuurOpslaanInSnelStart(ByVal factuur As Models.Reservering) As Models.Reservering
+    Private Function FactuurOpslaanInSnelStart(ByVal factuur As Data.Models.Reservering) As Data.Models.Reservering
       Return factuur
 
     End Function
 
 #Region "Exporteren van facturen naar SnelStart"
-    Private Function EindafrekeningOpNulStellenInSnelStart(eindAfrekening As Models.Reservering) As Models.Reservering
+    Private Function EindafrekeningOpNulStellenInSnelStart(eindAfrekening As Data.Models.Reservering) As Data.Models.Reservering
 
       Return eindAfrekening
     End Function
 
-    Private Function EindafrekeningOpslaanInSnelStart(eindAfrekening As Models.Reservering) As Models.Reservering
+    Private Function EindafrekeningOpslaanInSnelStart(eindAfrekening As Data.Models.Reservering) As Data.Models.Reservering
 
       Return eindAfrekening
 
@@ -135,7 +135,7 @@ Namespace Koppeling
     ''' No value is assigned, so callers always receive False. ImportKlanten and
     ''' GetGrootboekRekeningOmschrijving likewise return Nothing.
     ''' </summary>
-    Public Function SyncFacturen(ByVal laatsteExport As Date, ByVal facturen As List(Of Models.Reservering), ByVal currentExport As Date) As Boolean Implements IBoekhoudController.SyncFacturen
+    Public Function SyncFacturen(ByVal laatsteExport As Date, ByVal facturen As List(Of Data.Models.Reservering), ByVal currentExport As Date) As Boolean Implements IBoekhoudController.SyncFacturen
 
     End Function
 #End Region
@@ -144,12 +144,12 @@ Namespace Koppeling
 
 #Region "Klanten"
 
-    Public Function ImportKlanten(ByVal laatsteExport As Date, ByVal facturen As List(Of Models.Reservering)) As List(Of Models.Klant) Implements IBoekhoudController.ImportKlanten
+    Public Function ImportKlanten(ByVal laatsteExport As Date, ByVal facturen As List(Of Data.Models.Reservering)) As List(Of Data.Models.Klant) Implements IBoekhoudController.ImportKlanten
 
     End Function
 #Region "Exporteren van klanten naar SnelStart"
 
-    Public Sub SyncKlanten(klanten As List(Of Models.Klant)) Implements IBoekhoudController.SyncKlanten
+    Public Sub SyncKlanten(klanten As List(Of Data.Models.Klant)) Implements IBoekhoudController.SyncKlanten
 
     End Sub
 
