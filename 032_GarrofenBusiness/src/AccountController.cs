@@ -38,6 +38,8 @@ namespace Garrofen.Business
         /// </summary>
         public void CreateDatabases() => _dispatcher.Dispatch(new CreateDatabaseRequest());
 
+        public void RemoveAccount(int accountId) => _dispatcher.Dispatch(new RemoveAccountRequest { AccountID = accountId });
+
         /// <summary>
         /// Disposes the injected dispatcher; the controller must not outlive it or share it with
         /// one still in use.

@@ -36,5 +36,22 @@ namespace Garrofen.Business
                 GarrofenAccountName = garrofenAccountName
             });
         }
+
+        public void AddUser(int accountId, string username) =>
+            _dispatcher.Dispatch(new AddUserRequest { AccountId = accountId, UserName = username });
+
+        public void RemoveUser(int accountId, int userId) =>
+            _dispatcher.Dispatch(new RemoveUserRequest { AccountID = accountId, UserId = userId });
+
+        public void EditUser(UserDto user) => _dispatcher.Dispatch(new EditUserRequest { User = user });
+
+        public void AddDatabase(int databaseId, int userId) =>
+            _dispatcher.Dispatch(new AddUserDatabaseRequest { DatabaseId = databaseId, UserId = userId });
+
+        public void RemoveDatabase(int databaseId, int userId) =>
+            _dispatcher.Dispatch(new RemoveUserDatabaseRequest { DatabaseId = databaseId, UserId = userId });
+
+        public void ChangeDatabase(int databaseId, int userId, bool isDefault) =>
+            _dispatcher.Dispatch(new ChangeDatabaseRequest { DatabaseId = databaseId, UserId = userId, IsDefault = isDefault });
     }
 }

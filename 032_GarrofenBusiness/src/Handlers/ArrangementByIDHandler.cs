@@ -2,7 +2,7 @@ using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
-using Garrofen.Data.Models.Arrangement;
+using static Garrofen.Data.Models.Arrangement;
 using Garrofen.Gateways.Interfaces;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.Models;

@@ -9,7 +9,6 @@ namespace Garrofen.Business.Handlers
     using Garrofen.Business.Requests;
     using Garrofen.Data.Models;
     using Rateplan = Garrofen.Data.Models.Rateplan;
-    using Garrofen.Data.Models.Constants;
     using Garrofen.Messaging.Interfaces;
     using Garrofen.Shared;
     using Garrofen.Shared.Interfaces;

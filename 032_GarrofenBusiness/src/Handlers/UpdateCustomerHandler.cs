@@ -11,7 +11,6 @@ using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
 using ServiceStack.Caching;
 using ServiceStack.Logging;
-using IRespondWith = Garrofen.Messaging.Interfaces.IRespondWith;
 
 namespace Garrofen.Business.Handlers
 {

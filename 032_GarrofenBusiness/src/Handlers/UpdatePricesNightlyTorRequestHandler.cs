@@ -15,6 +15,7 @@ using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
 using CookComputing.XmlRpc;
 using ServiceStack.Logging;
+using Garrofen.ReserveringsProgramma;
 using PC = Garrofen.Business.Interfaces.Models.PC;
 using PN = Garrofen.Business.Interfaces.Models.PN;
 using PS = Garrofen.Business.Interfaces.Models.PS;

@@ -164,7 +164,7 @@ public abstract class ChannelHelperBase : IChannelHelper
     protected List<RateBase> GetRates(List<Boekingstabel> tabel, string channelManagerRateCode,
         string channelManagerRoomId, List<Rateplan> rateplans, bool substractDay, string? zeroPriceValue,
         Accommodatie accommodatie,
-        ChannelType channelType = ChannelType.None)
+        ChannelType channelType = ChannelType.Invalid)
     {
         var now = DateTime.UtcNow.Date;
 
@@ -221,7 +221,7 @@ public abstract class ChannelHelperBase : IChannelHelper
             // A rate plan with settings for this channel type uses the channel-specific code.
             // Plans without such settings fall back to their general channel manager code. Codes
             // in _skipRateplans are never sent.
-            if (channelType != ChannelType.None && plan.RateplanChannelSettings.Count() > 0)
+            if (channelType != ChannelType.Invalid && plan.RateplanChannelSettings.Count() > 0)
             {
                 var sett = plan.RateplanChannelSettings.Where(x => x.ChannelType == (int)channelType)
                     .FirstOrDefault();
@@ -306,7 +306,7 @@ public abstract class ChannelHelperBase : IChannelHelper
     }
 
     protected virtual List<RestrictionBase> GetRestrictions(List<Boekingstabel> tabel, string channelManagerRateCode,
-        string channelManagerRoomId, List<Rateplan> rateplans, bool substractDay, ChannelType channelType = ChannelType.None)
+        string channelManagerRoomId, List<Rateplan> rateplans, bool substractDay, ChannelType channelType = ChannelType.Invalid)
     {
         var now = DateTime.UtcNow.Date;
 
@@ -323,7 +323,7 @@ public abstract class ChannelHelperBase : IChannelHelper
         var daysToAdd = substractDay ? -1 : 0;
         List<(string, Rateplan?)> rateplansFiltered = [];
 
-        if (channelType != ChannelType.None)
+        if (channelType != ChannelType.Invalid)
         {
             var channelRateplans = rateplans
                 .SelectMany(p => p.RateplanChannelSettings.Where(s => s.ChannelType == (int)channelType)

@@ -105,7 +105,7 @@ public class SmartHotelChannelHelper : ChannelHelperBase
     /// list.
     /// </summary>
     protected override List<RestrictionBase> GetRestrictions(List<Boekingstabel> tabel, string channelManagerRateCode, string channelManagerRoomId, List<Rateplan> rateplans,
-        bool substractDay, ChannelType channelType = ChannelType.Default)
+        bool substractDay, ChannelType channelType = ChannelType.Invalid)
     {
         // Sorts the caller's list in place by date, so the caller sees the new order too.
         tabel.Sort(Comparer<Boekingstabel>.Create((a, b) => a.Datum.CompareTo(b.Datum)));

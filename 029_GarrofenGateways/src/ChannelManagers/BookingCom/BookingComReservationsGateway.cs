@@ -1,5 +1,6 @@
 using Garrofen.Gateways.ChannelManagers.BookingCom.Dto;
 using Garrofen.Gateways.Interfaces.ChannelManagers;
+using Garrofen.Gateways.Interfaces;
 using Garrofen.Gateways.Interfaces.ChannelManagers.BookingCom;
 using System;
 using System.Collections.Generic;

@@ -7,6 +7,7 @@ using Garrofen.OTA.Classes;
 using LinqKit;
 using ServiceStack.FluentValidation;
 using ServiceStack.Logging;
+using Definitions = Garrofen.OTA.Classes.Definitions;
 
 namespace Garrofen.Business.Handlers.OTA
 {

@@ -5,6 +5,7 @@ using Garrofen.Data.Interfaces;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.OTA.Classes;
 using ServiceStack.Logging;
+using Definitions = Garrofen.OTA.Classes.Definitions;
 
 namespace Garrofen.Business.Handlers.OTA
 {

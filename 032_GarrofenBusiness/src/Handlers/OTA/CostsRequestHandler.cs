@@ -6,6 +6,7 @@ using Garrofen.Messaging.Interfaces;
 using Garrofen.OTA.Classes;
 using ServiceStack.FluentValidation;
 using ServiceStack.Logging;
+using Definitions = Garrofen.OTA.Classes.Definitions;
 
 namespace Garrofen.Business.Handlers.OTA
 {

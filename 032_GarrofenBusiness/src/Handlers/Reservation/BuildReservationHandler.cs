@@ -21,7 +21,7 @@ namespace Garrofen.Business.Handlers.Reservation
     /// reservation as an OTA Reservation. Delete is the only action that returns null, and an
     /// action without a case throws InvalidOperationException.
     /// </summary>
-    public class BuildReservationHandler : IHandleAsync<BuildReservationRequest, OTA.Classes.Definitions.Reservation>
+    public class BuildReservationHandler : IHandleAsync<BuildReservationRequest, Garrofen.OTA.Classes.Definitions.Reservation>
     {
         private readonly IReserveringBeheerController _controller;
         private readonly IAuditHelper _auditHelper;
@@ -46,7 +46,7 @@ namespace Garrofen.Business.Handlers.Reservation
             _log = LogManager.GetLogger(GetType());
         }
 
-        public async Task<OTA.Classes.Definitions.Reservation> Handle(BuildReservationRequest message)
+        public async Task<Garrofen.OTA.Classes.Definitions.Reservation> Handle(BuildReservationRequest message)
         {
             _log.Info($"Executed BuildReservationHandler with action {message.Action}", message.Payload);
 
@@ -106,7 +106,7 @@ namespace Garrofen.Business.Handlers.Reservation
                     // came from.
                     ReserveringStatus originalStatus = _controller.ReadByNumber(Int32.Parse(message.Payload.ReservationNumber));
                     _controller.UpdateReizigers(onlyDelete: false);
-                    OTA.Classes.Definitions.Reservation result = _controller.Reservering.ToReservation();
+                    Garrofen.OTA.Classes.Definitions.Reservation result = _controller.Reservering.ToReservation();
                     result.OriginalStatus = (int)originalStatus;
                     return result;
                 case BuildReservationAction.ChangeArrivalTime:
@@ -499,7 +499,7 @@ namespace Garrofen.Business.Handlers.Reservation
                     // This runs on success and on a swallowed error alike. On error the returned
                     // state is whatever the controller holds at that point, which may not be
                     // saved.
-                    OTA.Classes.Definitions.Reservation resultReservation = _controller.Reservering.ToReservation();
+                    Garrofen.OTA.Classes.Definitions.Reservation resultReservation = _controller.Reservering.ToReservation();
                     if (!string.IsNullOrWhiteSpace(error))
                     {
                         resultReservation.ErrorsOccurred = true;

@@ -1,0 +1,9 @@
+namespace Garrofen.Business.Interfaces
+{
+    /// <summary>
+    /// The AtLeisure channel controller's own contract: DIContainerConfiguration registers the controller as an IProcessChannelManager; it adds no members of its own.
+    /// </summary>
+    public interface IAtLeisureController : IProcessChannelManager
+    {
+    }
+}
