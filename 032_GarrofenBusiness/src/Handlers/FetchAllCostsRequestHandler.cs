@@ -214,7 +214,7 @@ namespace Garrofen.Business.Handlers
                         Xdagen = k.Xdagen,
                         Leeftijdgroepen = k.Leeftijdgroepen,
                         CancelConformPercentage = k.CancelConformPercentage,
-                        AfbeeldingLength = k.Afbeelding.GetValueOrDefault(),
+                        AfbeeldingLength = k.Afbeelding?.Length ?? 0,
                         XdagenFirstDay = k.XdagenFirstDay,
                         XdagenSecondDay = k.XdagenSecondDay,
                         IsOptionalForOwner = k.IsOptionalForOwner,
