@@ -103,7 +103,7 @@ namespace Garrofen.Business.Interfaces.Models.Reports
 
             // A customer without a type counts as not being an owner, because the default enum
             // value is compared.
-            result.IsEigenaar = (klant.KlantType.GetValueOrDefault() == Data.Models.KlantType.Eigenaar);
+            result.IsEigenaar = ((Data.Models.KlantType)klant.KlantType.GetValueOrDefault() == Data.Models.KlantType.Eigenaar);
             result.Korting = klant.KortingEigengebruik;
 
             if (klant.Taal1 != null)
