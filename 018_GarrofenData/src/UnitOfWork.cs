@@ -6,6 +6,7 @@ using System.Data.Entity.Infrastructure;
 using System.Data.SqlClient;
 using System.Linq;
 using System.Threading.Tasks;
+using Garrofen.Data.Helpers;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Models;
@@ -14,7 +15,7 @@ using Z.EntityFramework.Plus;
 
 namespace Garrofen.Data
 {
-    public class UnitOfWork : IUnitOfWork
+    public class UnitOfWork : IUnitOfWorkCore, ICommitUnitOfWork
     {
         private DbContext _context;
         private string _hash;
@@ -450,6 +451,11 @@ namespace Garrofen.Data
         public async Task<int> CommitAsync()
         {
             return await CommitAsync(false);
+        }
+
+        public Task<int> SaveChangesAsync()
+        {
+            return CommitAsync();
         }
 
         /// <summary>
