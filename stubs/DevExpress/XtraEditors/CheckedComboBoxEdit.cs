@@ -7,7 +7,7 @@ using DevExpress.XtraEditors.Repository;
 namespace DevExpress.XtraEditors
 {
     // Combo with check boxes: the value lists the checked items' values separated by SeparatorChar.
-    public class CheckedComboBoxEdit : PopupBaseEdit
+    public class CheckedComboBoxEdit : PopupContainerEdit
     {
         CheckedListBox list;
         System.Collections.Generic.List<CheckedListBoxItem> shown;
@@ -62,7 +62,7 @@ namespace DevExpress.XtraEditors
             if (list == null) return EditValue;
             var values = Enumerable.Range(0, shown.Count).Where(i => list.GetItemChecked(i)).Select(i => shown[i].Value);
             if (Properties.DataSource == null) for (int i = 0; i < shown.Count; i++) shown[i].Checked = list.GetItemChecked(i);
-            return Properties.EditValueType == EditValueTypeCollection.List ? (object)values.ToList() : Join(values);
+            return RaiseQueryResultValue(Properties.EditValueType == EditValueTypeCollection.List ? (object)values.ToList() : Join(values));
         }
     }
 }

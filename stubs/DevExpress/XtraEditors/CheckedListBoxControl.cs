@@ -25,6 +25,7 @@ namespace DevExpress.XtraEditors
         public CheckedListBoxItemCollection Items { get; } = new CheckedListBoxItemCollection();
         public new event DevExpress.XtraEditors.Controls.ItemCheckEventHandler ItemCheck;
         public event ItemCheckingEventHandler ItemChecking;
+        public event GetItemEnabledEventHandler GetItemEnabled;
         public bool CheckOnClick { get { return Box.CheckOnClick; } set { Box.CheckOnClick = value; } }
         public string CheckMember { get; set; } = "";
         public bool ReadOnly { get; set; }
@@ -51,6 +52,7 @@ namespace DevExpress.XtraEditors
         {
             var old = GetItemCheckState(index);
             if (old == state || index < 0 || index >= ItemCount) return;
+            if (!IsItemEnabled(index)) { Show(index); return; }
             var c = new ItemCheckingEventArgs(index, state, old);
             ItemChecking?.Invoke(this, c);
             if (c.Cancel) { Show(index); return; }
@@ -61,6 +63,15 @@ namespace DevExpress.XtraEditors
             else if (c.NewValue == CheckState.Checked) boundChecked.Add(index); else boundChecked.Remove(index);
             Show(index);
             ItemCheck?.Invoke(this, new DevExpress.XtraEditors.Controls.ItemCheckEventArgs(index, c.NewValue));
+        }
+        /// Whether an item may change: its own Enabled, then GetItemEnabled handlers.
+        public bool IsItemEnabled(int index)
+        {
+            var item = GetItem(index);
+            var lbi = item as CheckedListBoxItem;
+            var e = new GetItemEnabledEventArgs(index, item) { Enabled = lbi == null || lbi.Enabled };
+            GetItemEnabled?.Invoke(this, e);
+            return e.Enabled;
         }
         public void CheckAll() { for (int i = 0; i < ItemCount; i++) SetItemChecked(i, true); }
         public void UnCheckAll() { for (int i = 0; i < ItemCount; i++) SetItemChecked(i, false); }

@@ -11,6 +11,7 @@ namespace DevExpress.XtraEditors
         MonthCalendar calendar;
         protected override RepositoryItem CreateRepositoryItem() { return new RepositoryItemDateEdit(); }
         public new RepositoryItemDateEdit Properties { get { return (RepositoryItemDateEdit)base.Properties; } }
+        public event EventHandler DateTimeChanged;
         public event DevExpress.XtraEditors.Calendar.CustomDrawDayNumberCellEventHandler DrawItem { add { Properties.DrawItem += value; } remove { Properties.DrawItem -= value; } }
 
         public override object EditValue
@@ -26,6 +27,8 @@ namespace DevExpress.XtraEditors
             set { EditValue = value == DateTime.MinValue && Properties.NullDate == DateTime.MinValue ? (object)null : value; }
         }
         public DateTime DateTimeOffset { get { return DateTime; } set { DateTime = value; } }
+
+        protected override void OnEditValueChanged() { base.OnEditValueChanged(); DateTimeChanged?.Invoke(this, EventArgs.Empty); }
 
         protected override Control CreatePopupControl()
         {

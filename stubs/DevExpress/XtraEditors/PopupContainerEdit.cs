@@ -20,9 +20,12 @@ namespace DevExpress.XtraEditors
             return c;
         }
 
-        protected override object GetPopupValue()
+        protected override object GetPopupValue() { return RaiseQueryResultValue(EditValue); }
+
+        /// Lets QueryResultValue handlers choose the value the closed drop-down gives.
+        protected object RaiseQueryResultValue(object value)
         {
-            var e = new QueryResultValueEventArgs(EditValue);
+            var e = new QueryResultValueEventArgs(value);
             QueryResultValue?.Invoke(this, e);
             return e.Value;
         }

@@ -8,7 +8,7 @@ namespace DevExpress.XtraEditors.Repository
     public enum EditValueTypeCollection { CSV, List }
 
     // Checked combo: the value is the checked items' values joined by SeparatorChar.
-    public class RepositoryItemCheckedComboBoxEdit : RepositoryItemPopupBase
+    public class RepositoryItemCheckedComboBoxEdit : RepositoryItemPopupContainerEdit
     {
         public CheckedListBoxItemCollection Items { get; } = new CheckedListBoxItemCollection();
         public char SeparatorChar { get; set; } = ',';
