@@ -1,4 +1,5 @@
 using System;
+using System.Data.Entity;
 using System.Data.Entity.Infrastructure;
 using System.Linq;
 using Garrofen.Data;
@@ -56,6 +57,38 @@ namespace Garrofen.Tests
 
                 mine.Volwassen = 4;
                 Assert.Throws<DbUpdateConcurrencyException>(() => first.Commit());
+            }
+        }
+
+        [Fact]
+        public void AnUnpaidReserveringIsListedAsOutstandingByArrivalDay()
+        {
+            var saved = SaveBooking("Klaassen " + Guid.NewGuid());
+            var day = new DateTime(2027, 7, 3);
+
+            using (var uow = new UnitOfWork(ConnectionString))
+            {
+                var open = uow.OpenstaandeReserveringen.FindAll()
+                    .Where(r => DbFunctions.TruncateTime(r.Aankomstdatum) >= day && DbFunctions.TruncateTime(r.Aankomstdatum) <= day)
+                    .Select(r => r.ID).ToList();
+                Assert.Contains(saved.ID, open);
+            }
+        }
+
+        [Fact]
+        public void ANewInvoiceRecordGivesTheReserveringTheNextInvoiceNumber()
+        {
+            var saved = SaveBooking("Dirksen " + Guid.NewGuid());
+            using (var uow = new UnitOfWork(ConnectionString))
+            {
+                var next = uow.Instelling.FindAll().Select(i => i.VolgendFactuurnummer).First();
+                var reservering = uow.Reservering.FindAll().Single(r => r.ID == saved.ID);
+                reservering.FactuurNummerRecord = new Garrofen.Models.FactuurNummer();
+                uow.Commit();
+
+                var read = uow.Reservering.AsNoTracking().Single(r => r.ID == saved.ID);
+                Assert.Equal(next, read.Factuurnummer);
+                Assert.Equal(next + 1, uow.Instelling.AsNoTracking().Select(i => i.VolgendFactuurnummer).First());
             }
         }
     }
