@@ -2,8 +2,8 @@ using System;
 
 namespace DevExpress.Utils
 {
-    [Serializable]
-    public class DPIAwareImageCollectionStreamer
+    [Serializable, System.ComponentModel.TypeConverter(typeof(StreamerTypeConverter<DPIAwareImageCollectionStreamer>))]
+    public class DPIAwareImageCollectionStreamer : ImageCollectionStreamer
     {
         public DPIAwareImageCollectionStreamer() { }
         public DPIAwareImageCollectionStreamer(DPIAwareImageCollection owner) { }

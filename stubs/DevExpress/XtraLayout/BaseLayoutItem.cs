@@ -7,7 +7,7 @@ using DevExpress.XtraLayout.Utils;
 namespace DevExpress.XtraLayout
 {
     // An element of a layout: bounds within its group, a caption and its visibility.
-    public class BaseLayoutItem : Component
+    public class BaseLayoutItem : Component, ISupportInitialize
     {
         LayoutVisibility visibility;
         internal event EventHandler Changed;

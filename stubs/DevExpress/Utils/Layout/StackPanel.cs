@@ -5,10 +5,12 @@ namespace DevExpress.Utils.Layout
     public enum StackPanelLayoutDirection { LeftToRight, RightToLeft, TopDown, BottomUp }
 
     // Panel laying its controls out in a row or column.
-    public class StackPanel : FlowLayoutPanel
+    public class StackPanel : FlowLayoutPanel, System.ComponentModel.ISupportInitialize
     {
         StackPanelLayoutDirection direction;
         public StackPanel() { WrapContents = false; }
+        public void BeginInit() { }
+        public void EndInit() { }
         public StackPanelLayoutDirection LayoutDirection
         {
             get { return direction; }

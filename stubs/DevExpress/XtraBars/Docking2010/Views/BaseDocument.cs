@@ -4,7 +4,7 @@ using System.Windows.Forms;
 namespace DevExpress.XtraBars.Docking2010.Views
 {
     // A document of a view: its caption and the control QueryControl gave it.
-    public class BaseDocument : Component
+    public class BaseDocument : Component, ISupportInitialize
     {
         public BaseDocument() { }
         public BaseDocument(IContainer container) { container?.Add(this); }
@@ -17,5 +17,7 @@ namespace DevExpress.XtraBars.Docking2010.Views
         public DevExpress.Utils.ImageOptions ImageOptions { get; } = new DevExpress.Utils.ImageOptions();
         public DevExpress.Utils.AppearanceObject Appearance { get; } = new DevExpress.Utils.AppearanceObject();
         public bool IsVisible { get; internal set; }
+        public void BeginInit() { }
+        public void EndInit() { }
     }
 }
