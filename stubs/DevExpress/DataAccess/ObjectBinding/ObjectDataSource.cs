@@ -6,7 +6,7 @@ namespace DevExpress.DataAccess.ObjectBinding
 {
     // Data of a report from an object: DataSource is a list, an object, or a type that Constructor
     // instantiates; DataMember names a property of it.
-    public class ObjectDataSource : Component, IListSource
+    public class ObjectDataSource : Component, IListSource, ISupportInitialize
     {
         public ObjectDataSource() { }
         public ObjectDataSource(IContainer container) { container?.Add(this); }
@@ -14,6 +14,8 @@ namespace DevExpress.DataAccess.ObjectBinding
         public object DataSource { get; set; }
         public string DataMember { get; set; }
         public ObjectConstructorInfo Constructor { get; set; }
+        public void BeginInit() { }
+        public void EndInit() { }
 
         bool IListSource.ContainsListCollection => false;
         IList IListSource.GetList()

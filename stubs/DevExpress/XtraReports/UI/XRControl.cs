@@ -9,7 +9,7 @@ namespace DevExpress.XtraReports.UI
 {
     // A report element: its texts come from Text (with [Field] placeholders), its expression bindings
     // and data bindings, evaluated per data row when the report creates its document.
-    public class XRControl : Component
+    public class XRControl : Component, ISupportInitialize
     {
         public XRControl()
         {
