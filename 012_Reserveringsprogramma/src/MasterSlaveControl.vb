@@ -36,4 +36,28 @@ Public Class MasterSlaveControl : Inherits MasterControl
 
     End Property
 
+    ''' <summary>
+    ''' Navigation and delete for the shown list; a control without rows does nothing and counts 0.
+    ''' </summary>
+    Public Overridable Sub Eerste()
+    End Sub
+    Public Overridable Sub Laatste()
+    End Sub
+    Public Overridable Sub Vorige()
+    End Sub
+    Public Overridable Sub Volgende()
+    End Sub
+    Public Overridable Sub NaarItem(ByVal item As Integer)
+    End Sub
+    Public Overridable Sub OpenItem()
+    End Sub
+    Public Overridable Sub Delete()
+    End Sub
+    Public Overridable Function GetRowCount() As Integer
+        Return 0
+    End Function
+    Public Overridable Function GetActiveRowNumber() As Integer
+        Return 0
+    End Function
+
 End Class

@@ -35,12 +35,6 @@ Partial Public Class frmMain
     Implements IObserver(Of List(Of ReserveringGroep), ReserveringGroepViewUpdateArgs)
 
 
-    ''' <summary>
-    ''' This field hides the form's own ActiveControl property, so the delete and navigation
-    ''' handlers act on whatever control was last stored here, which need not be the control holding
-    ''' focus.
-    ''' </summary>
-    Private WithEvents ActiveControl As Control
     Public Property DisableNotify As Boolean Implements IObserver(Of List(Of Accommodatie), ViewUpdateArgs).DisableNotify
 
     ''' <summary>

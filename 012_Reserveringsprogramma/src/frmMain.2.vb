@@ -50,8 +50,8 @@ Partial Public Class frmMain
     Private WithEvents varKostenDagRapportage As ursKostenDagRapportageMining
 
     Private WithEvents varReserveringenAccommodatie As usrReservering
-    Private WithEvents varUpdateCheck As System.Windows.Forms.Timer
-    Private WithEvents varDatabaseCheck As System.Windows.Forms.Timer
+    Private WithEvents varUpdateCheck As New System.Windows.Forms.Timer
+    Private WithEvents varDatabaseCheck As New System.Windows.Forms.Timer
     ''' <summary>
     ''' Shared across all frmMain instances; a count of 1 allows one holder at a time.
     ''' </summary>

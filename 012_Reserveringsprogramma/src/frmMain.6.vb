@@ -483,8 +483,6 @@ Partial Public Class frmMain
     End Sub
 
     Public IsDragging As Boolean = False
-    Private varUpdateCheck As New Timer
-    Private varDatabaseCheck As New Timer
 
     Public AllowedDatabases As New List(Of String) From {
         "demodatabase1",
