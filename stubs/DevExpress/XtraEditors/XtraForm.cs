@@ -14,6 +14,7 @@ namespace DevExpress.XtraEditors
         public FormIconOptions IconOptions { get; private set; }
         public AppearanceObject Appearance { get { return appearance ?? (appearance = ControlAppearance.Bind(this)); } }
         public FormShowMode FormShowMode { get; set; }
+        protected virtual FormShowMode ShowMode { get { return FormShowMode; } }
         public DefaultBoolean AllowMdiBar { get; set; }
         public bool AllowFormSkin { get; set; } = true;
         public FormBorderEffect FormBorderEffect { get; set; }
