@@ -54,9 +54,9 @@ Public NotInheritable Class GantViewerHelper
     Public Const MAX_WIDTH_CELL As Integer = 14
 
 #Region "#AvailableColors"
-    Public Shared Function AvailableColors() As Drawing.Color()
+    Public Shared Function AvailableColors() As Color()
         If varAvailableColors IsNot Nothing Then Return varAvailableColors
-        Dim l As New List(Of Drawing.Color)
+        Dim l As New List(Of Color)
         SyncLock varLock
             ' A throwaway SchedulerControl is built only to read its default resource colour
             ' schemas, with its handle created before they are read.
@@ -76,7 +76,7 @@ Public NotInheritable Class GantViewerHelper
         Return varAvailableColors
     End Function
 
-    Private Shared varAvailableColors() As Drawing.Color
+    Private Shared varAvailableColors() As Color
     Private Shared varLock As Object = New Object()
 #End Region
 

@@ -148,7 +148,7 @@ Public NotInheritable Class UIHelper
                 res.Properties.Appearance.TextOptions.HotkeyPrefix = DevExpress.Utils.HKeyPrefix.None
                 res.Text = ""
                 Return res
-            Case Garrofen.Data.Models.KenmerkSoort.Number
+            Case Garrofen.Data.Models.KenmerkSoort.Decimal
                 Dim res As New DevExpress.XtraEditors.CalcEdit()
                 res.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.True
                 Return res
@@ -160,7 +160,7 @@ Public NotInheritable Class UIHelper
                 Dim res As New DevExpress.XtraEditors.SpinEdit()
                 res.Properties.AllowNullInput = DevExpress.Utils.DefaultBoolean.True
                 Return res
-            Case Garrofen.Data.Models.KenmerkSoort.String
+            Case Garrofen.Data.Models.KenmerkSoort.Text
                 Return New DevExpress.XtraEditors.TextEdit()
             ' Unknown kinds fall back to a plain text editor.
             Case Else

@@ -420,12 +420,12 @@ Partial Public Class usrPrijzenbeheer
     ''' The factor is clamped to 0..1 and mapped linearly onto -0.5..1, so 0 gives -0.5, 0.5 gives
     ''' 0.25 and 1 gives 1.
     ''' </summary>
-    Public Shared Function Light(ByVal color As Drawing.Color, ByVal factor As Single) As Drawing.Color
+    Public Shared Function Light(ByVal color As Color, ByVal factor As Single) As Color
         Dim MinValue As Single = -0.5
         Dim MaxValue As Single = 1
         Return ControlPaint.Light(color, MinValue + MinMax(factor) * (MaxValue - MinValue))
     End Function
-    Public Shared Function Dark(ByVal color As Drawing.Color, ByVal factor As Single) As Drawing.Color
+    Public Shared Function Dark(ByVal color As Color, ByVal factor As Single) As Color
         Dim MinValue As Single = -0.5
         Dim MaxValue As Single = 1
         Return ControlPaint.Dark(color, MinValue + MinMax(factor) * (MaxValue - MinValue))

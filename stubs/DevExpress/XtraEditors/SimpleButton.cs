@@ -6,7 +6,7 @@ using DevExpress.XtraEditors.Controls;
 namespace DevExpress.XtraEditors
 {
     // Push button; its ImageOptions image is shown beside the text.
-    public class SimpleButton : Button
+    public class SimpleButton : BaseButton
     {
         AppearanceObject appearance;
         public SimpleButton() { ImageOptions = new SimpleButtonImageOptions(); TextImageRelation = TextImageRelation.ImageBeforeText; }

@@ -1,11 +1,16 @@
-using System;
-using System.ComponentModel;
+using System.Drawing;
 using System.Collections.ObjectModel;
 
 namespace DevExpress.XtraScheduler
 {
-    /// <summary>Colours used for resources.</summary>
-    public class SchedulerColorSchemaCollection : Collection<System.Drawing.Color>
+    /// <summary>Colour schemas used for resources; starts with a default set.</summary>
+    public class SchedulerColorSchemaCollection : Collection<SchedulerColorSchema>
     {
+        public SchedulerColorSchemaCollection()
+        {
+            foreach (var c in new[] { Color.FromArgb(123, 164, 224), Color.FromArgb(244, 156, 156), Color.FromArgb(151, 214, 128),
+                Color.FromArgb(250, 200, 110), Color.FromArgb(178, 150, 230), Color.FromArgb(110, 200, 200) })
+                Add(new SchedulerColorSchema(c));
+        }
     }
 }
