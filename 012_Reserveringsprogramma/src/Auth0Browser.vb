@@ -44,6 +44,16 @@ dwBufferLength As Integer) As Boolean
     End Sub
 
     ''' <summary>
+    ''' A browser whose sign-in window has the given title and size; username and password are kept
+    ''' for the sign-in page.
+    ''' </summary>
+    Public Sub New(title As String, width As Integer, height As Integer, username As String, password As String)
+        Me.New(Function() New XtraForm With {.Text = title, .Width = width, .Height = height})
+        _username = username
+        _password = password
+    End Sub
+
+    ''' <summary>
     ''' Invokes the specified browser options.
     ''' </summary>
     ''' <param name="options">The options.</param>

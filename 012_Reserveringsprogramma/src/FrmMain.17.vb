@@ -32,5 +32,12 @@ Partial Public Class frmMain
         ''' Marks a park whose connection is opened when the program starts.
         ''' </summary>
         Public Property OpenenBijStarten As Boolean
+        ''' <summary>
+        ''' Set for parks that come from the web service: the decrypted licence code, the service's
+        ''' database ID and the features switched on for it.
+        ''' </summary>
+        Public Property Licentiecode As String
+        Public Property DatabaseId As Integer
+        Public Property EnabledFlags As List(Of String)
     End Class
 End Class

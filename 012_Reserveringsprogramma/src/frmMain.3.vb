@@ -270,8 +270,8 @@ Partial Public Class frmMain
     ''' the client opens is a Windows Forms control, and those need STA. The caller blocks until
     ''' that thread sets the result.
     ''' </summary>
-    Function Login() As LoginResult
-        Dim result = New TaskCompletionSource(Of LoginResult)()
+    Function Login() As IdentityModel.OidcClient.LoginResult
+        Dim result = New TaskCompletionSource(Of IdentityModel.OidcClient.LoginResult)()
         Dim loginThread As New Thread(
             Sub()
                 Dim loginResult = GetClient().LoginAsync().Result
@@ -359,6 +359,7 @@ Partial Public Class frmMain
                     ' The access token is kept on GarrofenServices for later service calls. It is
                     ' also passed to DoLogin, whose response carries the database list.
                     GarrofenServices.AccessToken = loginResult.AccessToken
+                    GarrofenServices.LoginName = If(loginResult.User?.FindFirst("email")?.Value, My.Settings.LoginUsername)
                     ' A refresh token is present only when the offline_access scope was granted.
                     _refreshToken = loginResult.RefreshToken
                     loginResponse = GarrofenServices.DoLogin(loginResult.AccessToken)
