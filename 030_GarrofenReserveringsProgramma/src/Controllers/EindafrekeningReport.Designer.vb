@@ -1,6 +1,6 @@
 Namespace Controllers
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
-Class EindafrekeningReport
+Public Class EindafrekeningReport
     Inherits DevExpress.XtraReports.UI.XtraReport
 
     'XtraReport overrides dispose to clean up the component list.

@@ -1,7 +1,6 @@
 Imports Garrofen.ReserveringsProgramma
 Imports System.Runtime.CompilerServices
 Imports Garrofen.Models
-Imports Garrofen.Shared
 Imports Garrofen.Shared.Resources
 Imports Garrofen.Utils
 Imports Garrofen.ReserveringsProgramma.Controllers

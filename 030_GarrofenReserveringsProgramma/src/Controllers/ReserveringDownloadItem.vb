@@ -1,36 +1,4 @@
-Imports Garrofen.Gateways.Interfaces
-Imports Garrofen.Business.Interfaces
-Imports Garrofen.Models.Interfaces
-Imports Garrofen.Controllers.Interfaces
-Imports Garrofen.Data
-Imports Garrofen.Data.Models
-Imports Garrofen.Data.Enums
-Imports Garrofen.Helpers
-Imports ServiceStack
-Imports System.Diagnostics.CodeAnalysis
-
 Namespace Controllers
-    Partial Public Class ReserveringBeheerController
-        Inherits Observable(Of Reservering, ViewUpdateArgs)
-        Implements IReserveringBeheerController
-
-#Region "Private Variables"
-#End Region
-
-#Region "Constructors"
-#End Region
-
-#Region "Public Properties"
-
-#End Region
-
-#Region "Private Methods"
-
-
-#End Region
-
-    End Class
-
     Public Class ReserveringDownloadItem
         Public Property Contactpersoon As String
         Public Property Aankomstdatum As Date
@@ -48,5 +16,4 @@ Namespace Controllers
         ''' </summary>
         Public Id As Integer
     End Class
-
 End Namespace
