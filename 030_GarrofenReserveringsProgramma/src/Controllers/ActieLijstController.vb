@@ -117,6 +117,26 @@ Namespace Controllers
             End If
         End Sub
 
+        ''' <summary>
+        ''' The actions that are not deleted, with their units, descriptions and discount period,
+        ''' read once into the shared cache; later calls return that same list until Notify(Nothing,
+        ''' None) drops it.
+        ''' </summary>
+        Public Function FetchAll() As BindingList(Of Actie)
+            SyncLock varLock
+                If varCache Is Nothing Then
+                    Using unitOfWork As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                        Dim acties = unitOfWork.Actie.AsNoTracking().Where(Function(a) a.IsDeleted Is Nothing).OrderBy(Function(a) a.Naam).ToList()
+                        FillActieAccommodatie(acties, unitOfWork)
+                        FillActieOmschrijving(acties, unitOfWork)
+                        FillKortingperiode(acties, unitOfWork)
+                        varCache = New BindingList(Of Actie)(acties)
+                    End Using
+                End If
+            End SyncLock
+            Return varCache
+        End Function
+
         Public Overrides Function GetObservableObject() As List(Of Actie)
             Return FetchAll().ToList()
         End Function

@@ -69,7 +69,7 @@ Namespace Controllers
         ''' the entry with the same ID, Delete removes it, and an unmatched ID is appended unless
         ''' the action is Delete.
         ''' </summary>
-        Public Sub Notify(item As Data.Models.Betaalwijze, action As CrudActie)
+        Public Overloads Sub Notify(item As Data.Models.Betaalwijze, action As CrudActie)
             Dim onBestaand As Boolean = False
 
             If item Is Nothing AndAlso action = CrudActie.None Then
@@ -101,7 +101,7 @@ Namespace Controllers
             Return FetchAll().ToList
         End Function
 
-        Public Sub Notify()
+        Public Overloads Sub Notify()
             Notify(GetObservableObject, New ViewUpdateArgs(False, CrudActie.None, "Notify()", ""))
         End Sub
 

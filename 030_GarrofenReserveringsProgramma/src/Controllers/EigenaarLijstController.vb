@@ -55,7 +55,7 @@ Namespace Controllers
         ''' Triggert een update van alle aangemelde kijkers
         ''' </summary>
         ''' <remarks></remarks>
-        Public Sub Notify()
+        Public Overloads Sub Notify()
             ' Every notify reloads the owners from the database.
             Notify(GetObservableObject, New ViewUpdateArgs(False, CrudActie.None, "Notify()", ""))
         End Sub

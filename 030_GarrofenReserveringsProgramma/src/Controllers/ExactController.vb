@@ -123,7 +123,7 @@ Public Class ExactController
     ''' the whole export, and payments posted before it keep their ids.
     ''' </summary>
     Private Sub BetalingenExporterenNaarExact(laatsteExport As Date, currentExport As Date)
-        OnProgressChanged("Betalingen exporteren naar Exact", 15, "", New Status(ImportStatus.Gelukt, ""))
+        OnProgressChanged("Betalingen exporteren naar Exact", 15, "", New Sync.Status(ImportStatus.Gelukt, ""))
 
         Dim tempExport As Date = laatsteExport
 
@@ -248,7 +248,7 @@ Public Class ExactController
                         'matchen
                         If factuur.Amount <= 0 Then
                             OnProgressChanged($"Betalingen matchen op een volledig betaalde factuur in exact niet mogelijk, match betaling {betaling.Datum:d} - {betaling.Bedrag:c} van factuur {reservering.Factuurnummer} handmatig",
-                                              15, "", New Status(ImportStatus.DeelsGelukt, ""))
+                                              15, "", New Sync.Status(ImportStatus.DeelsGelukt, ""))
                             Continue For
                         End If
 
@@ -294,7 +294,7 @@ Public Class ExactController
                         ' triggers one retry.
                         If exactEntry.Messages.Message.Type <> "2" Then
                             OnProgressChanged($"Betalingen matchen in Exact mislukt, openstaand bedrag: {match.MatchSets.MatchSet.MatchLines.MatchLine(0).Amountdc:d}, betaling {betaling.Datum:d} - {betaling.Bedrag:c} van factuur {reservering.Factuurnummer} ",
-                                              15, "", New Status(ImportStatus.DeelsGelukt, $"Betalingen matchen in Exact: {exactEntry.Messages.Message.Description}"))
+                                              15, "", New Sync.Status(ImportStatus.DeelsGelukt, $"Betalingen matchen in Exact: {exactEntry.Messages.Message.Description}"))
                             ' The retry pairs equal and opposite amounts, for example +100 against
                             ' the -100 payment line. If that also fails, the payment is reported
                             ' for manual matching and the loop continues.
@@ -303,7 +303,7 @@ Public Class ExactController
                             exactEntry = StringUtils.FromXmlString(Of ExactModels.EExact)(result)
                             If exactEntry.Messages.Message.Type <> "2" Then
                                 OnProgressChanged($"Betalingen matchen in Exact mislukt, match betaling {betaling.Datum:d} - {betaling.Bedrag:c} van factuur {reservering.Factuurnummer} handmatig: {exactEntry.Messages.Message.Description}",
-                                                  15, "", New Status(ImportStatus.DeelsGelukt, $"Betalingen matchen in Exact: {exactEntry.Messages.Message.Description}"))
+                                                  15, "", New Sync.Status(ImportStatus.DeelsGelukt, $"Betalingen matchen in Exact: {exactEntry.Messages.Message.Description}"))
                             End If
                         End If
 
@@ -334,7 +334,7 @@ Public Class ExactController
     Private Sub BetalingenImporterenUitExact(laatsteExport As Date)
         Dim facturen = ReserveringLijstController.AlleFacturenEnAnnuleringenVoorImportBetalingen(Integer.MinValue, Integer.MaxValue)
 
-        OnProgressChanged("Betalingen importeren van Exact", 5, "", New Status(ImportStatus.Gelukt, ""))
+        OnProgressChanged("Betalingen importeren van Exact", 5, "", New Sync.Status(ImportStatus.Gelukt, ""))
 
         Dim instelling As Data.Models.Instelling = InstellingenBeheerController.InstanceGet().GetObservableObject()
         Dim dagboekverkoop As String = instelling.BoekhoudDagboekVerkoop.Split(";").First
@@ -405,7 +405,7 @@ Public Class ExactController
                     Try
                         context.Update(UpdateCheckAction.Ignore, False, False, True)
                     Catch ex As Exception
-                        OnProgressChanged($"Fout bij importeren factuur {context.Reservering.Factuurnummer}, {ex.Message}", 20, "", New Status(ImportStatus.DeelsGelukt, "Factuur importeren mislukt"))
+                        OnProgressChanged($"Fout bij importeren factuur {context.Reservering.Factuurnummer}, {ex.Message}", 20, "", New Sync.Status(ImportStatus.DeelsGelukt, "Factuur importeren mislukt"))
                     End Try
                     AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Betaling, Nothing, Nothing, exportFactuur.ID,
                                                          "Betaling toegevoegd vanuit Exact Online", 0, Nothing)
@@ -528,7 +528,7 @@ Public Class ExactController
                     ' A Mislukt status makes OnProgressChanged throw unless the message contains
                     ' "(503)". A failed customer therefore ends the sync before Commit, while
                     ' customers handled earlier stay committed.
-                    OnProgressChanged($"Fout bij exporteren klant {klant.Code}: ", 25, ex.Message, New Status(ImportStatus.Mislukt, ex.Message))
+                    OnProgressChanged($"Fout bij exporteren klant {klant.Code}: ", 25, ex.Message, New Sync.Status(ImportStatus.Mislukt, ex.Message))
                 End Try
                 unitOfWork.Commit()
                 WriteRateLimitInfo(_client)
@@ -557,7 +557,7 @@ Public Class ExactController
     ''' invoice customer when FactuurKlantID is set, otherwise the guest, each only once.
     ''' </summary>
     Public Function ImportKlanten(laatsteExport As Date, facturen As List(Of Data.Models.Reservering)) As List(Of Data.Models.Klant) Implements IBoekhoudController.ImportKlanten
-        OnProgressChanged("Klanten importeren", 25, "", New Status(ImportStatus.Gelukt, "Klanten importeren van Exact naar Garrofen wordt niet ondersteund in Exact"))
+        OnProgressChanged("Klanten importeren", 25, "", New Sync.Status(ImportStatus.Gelukt, "Klanten importeren van Exact naar Garrofen wordt niet ondersteund in Exact"))
 
         Dim klantIDs As New List(Of Integer)
         Dim instelling As Data.Models.Instelling = InstellingenBeheerController.InstanceGet().GetObservableObject()
@@ -611,14 +611,14 @@ Public Class ExactController
                         If String.IsNullOrWhiteSpace(exportFactuur.ExternalBookkeepingId) Then
                             If exportFactuur.Status = ReserveringStatus.EindFactuur Then
                                 If betalingenvanfactuur.Count > 0 Then
-                                    DirectCast(exportFactuur.CustomTag, Status).ImportStatus = ImportStatus.Mislukt
-                                    DirectCast(exportFactuur.CustomTag, Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
+                                    DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
+                                    DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
                                 End If
                                 exportFactuur = EindafrekeningOpslaan(exportFactuur)
                             ElseIf exportFactuur.Status = ReserveringStatus.Verzamelfactuur Then
                                 If betalingenvanfactuur.Count > 0 Then
-                                    DirectCast(exportFactuur.CustomTag, Status).ImportStatus = ImportStatus.Mislukt
-                                    DirectCast(exportFactuur.CustomTag, Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
+                                    DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
+                                    DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
                                 End If
                                 exportFactuur = VerzamelFactuurOpslaan(exportFactuur)
                             Else
@@ -630,8 +630,8 @@ Public Class ExactController
                             ' has dropped to 0, and then its lines are removed.
                             If exportFactuur.Status = ReserveringStatus.EindFactuur Then
                                 If betalingenvanfactuur.Count > 0 Then
-                                    DirectCast(exportFactuur.CustomTag, Status).ImportStatus = ImportStatus.Mislukt
-                                    DirectCast(exportFactuur.CustomTag, Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
+                                    DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
+                                    DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
                                 End If
                                 If instelling.BoekhoudKoppelingType = Koppeling.BoekhoudKoppelingType.ExactSE Then
                                     If exportFactuur.TotaalInclusiefBtw = 0 Then
@@ -644,8 +644,8 @@ Public Class ExactController
                                 End If
                             ElseIf exportFactuur.Status = ReserveringStatus.Verzamelfactuur Then
                                 If betalingenvanfactuur.Count > 0 Then
-                                    DirectCast(exportFactuur.CustomTag, Status).ImportStatus = ImportStatus.Mislukt
-                                    DirectCast(exportFactuur.CustomTag, Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
+                                    DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
+                                    DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
                                 End If
                                 If instelling.BoekhoudKoppelingType = Koppeling.BoekhoudKoppelingType.ExactSE Then
 
@@ -661,7 +661,7 @@ Public Class ExactController
                                 End If
                             End If
                         End If
-                        If DirectCast(exportFactuur.CustomTag, Status).ImportStatus = ImportStatus.Mislukt Then
+                        If DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt Then
                             success = False
                         End If
 
@@ -679,14 +679,14 @@ Public Class ExactController
                             End If
                         Catch ex As Exception
                             success = False
-                            DirectCast(exportFactuur.CustomTag, Status).ImportStatus = ImportStatus.Mislukt
-                            DirectCast(exportFactuur.CustomTag, Status).Reden = String.Format("Opslaan factuur in Garrofen niet gelukt: {0}", ex.Message)
+                            DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
+                            DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Opslaan factuur in Garrofen niet gelukt: {0}", ex.Message)
                         End Try
 
                         ' Progress runs from 75 to 100. With 10 invoices, the 4th reports CInt(4 /
                         ' 10 * 100 / 4) + 75 = 85. The / operator on Integers yields a Double
                         ' here, and Math.Min keeps the value within OnProgressChanged's range.
-                        OnProgressChanged("Factuur exporteren naar Exact", Math.Min(CInt(count / facturen.Count * 100 / 4) + 75, 100), If(String.IsNullOrWhiteSpace(DirectCast(exportFactuur.CustomTag, Status).Reden), "", String.Format("Fout bij het verwerken van factuur {0}: {1}", exportFactuur.Factuurnummer.ToString(), DirectCast(exportFactuur.CustomTag, Status).Reden)), DirectCast(exportFactuur.CustomTag, Status))
+                        OnProgressChanged("Factuur exporteren naar Exact", Math.Min(CInt(count / facturen.Count * 100 / 4) + 75, 100), If(String.IsNullOrWhiteSpace(DirectCast(exportFactuur.CustomTag, Sync.Status).Reden), "", String.Format("Fout bij het verwerken van factuur {0}: {1}", exportFactuur.Factuurnummer.ToString(), DirectCast(exportFactuur.CustomTag, Sync.Status).Reden)), DirectCast(exportFactuur.CustomTag, Sync.Status))
 
                     End If
                 Next
@@ -815,14 +815,14 @@ Public Class ExactController
         ' A VAT GL account is required only for rates above zero, because its number becomes the
         ' VAT code below.
         If mvrRegel.BtwPercentage.PercentageHuidig > 0 AndAlso mvrRegel.BtwPercentage.Grootboekrekening Is Nothing Then
-            mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, String.Format("De grootboekrekening van btw tarief '{0}' is niet ingevuld.", mvrRegel.BtwPercentage.Omschrijving))
+            mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, String.Format("De grootboekrekening van btw tarief '{0}' is niet ingevuld.", mvrRegel.BtwPercentage.Omschrijving))
             Return mvrFactuur
         End If
 
         Dim instelling As Data.Models.Instelling = InstellingenBeheerController.InstanceGet().GetObservableObject
         If mvrRegel.Accommodatie IsNot Nothing Then
             If mvrRegel.Accommodatie1.Grootboekrekening Is Nothing Then
-                mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, String.Format("De grootboekrekening van accommodatie '{0}' is niet ingevuld.", mvrRegel.Accommodatie1.Naam))
+                mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, String.Format("De grootboekrekening van accommodatie '{0}' is niet ingevuld.", mvrRegel.Accommodatie1.Naam))
                 Return mvrFactuur
             Else
                 grootboekrekening = mvrRegel.Accommodatie1.Grootboekrekening.Value
@@ -945,7 +945,7 @@ Public Class ExactController
             Dim regel As Data.Models.ReserveringRegel
             Dim deelfacturen As List(Of Data.Models.Reservering) = ReserveringLijstController.Deelfacturen(factuur.ID)
             If deelfacturen.Count = 0 Then
-                mvrFactuur.CustomTag = New Status(ImportStatus.DeelsGelukt, "Overgeslagen omdat deze factuur geen regels bevat.")
+                mvrFactuur.CustomTag = New Sync.Status(ImportStatus.DeelsGelukt, "Overgeslagen omdat deze factuur geen regels bevat.")
                 Return mvrFactuur
             End If
             For Each reservering In deelfacturen
@@ -1049,7 +1049,7 @@ Public Class ExactController
                         ' match.
                         If regel.Accommodatie IsNot Nothing AndAlso regel.Accommodatie1.Eigenaar = eindAfrekening.KlantID Then
                             If regel.Accommodatie1.Grootboekrekening Is Nothing Then
-                                mvrEindAfrekening.CustomTag = New Status(ImportStatus.Mislukt, String.Format("De grootboekrekening van accommodatie '{0}' is niet ingevuld.", regel.Accommodatie1.Naam))
+                                mvrEindAfrekening.CustomTag = New Sync.Status(ImportStatus.Mislukt, String.Format("De grootboekrekening van accommodatie '{0}' is niet ingevuld.", regel.Accommodatie1.Naam))
                                 Return mvrEindAfrekening
                             End If
                             With regels.AddNew()
@@ -1071,7 +1071,7 @@ Public Class ExactController
                         'Kan niet verwijderd worden, is alleen te zien als de factuur nog niet naar exact is verstuurd: dan wordt het ook niet getoond op de eindafrekening maar staat deze wel gewoon in excel omdat er van alle reserveringen ook teruggerekend wordt (is ook zo bij accommodaties)
                         If regel.Extrakosten IsNot Nothing AndAlso regel.ExtraKosten1.OmzetVoorEigenaar Then
                             If regel.ExtraKosten1.Grootboekrekening Is Nothing Then
-                                mvrEindAfrekening.CustomTag = New Status(ImportStatus.Mislukt, String.Format("De grootboekrekening van de extra kosten met code '{0}' is niet ingevuld.", regel.ExtraKosten1.Code))
+                                mvrEindAfrekening.CustomTag = New Sync.Status(ImportStatus.Mislukt, String.Format("De grootboekrekening van de extra kosten met code '{0}' is niet ingevuld.", regel.ExtraKosten1.Code))
                                 Return mvrEindAfrekening
                             End If
                             With regels.AddNew()
@@ -1093,7 +1093,7 @@ Public Class ExactController
             Next
             ' Checked before the Provisie line, because .Value below would throw otherwise.
             If InstellingenBeheerController.InstanceGet().GetObservableObject.GrootboekrekeningEindafrekening Is Nothing Then
-                mvrEindAfrekening.CustomTag = New Status(ImportStatus.Mislukt, "Grootboekrekening eindafrekening is niet ingevuld.")
+                mvrEindAfrekening.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Grootboekrekening eindafrekening is niet ingevuld.")
                 Return mvrEindAfrekening
             End If
             With regels.AddNew
@@ -1115,7 +1115,7 @@ Public Class ExactController
             End With
             If afrekening.Voorschot <> 0 Then
                 If InstellingenBeheerController.InstanceGet().GetObservableObject.GrootboekRekeningVooruitbetalingen Is Nothing Then
-                    mvrEindAfrekening.CustomTag = New Status(ImportStatus.Mislukt, "Grootboekrekening vooruitbetalingen is niet ingevuld.")
+                    mvrEindAfrekening.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Grootboekrekening vooruitbetalingen is niet ingevuld.")
                     Return mvrEindAfrekening
                 End If
                 With regels.AddNew
@@ -1134,7 +1134,7 @@ Public Class ExactController
             End If
             If afrekening.VerrekeningVorigVoorschot <> 0 Then
                 If InstellingenBeheerController.InstanceGet().GetObservableObject.GrootboekRekeningVooruitbetalingen Is Nothing Then
-                    mvrEindAfrekening.CustomTag = New Status(ImportStatus.Mislukt, "Grootboekrekening vooruitbetalingen is niet ingevuld.")
+                    mvrEindAfrekening.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Grootboekrekening vooruitbetalingen is niet ingevuld.")
                     Return mvrEindAfrekening
                 End If
                 With regels.AddNew
@@ -1152,17 +1152,17 @@ Public Class ExactController
                 End With
             End If
             If InstellingenBeheerController.InstanceGet().GetObservableObject.GrootboekrekeningEindafrekening Is Nothing Then
-                mvrEindAfrekening.CustomTag = New Status(ImportStatus.Mislukt, "De grootboekrekening van de eindafrekening is niet ingevuld.")
+                mvrEindAfrekening.CustomTag = New Sync.Status(ImportStatus.Mislukt, "De grootboekrekening van de eindafrekening is niet ingevuld.")
                 Return mvrEindAfrekening
             End If
             ' These checks run after the lines are built but before Insert, so a missing setting
             ' stops the process before anything reaches Exact.
             If InstellingenBeheerController.InstanceGet().GetObservableObject.BtwPercentageEindafrekening Is Nothing Then
-                mvrEindAfrekening.CustomTag = New Status(ImportStatus.Mislukt, "het btw-percentage van de eindafrekening is niet ingevuld.")
+                mvrEindAfrekening.CustomTag = New Sync.Status(ImportStatus.Mislukt, "het btw-percentage van de eindafrekening is niet ingevuld.")
                 Return mvrEindAfrekening
             End If
             If InstellingenBeheerController.InstanceGet().GetObservableObject.BtwPercentage1.Grootboekrekening Is Nothing Then
-                mvrEindAfrekening.CustomTag = New Status(ImportStatus.Mislukt, "De grootboekrekening van de btw-percentage van de eindafrekening is niet ingevuld.")
+                mvrEindAfrekening.CustomTag = New Sync.Status(ImportStatus.Mislukt, "De grootboekrekening van de btw-percentage van de eindafrekening is niet ingevuld.")
                 Return mvrEindAfrekening
             End If
             If salesEntryRest.Insert(salesEntry) Then
@@ -1303,7 +1303,7 @@ Public Class ExactController
                             Return fout
                         End If
                         If Not entrylinesQuery.Update(mvrLine) Then
-                            mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
+                            mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
                             Return mvrFactuur
                         End If
                         WriteRateLimitInfo(_client)
@@ -1318,7 +1318,7 @@ Public Class ExactController
                         ' inserted as a new line.
                         existingLines.Remove(mvrLine)
                         If Not entrylinesQuery.Delete(mvrLine) Then
-                            mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Verwijderen van regel niet gelukt")
+                            mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Verwijderen van regel niet gelukt")
                             Return mvrFactuur
                         End If
                         WriteRateLimitInfo(_client)
@@ -1335,7 +1335,7 @@ Public Class ExactController
                         End If
                         Try
                             If Not entrylinesQuery.Insert(mvrLine) Then
-                                mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
+                                mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
                                 Return mvrFactuur
                             End If
                             WriteRateLimitInfo(_client)
@@ -1366,7 +1366,7 @@ Public Class ExactController
                     Return fout
                 End If
                 If Not entrylinesQuery.Insert(mvrRegel) Then
-                    mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
+                    mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
                     Return mvrFactuur
                 End If
                 WriteRateLimitInfo(_client)
@@ -1377,7 +1377,7 @@ Public Class ExactController
                 Dim mvrRegel = New ExactOnline.Client.Models.SalesEntry.SalesEntryLine()
                 mvrRegel.ID = mvrLine.ID
                 If Not entrylinesQuery.Delete(mvrRegel) Then
-                    mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Verwijderen van regel niet gelukt")
+                    mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Verwijderen van regel niet gelukt")
                     Return mvrFactuur
                 End If
 
@@ -1388,7 +1388,7 @@ Public Class ExactController
                 WriteRateLimitInfo(_client)
 
                 mvrFactuur.JournaalpostId = -1
-                mvrFactuur.CustomTag = New Status(ImportStatus.Gelukt, "")
+                mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Gelukt, "")
             End If
             WriteRateLimitInfo(_client)
 
@@ -1493,7 +1493,7 @@ Public Class ExactController
                             Return fout
                         End If
                         If Not entrylinesQuery.Insert(mvrLine) Then
-                            mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
+                            mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
                             Return mvrFactuur
                         End If
                         WriteRateLimitInfo(_client)
@@ -1509,7 +1509,7 @@ Public Class ExactController
                         End If
                         Try
                             If Not entrylinesQuery.Update(mvrLine) Then
-                                mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Aanpassen van regel niet gelukt")
+                                mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Aanpassen van regel niet gelukt")
                                 Return mvrFactuur
                             End If
                             WriteRateLimitInfo(_client)
@@ -1525,7 +1525,7 @@ Public Class ExactController
                                 Return fout
                             End If
                             If Not entrylinesQuery.Insert(mvrLine) Then
-                                mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
+                                mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Toevoegen van regel niet gelukt")
                                 Return mvrFactuur
                             End If
                             WriteRateLimitInfo(_client)
@@ -1539,7 +1539,7 @@ Public Class ExactController
             For Each l As ExactOnline.Client.Models.SalesEntry.SalesEntryLine In existingLines
                 Dim mvrRegel2 = New ExactOnline.Client.Models.SalesEntry.SalesEntryLine With {.ID = l.ID}
                 If Not entrylinesQuery.Delete(mvrRegel2) Then
-                    mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Verwijderen van regel niet gelukt")
+                    mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Verwijderen van regel niet gelukt")
                     Return mvrFactuur
                 End If
                 WriteRateLimitInfo(_client)
@@ -1604,7 +1604,7 @@ Public Class ExactController
             For x As Integer = tempindex To existingLines1.Count - 1
                 mvrLine = existingLines1(x)
                 If Not entrylinesQuery.Delete(mvrLine) Then
-                    mvrFactuur.CustomTag = New Status(ImportStatus.Mislukt, "Verwijderen van regel niet gelukt")
+                    mvrFactuur.CustomTag = New Sync.Status(ImportStatus.Mislukt, "Verwijderen van regel niet gelukt")
                     Return mvrFactuur
                 End If
                 WriteRateLimitInfo(_client)

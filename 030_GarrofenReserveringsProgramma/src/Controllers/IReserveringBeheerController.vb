@@ -82,6 +82,8 @@ Namespace Controllers
         Function SetReservering(reservering As Reservering) As ReserveringStatus
         Function SplitLines(ids As List(Of Integer)) As List(Of ReserveringRegel)
         Sub SplitsAccommodatiePrijzen(ByVal regel As ReserveringRegel)
+        Function Update(checkAction As UpdateCheckAction, strict As Boolean, ignoreHistory As Boolean, Optional ignoreFacturatie As Boolean = False) As (Reservering, Reservering)
+        Function UpdateAsync(checkAction As UpdateCheckAction, strict As Boolean, ignoreHistory As Boolean, Optional ignoreFacturatie As Boolean = False) As Task(Of (Reservering, Reservering))
         Sub UpdateReizigers(Optional updateKostenRegels As Boolean = True)
         Function VertrekDatumMogelijk() As String
         Sub VerwijderStatus()

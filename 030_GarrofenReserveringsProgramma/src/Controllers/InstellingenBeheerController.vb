@@ -166,7 +166,7 @@ Namespace Controllers
         ''' Sends a notification that names no specific field, so observers refresh from the whole
         ''' settings object.
         ''' </summary>
-        Public Sub Notify()
+        Public Overloads Sub Notify()
             Notify(GetObservableObject, New ViewUpdateArgs(False, CrudActie.none, "Notify()", ""))
         End Sub
 

@@ -179,6 +179,133 @@ Namespace Controllers
         End Function
 
 
+#Region "Opslaan"
+        ''' <summary>
+        ''' Saves the reservation with its lines, payments and travellers and returns it with the
+        ''' credit booking that AnnuleringVerwerken made for a processed cancellation (else Nothing).
+        ''' strict first offers MeldingenVooropslaan to BeforeReserveringOpslaan, whose handler can
+        ''' stop the save. When someone else saved the reservation after it was read, checkAction
+        ''' decides (MagOpslaan). ignoreHistory leaves out the audit record; ignoreFacturatie skips
+        ''' the invoice number check. A save that is stopped returns the unsaved reservation.
+        ''' </summary>
+        Public Function Update(checkAction As UpdateCheckAction, strict As Boolean, ignoreHistory As Boolean, Optional ignoreFacturatie As Boolean = False) As (Reservering, Reservering) Implements IReserveringBeheerController.Update
+            Dim oud As Reservering = Nothing
+            If Not MagOpslaan(checkAction, strict, oud) Then Return (varReservering, Nothing)
+            ControleerReserveringnummer()
+            If Not ignoreFacturatie Then ControleerFactuurnummer()
+            Dim isNieuw = BeginOpslaan()
+            _UnitOfWork.Commit()
+            Dim annulering = AnnuleringVerwerken()
+            If annulering IsNot Nothing Then
+                _UnitOfWork.Reservering.Add(annulering)
+                _UnitOfWork.Commit()
+            End If
+            If MustUpdateAvailability(varReservering, oud) Then UpdateAvailability()
+            NaOpslaan(isNieuw, oud, ignoreHistory)
+            Return (varReservering, annulering)
+        End Function
+
+        ''' <summary>
+        ''' Update with the database calls awaited.
+        ''' </summary>
+        Public Async Function UpdateAsync(checkAction As UpdateCheckAction, strict As Boolean, ignoreHistory As Boolean, Optional ignoreFacturatie As Boolean = False) As Task(Of (Reservering, Reservering)) Implements IReserveringBeheerController.UpdateAsync
+            Dim oud As Reservering = Nothing
+            If Not MagOpslaan(checkAction, strict, oud) Then Return (varReservering, Nothing)
+            Await ControleerReserveringnummerAsync()
+            If Not ignoreFacturatie Then Await ControleerFactuurnummerAsync()
+            Dim isNieuw = BeginOpslaan()
+            Await _UnitOfWork.CommitAsync()
+            Dim annulering = Await AnnuleringVerwerkenAsync()
+            If annulering IsNot Nothing Then
+                _UnitOfWork.Reservering.Add(annulering)
+                Await _UnitOfWork.CommitAsync()
+            End If
+            If MustUpdateAvailability(varReservering, oud) Then Await UpdateAvailabilityAsync()
+            NaOpslaan(isNieuw, oud, ignoreHistory)
+            Return (varReservering, annulering)
+        End Function
+
+        ''' <summary>
+        ''' False when the save must not go on. StatusNaarFout sets the status to Fout and saves over
+        ''' any change by someone else, as do Ignore and the other overwrite choices; ThrowException
+        ''' throws on such a change; the rest ask ReserveringIsAlGewijzigd, whose Cancel stays True
+        ''' (no save) unless a handler clears it. oud receives the stored version when there is one.
+        ''' </summary>
+        Private Function MagOpslaan(checkAction As UpdateCheckAction, strict As Boolean, ByRef oud As Reservering) As Boolean
+            If varReservering Is Nothing Then Return False
+            If strict Then
+                Dim meldingen = MeldingenVooropslaan()
+                If meldingen <> "" Then
+                    Dim args As New BeforeOpslaanEventArgs With {.Message = meldingen}
+                    RaiseEvent BeforeReserveringOpslaan(Me, args)
+                    If args.Cancel Then Return False
+                End If
+            End If
+            If checkAction = UpdateCheckAction.StatusNaarFout Then varReservering.Status = ReserveringStatus.Fout
+            If varReservering.ID = 0 OrElse String.IsNullOrWhiteSpace(DatabaseController.ConnectionStringEF) Then Return True
+            oud = GetCompareObjectByID(varReservering.ID)
+            If oud Is Nothing OrElse Nullable.Equals(oud.DatumtijdLaatstGewijzigd, varReservering.DatumtijdLaatstGewijzigd) Then Return True
+            Select Case checkAction
+                Case UpdateCheckAction.ThrowException
+                    Throw New System.Data.Entity.Infrastructure.DbUpdateConcurrencyException($"Reservering {varReservering.Reserveringnummer} is intussen door een ander gewijzigd.")
+                Case UpdateCheckAction.StatusNaarFout, UpdateCheckAction.Ignore, UpdateCheckAction.NoCheck, UpdateCheckAction.SkipCheck, UpdateCheckAction.MagOverschrijven,
+                     UpdateCheckAction.OverrideReservation, UpdateCheckAction.WijzigingDoorvoeren, UpdateCheckAction.Allowed
+                    Return True
+            End Select
+            Dim gewijzigd As New ReserveringIsAlGewijzigdEventArgs
+            RaiseEvent ReserveringIsAlGewijzigd(Me, gewijzigd)
+            Return Not gewijzigd.Cancel
+        End Function
+
+        ''' <summary>
+        ''' Hands the reservation to the unit of work, as new when it has no ID yet (True).
+        ''' </summary>
+        Private Function BeginOpslaan() As Boolean
+            Dim isNieuw = varReservering.ID = 0
+            If isNieuw Then
+                _UnitOfWork.Reservering.Add(varReservering)
+            Else
+                _UnitOfWork.Reservering.Update(varReservering)
+            End If
+            Return isNieuw
+        End Function
+
+        ''' <summary>
+        ''' After a save: a reservation or invoice number taken from the settings is used up, so the
+        ''' settings move past it (Delete hands the last one back); the change flags are cleared, the
+        ''' audit record written unless ignoreHistory, and the views and lists told.
+        ''' </summary>
+        Private Sub NaOpslaan(isNieuw As Boolean, oud As Reservering, ignoreHistory As Boolean)
+            If isNieuw AndAlso Not varReserveringNummerGewijzigd AndAlso varReservering.Reserveringnummer >= GetInstellingen.VolgendReserveringnummer Then
+                InstellingenBeheerController.Reset()
+                InstellingenBeheerController.InstanceGet().WijzigVolgendReserveringnummer(varReservering.Reserveringnummer.Value + 1)
+                InstellingenBeheerController.InstanceGet().Update()
+            End If
+            If varFactuurnummerToekennen AndAlso varReservering.Factuurnummer >= GetInstellingen.VolgendFactuurnummer Then
+                InstellingenBeheerController.Reset()
+                InstellingenBeheerController.InstanceGet().WijzigVolgendFactuurnummer(varReservering.Factuurnummer.Value + 1)
+                InstellingenBeheerController.InstanceGet().Update()
+            End If
+            varReserveringNummerGewijzigd = False
+            varFactuurnummerGewijzigd = False
+            varFactuurnummerToekennen = False
+            _VerwerkAnnulering = False
+            _Ingecheckedgewijzigd = Nothing
+            skipExtraKostenCheck = False
+
+            If Not ignoreHistory Then
+                AuditBeheerController.AddAuditRecord(If(isNieuw, CrudActie.Create, CrudActie.Update), BusinessType.Reserveringen, If(oud Is Nothing, "", StringUtils.ToJsonString(oud)), StringUtils.ToJsonString(varReservering), varReservering.ID)
+            End If
+            ReserveringLijstController.RemoveReserveringFromCache(varReservering.ID)
+            Notify(varReservering, New ViewUpdateArgs(True, CrudActie.Update, "Update()", varReservering.ID))
+            If Not DisableNotify Then
+                For Each lijstItem In ReserveringLijstItem.ConvertToLijstItems(varReservering)
+                    ReserveringLijstController.InstanceGet.Notify(lijstItem, CrudActie.Update)
+                Next
+            End If
+        End Sub
+#End Region
+
 #Region "Constructors"
         ''' <summary>
         ''' All collaborators are injected, and none of them are checked for Nothing. A missing

@@ -87,6 +87,21 @@ Namespace Controllers
             Notify(GetObservableObject(), New ViewUpdateArgs(False, CrudActie.None, "Lijst accommodaties bijgewerkt", ""))
         End Sub
 
+        ''' <summary>
+        ''' The layouts that are not deleted, by name, read once into the shared cache.
+        ''' </summary>
+        Public Function FetchAll() As BindingList(Of ReserveringLayoutLijstItem)
+            SyncLock varLock
+                If varCache Is Nothing Then
+                    Using unit As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                        varCache = New BindingList(Of ReserveringLayoutLijstItem)(unit.ReserveringLayout.FindAll().Where(Function(a) a.IsDeleted Is Nothing).OrderBy(Function(a) a.Naam).ToList().
+                            Select(Function(l) New ReserveringLayoutLijstItem With {.ID = l.ID, .Naam = l.Naam, .CancelReasons = l.CancellationReasons, .LayoutType = CType(l.LayoutType, LayoutType)}).ToList())
+                    End Using
+                End If
+            End SyncLock
+            Return varCache
+        End Function
+
         Public Overrides Function GetObservableObject() As System.Collections.Generic.List(Of ReserveringLayoutLijstItem)
             Return FetchAll.ToList
         End Function
