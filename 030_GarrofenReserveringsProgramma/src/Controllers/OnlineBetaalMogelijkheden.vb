@@ -1,16 +1,16 @@
 Namespace Controllers
     ''' <summary>
-    ''' Online payment methods offered, combined with Or in Instelling.OnlineBetaalmogelijkheden; a
-    ''' reservation's OnlineBetaaldType holds the one used. Values as frmOnlineInstellingen reads them.
+    ''' The online payment methods: bits of Instelling.OnlineBetaalmogelijkheden (frmOnlineInstellingen) and the value of
+    ''' Reservering.OnlineBetaaldType. Bancontact is the Mister Cash method, DirectBanking the DIRECTebanking one.
     ''' </summary>
-    <Flags()>
+    <Flags>
     Public Enum OnlineBetaalMogelijkheden
         Geen = 0
-        IDeal = 1
+        iDEAL = 1
         MrCash = 2
-        Bancontact = MrCash
-        DirectEBanking = 4
-        DirectBanking = DirectEBanking
+        BanContact = 2
+        DIRECTebanking = 4
+        DirectBanking = 4
         Overboeken = 8
         Creditcard = 16
         Bitcoin = 32
