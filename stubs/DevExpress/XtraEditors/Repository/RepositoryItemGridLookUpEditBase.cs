@@ -7,7 +7,7 @@ namespace DevExpress.XtraEditors.Repository
     {
         GridView view;
         public GridView View { get { return view ?? (view = new GridView()); } set { view = value; } }
-        public DevExpress.XtraGrid.Views.Base.ColumnView PopupView { get { return View; } set { view = value as GridView ?? view; } }
+        public GridView PopupView { get { return View; } set { view = value; } }
         public bool AutoComplete { get; set; }
 
         /// Adds a view column for each property of the first DataSource row.
