@@ -82,6 +82,29 @@ Public Class frmSnelStartSync
         End Try
     End Sub
 
+    ''' <summary>
+    ''' Opened inside 012, which has set up the container and the connection already. The mode is
+    ''' what the program takes as its second argument: "selectadmin", "--exact", else the SnelStart
+    ''' export.
+    ''' </summary>
+    Public Sub New(mode As String)
+        InitializeComponent()
+        _selectAdmin = mode = "selectadmin"
+        _isExact = mode = "--exact"
+        btnSluiten.Text = "Sluiten"
+        Me.Text = If(_isExact, "Exporteren naar Exact", "Exporteren naar SnelStart")
+    End Sub
+
+    ''' <summary>
+    ''' Exact export inside 012 through the client 012 has signed in.
+    ''' </summary>
+    Public Sub New(exactClient As CustomExactOnlineClient)
+        Me.New("--exact")
+        _exactClient = exactClient
+    End Sub
+
+    Private _exactClient As CustomExactOnlineClient
+
     Private Sub frmSnelStartSync_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
 
@@ -181,12 +204,14 @@ Public Class frmSnelStartSync
         If _isExact Then
             Try
                 Dim varConnector = New Connector(varInstelling.KoppelingGebruiker, varInstelling.KoppelingWachtwoord, New Uri("https://auth.example/Exactauth/"))
-                Dim varExactClient As CustomExactOnlineClient
+                Dim varExactClient As CustomExactOnlineClient = _exactClient
                 Dim varDivisionId As Integer
 
                 ' A numeric KoppelingAdministratie is used as the division id. Otherwise the
                 ' client is built without one.
-                If Integer.TryParse(varInstelling.KoppelingAdministratie, varDivisionId) Then
+                ' A client given by 012 is used as it is.
+                If varExactClient IsNot Nothing Then
+                ElseIf Integer.TryParse(varInstelling.KoppelingAdministratie, varDivisionId) Then
                     varExactClient = New CustomExactOnlineClient(varConnector.EndPoint, varDivisionId, GetAccessToken(varConnector))
                 Else
                     varExactClient = New CustomExactOnlineClient(varConnector.EndPoint, GetAccessToken(varConnector))

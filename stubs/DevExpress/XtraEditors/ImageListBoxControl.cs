@@ -8,6 +8,7 @@ namespace DevExpress.XtraEditors
         public ImageListBoxControl() { Items.CollectionChanged += (s, e) => Fill(); }
         public ImageListBoxItemCollection Items { get; } = new ImageListBoxItemCollection();
         public object ImageList { get; set; }
+        public DevExpress.Utils.DefaultBoolean ShowToolTipForTrimmedText { get; set; }
         protected override IList UnboundItems() { return new ArrayList(Items); }
     }
 }
