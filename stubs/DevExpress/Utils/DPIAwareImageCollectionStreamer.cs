@@ -2,7 +2,7 @@ using System;
 
 namespace DevExpress.Utils
 {
-    [Serializable]
+    [Serializable, System.ComponentModel.TypeConverter(typeof(DevExpress.Utils.ResourceBytesConverter))]
     public class DPIAwareImageCollectionStreamer
     {
         public DPIAwareImageCollectionStreamer() { }

@@ -3,7 +3,7 @@ using System;
 namespace DevExpress.Utils
 {
     // Serialized images of an ImageCollection as a designer stores them in resources.
-    [Serializable]
+    [Serializable, System.ComponentModel.TypeConverter(typeof(DevExpress.Utils.ResourceBytesConverter))]
     public class ImageCollectionStreamer
     {
         public ImageCollectionStreamer() { }

@@ -5,7 +5,7 @@ using System.IO;
 namespace DevExpress.Utils.Svg
 {
     // An SVG document kept as its bytes; rendered as a bitmap of the asked size (no vector renderer here).
-    [Serializable]
+    [Serializable, System.ComponentModel.TypeConverter(typeof(DevExpress.Utils.ResourceBytesConverter))]
     public class SvgImage
     {
         public SvgImage() : this(new byte[0]) { }

@@ -13,6 +13,7 @@ Namespace Global.Garrofen.Data.Models
         ''' <summary>
         ''' The item is already in the list when returned; the caller fills it afterwards.
         ''' </summary>
+        <System.Runtime.CompilerServices.Extension()>
         Public Function AddNew(Of T As New)(aList As ICollection(Of T)) As T
             Dim item As New T
             aList.Add(item)
@@ -22,6 +23,7 @@ Namespace Global.Garrofen.Data.Models
         ''' <summary>
         ''' Returns the first entry for that year, or Nothing.
         ''' </summary>
+        <System.Runtime.CompilerServices.Extension()>
         Public Function FindByJaar(Of T As IEnumerable(Of KortingJaar))(aList As T, jaar As Integer) As KortingJaar
             For Each j In aList
                 If j.Jaar = jaar Then
