@@ -60,7 +60,7 @@ Public Class Utils
         ' Adds a month, then subtracts that date's day number. For example, 15 Jan becomes 15 Feb
         ' minus 15 days, which is 31 Jan. In a leap year, 31 Jan clamps to 29 Feb, minus 29 days,
         ' which is 31 Jan.
-        Return DateAdd(DateInterval.Day, -Day(DateAdd(DateInterval.Month, 1, dtDate)), DateAdd(DateInterval.Month, 1, dtDate))
+        Return DateAdd(DateInterval.Day, -DateAndTime.Day(DateAdd(DateInterval.Month, 1, dtDate)), DateAdd(DateInterval.Month, 1, dtDate))
     End Function
 
 End Class

@@ -6,6 +6,7 @@ namespace SnelStartGatewayNET
         public int Nummer { get; set; }
         public string Omschrijving { get; set; }
         /// <summary>The journal group the account belongs to; null for a plain account.</summary>
+        [Newtonsoft.Json.JsonConverter(typeof(Newtonsoft.Json.Converters.StringEnumConverter))]
         public enmGWayGrootboekGroep? Groep { get; set; }
     }
 }

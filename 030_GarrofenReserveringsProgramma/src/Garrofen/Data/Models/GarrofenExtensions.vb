@@ -4,6 +4,7 @@ Imports System.Text.RegularExpressions
 Namespace Global.Garrofen.Data.Models
 
     Public Module GarrofenExtensions
+        <System.Runtime.CompilerServices.Extension>
         Public Function IsEmail(emailAddressString As String) As Boolean
             ' Throws on Nothing. A separator may not start the local part or follow another, and
             ' the domain must end in 2 to 9 letters.
@@ -13,7 +14,7 @@ Namespace Global.Garrofen.Data.Models
         ''' <summary>
         ''' The item is already in the list when returned; the caller fills it afterwards.
         ''' </summary>
-        <System.Runtime.CompilerServices.Extension()>
+        <System.Runtime.CompilerServices.Extension>
         Public Function AddNew(Of T As New)(aList As ICollection(Of T)) As T
             Dim item As New T
             aList.Add(item)
@@ -23,7 +24,7 @@ Namespace Global.Garrofen.Data.Models
         ''' <summary>
         ''' Returns the first entry for that year, or Nothing.
         ''' </summary>
-        <System.Runtime.CompilerServices.Extension()>
+        <System.Runtime.CompilerServices.Extension>
         Public Function FindByJaar(Of T As IEnumerable(Of KortingJaar))(aList As T, jaar As Integer) As KortingJaar
             For Each j In aList
                 If j.Jaar = jaar Then
