@@ -92,7 +92,7 @@ Public Class PluginGarrofenProlongatie
                                     ' with empty action and rate plan lists.
                                     eenmaligeUitbetaling = (controller.BepaalAccommodatiePrijs(reg, AccommodatieLijstController.InstanceGet().GetById(reg.Accommodatie.Value, Nothing), New Date(controller.Reservering.Aankomstdatum.Year, controller.Reservering.Aankomstdatum.Month, 1),
                                             Utils.GetLastDayInMonth(controller.Reservering.Aankomstdatum.Date).AddDays(1), New List(Of Actie), New List(Of Actie),
-                                          New List(Of Rateplan), Nothing, Nothing).Prijs.Price / Date.DaysInMonth(controller.Reservering.Aankomstdatum.Year, controller.Reservering.Aankomstdatum.Month))
+                                          New List(Of Garrofen.Data.Models.Rateplan), Nothing, Nothing).Prijs.Price / Date.DaysInMonth(controller.Reservering.Aankomstdatum.Year, controller.Reservering.Aankomstdatum.Month))
                                     controller.WijzigEenheidPrijs(i, eenmaligeUitbetaling * DateDiff(DateInterval.Day, controller.Reservering.Aankomstdatum.Date, controller.Reservering.Vertrekdatum.Date))
                                 ElseIf reg.Extrakosten.HasValue Then
                                     ' The deposit ("waarborg", compared case-insensitively) is

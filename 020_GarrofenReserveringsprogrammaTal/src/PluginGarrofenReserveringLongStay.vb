@@ -72,7 +72,7 @@ Public Class PluginGarrofenReserveringLongStay
                     If reg.Accommodatie.HasValue Then
                         eenmaligeUitbetaling = (varController.BepaalAccommodatiePrijs(reg, AccommodatieLijstController.InstanceGet().GetById(reg.Accommodatie.Value, Nothing), New Date(varController.Reservering.Aankomstdatum.Year, varController.Reservering.Aankomstdatum.Month, 1),
                                             Utils.GetLastDayInMonth(varController.Reservering.Aankomstdatum.Date).AddDays(1), New List(Of Actie), New List(Of Actie),
-                                          New List(Of Rateplan), Nothing, Nothing).Prijs.Price / Date.DaysInMonth(varController.Reservering.Aankomstdatum.Year, varController.Reservering.Aankomstdatum.Month))
+                                          New List(Of Garrofen.Data.Models.Rateplan), Nothing, Nothing).Prijs.Price / Date.DaysInMonth(varController.Reservering.Aankomstdatum.Year, varController.Reservering.Aankomstdatum.Month))
                         varController.WijzigEenheidPrijs(i, eenmaligeUitbetaling * DateDiff(DateInterval.Day, varController.Reservering.Aankomstdatum.Date, varController.Reservering.Vertrekdatum.Date))
                     ElseIf reg.Extrakosten.HasValue Then
                         If KostenLijstController.InstanceGet().GetKostenById(reg.Extrakosten.Value, Nothing).Code.ToLower() <> "waarborg" Then
