@@ -5,18 +5,18 @@ using DevExpress.XtraEditors.Repository;
 
 namespace DevExpress.XtraEditors
 {
-    // Check box: the value is ValueChecked/ValueUnchecked/ValueGrayed of Properties. Check boxes
+    // Check Box: the value is ValueChecked/ValueUnchecked/ValueGrayed of Properties. Check boxes
     // sharing a RadioGroupIndex in one parent behave as radio buttons.
     public class CheckEdit : BaseEdit
     {
-        readonly CheckBox box = new CheckBox { AutoSize = false, TextAlign = System.Drawing.ContentAlignment.MiddleLeft };
+        protected readonly CheckBox Box = new CheckBox { AutoSize = false, TextAlign = System.Drawing.ContentAlignment.MiddleLeft };
 
         public CheckEdit()
         {
             base.EditValue = false;
-            box.Click += (s, e) => OnUserClick();
-            box.AutoCheck = false;
-            Inner = box;
+            Box.Click += (s, e) => OnUserClick();
+            Box.AutoCheck = false;
+            Inner = Box;
             Size = new System.Drawing.Size(75, 19);
         }
 
@@ -56,10 +56,10 @@ namespace DevExpress.XtraEditors
 
         protected override void UpdateDisplay()
         {
-            box.Text = Properties.Caption;
-            box.CheckState = CheckState;
-            box.Appearance = Appearance.Normal;
-            box.CheckAlign = Properties.GlyphAlignment == DevExpress.Utils.HorzAlignment.Far ? System.Drawing.ContentAlignment.MiddleRight : System.Drawing.ContentAlignment.MiddleLeft;
+            Box.Text = Properties.Caption;
+            Box.CheckState = CheckState;
+            Box.Appearance = Appearance.Normal;
+            Box.CheckAlign = Properties.GlyphAlignment == DevExpress.Utils.HorzAlignment.Far ? System.Drawing.ContentAlignment.MiddleRight : System.Drawing.ContentAlignment.MiddleLeft;
         }
     }
 }

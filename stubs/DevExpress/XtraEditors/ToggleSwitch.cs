@@ -15,7 +15,7 @@ namespace DevExpress.XtraEditors
         protected override void UpdateDisplay()
         {
             base.UpdateDisplay();
-            if (Properties.ShowText) Properties.Caption = IsOn ? Properties.OnText : Properties.OffText;
+            if (Properties.ShowText && string.IsNullOrEmpty(Properties.Caption)) Box.Text = IsOn ? Properties.OnText : Properties.OffText;
         }
     }
 }

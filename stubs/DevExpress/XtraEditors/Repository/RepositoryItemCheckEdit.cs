@@ -8,7 +8,8 @@ namespace DevExpress.XtraEditors.Repository
     // Check box settings: which values mean checked, unchecked and grayed.
     public class RepositoryItemCheckEdit : RepositoryItem
     {
-        public string Caption { get; set; } = "";
+        string caption = "";
+        public string Caption { get { return caption; } set { if (caption == (value ?? "")) return; caption = value ?? ""; OnPropertiesChanged(); } }
         public CheckStyles CheckStyle { get; set; }
         public CheckBoxOptions CheckBoxOptions { get; } = new CheckBoxOptions();
         public object ValueChecked { get; set; } = true;
