@@ -7,7 +7,7 @@ using System.Text;
 namespace DevExpress.XtraReports.UI
 {
     // Evaluates report expressions: [Field.Path], [A].[B], ?param, [Parameters.X], literals ('text', 1.5, #date#,
-    // True/False/Null), ?, arithmetic, comparison, And/Or/Not, and the functions the layouts use (Iif, IsNullOrEmpty,
+    // True/False/Null), ?, arithmetic, comparison, Is [Not] Null, And/Or/Not, and the functions the layouts use (Iif, IsNullOrEmpty,
     // sumSum/sumCount/..., FormatString, Concat, Round...). Names are resolved by the caller.
     public class ReportExpression
     {
@@ -45,6 +45,12 @@ namespace DevExpress.XtraReports.UI
         object Cmp()
         {
             var a = Add();
+            if (Eat("Is"))
+            {
+                bool not = Eat("Not");
+                if (!Eat("Null")) throw new FormatException("Expected Null after Is in " + s);
+                return (a == null || a is DBNull) != not;
+            }
             foreach (var op in new[] { "==", "<>", "!=", "<=", ">=", "=", "<", ">" })
                 if (Eat(op))
                 {

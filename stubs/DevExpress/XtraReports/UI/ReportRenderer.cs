@@ -15,7 +15,7 @@ using DevExpress.XtraPrinting.Drawing;
 namespace DevExpress.XtraReports.UI
 {
     // Creates a report's plain document: pages of rows of cell texts. Each band prints once per occasion
-    // (page header per page, group header per group, detail per row, nested detail reports per row),
+    // (page header per page, group header per group, detail per row passing FilterString, nested detail reports per row),
     // with its controls' bindings evaluated against the current row and the report's parameters.
     // Controls side by side make one row; each table row makes one row.
     public class ReportRenderer
@@ -72,6 +72,11 @@ namespace DevExpress.XtraReports.UI
         void RenderLevel(XtraReportBase level, IList rows, Frame parent)
         {
             bool root = parent == null;
+            if (!string.IsNullOrWhiteSpace(level.FilterString))
+            {
+                var probe = new Frame { Level = level, Parent = parent, Scope = rows };
+                rows = rows.Cast<object>().Where(r => { probe.Row = r; return ReportExpression.Bool(Evaluate(probe, level.FilterString, null)); }).ToList();
+            }
             if (!root && rows.Count == 0 && !level.ReportPrintOptions.PrintOnEmptyDataSource) return;
             var saved = current;
             var frame = new Frame { Level = level, Parent = parent, Scope = rows, Row = rows.Count > 0 ? rows[0] : null };
