@@ -321,6 +321,13 @@ Partial Public Class usrReserveringenAccommodaties
 		End If
 	End Sub
 
+	Private Sub ToolTipController1_BeforeShow(sender As Object, e As ToolTipControllerShowEventArgs) Handles ToolTipController1.BeforeShow
+		' Holiday header tips ask for the user icon in GetActiveObjectInfo; they show the palm.
+		If e.IconType = ToolTipIconType.User Then
+			e.Image = My.Resources.palm
+		End If
+	End Sub
+
 	Private Sub SchedulerStorage1_AppointmentDeleting(sender As Object, e As PersistentObjectCancelEventArgs) Handles SchedulerStorage1.AppointmentDeleting
 		DeleteSelectedAppointment()
 		' Deletion is done by DeleteSelectedAppointment; the storage deletion is always cancelled

@@ -13,6 +13,7 @@ namespace DevExpress.Utils
         public SuperToolTip SuperTip { get; set; }
         public ToolTipType ToolTipType { get; set; }
         public ToolTipIconType IconType { get; set; }
+        public System.Drawing.Image Image { get; set; }
         public bool AllowHtmlText { get; set; }
         public bool Show { get; set; } = true;
     }
