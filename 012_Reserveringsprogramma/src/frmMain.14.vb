@@ -111,6 +111,16 @@ Partial Public Class frmMain
     End Sub
 
 
+    Private Delegate Sub OpenConnection()
+
+    ''' <summary>
+    ''' Makes the main window the active one before a park is opened, so the dialogs that opening
+    ''' may show (licence, login) belong to it.
+    ''' </summary>
+    Private Sub ConnectionToMefirst()
+        Activate()
+    End Sub
+
     ' Bepaal bij elke lus of connectionstring gevonden kan worden
     Private Sub OpenNewDatabaseIntern(databaseAccessReason As String)
         Try

@@ -152,6 +152,13 @@ Partial Public Class frmMain
     End Sub
 
     ''' <summary>
+    ''' Ends the session at the sign-in service.
+    ''' </summary>
+    Private Async Function Logout() As Task
+        Await GetClient().LogoutAsync()
+    End Function
+
+    ''' <summary>
     ''' A failed Logout is ignored, so the saved login is always cleared and the window always
     ''' closes.
     ''' </summary>

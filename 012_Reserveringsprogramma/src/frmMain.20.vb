@@ -93,6 +93,28 @@ Partial Public Class frmMain
         ' Runs even when the fetches above failed, because their exceptions are swallowed.
         Await CheckUpdate()
     End Sub
+    ''' <summary>
+    ''' This build has no updater that installs in place: when a newer release was found, the
+    ''' update button offers the installer (its FoutBijUpdaten caption makes a click open the
+    ''' download).
+    ''' </summary>
+    Private Function CheckUpdate() As Task
+        If btnLaatsteVersie.Visibility = BarItemVisibility.Always Then SetButton(My.Resources.UIStrings.FoutBijUpdaten, True, BarItemVisibility.Always)
+        Return Task.CompletedTask
+    End Function
+
+    ''' <summary>
+    ''' Trades the refresh token of the sign-in for a new access token for the service calls;
+    ''' without a refresh token nothing happens. A refused refresh keeps the old tokens.
+    ''' </summary>
+    Private Async Function RefreshToken() As Task
+        If String.IsNullOrEmpty(_refreshToken) Then Return
+        Dim result = Await GetClient().RefreshTokenAsync(_refreshToken)
+        If result.IsError Then Return
+        GarrofenServices.AccessToken = result.AccessToken
+        If Not String.IsNullOrEmpty(result.RefreshToken) Then _refreshToken = result.RefreshToken
+    End Function
+
     Private Async Sub varDatabaseCheck_Tick(sender As Object, e As EventArgs) Handles varDatabaseCheck.Tick
         varDatabaseCheck.Stop()
         ' 300000 ms is 5 minutes between database checks.

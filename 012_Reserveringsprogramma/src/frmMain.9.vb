@@ -184,6 +184,14 @@ Partial Public Class frmMain
         RefreshReserveringenNodeSync(selectedGroepId, selectedAccommodatieId, edit)
     End Sub
 
+    ''' <summary>
+    ''' Reloads the accommodation groups and rebuilds the reservations tree; the given group or
+    ''' accommodation is selected again, with its name editor open when edit is set.
+    ''' </summary>
+    Private Sub RefreshReserveringenNode(selectedGroepId As Long?, selectedAccommodatieId As Long?, edit As Boolean)
+        RefreshReserveringenNodeEx(selectedGroepId, selectedAccommodatieId, edit)
+    End Sub
+
     Private Sub ShowTreeEditor()
         treeReserveringen.OptionsBehavior.Editable = True
         treeReserveringen.ShowEditor()

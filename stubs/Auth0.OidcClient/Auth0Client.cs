@@ -36,5 +36,16 @@ namespace Auth0.OidcClient
                 request.FrontChannelExtraParameters["max_age"] = ((long)_options.MaxAge.Value.TotalSeconds).ToString();
             return _client.LoginAsync(request, cancellationToken);
         }
+
+        public Task<IdentityModel.OidcClient.Results.RefreshTokenResult> RefreshTokenAsync(string refreshToken, CancellationToken cancellationToken = default(CancellationToken))
+        {
+            return _client.RefreshTokenAsync(refreshToken, null, cancellationToken);
+        }
+
+        public async Task<IdentityModel.OidcClient.Browser.BrowserResultType> LogoutAsync(CancellationToken cancellationToken = default(CancellationToken))
+        {
+            var result = await _client.LogoutAsync(new LogoutRequest(), cancellationToken);
+            return result.IsError ? IdentityModel.OidcClient.Browser.BrowserResultType.UnknownError : IdentityModel.OidcClient.Browser.BrowserResultType.Success;
+        }
     }
 }
