@@ -49,15 +49,12 @@ Partial Class frmMain
     Friend WithEvents btnNieuwReservering As DevExpress.XtraBars.BarButtonItem
     Friend WithEvents btnNieuwKosten As DevExpress.XtraBars.BarButtonItem
 
-    Private components As System.ComponentModel.IContainer
-
     ''' <summary>
     ''' Builds the main window: ribbon (Bestand, Start, Beeld) with its status bar, the navigation
     ''' bar with the four trees on the left of the split container, the popup menus and the print
     ''' preview control. The right panel holds the screen that is shown.
     ''' </summary>
     Private Sub InitializeComponent()
-        Me.components = New System.ComponentModel.Container()
         Me.Form1_Fill_Panel = New DevExpress.XtraEditors.PanelControl()
         Me.NavBarControl1 = New DevExpress.XtraNavBar.NavBarControl()
         Me.grpStamgegevens = New DevExpress.XtraNavBar.NavBarGroup()
@@ -100,7 +97,7 @@ Partial Class frmMain
         Me.BarButtonItem6 = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem18 = New DevExpress.XtraBars.BarButtonItem()
         Me.mnubtnNieuw = New DevExpress.XtraBars.BarButtonItem()
-        Me.mnuNieuw = New DevExpress.XtraBars.PopupMenu(Me.components)
+        Me.mnuNieuw = New DevExpress.XtraBars.PopupMenu()
         Me.btnNieuwKlant = New DevExpress.XtraBars.BarButtonItem()
         Me.btnNieuwAccommodatie = New DevExpress.XtraBars.BarButtonItem()
         Me.btnNieuwReservering = New DevExpress.XtraBars.BarButtonItem()
@@ -132,7 +129,7 @@ Partial Class frmMain
         Me.btnAccommodatieKenmerken = New DevExpress.XtraBars.BarButtonItem()
         Me.btnOnlineInstellingen = New DevExpress.XtraBars.BarButtonItem()
         Me.btnSyncSnelStart = New DevExpress.XtraBars.BarButtonItem()
-        Me.PopupMenu1 = New DevExpress.XtraBars.PopupMenu(Me.components)
+        Me.PopupMenu1 = New DevExpress.XtraBars.PopupMenu()
         Me.btnNieuweMap = New DevExpress.XtraBars.BarButtonItem()
         Me.btnVerwijderMap = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem8 = New DevExpress.XtraBars.BarButtonItem()
@@ -142,13 +139,13 @@ Partial Class frmMain
         Me.BarStaticItem2 = New DevExpress.XtraBars.BarStaticItem()
         Me.BarButtonItem10 = New DevExpress.XtraBars.BarButtonItem()
         Me.btnSyncExact = New DevExpress.XtraBars.BarButtonItem()
-        Me.mnuSnelStart = New DevExpress.XtraBars.PopupMenu(Me.components)
+        Me.mnuSnelStart = New DevExpress.XtraBars.PopupMenu()
         Me.BarButtonItem11 = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem12 = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem13 = New DevExpress.XtraBars.BarButtonItem()
         Me.btnEmailInstellingen = New DevExpress.XtraBars.BarButtonItem()
-        Me.AlertControl1 = New DevExpress.XtraBars.Alerter.AlertControl(Me.components)
-        Me.mnuWeb = New DevExpress.XtraBars.PopupMenu(Me.components)
+        Me.AlertControl1 = New DevExpress.XtraBars.Alerter.AlertControl()
+        Me.mnuWeb = New DevExpress.XtraBars.PopupMenu()
         Me.BarButtonItem15 = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem16 = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem17 = New DevExpress.XtraBars.BarButtonItem()
@@ -182,7 +179,7 @@ Partial Class frmMain
         Me.RepositoryItemImageEdit2 = New DevExpress.XtraEditors.Repository.RepositoryItemImageEdit()
         Me.PrintControl1 = New DevExpress.XtraPrinting.Control.PrintControl()
         Me.PrintPreviewBarItem1 = New DevExpress.XtraPrinting.Preview.PrintPreviewBarItem()
-        Me.PrintRibbonController1 = New DevExpress.XtraPrinting.Preview.PrintRibbonController(Me.components)
+        Me.PrintRibbonController1 = New DevExpress.XtraPrinting.Preview.PrintRibbonController()
         Me.PrintPreviewStaticItem1 = New DevExpress.XtraPrinting.Preview.PrintPreviewStaticItem()
         Me.BarStaticItem3 = New DevExpress.XtraBars.BarStaticItem()
         Me.ProgressBarEditItem1 = New DevExpress.XtraPrinting.Preview.ProgressBarEditItem()
@@ -215,7 +212,7 @@ Partial Class frmMain
         Me.btnRapportKopierenNaar = New DevExpress.XtraBars.BarButtonItem()
         Me.btnVerwijderRapport = New DevExpress.XtraBars.BarButtonItem()
         Me.btnWijzigenRapport = New DevExpress.XtraBars.BarButtonItem()
-        Me.PopupMenuReports = New DevExpress.XtraBars.PopupMenu(Me.components)
+        Me.PopupMenuReports = New DevExpress.XtraBars.PopupMenu()
         Me.cmbDatabases = New DevExpress.XtraBars.BarEditItem()
         Me.RepositoryItemComboBox1 = New DevExpress.XtraEditors.Repository.RepositoryItemComboBox()
         Me.btnPrijs = New DevExpress.XtraBars.BarButtonItem()
@@ -253,7 +250,7 @@ Partial Class frmMain
         Me.btnSmartHotel = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem27 = New DevExpress.XtraBars.BarButtonItem()
         Me.BarButtonItem28 = New DevExpress.XtraBars.BarButtonItem()
-        Me.PopupMenu3 = New DevExpress.XtraBars.PopupMenu(Me.components)
+        Me.PopupMenu3 = New DevExpress.XtraBars.PopupMenu()
         Me.btnSmarthotelBeschikbaarheid = New DevExpress.XtraBars.BarButtonItem()
         Me.btnChannelLog = New DevExpress.XtraBars.BarButtonItem()
         Me.btnSmarthotelPrijzenBijwerken = New DevExpress.XtraBars.BarButtonItem()
@@ -282,9 +279,9 @@ Partial Class frmMain
         Me.SkinPaletteRibbonGalleryBarItem1 = New DevExpress.XtraBars.SkinPaletteRibbonGalleryBarItem()
         Me.btnPrullenbak = New DevExpress.XtraBars.BarButtonItem()
         Me.btnBookingCom = New DevExpress.XtraBars.BarButtonItem()
-        Me.ImagesReserveringen = New DevExpress.Utils.DPIAwareImageCollection(Me.components)
-        Me.ImagesReports = New DevExpress.Utils.DPIAwareImageCollection(Me.components)
-        Me.ImagesStamgegevens = New DevExpress.Utils.DPIAwareImageCollection(Me.components)
+        Me.ImagesReserveringen = New DevExpress.Utils.DPIAwareImageCollection()
+        Me.ImagesReports = New DevExpress.Utils.DPIAwareImageCollection()
+        Me.ImagesStamgegevens = New DevExpress.Utils.DPIAwareImageCollection()
         Me.BarSubItem4 = New DevExpress.XtraBars.BarSubItem()
         Me.grpAnalyse = New DevExpress.XtraNavBar.NavBarGroup()
         Me.reserveringenItem = New DevExpress.XtraNavBar.NavBarItem()
@@ -302,7 +299,7 @@ Partial Class frmMain
         Me.ProgressBarEditItem1.Edit = Me.RepositoryItemProgressBar1
         Me.ZoomTrackBarEditItem1.Edit = Me.RepositoryItemZoomTrackBar1
         Me.RibbonControl1.Pages.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPage() {Me.pgBestand, Me.RibbonPage1, Me.RibbonPage3})
-        Me.pgBestand.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.grpDatabase, Me.RibbonPageGroup5, Me.RibbonPageGroup6, Me.grpSync})
+        Me.pgBestand.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.grpDatabase, Me.RibbonPageGroup6, Me.grpSync})
         Me.RibbonPage1.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.grpItem, Me.grpNavigatie, Me.RibbonPageGroup4})
         Me.RibbonPage3.Groups.AddRange(New DevExpress.XtraBars.Ribbon.RibbonPageGroup() {Me.grpNavigatieVenster, Me.grpStijl})
         Me.grpDatabase.ItemLinks.Add(Me.cmbDatabases)
@@ -356,8 +353,6 @@ Partial Class frmMain
         Me.grpStijl.ItemLinks.Add(Me.SkinRibbonGalleryBarItem1)
         Me.grpStijl.ItemLinks.Add(Me.SkinPaletteRibbonGalleryBarItem1)
         Me.grpStijl.ItemLinks.Add(Me.BarWorkspaceMenuItem1)
-        Me.grpStijl.ItemLinks.Add(Me.BarButtonItem7)
-        Me.grpStijl.ItemLinks.Add(Me.BarButtonItem14)
         Me.mnuRapporten.AddItems(New DevExpress.XtraBars.BarItem() {Me.mnuKlanten, Me.mnuReserveringen, Me.mnuFacturen, Me.BarSubItem3})
         Me.mnuKlanten.AddItems(New DevExpress.XtraBars.BarItem() {Me.mnuAdressenlijst, Me.BarButtonItem2, Me.btnAanwezigheidslijst, Me.BarButtonItem20})
         Me.mnuReserveringen.AddItems(New DevExpress.XtraBars.BarItem() {Me.mnuAlleReserveringen, Me.mnuOpenstaandeReserveringen, Me.mnuOpenstaandMetBetaling, Me.mnuOpenstaandZonderBetaling, Me.mnuNietGefactureerdeReserveringen})
@@ -489,10 +484,17 @@ Partial Class frmMain
         Me.Controls.Add(Me.RibbonControl1)
         Me.Ribbon = Me.RibbonControl1
         Me.StatusBar = Me.RibbonStatusBar1
+        InitializeComponentMain()
         Me.ClientSize = New System.Drawing.Size(1280, 800)
         Me.Name = "frmMain"
         Me.Text = "Garrofen"
         Me.ResumeLayout(False)
+    End Sub
+
+    ''' <summary>
+    ''' Builds the controls that frmMain.vb declares; that part of the form implements it.
+    ''' </summary>
+    Partial Private Sub InitializeComponentMain()
     End Sub
 
 End Class
