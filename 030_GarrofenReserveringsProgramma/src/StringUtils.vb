@@ -96,7 +96,8 @@ Public Class StringUtils
     End Function
 
     ''' <summary>
-    ''' Weighted check: digits get weights 9, 8, 7, and so on, and the sum must divide by 11.
+    ''' Weighted check: digits get weights from the length down to 1 (9, 8, 7... for nine digits),
+    ''' and the sum must divide by 11; a leading zero thus changes nothing.
     ''' "123456789" sums to 165 = 11 x 15, so it passes.
     ''' </summary>
     Public Shared Function ElfProef(ByVal banknummer As String) As Boolean
@@ -106,7 +107,7 @@ Public Class StringUtils
             Return True
         End If
         Dim result As Boolean = True
-        Dim factor As Integer = 9
+        Dim factor As Integer = banknummer.Length
         Dim sum As Integer = 0
         Dim nineDigits As Boolean = banknummer.Length = 9
         Dim tenDigits As Boolean = banknummer.Length = 10 AndAlso Integer.TryParse(banknummer, 0)

@@ -155,7 +155,7 @@ Namespace Controllers
 
                     ' Blocks the calling thread until the platform update finishes; a failure here
                     ' comes after the commit has already stored the data.
-                    AsyncHelpers.RunSync(Async Function() Await _updateChannels.UpdateFeature({Data.Models.Channel.GarrofenPlatform}, varKenmerk.ID))
+                    AsyncHelpers.RunSync(Function() _updateChannels.UpdateFeature({Data.Models.Channel.GarrofenPlatform}, varKenmerk.ID))
 
                 End If
 

@@ -141,7 +141,7 @@ Namespace Controllers
 
       Using unitOfWork As New Garrofen.Data.UnitOfWork(DatabaseController.ConnectionStringEF)
 
-        Dim kandtj = unitOfWork.Klant.IncludeOptimizedByPath("Taal1", "Land1").FirstOrDefault(Function(x) x.ID = id)
+        Dim kandtj = unitOfWork.Klant.IncludeOptimizedByPath("Taal1").IncludeOptimizedByPath("Land1").FirstOrDefault(Function(x) x.ID = id)
 
 
         Return kandtj

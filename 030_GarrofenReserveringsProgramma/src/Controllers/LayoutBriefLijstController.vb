@@ -78,9 +78,9 @@ Namespace Controllers
         End Function
 
         Public Overloads Sub Notify(ByVal item As LayoutBrief, ByVal action As CrudActie)
-            ' A null item with Default drops the cache, so the next FetchAll reloads from the
+            ' A null item with None drops the cache, so the next FetchAll reloads from the
             ' database.
-            If item Is Nothing AndAlso action = CrudActie.[Default] Then
+            If item Is Nothing AndAlso action = CrudActie.None Then
                 varCache = Nothing
             Else
                 Dim itemFound As Boolean = False

@@ -50,7 +50,7 @@ Namespace Controllers
             SyncLock varLock
                 If varCache Is Nothing Then
                     Using varDB = New UnitOfWork(DatabaseController.ConnectionStringEF)
-                        Dim varTempCache = varDB.Prijs.FindAll.Where(Function(g) (g.IsDeleted = Nothing)).Select(Function(g) g).ToList
+                        Dim varTempCache = varDB.Prijs.FindAll.Where(Function(g) (g.IsDeleted Is Nothing)).Select(Function(g) g).ToList
                         varCache = New BindingList(Of Prijs)(varTempCache)
                     End Using
                 End If
@@ -113,7 +113,7 @@ Namespace Controllers
             Using varDB = New UnitOfWork(DatabaseController.ConnectionStringEF)
                 ' Reads the database directly, not the cache, so results can differ from FetchAll
                 ' until Notify refreshes it.
-                varIDs = varDB.Prijs.FindAll.Where(Function(g) (g.IsDeleted = Nothing)).Select(Function(g) g.ID).ToArray
+                varIDs = varDB.Prijs.FindAll.Where(Function(g) (g.IsDeleted Is Nothing)).Select(Function(g) g.ID).ToArray
             End Using
             Return varIDs
         End Function

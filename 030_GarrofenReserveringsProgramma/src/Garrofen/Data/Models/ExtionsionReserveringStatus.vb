@@ -27,6 +27,7 @@ Public Module ExtionsionReserveringStatus
     ''' <summary>
     ''' Vangt de string voor de enums.
     ''' </summary>
+    <System.Runtime.CompilerServices.Extension>
     Public Function ToEnumString(ByVal status As ReserveringStatus) As String
         Select Case status
             Case ReserveringStatus.Reservering
@@ -56,7 +57,7 @@ Public Module ExtionsionReserveringStatus
                 Return _EindAfrekeningString
             Case ReserveringStatus.Creditering
                 Return _CrediteringString
-            Case ReserveringStatus.Gecrediteerd
+            Case ReserveringStatus.GecrediteerdeFactuur
                 Return _GecrediteerdString
             Case ReserveringStatus.Deelfactuur
                 Return _DeelfactuurString
