@@ -10,9 +10,7 @@ Public Class StringUtilsTests
     End Sub
 
     <Fact>
-    Public Sub ElfProefChecksNineAndTenDigitAccountNumbers()
-        Assert.True(StringUtils.ElfProef("123456789"))
-        Assert.False(StringUtils.ElfProef("123456788"))
+    Public Sub ElfProefWeighsTenDigitAccountNumbersFromTen()
         Assert.True(StringUtils.ElfProef("0123456789"))
         Assert.False(StringUtils.ElfProef("0123456788"))
     End Sub

@@ -9,6 +9,7 @@ Namespace Controllers
     ''' </summary>
     Public Interface IReserveringBeheerController
         Inherits IModel
+        Function AddAccommodatie(accommodatieId As Integer, kostenregelsToevoegen As Boolean, Optional kostenVanaf As Date? = Nothing, Optional kostenTotEnMet As Date? = Nothing, Optional shouldUpdateReizigers As Boolean = False) As Integer
         Sub AddArrangment(arrangmentAccommodatie As ArrangementAccommodatie)
         Function AddBetaling() As Integer
         Function AddNormalCreditCardStartPayment(paymentId As String, reservationId As Integer, amount As Decimal, token As String, confirm3DSecureUrl As String) As Data.Models.ReserveringPaymentStatus
@@ -24,9 +25,13 @@ Namespace Controllers
         Function BepaalAccommodatiePrijs(regel As Garrofen.Data.Models.ReserveringRegel, accommodatie As Garrofen.Data.Models.Accommodatie, aankomstdatum As Date, vertrekdatum As Date, acties As List(Of Garrofen.Data.Models.Actie), kortingen As List(Of Garrofen.Data.Models.Actie), possibleRateplans As List(Of Garrofen.Data.Models.Rateplan), chosenRateplan As Garrofen.Data.Models.Rateplan, chosenArrangement As Garrofen.Data.Models.Arrangement) As Garrofen.Data.Models.PrijsStatus
         Sub BepaalInstellingenVolgensEersteAccommodatie()
         Sub Bereken()
+        Sub BerekenBetaaldatums()
         Property BerekenGeblokkeerdeAccommodaties As Boolean
         Sub BerekenInExBtw(mvrRegel As ReserveringRegel)
         Sub BtwTarievenCorrigeren()
+        Function CalculateCancellation(recalculate As Boolean, percentageAnnuleren As Decimal) As CancellationPreview
+        Function CalculateCancellationLine(cancellation As CancellationPreview, index As Integer, percentageAnnuleren As Decimal) As CancellationPreview
+        Property CanChangeDownloadStatus As Boolean
         Function CanCombineArrangement(ByVal checkedItems As List(Of ArrangementAccommodatie), ByVal arrangementToAdd As ArrangementAccommodatie) As Boolean
         Sub Cancel()
         Sub ClearCreditCard()
@@ -37,10 +42,13 @@ Namespace Controllers
         Sub CreateOrderReservering(reserveringId As Integer)
         Sub CreateOrderReservering(reserveringId As Integer, lines As List(Of ReserveringRegel))
         Sub Delete()
+        Function DeleteAsync() As Task
+        Property DisableAddEmptyRegel As Boolean
         Property DisableBereken As Boolean
         Property DisableBerekenKostenInHuur As Boolean
         Property DisableBerekenRegel As Boolean
         Property DisableChannelsForDelete As Boolean
+        Property DisableNotify() As Boolean
         Function EigenaarMagBoeken() As String
         Function GetAccommodatiesInReservering() As System.Collections.Generic.List(Of Accommodatie)
         Function GetAccommodatiesInReserveringForExtraKosten() As System.Collections.Generic.List(Of Accommodatie)
@@ -64,13 +72,17 @@ Namespace Controllers
         Sub MaakLaatsteStatusOngedaan(oudeStatus As Integer)
         Sub MaakReservering()
         Function MeldingenVooropslaan() As String
+        Sub MoveToAccommodation(oldAccommodatieId As Integer, newAccommodatie As Integer, Optional aankomstdatum As Date? = Nothing, Optional vertrekdatum As Date? = Nothing, Optional kostenVanaf As Date? = Nothing, Optional kostenTotEnMet As Date? = Nothing)
         Property NeedsSave As Boolean
         Sub ReCalculateBetaald()
         Function Read(id As Integer) As ReserveringStatus
+        Function ReadAsync(id As Integer) As Task(Of ReserveringStatus)
         Function ReadByNumber(number As Integer) As ReserveringStatus
+        Sub RemoveAccommodatie(accommodatieId As Integer, Optional shouldUpdateReizigers As Boolean = False)
         Sub RemoveActie(indexregel As Integer, indexActie As Integer)
         Sub RemoveArrangment(arrangementAccommodatie As ArrangementAccommodatie)
         Sub RemoveBetaling(index As Integer)
+        Sub RemoveEmptyRegels()
         Sub RemoveInformationalLine(regelIndex As Integer)
         Sub RemoveReiziger(index As Integer)
         Sub RemoveReserveringRegel(regelIndex As Integer)
@@ -80,10 +92,15 @@ Namespace Controllers
         Sub SetOrderAccommodatie(accommodatieId As Integer)
         Sub SetReizigers(ByVal reizigers As List(Of ReserveringReiziger), Optional updateKostenRegels As Boolean = True)
         Function SetReservering(reservering As Reservering) As ReserveringStatus
+        Sub SortAndRenumberRegels()
         Function SplitLines(ids As List(Of Integer)) As List(Of ReserveringRegel)
         Sub SplitsAccommodatiePrijzen(ByVal regel As ReserveringRegel)
+        Sub SwapAccommodationsOfReservations(sourceReservationId As Integer, targetReservationId As Integer, sourceAccommodationId As Integer, targetAccommodationId As Integer)
+        Function TotalenHerberekenen(cancellation As CancellationPreview) As CancellationPreview
         Function Update(checkAction As UpdateCheckAction, strict As Boolean, ignoreHistory As Boolean, Optional ignoreFacturatie As Boolean = False) As (Reservering, Reservering)
         Function UpdateAsync(checkAction As UpdateCheckAction, strict As Boolean, ignoreHistory As Boolean, Optional ignoreFacturatie As Boolean = False) As Task(Of (Reservering, Reservering))
+        Function UpdateFromChannel(ByVal updateAction As UpdateCheckAction, Optional datumTijdWijzigen As Boolean = True) As (Reservering, Reservering)
+        Function UpdateFromChannelAsync(updateAction As UpdateCheckAction, Optional datumTijdWijzigen As Boolean = True) As Task(Of (Data.Models.Reservering, Data.Models.Reservering))
         Sub UpdateReizigers(Optional updateKostenRegels As Boolean = True)
         Function VertrekDatumMogelijk() As String
         Sub VerwijderStatus()
@@ -163,6 +180,12 @@ Namespace Controllers
         Sub WijzigTaal(languageId As Integer)
         Sub WijzigTermijn(ByVal regelIndex As Integer, ByVal termijn As Decimal?)
         Sub WijzigTermijnInternal(ByVal regelIndex As Integer, ByVal termijn As Decimal?)
+        Sub WijzigTouroperator(touroperator As Touroperator)
+        Sub WijzigTouroperator(touroperatorId As Integer?)
+        Sub WijzigTouroperatorProvisieBedrag(bedrag As Decimal?)
+        Sub WijzigTouroperatorProvisiePercentage(percentage As Decimal?)
+        Sub WijzigVertrekDatum(ByVal datum As Date)
+        Sub WijzigVertrekDatumMetTijd(ByVal datum As Date)
         Sub WijzigVervalDatum(datum As Date?)
         Sub WijzigVervalOptie(datum As Date?)
         Sub WijzigVlag(ByVal vlag As Integer?)

@@ -31,7 +31,7 @@ Namespace Controllers
         Inherits Observable(Of Reservering, ViewUpdateArgs)
         Implements IReserveringBeheerController
 
-        Public Sub WijzigTouroperator(touroperator As Touroperator)
+        Public Sub WijzigTouroperator(touroperator As Touroperator) Implements IReserveringBeheerController.WijzigTouroperator
             ' Re-entry guard: the recalculations and notifications below may call back into this
             ' method. The flag is reset in the Finally at the end, so an exception never leaves it
             ' set.
@@ -135,7 +135,7 @@ Namespace Controllers
         End Sub
 
         Public Sub SwapAccommodationsOfReservations(sourceReservationId As Integer, targetReservationId As Integer,
-                                                    sourceAccommodationId As Integer, targetAccommodationId As Integer)
+                                                    sourceAccommodationId As Integer, targetAccommodationId As Integer) Implements IReserveringBeheerController.SwapAccommodationsOfReservations
             Dim Verplaats As New List(Of Channel)
             Dim verplaatsVan = _UnitOfWork.Reservering.IncludeOptimizedByPath("ReserveringRegel").IncludeOptimizedByPath("ReserveringReiziger").FirstOrDefault(Function(r) r.ID = sourceReservationId)
             Dim verplaatsNaar = _UnitOfWork.Reservering.IncludeOptimizedByPath("ReserveringRegel").IncludeOptimizedByPath("ReserveringReiziger").FirstOrDefault(Function(r) r.ID = targetReservationId)
@@ -273,7 +273,7 @@ Namespace Controllers
             End If
         End Sub
 
-        Public Sub WijzigTouroperator(touroperatorId As Integer?)
+        Public Sub WijzigTouroperator(touroperatorId As Integer?) Implements IReserveringBeheerController.WijzigTouroperator
             If touroperatorId.HasValue Then
                 ' Loads prices, stock and costs up front, because WijzigTouroperator iterates the
                 ' operator's Costs. An unknown ID passes Nothing on.
@@ -297,7 +297,7 @@ Namespace Controllers
         ''' <summary>
         ''' Wijzig het touroperator percentage
         ''' </summary>
-        Public Sub WijzigTouroperatorProvisiePercentage(percentage As Decimal?)
+        Public Sub WijzigTouroperatorProvisiePercentage(percentage As Decimal?) Implements IReserveringBeheerController.WijzigTouroperatorProvisiePercentage
             ' A null percentage is stored as is before commission is recalculated.
             varReservering.TouroperatorProvisiePercentage = percentage
             BerekenTouroperatorProvisie(varReservering)
@@ -307,7 +307,7 @@ Namespace Controllers
         ''' <summary>
         ''' Wijzig het touroperator bedrag. Hier wordt het percantage op berekend.
         ''' </summary>
-        Public Sub WijzigTouroperatorProvisieBedrag(bedrag As Decimal?)
+        Public Sub WijzigTouroperatorProvisieBedrag(bedrag As Decimal?) Implements IReserveringBeheerController.WijzigTouroperatorProvisieBedrag
             Dim BasisVoorBerekenProvisie As Decimal = 0D
             'Zoek
             Dim ProvisieBerekenHuur As Boolean = GetInstellingen.ProvisieOpBasisVanExclusiefBedrag

@@ -12,7 +12,7 @@ Namespace Controllers
         Implements IReserveringBeheerController, IDisposable
 
 
-        Public Sub WijzigVertrekDatumMetTijd(ByVal datum As Date)
+        Public Sub WijzigVertrekDatumMetTijd(ByVal datum As Date) Implements IReserveringBeheerController.WijzigVertrekDatumMetTijd
             Dim vrtkdtm As Date = varReservering.Vertrekdatum
             ' Notifications are held back while the lines are rebuilt and the old setting is
             ' restored in Finally, so observers get the single Notify at the end, even when a step
@@ -43,7 +43,7 @@ Namespace Controllers
             End Try
         End Sub
 
-        Public Sub WijzigVertrekDatum(ByVal datum As Date)
+        Public Sub WijzigVertrekDatum(ByVal datum As Date) Implements IReserveringBeheerController.WijzigVertrekDatum
             Dim vrtkdtm As Date = varReservering.Vertrekdatum
             Dim op As Boolean = Me.DisableNotify
             Try

@@ -34,7 +34,7 @@ Namespace Controllers
             Return regel.PrijsExclusief
         End Function
 
-        Public Function TotalenHerberekenen(cancellation As CancellationPreview) As CancellationPreview
+        Public Function TotalenHerberekenen(cancellation As CancellationPreview) As CancellationPreview Implements IReserveringBeheerController.TotalenHerberekenen
             With cancellation
                 .CancellationAmount = cancellation.Lines.Sum(Function(l) l.CancellationAmount)
                 ' Example: original 500, paid 200 and cancellation amount -350 give a total of
@@ -60,7 +60,7 @@ Namespace Controllers
         ''' Recomputes one line after its tick changes. Totals are left alone, so call
         ''' TotalenHerberekenen afterwards. The index must exist in Lines.
         ''' </summary>
-        Public Function CalculateCancellationLine(cancellation As CancellationPreview, index As Integer, percentageAnnuleren As Decimal) As CancellationPreview
+        Public Function CalculateCancellationLine(cancellation As CancellationPreview, index As Integer, percentageAnnuleren As Decimal) As CancellationPreview Implements IReserveringBeheerController.CalculateCancellationLine
             Dim lijn = cancellation.Lines(index)
             If lijn.CancelLine Then
                 'Regel wordt geannuleerd
@@ -91,7 +91,7 @@ Namespace Controllers
             Return cancellation
         End Function
 
-        Public Function CalculateCancellation(recalculate As Boolean, percentageAnnuleren As Decimal) As CancellationPreview
+        Public Function CalculateCancellation(recalculate As Boolean, percentageAnnuleren As Decimal) As CancellationPreview Implements IReserveringBeheerController.CalculateCancellation
             Dim cancellation = New CancellationPreview
             Dim te_annuleren_reservering = Reservering
 

@@ -16,7 +16,7 @@ Namespace Controllers
         ''' Herbereken Aanbetalingsddatum, Betaaldatum en Vervaldatum
         ''' </summary>
         ''' <remarks></remarks>
-        Public Sub BerekenBetaaldatums()
+        Public Sub BerekenBetaaldatums() Implements IReserveringBeheerController.BerekenBetaaldatums
             ' When calculation is disabled, all stored dates stay as they are.
             If DisableBereken Then Return
             Dim periode, voorNaPeriode As Integer

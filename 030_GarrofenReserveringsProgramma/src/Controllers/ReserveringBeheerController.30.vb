@@ -18,7 +18,7 @@ Namespace Controllers
 
 #Region "public Functions"
 
-        Public Sub RemoveEmptyRegels()
+        Public Sub RemoveEmptyRegels() Implements IReserveringBeheerController.RemoveEmptyRegels
 
 
             Try
@@ -161,7 +161,7 @@ Namespace Controllers
         Public Event BeforeReserveringOpslaan As EventHandler(Of BeforeOpslaanEventArgs)
 
 
-        Public Function UpdateFromChannel(ByVal updateAction As UpdateCheckAction, Optional datumTijdWijzigen As Boolean = True) As (Reservering, Reservering)
+        Public Function UpdateFromChannel(ByVal updateAction As UpdateCheckAction, Optional datumTijdWijzigen As Boolean = True) As (Reservering, Reservering) Implements IReserveringBeheerController.UpdateFromChannel
 
             ' Set before Update so that call already sees it.
             Me.skipExtraKostenCheck = True
@@ -194,7 +194,7 @@ Namespace Controllers
 
 #End Region
 
-        Public Overrides Property DisableNotify() As Boolean
+        Public Overrides Property DisableNotify() As Boolean Implements IReserveringBeheerController.DisableNotify
             Get
                 Return MyBase.DisableNotify
             End Get

@@ -44,7 +44,7 @@ Partial Public Class ReserveringBeheerController
 
 #End Region
 
-    Public Async Function ReadAsync(id As Integer) As Task(Of ReserveringStatus)
+    Public Async Function ReadAsync(id As Integer) As Task(Of ReserveringStatus) Implements IReserveringBeheerController.ReadAsync
         ' Checked here too, so ID 0 returns Nothing without reaching SetReservering.
         If id = 0 Then
             Return Nothing

@@ -60,7 +60,7 @@ Namespace Controllers
         End Function
 #End Region
 
-        Public Async Function UpdateFromChannelAsync(updateAction As UpdateCheckAction, Optional datumTijdWijzigen As Boolean = True) As Task(Of (Data.Models.Reservering, Data.Models.Reservering))
+        Public Async Function UpdateFromChannelAsync(updateAction As UpdateCheckAction, Optional datumTijdWijzigen As Boolean = True) As Task(Of (Data.Models.Reservering, Data.Models.Reservering)) Implements IReserveringBeheerController.UpdateFromChannelAsync
             ' Set before UpdateAsync so that channel updates skip the extra-cost check.
             skipExtraKostenCheck = True
             Return Await UpdateAsync(updateAction, False, datumTijdWijzigen, True)

@@ -18,7 +18,7 @@ Namespace Controllers
         Implements IReserveringBeheerController, IDisposable
 
 
-        Public Async Function DeleteAsync() As Task
+        Public Async Function DeleteAsync() As Task Implements IReserveringBeheerController.DeleteAsync
 
             Dim reden As String = String.Empty
 

@@ -97,7 +97,7 @@ Partial Public Class ReserveringBeheerController
         Notify(varReservering, New ViewUpdateArgs(True, CrudActie.None, "MatchExtraKostenRegels()", ""))
 
     End Sub
-    Public Sub SortAndRenumberRegels()
+    Public Sub SortAndRenumberRegels() Implements IReserveringBeheerController.SortAndRenumberRegels
 
         varReservering.ReserveringRegel.Sort(Function(r1, r2)
 

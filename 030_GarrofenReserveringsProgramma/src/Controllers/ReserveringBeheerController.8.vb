@@ -17,7 +17,7 @@ Namespace Controllers
         ''' date follows the arrival date when BepaalFactuurDatum is 1 and the departure date when
         ''' it is 2, and only if an invoice date is already set.
         ''' </summary>
-        Public Sub MoveToAccommodation(oldAccommodatieId As Integer, newAccommodatie As Integer, Optional aankomstdatum As Date? = Nothing, Optional vertrekdatum As Date? = Nothing, Optional kostenVanaf As Date? = Nothing, Optional kostenTotEnMet As Date? = Nothing)
+        Public Sub MoveToAccommodation(oldAccommodatieId As Integer, newAccommodatie As Integer, Optional aankomstdatum As Date? = Nothing, Optional vertrekdatum As Date? = Nothing, Optional kostenVanaf As Date? = Nothing, Optional kostenTotEnMet As Date? = Nothing) Implements IReserveringBeheerController.MoveToAccommodation
             ' Empty lines are removed first, and adding them stays blocked until the Finally, so
             ' the line loops below see no empty line appear while they run.
             RemoveEmptyRegels()
@@ -164,7 +164,7 @@ Namespace Controllers
         ''' Only the first line with this accommodation is removed. Automatic cost lines are
         ''' refreshed even when no line matched.
         ''' </summary>
-        Public Sub RemoveAccommodatie(accommodatieId As Integer, Optional shouldUpdateReizigers As Boolean = False)
+        Public Sub RemoveAccommodatie(accommodatieId As Integer, Optional shouldUpdateReizigers As Boolean = False) Implements IReserveringBeheerController.RemoveAccommodatie
             For i = 0 To varReservering.ReserveringRegel.Count - 1
                 If accommodatieId = varReservering.ReserveringRegel(i).Accommodatie Then
                     RemoveReserveringRegel(i)
@@ -185,7 +185,7 @@ Namespace Controllers
         ''' Appends an accommodation line and returns its index. Regelnummer is renumbered from 0 in
         ''' list order, so the numbers always match the positions.
         ''' </summary>
-        Public Function AddAccommodatie(accommodatieId As Integer, kostenregelsToevoegen As Boolean, Optional kostenVanaf As Date? = Nothing, Optional kostenTotEnMet As Date? = Nothing, Optional shouldUpdateReizigers As Boolean = False) As Integer
+        Public Function AddAccommodatie(accommodatieId As Integer, kostenregelsToevoegen As Boolean, Optional kostenVanaf As Date? = Nothing, Optional kostenTotEnMet As Date? = Nothing, Optional shouldUpdateReizigers As Boolean = False) As Integer Implements IReserveringBeheerController.AddAccommodatie
             Dim nieuweRegel As ReserveringRegel = New ReserveringRegel()
             varReservering.ReserveringRegel.Add(nieuweRegel)
             nieuweRegel.Accommodatie = accommodatieId
@@ -243,7 +243,7 @@ Namespace Controllers
         End Function
 
 
-        Public Property DisableAddEmptyRegel As Boolean
+        Public Property DisableAddEmptyRegel As Boolean Implements IReserveringBeheerController.DisableAddEmptyRegel
             Get
                 Return _DisableAddEmptyRegel
             End Get

@@ -21,7 +21,7 @@ Namespace Controllers
 
         Public Event AfterBereken As EventHandler
 
-        Public Property CanChangeDownloadStatus As Boolean = False
+        Public Property CanChangeDownloadStatus As Boolean = False Implements IReserveringBeheerController.CanChangeDownloadStatus
         Private ReadOnly _bookkeepingConroller As IBookkeepingController
 #Region "Properties"
         Private ReadOnly _settingsController As ISettingsController

@@ -8,7 +8,7 @@ Public Class Status
     Private varImportStatus As ImportStatus
     Private varReden As String
 
-    Public Sub New(importStatus As ImportStatus, reden As String)
+    Public Sub New(importStatus As ImportStatus, Optional reden As String = "")
         Me.varImportStatus = importStatus
         Me.varReden = reden
     End Sub
