@@ -15,8 +15,8 @@ fi
 bash stubs/SqlServer/mariadb.sh
 export MONO_IOMAP=all
 dotnet build Garrofen.sln -nologo -v:q
-# the tests' database starts fresh each run (README "SQL Server stand-in")
-mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe --fresh garrofen_test garrofen_services garrofen
+# databases of the program and the tests, made anew when the model changed (README "SQL Server stand-in")
+mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe garrofen_test garrofen_services garrofen
 out=$(mktemp)
 set +e
 dotnet test Garrofen.sln --no-build -nologo 2>&1 | tee "$out"

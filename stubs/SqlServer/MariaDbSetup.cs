@@ -12,7 +12,7 @@ namespace SqlServerStandIn
 {
     /// <summary>
     /// Sets the stand-in databases up. As a program: SqlServer.StandIn.exe [--fresh NAME] NAME... creates each named database
-    /// when it is missing (--fresh: drops it first): a name ending in "_services" from GarrofenServicesContext's model, any other
+    /// when it is missing or made from an older model (--fresh: always anew): a name ending in "_services" from GarrofenServicesContext's model, any other
     /// from GarrofenContext's with the views, triggers and seed rows the program needs.
     /// </summary>
     public static class MariaDbSetup
@@ -22,13 +22,20 @@ namespace SqlServerStandIn
             return "Data Source=127.0.0.1," + MariaDbConnectionFactory.DefaultPort + ";Initial Catalog=" + database + ";User ID=garrofen;Password=garrofen";
         }
 
-        /// <summary>Creates the database from the context's model unless it exists; true when it was created.</summary>
+        /// <summary>Creates the database from the context's model unless it exists with that model (EF keeps the model it was
+        /// created from); one made from an older model is dropped first. True when it was created.</summary>
         static bool Create(DbContext context, bool fresh)
         {
             using (context)
             {
-                if (fresh) context.Database.Delete();
-                else if (context.Database.Exists()) return false;
+                if (context.Database.Exists())
+                {
+                    bool same;
+                    try { same = !fresh && context.Database.CompatibleWithModel(true); }
+                    catch (NotSupportedException) { same = false; } // no model stored: not made by this setup
+                    if (same) return false;
+                    context.Database.Delete();
+                }
                 context.Database.Create();
                 return true;
             }
