@@ -17,7 +17,7 @@ fi
 setsid mariadbd "${opts[@]}" --bind-address=127.0.0.1 --port=3307 --socket="$sock" --pid-file="$dir/mariadbd.pid" \
   --log-error="$dir/error.log" --old-mode=NO_NULL_COLLATION_IDS --skip-name-resolve \
   --character-set-server=utf8mb4 --collation-server=utf8mb4_general_ci </dev/null >/dev/null 2>&1 &
-for _ in $(seq 60); do ping && break; sleep 0.5; done
+for _ in $(seq 120); do ping && break; sleep 0.5; done
 ping || { tail -n 20 "$dir/error.log" >&2; exit 1; }
 mariadb --no-defaults --socket="$sock" -uroot <<'SQL'
 CREATE USER IF NOT EXISTS 'garrofen'@'127.0.0.1' IDENTIFIED BY 'garrofen';
