@@ -87,7 +87,8 @@ namespace DevExpress.XtraBars
             }
         }
 
-        public BarManager GetController() { return this; }
-        public int GetNewItemId() { return MaxItemId++; }
+        /// Closes the open popup menus of this manager.
+        public void CloseMenus() { foreach (var m in PopupMenu.Open.ToArray()) if (m.Manager == this) m.HidePopup(); }
+
     }
 }

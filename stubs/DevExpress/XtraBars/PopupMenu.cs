@@ -10,6 +10,8 @@ namespace DevExpress.XtraBars
     public class PopupMenu : Component, ISupportInitialize, DevExpress.Utils.Menu.IDXDropDownControl
     {
         ContextMenuStrip strip;
+        static readonly System.Collections.Generic.List<PopupMenu> open = new System.Collections.Generic.List<PopupMenu>();
+        internal static System.Collections.Generic.List<PopupMenu> Open { get { return open; } }
         public PopupMenu() { ItemLinks = new BarItemLinkCollection(this); LinksPersistInfo = new LinksInfo(ItemLinks); }
         public PopupMenu(IContainer container) : this() { container?.Add(this); }
         public PopupMenu(BarManager manager) : this() { Manager = manager; }
@@ -54,7 +56,8 @@ namespace DevExpress.XtraBars
             strip = new ContextMenuStrip();
             if (ShowCaption && !string.IsNullOrEmpty(MenuCaption)) { strip.Items.Add(new ToolStripLabel(MenuCaption) { Font = new Font(strip.Font, FontStyle.Bold) }); strip.Items.Add(new ToolStripSeparator()); }
             FillMenu(strip.Items);
-            strip.Closed += (s, e) => CloseUp?.Invoke(this, EventArgs.Empty);
+            open.Add(this);
+            strip.Closed += (s, e) => { open.Remove(this); CloseUp?.Invoke(this, EventArgs.Empty); };
             strip.Show(screenPoint);
         }
 

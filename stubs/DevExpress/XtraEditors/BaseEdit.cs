@@ -77,6 +77,7 @@ namespace DevExpress.XtraEditors
             }
         }
 
+        public bool ReadOnly { get { return properties.ReadOnly; } set { properties.ReadOnly = value; } }
         public object OldEditValue { get; private set; }
         public bool IsModified { get; set; }
         public virtual bool IsEditorActive { get { return ContainsFocus; } }

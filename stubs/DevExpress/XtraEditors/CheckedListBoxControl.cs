@@ -29,6 +29,7 @@ namespace DevExpress.XtraEditors
         public bool CheckOnClick { get { return Box.CheckOnClick; } set { Box.CheckOnClick = value; } }
         public string CheckMember { get; set; } = "";
         public bool ReadOnly { get; set; }
+        public bool IncrementalSearch { get; set; }
         public CheckMode CheckMode { get; set; }
         public System.Collections.Generic.List<DevExpress.XtraEditors.TableLayout.ItemTemplateBase> Templates { get; } = new System.Collections.Generic.List<DevExpress.XtraEditors.TableLayout.ItemTemplateBase>();
         public CheckStyles CheckStyle { get; set; }

@@ -8,6 +8,8 @@ namespace DevExpress.XtraLayout
         public LayoutControlGroup() { Items = new LayoutGroupItemCollection(this); }
         public LayoutGroupItemCollection Items { get; private set; }
         public bool GroupBordersVisible { get; set; } = true;
+        public GroupElementLocation HeaderButtonsLocation { get; set; }
+        public OptionsItemText OptionsItemText { get; } = new OptionsItemText();
         public DefaultBoolean EnableIndentsWithoutBorders { get; set; }
         public LayoutMode LayoutMode { get; set; }
         public bool ExpandButtonVisible { get; set; }

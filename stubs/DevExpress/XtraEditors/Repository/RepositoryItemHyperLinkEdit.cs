@@ -5,6 +5,7 @@ namespace DevExpress.XtraEditors.Repository
     public class RepositoryItemHyperLinkEdit : RepositoryItemButtonEdit
     {
         public string Caption { get; set; }
+        public System.Drawing.Image Image { get; set; }
         public bool SingleClick { get; set; }
         public System.Drawing.Color LinkColor { get; set; }
         public event OpenLinkEventHandler OpenLink;
