@@ -39,6 +39,7 @@ namespace DevExpress.XtraEditors
         public string DisplayMember { get; set; } = "";
         public int ItemHeight { get { return List.ItemHeight; } set { if (value > 0) List.ItemHeight = value; } }
         public bool HotTrackItems { get; set; }
+        public DevExpress.Utils.DefaultBoolean ShowToolTipForTrimmedText { get; set; }
         public bool MultiColumn { get { return List.MultiColumn; } set { List.MultiColumn = value; } }
         public SelectionMode SelectionMode { get { return List.SelectionMode; } set { List.SelectionMode = value; } }
         public SortOrder SortOrder { get; set; }
