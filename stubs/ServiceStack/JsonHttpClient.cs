@@ -37,11 +37,14 @@ namespace ServiceStack
         public Task<T> PostAsync<T>(IReturn<T> requestDto) => SendAsync<T>("POST", requestDto);
         public Task<T> PostAsync<T>(string relativeOrAbsoluteUrl, object request) => SendAsync<T>("POST", relativeOrAbsoluteUrl, request);
         public Task PostAsync(IReturnVoid requestDto) => SendAsync<string>("POST", requestDto);
+        public Task<T> PostAsync<T>(object requestDto) => SendAsync<T>("POST", requestDto);
         public Task<T> PutAsync<T>(IReturn<T> requestDto) => SendAsync<T>("PUT", requestDto);
         public Task<T> PutAsync<T>(string relativeOrAbsoluteUrl, object request) => SendAsync<T>("PUT", relativeOrAbsoluteUrl, request);
         public Task PutAsync(IReturnVoid requestDto) => SendAsync<string>("PUT", requestDto);
+        public Task<T> PutAsync<T>(object requestDto) => SendAsync<T>("PUT", requestDto);
         public Task<T> DeleteAsync<T>(IReturn<T> requestDto) => SendAsync<T>("DELETE", requestDto);
         public Task<T> DeleteAsync<T>(string relativeOrAbsoluteUrl) => SendAsync<T>("DELETE", relativeOrAbsoluteUrl, null);
+        public Task<T> DeleteAsync<T>(object requestDto) => SendAsync<T>("DELETE", requestDto);
         public Task<T> CustomMethodAsync<T>(string httpVerb, string relativeOrAbsoluteUrl, object request, CancellationToken token = default(CancellationToken))
             => SendAsync<T>(httpVerb, relativeOrAbsoluteUrl, request, token);
 
