@@ -1,6 +1,6 @@
 Partial Public Class BoekingstandReport
     Inherits GarrofenReport
-    Implements Garrofen.Models.Interfaces.ISetReportParameters
+    Implements ISetReportParameters
 
     <System.Diagnostics.DebuggerStepThrough()>
     Private Sub InitializeComponentPart5()

@@ -14,35 +14,6 @@ Partial Public Class HuurstandReport
     Inherits GarrofenReport
     Implements ISetReportParameters
 
-    Friend WithEvents XrTableCell158 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell159 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell160 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell161 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell162 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell163 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell164 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell165 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell166 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell167 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell168 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell182 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell196 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableRow15 As DevExpress.XtraReports.UI.XRTableRow
-    Friend WithEvents XrTableCell197 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell198 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell201 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell204 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell205 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell207 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell210 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell208 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell209 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents SelectedGroups As DevExpress.XtraReports.UI.XRLabel
-    Friend WithEvents ReportHeader As DevExpress.XtraReports.UI.ReportHeaderBand
-    Friend WithEvents XrPageBreak1 As DevExpress.XtraReports.UI.XRPageBreak
-    Friend WithEvents GroupFooter1 As DevExpress.XtraReports.UI.GroupFooterBand
-    Friend WithEvents XrLabel3 As DevExpress.XtraReports.UI.XRLabel
-
 #Region "Private fields"
 
     Private ReadOnly _reportController As IReportController

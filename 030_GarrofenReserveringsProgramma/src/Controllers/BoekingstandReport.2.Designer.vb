@@ -1,4 +1,3 @@
-Namespace Controllers
 Partial Public Class BoekingstandReport
     Inherits GarrofenReport
     Implements ISetReportParameters
@@ -19,15 +18,7 @@ Partial Public Class BoekingstandReport
     Friend WithEvents XrTableCell64 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell52 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell65 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents VorigJaar As DevExpress.XtraReports.UI.CalculatedField
-    Friend WithEvents Ditjaar As DevExpress.XtraReports.UI.CalculatedField
-    Friend WithEvents XrChart1 As DevExpress.XtraReports.UI.XRChart
-    Friend WithEvents XrTableCell66 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell79 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell131 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell92 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell105 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell118 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell67 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell80 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell132 As DevExpress.XtraReports.UI.XRTableCell
@@ -75,4 +66,3 @@ Partial Public Class BoekingstandReport
     Friend WithEvents XrTableCell139 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell100 As DevExpress.XtraReports.UI.XRTableCell
 End Class
-End Namespace

@@ -1,4 +1,3 @@
-Namespace Controllers
 Partial Class BoekingstandReport
     Inherits GarrofenReport
     Implements ISetReportParameters
@@ -43,11 +42,8 @@ Partial Class BoekingstandReport
     Friend WithEvents XrTableCell155 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell156 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents PageFooter As DevExpress.XtraReports.UI.PageFooterBand
-    Friend WithEvents XrPictureBox2 As DevExpress.XtraReports.UI.XRPictureBox
     Friend WithEvents XrPageInfo1 As DevExpress.XtraReports.UI.XRPageInfo
     Friend WithEvents XrPageInfo2 As DevExpress.XtraReports.UI.XRPageInfo
-    Friend WithEvents XrTableCell169 As DevExpress.XtraReports.UI.XRTableCell
-    Friend WithEvents XrTableCell183 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell170 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell184 As DevExpress.XtraReports.UI.XRTableCell
     Friend WithEvents XrTableCell171 As DevExpress.XtraReports.UI.XRTableCell
@@ -75,4 +71,3 @@ Partial Class BoekingstandReport
     Friend WithEvents XrTableRow14 As DevExpress.XtraReports.UI.XRTableRow
     Friend WithEvents XrTableCell157 As DevExpress.XtraReports.UI.XRTableCell
 End Class
-End Namespace

@@ -1,4 +1,3 @@
-Namespace Controllers
 Partial Public Class BoekingstandReport
     Inherits GarrofenReport
     Implements ISetReportParameters
@@ -451,4 +450,3 @@ Partial Public Class BoekingstandReport
     End Sub
 
 End Class
-End Namespace

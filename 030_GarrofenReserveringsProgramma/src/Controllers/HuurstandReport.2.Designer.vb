@@ -1,4 +1,3 @@
-Namespace Controllers
 Partial Public Class HuurstandReport
     Inherits GarrofenReport
     Implements ISetReportParameters
@@ -75,4 +74,3 @@ Partial Public Class HuurstandReport
     Friend WithEvents XrTableRow14 As DevExpress.XtraReports.UI.XRTableRow
     Friend WithEvents XrTableCell157 As DevExpress.XtraReports.UI.XRTableCell
 End Class
-End Namespace

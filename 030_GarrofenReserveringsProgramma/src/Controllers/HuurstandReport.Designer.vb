@@ -1,4 +1,3 @@
-Namespace Controllers
 Partial Public Class HuurstandReport
     Inherits GarrofenReport
     Implements ISetReportParameters
@@ -615,4 +614,3 @@ Partial Public Class HuurstandReport
     End Sub
 
 End Class
-End Namespace

@@ -4,10 +4,9 @@ Imports Garrofen.Data.Models
 Imports Garrofen.Models
 Imports DevExpress.XtraReports.UI
 
-Namespace Controllers
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()>
 Partial Public Class HuurstandReport
-    Inherits Garrofen.Reserveringsprogramma.Controllers.GarrofenReport
+    Inherits GarrofenReport
     Implements ISetReportParameters
 
     'Required by the Report Designer
@@ -243,16 +242,4 @@ Partial Public Class HuurstandReport
     Friend WithEvents GroupFooter1 As DevExpress.XtraReports.UI.GroupFooterBand
     Friend WithEvents XrLabel3 As DevExpress.XtraReports.UI.XRLabel
 
-    ''' <summary>
-    ''' Dim at class level declares a Private field, so this is reachable from every part of this
-    ''' partial class but not from outside it. It starts as Nothing until something assigns it.
-    ''' </summary>
-    Dim _reportController As IReportController
-    ''' <summary>
-    ''' This is Nothing until assigned, which is not the same as an empty list. Code that reads it
-    ''' must tell the two apart, for example before filling the SelectedGroups label.
-    ''' </summary>
-    Dim _groups As List(Of ReserveringGroep)
-
 End Class
-End Namespace

@@ -12,6 +12,10 @@ namespace Garrofen.Data.Models
 		/// <summary>
 		/// Eigenaar.
 		/// </summary>
-		Eigenaar
+		Eigenaar,
+		/// <summary>
+		/// Gast: the same value as Klant (012 lists guests with Klant where 032 uses Gast for the same list).
+		/// </summary>
+		Gast = Klant
 	}
 }
