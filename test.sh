@@ -17,6 +17,7 @@ export MONO_IOMAP=all
 dotnet build Garrofen.sln -nologo -v:q
 # the tests' database starts fresh each run (README "SQL Server stand-in")
 mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe --fresh garrofen_test garrofen_services garrofen
+bash stubs/GarrofenServices/services.sh
 out=$(mktemp)
 set +e
 dotnet test Garrofen.sln --no-build -nologo 2>&1 | tee "$out"

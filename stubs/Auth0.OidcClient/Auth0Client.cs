@@ -1,40 +1,39 @@
 // Stand-in for Auth0.OidcClient (not served here): only the members this project calls.
-using System.Collections.Generic;
+using System.Configuration;
+using System.Net.Http;
 using System.Threading;
 using System.Threading.Tasks;
+using IdentityModel.Client;
 using IdentityModel.OidcClient;
 
 namespace Auth0.OidcClient
 {
-    /// <summary>OpenID Connect sign-in against https://{Domain} through the served IdentityModel.OidcClient.</summary>
+    /// <summary>
+    /// Signs in without a browser: the password grant at {authority}/oauth/token for the user in the program's
+    /// appSettings "Auth0.Username"/"Auth0.Password"; authority "Auth0.Authority", else https://{Domain}.
+    /// Locally that is the web API stand-in (README "Web API stand-in").
+    /// </summary>
     public class Auth0Client
     {
         private readonly Auth0ClientOptions _options;
-        private readonly IdentityModel.OidcClient.OidcClient _client;
 
-        public Auth0Client(Auth0ClientOptions options)
+        public Auth0Client(Auth0ClientOptions options) { _options = options; }
+
+        public async Task<LoginResult> LoginAsync(object extraParameters = null, CancellationToken cancellationToken = default(CancellationToken))
         {
-            _options = options;
-            var scope = "openid profile email" + (string.IsNullOrWhiteSpace(options.Scope) ? "" : " " + options.Scope);
-            _client = new IdentityModel.OidcClient.OidcClient(new OidcClientOptions
+            var settings = ConfigurationManager.AppSettings;
+            using (var http = new HttpClient())
             {
-                Authority = "https://" + options.Domain,
-                ClientId = options.ClientId,
-                RedirectUri = options.RedirectUri,
-                PostLogoutRedirectUri = options.PostLogoutRedirectUri,
-                Scope = scope,
-                Browser = options.Browser,
-                ClockSkew = options.Leeway,
-                LoadProfile = false
-            });
-        }
-
-        public Task<LoginResult> LoginAsync(object extraParameters = null, CancellationToken cancellationToken = default(CancellationToken))
-        {
-            var request = new LoginRequest { FrontChannelExtraParameters = new Dictionary<string, string>() };
-            if (_options.MaxAge != null)
-                request.FrontChannelExtraParameters["max_age"] = ((long)_options.MaxAge.Value.TotalSeconds).ToString();
-            return _client.LoginAsync(request, cancellationToken);
+                var response = await http.RequestPasswordTokenAsync(new PasswordTokenRequest
+                {
+                    Address = (settings["Auth0.Authority"] ?? "https://" + _options.Domain).TrimEnd('/') + "/oauth/token",
+                    ClientId = _options.ClientId,
+                    Scope = "openid profile email " + _options.Scope,
+                    UserName = settings["Auth0.Username"],
+                    Password = settings["Auth0.Password"]
+                }, cancellationToken).ConfigureAwait(false);
+                return response.IsError ? new LoginResult(response.Error) : new TokenLoginResult(response);
+            }
         }
     }
 }
