@@ -2,6 +2,8 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Data.Models;
+using Garrofen.ReserveringsProgramma.Controllers;
+using Garrofen.ReserveringsProgramma;
 using Garrofen.Messaging.Interfaces;
 using DevExpress.XtraReports.UI;
 using ServiceStack.Logging;

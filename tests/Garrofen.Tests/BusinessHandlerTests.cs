@@ -15,9 +15,9 @@ using Xunit;
 
 namespace Garrofen.Tests
 {
-    // The cost list as the program fetches it: through the Dispatcher, handler registered as in
-    // 032's DIContainerConfiguration, data from the garrofen_test database (MariaDB).
-    public class FetchAllCostsTests
+    // Handlers as the program reaches them: through the Dispatcher, registered as in 032's
+    // DIContainerConfiguration, data from the garrofen_test database (MariaDB).
+    public class BusinessHandlerTests
     {
         private class Connection : IHaveConnectionString
         {
@@ -26,14 +26,14 @@ namespace Garrofen.Tests
             public string Database { get; set; }
         }
 
-        private static IDispatcher Dispatcher()
+        private static IDispatcher Dispatcher(Action<IUnityContainer> register)
         {
             var container = new UnityContainer();
             container.RegisterInstance<IHaveConnectionString>(new Connection());
             new Data.DIContainerConfiguration().Configure(container);
             new Messaging.DIContainerConfiguration().Configure(container);
             container.RegisterType<ICacheClient, MemoryCacheClient>(new ContainerControlledLifetimeManager());
-            container.RegisterType<IHandle<FetchAllCostsRequest, List<ExtraKosten>>, FetchAllCostsRequestHandler>();
+            register(container);
             return container.Resolve<IDispatcher>();
         }
 
@@ -60,11 +60,43 @@ namespace Garrofen.Tests
                 uow.Commit();
             }
 
-            var costs = Dispatcher().DispatchWithResult(new FetchAllCostsRequest { Touroperator = name.ToUpper() });
+            var costs = Dispatcher(c => c.RegisterType<IHandle<FetchAllCostsRequest, List<ExtraKosten>>, FetchAllCostsRequestHandler>())
+                .DispatchWithResult(new FetchAllCostsRequest { Touroperator = name.ToUpper() });
 
             Assert.False(costs.Single(k => k.ID == removed.ID).AltijdToevoegen);
             Assert.True(costs.Single(k => k.ID == onTop.ID).AltijdToevoegen);
             Assert.True(costs.Single(k => k.ID == plain.ID).AltijdToevoegen);
+        }
+
+        [Fact]
+        public void PaymentsChangedAfterADateComeWithTheirReservationsInvoiceNumber()
+        {
+            var before = DateTime.Now.AddMinutes(-1);
+            Betaling invoiced, open;
+            int factuurnummer = new Random().Next(100000, 999999);
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var klant = new Klant { Contactpersoon = "Betaler", Land = 1, Taal = 1 };
+                var metFactuur = new Reservering { Klant = klant, Aankomstdatum = new DateTime(2027, 5, 1), Vertrekdatum = new DateTime(2027, 5, 8), Factuurnummer = factuurnummer };
+                var zonder = new Reservering { Klant = klant, Aankomstdatum = new DateTime(2027, 6, 1), Vertrekdatum = new DateTime(2027, 6, 8) };
+                uow.Klant.Add(klant);
+                uow.Reservering.Add(metFactuur);
+                uow.Reservering.Add(zonder);
+                uow.Commit();
+                invoiced = new Betaling { Datum = DateTime.Today, Bedrag = 100m, BetalingVanReservering = metFactuur.ID };
+                open = new Betaling { Datum = DateTime.Today, Bedrag = 50m, BetalingVanReservering = zonder.ID };
+                uow.Betaling.Add(invoiced);
+                uow.Betaling.Add(open);
+                uow.Commit();
+            }
+            var dispatcher = Dispatcher(c => c.RegisterType<IHandleAsync<FetchPaymentsRequest, List<BetalingDto>>, FetchPaymentsRequestHandler>());
+
+            var payments = dispatcher.DispatchWithResultAsync(new FetchPaymentsRequest { ChangedSince = before }).Result;
+            var later = dispatcher.DispatchWithResultAsync(new FetchPaymentsRequest { ChangedSince = DateTime.Now.AddMinutes(1) }).Result;
+
+            Assert.Equal(factuurnummer, payments.Single(p => p.Betaling.ID == invoiced.ID).Factuurnummer);
+            Assert.Null(payments.Single(p => p.Betaling.ID == open.ID).Factuurnummer);
+            Assert.DoesNotContain(later, p => p.Betaling.ID == invoiced.ID || p.Betaling.ID == open.ID);
         }
     }
 }
