@@ -40,6 +40,9 @@ using Unity.Injection;
 using Unity.Lifetime;
 using Garrofen.Business.Interfaces.Models;
 using Garrofen.Business.Interfaces.Models.Reports;
+using CbsRapportRegel = Garrofen.Business.Interfaces.Models.Reports.CbsRapportRegel;
+using EigenGebruikGroep = Garrofen.Business.Interfaces.Models.Reports.EigenGebruikGroep;
+using ReserveringPlaceholder = Garrofen.Business.Interfaces.Models.Reports.ReserveringPlaceholder;
 using TimeProvider = Garrofen.Shared.TimeProvider;
 using Garrofen.Business.Interfaces.Connection;
 using Garrofen.Business.Connection;
@@ -173,6 +176,7 @@ namespace Garrofen.Business
             container.RegisterType<IHandleAsync<GetExtraDataForReservationRequest, ExtraDataForReservation>, GetExtraDataForReservationRequestHandler>();
             container.RegisterType<IHandleAsync<GetMetaFieldValuesRequest,IEnumerable<string>>,GetMetaFieldValuesRequestHandler>();
             container.RegisterType<IHandleAsync<GetInboxReservationsRequest, IEnumerable<ReserveringenGroupedView>>, GetInboxReservationsRequestHandler>();
+            container.RegisterType<IHandleAsync<GetReservationsRequest, (IEnumerable<ReserveringenGroupedView> data, int? totalCount, List<GroupByCount> groupByCounts)>, GetReservationsRequestHandler>();
             container.RegisterType<IHandleAsync<GenerateAndSendEmailRequest>, GenerateAndSendEmailRequestHandler>();
 
             container.RegisterType<IHandleAsync<SyncKeyplanRequest>, SyncKeyplanRequestHandler>();
@@ -724,6 +728,7 @@ namespace Garrofen.Business
             container.RegisterType<IHandleAsync<FetchPaymentMethodsRequest, List<Betaalwijze>>, FetchPaymentMethodsRequestHandlerAsync>();
             container.RegisterType<IHandle<FetchPaymentMethodsRequest, List<Betaalwijze>>, FetchPaymentMethodsRequestHandler>();
             container.RegisterType<IHandleAsync<FetchPaymentsRequest, List<BetalingDto>>, FetchPaymentsRequestHandler>();
+            container.RegisterType<IHandleAsync<ChangePaymentRequest, bool>, ChangePaymentHandler>();
             container.RegisterType<IHandleAsync<FetchReservationsForOwnerRequest, List<Reservering>>, FetchReservationsForOwnerRequestHandler>();
             container.RegisterType<IHandleAsync<FetchReservationsForGroupRequest, FetchReservationsForGroupResult>, FetchReservationsForGroupRequestHandler>();
             container.RegisterType<IHandleAsync<GetTouroperatorsRequest, List<Touroperator>>, GetTouroperatorsRequestHandler>();

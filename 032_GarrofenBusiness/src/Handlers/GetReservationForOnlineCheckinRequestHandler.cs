@@ -3,6 +3,7 @@ using System.Threading.Tasks;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
+using ReserveringPlaceholder = Garrofen.Business.Interfaces.Models.Reports.ReserveringPlaceholder;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;
 using Garrofen.Messaging.Interfaces;

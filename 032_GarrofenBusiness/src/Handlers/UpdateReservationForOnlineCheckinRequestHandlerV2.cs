@@ -4,6 +4,7 @@ namespace Garrofen.Business.Handlers
     using Garrofen.Business.Interfaces.Helpers;
     using Garrofen.Business.Interfaces.Models;
     using Garrofen.Business.Interfaces.Models.Reports;
+    using ReserveringPlaceholder = Garrofen.Business.Interfaces.Models.Reports.ReserveringPlaceholder;
     using Garrofen.Business.Requests;
     using Garrofen.Data.Interfaces;
     using Garrofen.Data.Models;

@@ -1,5 +1,8 @@
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
+using InformationalReservationLinePlaceholder = Garrofen.Business.Interfaces.Models.Reports.InformationalReservationLinePlaceholder;
+using ReserveringPlaceholder = Garrofen.Business.Interfaces.Models.Reports.ReserveringPlaceholder;
+using ReserveringregelPlaceholder = Garrofen.Business.Interfaces.Models.Reports.ReserveringregelPlaceholder;
 using Garrofen.Data.Interfaces;
 using Garrofen.Models;
 using Garrofen.ReserveringsProgramma.Controllers;
