@@ -5,6 +5,7 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
+using static Garrofen.Data.Models.Extensions;
 using Garrofen.ReserveringsProgramma.Controllers;
 using Garrofen.Shared;
 using Garrofen.Business.Interfaces.Models.Reports;
