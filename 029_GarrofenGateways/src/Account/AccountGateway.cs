@@ -11,7 +11,7 @@ namespace Garrofen.Gateways.Account
         readonly IStorageTableGateway _gateway;
         public AccountGateway(IStorageTableGatewayProvider provider)
         {
-            _gateway = provider.GetGateway(StorageTableGatewayType.Accounts);
+            _gateway = provider.GetGateway(StorageTableGatewayType.Account);
         }
 
         /// <summary>

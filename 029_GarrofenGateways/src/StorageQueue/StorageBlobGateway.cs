@@ -323,7 +323,7 @@ namespace Garrofen.Gateways.StorageQueue
 
                         return this;
                     }
-                case StorageBlobGatewayType.NewReservations:
+                case StorageBlobGatewayType.Reservations:
                     {
                         _connectionString = _configuration["ChannelManagerFunctionsStorageConnectionString"];
                         _containerName = "reservations";
@@ -337,28 +337,28 @@ namespace Garrofen.Gateways.StorageQueue
 
                         return this;
                     }
-                case StorageBlobGatewayType.PrintedDocuments:
+                case StorageBlobGatewayType.Emails:
                     {
                         _connectionString = _configuration["DocumentsFunctionsStorageConnectionString"];
                         _containerName = "emails";
 
                         return this;
                     }
-                case StorageBlobGatewayType.AngularUploads:
+                case StorageBlobGatewayType.Angular:
                     {
                         _connectionString = _configuration["AngularStorageConnectionString"];
                         _containerName = "uploads";
 
                         return this;
                     }
-                case StorageBlobGatewayType.BookkeepingContext:
+                case StorageBlobGatewayType.Bookkeeping:
                     {
                         _connectionString = _configuration["BookkeepingFunctionsStorageConnectionString"];
                         _containerName = "bookkeeping-context";
 
                         return this;
                     }
-                case StorageBlobGatewayType.BookingEngineMarkup:
+                case StorageBlobGatewayType.Content:
                     {
                         _connectionString = _configuration["ContentChangesConnectionString"];
                         // The container name is used exactly as written, because it must match the

@@ -174,7 +174,7 @@ namespace Garrofen.Gateways.StorageQueue
 
                         return this;
                     }
-                case StorageQueueGatewayType.Documents:
+                case StorageQueueGatewayType.DocumentsGenerate:
                     {
                         _connectionString = _configuration["DocumentsFunctionsStorageConnectionString"];
                         _queueName = "documents-generate-queue";
@@ -182,7 +182,7 @@ namespace Garrofen.Gateways.StorageQueue
 
                         return this;
                     }
-                case StorageQueueGatewayType.DocumentsPoison:
+                case StorageQueueGatewayType.DocumentsGeneratePoison:
                     {
                         _connectionString = _configuration["DocumentsFunctionsStorageConnectionString"];
                         _queueName = "documents-generate-queue-poison";
@@ -214,7 +214,7 @@ namespace Garrofen.Gateways.StorageQueue
             {
                 // Payloads of every blob-backed queue are stored in the reservations container of
                 // the NewReservations blob account.
-                _storageBlob = new StorageBlobGateway(_configuration).ForType(StorageBlobGatewayType.NewReservations).Build();
+                _storageBlob = new StorageBlobGateway(_configuration).ForType(StorageBlobGatewayType.Reservations).Build();
             }
 
             return this;

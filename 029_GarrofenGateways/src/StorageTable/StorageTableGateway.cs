@@ -202,7 +202,7 @@ namespace Garrofen.Gateways.StorageTable
 
         /// <summary>
         /// Chooses the connection string setting and table name for the given type; the two
-        /// ContentChanges tables share one connection string, and All is rejected like any type not
+        /// ContentChanges tables share one connection string, and Invalid is rejected like any type not
         /// listed.
         /// </summary>
         public StorageTableGateway ForType(StorageTableGatewayType type)
@@ -211,13 +211,13 @@ namespace Garrofen.Gateways.StorageTable
 
             switch(type)
             {
-                case StorageTableGatewayType.All:
+                case StorageTableGatewayType.Invalid:
                     throw new ArgumentOutOfRangeException("StorageTableGatewayType " + type.ToString() + " is not supported");
-                case StorageTableGatewayType.Accounts:
+                case StorageTableGatewayType.Account:
                     _connectionString = _configuration["AccountStorageConnectionString"];
                     _tableName = "Accounts";
                     break;  
-                case StorageTableGatewayType.BookingComReservations:
+                case StorageTableGatewayType.BookingComReservation:
                     _connectionString = _configuration["BookingComReservationTableConnectionString"];
                     _tableName = "BookingComReservations";
                     break;
@@ -241,7 +241,7 @@ namespace Garrofen.Gateways.StorageTable
         /// </summary>
         public StorageTableGateway Build()
         {
-            if (_tableType == StorageTableGatewayType.Accounts)
+            if (_tableType == StorageTableGatewayType.Account)
             {
                 var storageAccount = CloudStorageAccount.Parse(_connectionString);
                 var tableClient = new CloudTableClient(storageAccount.TableStorageUri, storageAccount.Credentials);

@@ -9,7 +9,7 @@ namespace Garrofen.Business.Helpers
     /// </summary>
     public static class LogExtensions
     {
-        public static void InfoNoSampling(this ILog logger, string message, object valueproperties)
+        public static void InfoNoSampling(this ILog logger, string message, object valueproperties = null)
         {
             // The marker goes on its own line at the end of the message and is then passed through
             // the Info overload below.

@@ -14,6 +14,7 @@ namespace Garrofen.Gateways.Interfaces.StorageQueue
         DocumentsGeneratePoison = 6,
         ChannelManagerBatch = 7,
         ChannelManagerPlatform = 8,
-        ProcessDatabaseJob = 9
+        ProcessDatabaseJob = 9,
+        ProcessImages = 10
     }
 }

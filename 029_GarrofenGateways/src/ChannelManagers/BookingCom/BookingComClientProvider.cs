@@ -26,7 +26,7 @@ namespace Garrofen.Gateways.ChannelManagers.BookingCom
         {
             if (_client != null) return _client;
             _client = new BookingComClient(_configuration)
-                .WithNormalUri(_provideHttpClient.GetClient(HttpClientType.Booking)).Build();
+                .WithNormalUri(_provideHttpClient.GetClient(HttpClientType.Bookingcom)).Build();
             return _client;
         }
 
@@ -34,7 +34,7 @@ namespace Garrofen.Gateways.ChannelManagers.BookingCom
         {
             if (_secureClient != null) return _secureClient;
             _secureClient = new BookingComClient(_configuration)
-                .WithSecureUri(_provideHttpClient.GetClient(HttpClientType.BookingSecure)).Build();
+                .WithSecureUri(_provideHttpClient.GetClient(HttpClientType.BookingcomSecure)).Build();
             return _secureClient;
         }
 
