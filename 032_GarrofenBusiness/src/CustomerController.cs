@@ -37,7 +37,7 @@ namespace Garrofen.Business
         /// Every paging, filter, sort and group argument is passed through as given; null leaves
         /// the choice to the request handler.
         /// </summary>
-        public Task<(IEnumerable<Klant> customers, int? totalCount, List<GroupByCount> groupedOptions)> GetCustomers(bool requireTotalCount, string searchTerm, List<object> filterTerm = null, int? skip = null, int? take = null, IEnumerable<OrderBy> orderBys = null, IEnumerable<GroupBy> groupBys = null, CustomerType? customerType = null)
+        public Task<(IEnumerable<Klant> customers, int? totalCount, List<GroupByCount> groupByCounts)> GetCustomers(bool requireTotalCount, string searchTerm, List<object> filterTerm = null, int? skip = null, int? take = null, IEnumerable<OrderBy> orderBys = null, IEnumerable<GroupBy> groupBys = null, CustomerType? customerType = null)
         {
             return _dispatcher.DispatchWithResultAsync(new GetCustomersRequest()
             {
@@ -96,9 +96,9 @@ namespace Garrofen.Business
         }
 
         /// <summary>
-        /// With no argument the request carries KlantType.Undefined.
+        /// With no argument the request carries the default KlantType.
         /// </summary>
-        public Klant CreateCustomer(KlantType type = KlantType.Undefined)
+        public Klant CreateCustomer(KlantType type = default(KlantType))
         {
             return _dispatcher.DispatchWithResult(new CreateCustomerRequest() { CustomerType = type });
         }

@@ -13,7 +13,7 @@ namespace Garrofen.Business.Handlers.OTA
     /// Applies one batch of package deals from the channel, matched by external id, in a single
     /// commit.
     /// </summary>
-    public class ArrangementsRequestHandler : IHandleAsync<ArrangementsRequest, Definitions.ArrangementsResponse>
+    public class ArrangementsRequestHandler : IHandleAsync<Garrofen.OTA.Classes.ArrangementsRequest, Definitions.ArrangementsResponse>
     {
         private readonly IUnitOfWork _unitOfWork;
         private ILog _log;
@@ -28,7 +28,7 @@ namespace Garrofen.Business.Handlers.OTA
             _log = LogManager.GetLogger(GetType());
         }
 
-        public async Task<Definitions.ArrangementsResponse> Handle(ArrangementsRequest message)
+        public async Task<Definitions.ArrangementsResponse> Handle(Garrofen.OTA.Classes.ArrangementsRequest message)
         {
             _log.Info(message);
             string[] externId = message.Arrangements.Select(a => a.Id).ToArray();
