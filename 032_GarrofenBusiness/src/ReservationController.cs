@@ -21,7 +21,6 @@ using Garrofen.Dto;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.Online.Models;
 using Garrofen.OTA.Classes.Definitions;
-using DrareNex.Services.Common.AtLeisure.Models;
 using LinqKit;
 
 #endregion

@@ -7,7 +7,6 @@ using Garrofen.Dto;
 using Garrofen.Gateways.Interfaces.SendGrid;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.ReserveringsProgramma.Controllers;
-using sender.Models;
 using System;
 using System.Collections.Generic;
 using System.Data.Entity;
