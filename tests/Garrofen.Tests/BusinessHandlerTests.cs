@@ -1,7 +1,10 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using Garrofen.Business;
+using Garrofen.Business.Alerts.Parsers;
 using Garrofen.Business.Handlers;
+using Garrofen.Business.Interfaces.Models;
 using Garrofen.Business.Requests;
 using Garrofen.Data;
 using Garrofen.Data.Interfaces;
@@ -97,6 +100,36 @@ namespace Garrofen.Tests
             Assert.Equal(factuurnummer, payments.Single(p => p.Betaling.ID == invoiced.ID).Factuurnummer);
             Assert.Null(payments.Single(p => p.Betaling.ID == open.ID).Factuurnummer);
             Assert.DoesNotContain(later, p => p.Betaling.ID == invoiced.ID || p.Betaling.ID == open.ID);
+        }
+
+        [Fact]
+        public void ABookingComAlertIsShownAsADutchExplanationOfItsCause()
+        {
+            var hotel = new Random().Next(100000, 999999).ToString();
+            int id;
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var alert = new Garrofen.Models.Alert
+                {
+                    AlertType = (int)AlertType.BookingComConnectionFailure,
+                    Message = "UpdateRates: access denied while trying to change hotel '" + hotel + "'",
+                    CreatedOn = DateTime.Now
+                };
+                uow.Alert.Add(alert);
+                uow.Commit();
+                id = alert.ID;
+            }
+            var dispatcher = Dispatcher(c =>
+            {
+                // Registered as 032's DIContainerConfiguration does; the factory class is internal.
+                c.RegisterType(typeof(IMessageParserFactory), typeof(IMessageParserFactory).Assembly.GetType("Garrofen.Business.Alerts.Parsers.MessageParserFactory"));
+                c.RegisterType<IHandle<GetAllAlertsRequest, IEnumerable<Alert>>, GetAllAlertsRequestHandler>();
+            });
+
+            var shown = dispatcher.DispatchWithResult(new GetAllAlertsRequest()).Single(a => a.ID == id);
+
+            Assert.Equal("Versturen prijzen naar Booking.com mislukt: Toegang geweigerd voor synchronisatie met hotelcode '" + hotel
+                + "'. Stel Garrofen in als Connectivity provider in het extranet van Booking.com.", shown.Description);
         }
     }
 }

@@ -70,7 +70,7 @@ namespace Garrofen.Business.Alerts
             // At most one open alert per object is updated; if several undeleted ones exist, only
             // the first returned is touched.
             var existingAlert = _unitOfWork.Alert.FirstOrDefault(a =>
-                    a.AlertType == (int)AlertType.Bookingcom && a.DeletedOn == null && a.ObjectID == objectId);
+                    a.AlertType == (int)AlertType.BookingComConnectionFailure && a.DeletedOn == null && a.ObjectID == objectId);
 
             // Leaving an identical alert untouched keeps CreatedOn and avoids a needless save.
             if (existingAlert != null && existingAlert.Message == garrofenEvent.CustomProperties[CustomPropertyNames.Message])
@@ -93,7 +93,7 @@ namespace Garrofen.Business.Alerts
                 
                 _unitOfWork.Alert.Add(new Alert
                 {
-                    AlertType = (int)AlertType.Bookingcom,
+                    AlertType = (int)AlertType.BookingComConnectionFailure,
                     CreatedOn = DateTime.Now,
                     ObjectID = objectId,
                     Message = message, 

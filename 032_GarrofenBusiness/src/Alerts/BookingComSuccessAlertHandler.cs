@@ -49,7 +49,7 @@ namespace Garrofen.Business.Alerts
 
             var objectId = int.Parse(garrofenEvent.CustomProperties[CustomPropertyNames.ObjectId]);
             var existingAlert = await _unitOfWork.Alert
-                .FindWhere(a => a.AlertType == (int)AlertType.Bookingcom && a.DeletedOn == null &&
+                .FindWhere(a => a.AlertType == (int)AlertType.BookingComConnectionFailure && a.DeletedOn == null &&
                                 a.ObjectID == objectId)
                 .ToListAsync();
 

@@ -38,7 +38,7 @@ namespace Garrofen.Business.Alerts.Handlers
                 }
 
                 var existingAlert = _unitOfWork.Alert.FirstOrDefault(a =>
-                    a.AlertType == (int)AlertType.BookkeepingSync && a.DeletedOn == null && a.ObjectID == objectId);
+                    a.AlertType == (int)AlertType.BookkeepingSyncFailure && a.DeletedOn == null && a.ObjectID == objectId);
 
                 // IsSuccess is required here; missing or non-boolean values throw, unlike the
                 // BookingCom handlers.
@@ -80,7 +80,7 @@ namespace Garrofen.Business.Alerts.Handlers
 
                     _unitOfWork.Alert.Add(new Alert
                     {
-                        AlertType = (int)AlertType.BookkeepingSync,
+                        AlertType = (int)AlertType.BookkeepingSyncFailure,
                         CreatedOn = System.DateTime.UtcNow,
                         Message = message,
                         ObjectID = objectId,

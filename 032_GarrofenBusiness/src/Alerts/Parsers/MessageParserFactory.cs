@@ -9,11 +9,11 @@ namespace Garrofen.Business.Alerts.Parsers
         /// </summary>
         public IAlertMessageParser Create(AlertType type)
         {
-            if (type == AlertType.Bookingcom)
+            if (type == AlertType.BookingComConnectionFailure)
             {
                 return new BookingComAlertParser();
             }
-            else if (type == AlertType.AccomodationAccess)
+            else if (type == AlertType.AccommodationAccessSyncFailure)
             {
                 return new AccommodationAccessSyncParser();
             }
