@@ -2,6 +2,7 @@ using System.Collections.Generic;
 using System.Globalization;
 using Garrofen.Business.Interfaces.Helpers;
 using Mandrill.Model;
+using Garrofen.ReserveringsProgramma.Controllers;
 
 namespace Garrofen.Business.Helpers {
     public partial class MandrillHelper : IMandrillHelper {
