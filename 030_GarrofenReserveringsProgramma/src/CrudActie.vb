@@ -7,4 +7,6 @@ Public Enum CrudActie
 	Read
 	Update
 	Delete
+	Wijzigen = Update
+	Aanmaken = Create
 End Enum

@@ -20,10 +20,21 @@ namespace Garrofen.Shared
         PercentagePerDay
     }
 
+    /// <summary>
+    /// Kind of a PriceAction. 030 sets Action for promotions and Discount (Korting) for discounts,
+    /// 032 also CouponDiscount; PriceCalculator treats only Korting as a plain discount.
+    /// </summary>
     public enum ActionType
     {
         Altijd,
         Staffel,
+        Discount,
+        CouponDiscount,
+        PackageDiscount,
+        CouponPackage,
+        Action = Altijd,
+        StaffelKorting = Staffel,
+        Korting = Discount,
     }
 
     public enum DiscountAmountType

@@ -17,7 +17,7 @@ namespace Garrofen.Shared
             var result = aantalPersonen;
             foreach (var priceAction in discounts)
             {
-                if (priceAction.ActionType is PriceActionType.Korting)
+                if (priceAction.ActionType is ActionType.Korting)
                 {
                     continue;
                 }
@@ -78,7 +78,7 @@ namespace Garrofen.Shared
             var result = price.Price;
             foreach (var priceAction in discounts.Union(acties))
             {
-                if (priceAction.ActionType == PriceActionType.Korting)
+                if (priceAction.ActionType == ActionType.Korting)
                 {
                     if (priceAction.BedragenKorting &&
                    
@@ -276,7 +276,7 @@ namespace Garrofen.Shared
                     }
                 }
 
-                if (priceAction.ActionType == PriceActionType.Korting)
+                if (priceAction.ActionType == ActionType.Korting)
                 {
                     if (!priceAction.BedragenKorting && (priceAction.Percentage != null && priceAction.Percentage > 0))
                     {
@@ -349,7 +349,7 @@ namespace Garrofen.Shared
 
             foreach (var priceAction in discounts)
             {
-                if (priceAction.ActionType is PriceActionType.Korting)
+                if (priceAction.ActionType is ActionType.Korting)
                 {
                     continue;
                 }

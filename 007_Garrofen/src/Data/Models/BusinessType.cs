@@ -26,5 +26,9 @@ namespace Garrofen.Data.Models
 		ReserveringenDeleted = 4096,
 		Rateplan=8192,
 		Taak = 16384,
+		/// <summary>
+		/// Other name of Reserveringen, as 012 and 030 write it.
+		/// </summary>
+		Reservering = Reserveringen,
 	}
 }

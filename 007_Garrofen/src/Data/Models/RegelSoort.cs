@@ -32,5 +32,19 @@ namespace Garrofen.Data.Models
 		/// Enkelvoudig objectje, maar inhoudende meerdere accommodaties en objecten.
 		/// </summary>
 		AccommodatieSamengesteld,
+		/// <summary>
+		/// Deposit line; 016 keeps it out of the revenue export.
+		/// </summary>
+		Voorschot,
+		/// <summary>
+		/// Tourist tax line; 016 keeps it out of the revenue export.
+		/// </summary>
+		Toeristenbelasting,
+		/// <summary>
+		/// Other names for the values above, as 016, 020, 030 and 032 write them.
+		/// </summary>
+		Huur = Accommodatie,
+		Extra = Kosten,
+		ExtraKosten = Kosten,
 	}
 }

@@ -45,5 +45,16 @@ namespace Garrofen.Data.Models
 		Checkedout = 32,
 		BlockingReservation = 33,
 		Cancelled = 34,
+		Aanvraag = 35,
+		DTB_Deleted = 36,
+		InstantBooking = 37,
+		ExternalSearchingForReservation = 38,
+		TijdelijkAangevraagd = 39,
+		Lopend = 40,
+		/// <summary>
+		/// Other names for the stored values above, as 012 and 020 write them.
+		/// </summary>
+		Gefactureerd = Factuur,
+		Geannuleerd = Annulering,
 	}
 }
