@@ -32,26 +32,26 @@ namespace Garrofen.Shared
             // An age-group filter replaces the person total with only the flagged groups. For
             // example, Kinderen | Babies with 2 children and 1 baby gives 3, whatever
             // numberOfPersons says.
-            if (leeftijd != LeeftijdGroep.None)
+            if (leeftijd != LeeftijdGroep.Alle)
             {
                 persons = 0;
-                if (leeftijd.HasFlag(LeeftijdGroep.Babies))
+                if (leeftijd.HasFlag(LeeftijdGroep.Baby))
                 {
                     persons = persons + babies.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Kinderen))
+                if (leeftijd.HasFlag(LeeftijdGroep.Kind))
                 {
                     persons = persons + childs.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Jongeren))
+                if (leeftijd.HasFlag(LeeftijdGroep.Jongere))
                 {
                     persons = persons + youths.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Volwassenen))
+                if (leeftijd.HasFlag(LeeftijdGroep.Volwassene))
                 {
                     persons = persons + adults.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Senioren))
+                if (leeftijd.HasFlag(LeeftijdGroep.Senior))
                 {
                     persons = persons + seniors.GetValueOrDefault();
                 }
@@ -102,106 +102,106 @@ namespace Garrofen.Shared
             switch (prijssoort)
             {
                 // Free types always give 0 units, and the correction is ignored.
-                case PrijsSoort.Gratis:
-                case PrijsSoort.GefraceerdGratis:
+                case PrijsSoort.Handmatig:
+                case PrijsSoort.HandmatigPerDag:
                     {
                         return 0;
                     }
-                case PrijsSoort.Eenmalig:
-                case PrijsSoort.Totaal:
-                case PrijsSoort.Toeslag:
+                case PrijsSoort.PerReservering:
+                case PrijsSoort.PerAccommodatie:
+                case PrijsSoort.PerObject:
                     {
                         // One unit per booking, adjusted by the correction, for example 1 + 2 = 3.
                         return 1 + aantalCorrectie.GetValueOrDefault(0);
                     }
 
-                case PrijsSoort.PersoonPrijs:
+                case PrijsSoort.PerPersoon:
                     {
                         return persons + aantalCorrectie.GetValueOrDefault(0);
                     }
-                case PrijsSoort.VolwassenenPrijs:
+                case PrijsSoort.PerVolwassene:
                     {
                         // When adults is null, numberOfPersons is used instead. An explicit 0
                         // adults stays 0.
                         return adults.GetValueOrDefault(numberOfPersons.GetValueOrDefault()) + aantalCorrectie.GetValueOrDefault(0);
                     }
-                case PrijsSoort.Nacht:
-                case PrijsSoort.TweedeNachtDezelfdePrijs:
+                case PrijsSoort.PerDag:
+                case PrijsSoort.PerAccommodatiePerDag:
                     {
                         return aantalNachten + aantalCorrectie.GetValueOrDefault(0);
                     }
-                case PrijsSoort.PersoonNacht:
+                case PrijsSoort.PerPesoonPerDag:
                     {
                         // The correction is added per night. For example, 2 persons with
                         // correction 1 over 3 nights gives 9.
                         return (persons + aantalCorrectie.GetValueOrDefault(0)) * aantalNachten;
                     }
-                case PrijsSoort.VolwassenenNacht:
+                case PrijsSoort.PerVolwassenePerDag:
                     {
                         return (adults.GetValueOrDefault(numberOfPersons.GetValueOrDefault()) + aantalCorrectie.GetValueOrDefault(0)) * aantalNachten;
                     }
-                case PrijsSoort.KinderenPrijs:
+                case PrijsSoort.PerKind:
                     {
                         return childs.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0);
                     }
-                case PrijsSoort.BabyPrijs:
+                case PrijsSoort.PerBaby:
                     {
                         return babies.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0);
                     }
-                case PrijsSoort.KindNacht:
+                case PrijsSoort.PerKindPerDag:
                     {
                         return (childs.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0)) * aantalNachten;
                     }
 
-                case PrijsSoort.BabyNacht:
+                case PrijsSoort.PerBabyPerDag:
                     {
                         return (babies.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0)) * aantalNachten;
                     }
-                case PrijsSoort.SeniorenPrijs:
+                case PrijsSoort.PerSenior:
                     {
                         return seniors.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0);
                     }
 
-                case PrijsSoort.SeniorenNacht:
+                case PrijsSoort.PerSeniorPerDag:
                     {
                         return (seniors.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0)) * aantalNachten;
                     }
-                case PrijsSoort.HuisdierenPrijs:
+                case PrijsSoort.PerHuisdier:
                     {
                         return numberOfPets.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0);
                     }
-                case PrijsSoort.HuisdierenNacht:
+                case PrijsSoort.PerHuisdierPerdag:
                     {
                         return (numberOfPets.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0)) * aantalNachten;
                     }
-                case PrijsSoort.XNacht:
-                case PrijsSoort.EersteXNachtDezelfdePrijs:
+                case PrijsSoort.PerXDagen:
+                case PrijsSoort.PerAccommodatiePerXDagen:
                     {
                         // XNacht counts use the interval result computed above, not the raw number
                         // of nights.
                         return aantalXnachten + aantalCorrectie.GetValueOrDefault(0);
                     }
-                case PrijsSoort.XNachtPersoon:
+                case PrijsSoort.PerPesoonPerXDagen:
                     {
                         return (persons + aantalCorrectie.GetValueOrDefault(0)) * aantalXnachten;
                     }
-                case PrijsSoort.XNachtVolwassenen:
+                case PrijsSoort.PerVolwassenePerXDagen:
                     {
                         return (adults.GetValueOrDefault(numberOfPersons.GetValueOrDefault()) + aantalCorrectie.GetValueOrDefault(0)) * aantalXnachten;
                     }
-                case PrijsSoort.XNachtKinderen:
+                case PrijsSoort.PerKindPerXDagen:
                     {
                         return (childs.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0)) * aantalXnachten;
                     }
-                case PrijsSoort.XNachtBaby:
+                case PrijsSoort.PerBabyPerXDagen:
                     {
                         return (babies.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0)) * aantalXnachten;
                     }
-                case PrijsSoort.XNachtSeniors:
+                case PrijsSoort.PerSeniorPerXDagen:
                     {
                         return (seniors.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0)) * aantalXnachten;
                     }
-                case PrijsSoort.XNachtHuisdieren:
+                case PrijsSoort.PerHuisdierPerXDagen:
                     {
                         return (numberOfPets.GetValueOrDefault() + aantalCorrectie.GetValueOrDefault(0)) * aantalXnachten;
                     }
@@ -229,26 +229,26 @@ namespace Garrofen.Shared
             // Unlike DetermineAmount, this ignores the first and second blocks. It always rounds
             // up, and it applies even when the interval is 1.
             var aantalXnachten = (int)Math.Ceiling((decimal)aantalNachten / perXnights.GetValueOrDefault(1));
-            if (leeftijd != LeeftijdGroep.None)
+            if (leeftijd != LeeftijdGroep.Alle)
             {
                 persons = 0;
-                if (leeftijd.HasFlag(LeeftijdGroep.Babies))
+                if (leeftijd.HasFlag(LeeftijdGroep.Baby))
                 {
                     persons = persons + babies.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Kinderen))
+                if (leeftijd.HasFlag(LeeftijdGroep.Kind))
                 {
                     persons = persons + childs.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Jongeren))
+                if (leeftijd.HasFlag(LeeftijdGroep.Jongere))
                 {
                     persons = persons + youths.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Volwassenen))
+                if (leeftijd.HasFlag(LeeftijdGroep.Volwassene))
                 {
                     persons = persons + adults.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Senioren))
+                if (leeftijd.HasFlag(LeeftijdGroep.Senior))
                 {
                     persons = persons + seniors.GetValueOrDefault();
                 }
@@ -258,133 +258,133 @@ namespace Garrofen.Shared
             var aantal = 0L;
             switch (maxPriceType)
             {
-                case PrijsSoort.Gratis:
+                case PrijsSoort.Handmatig:
                     {
                         aantal = 0;
                         break;
                     }
-                case PrijsSoort.Eenmalig:
+                case PrijsSoort.PerReservering:
                     {
                         aantal = 1;
                         break;
                     }
-                case PrijsSoort.TweedeNachtDezelfdePrijs:
+                case PrijsSoort.PerAccommodatiePerDag:
                     {
                         aantal = aantalNachten;
                         break;
                     }
-                case PrijsSoort.Nacht:
+                case PrijsSoort.PerDag:
                     {
                         aantal = aantalNachten;
                         break;
                     }
-                case PrijsSoort.PersoonPrijs:
+                case PrijsSoort.PerPersoon:
                     {
                         aantal = persons;
                         break;
                     }
-                case PrijsSoort.PersoonNacht:
+                case PrijsSoort.PerPesoonPerDag:
                     {
                         aantal = persons * aantalNachten;
                         break;
                     }
-                case PrijsSoort.Toeslag:
-                case PrijsSoort.Totaal:
+                case PrijsSoort.PerObject:
+                case PrijsSoort.PerAccommodatie:
                     {
                         aantal = 1;
                         break;
                     }
-                case PrijsSoort.GefraceerdGratis:
+                case PrijsSoort.HandmatigPerDag:
                     {
                         aantal = 0;
                         break;
                     }
-                case PrijsSoort.VolwassenenPrijs:
+                case PrijsSoort.PerVolwassene:
                     {
                         aantal = adults.GetValueOrDefault(numberOfPersons.GetValueOrDefault());
                         break;
                     }
-                case PrijsSoort.KinderenPrijs:
+                case PrijsSoort.PerKind:
                     {
                         aantal = childs.GetValueOrDefault();
                         break;
                     }
-                case PrijsSoort.BabyPrijs:
+                case PrijsSoort.PerBaby:
                     {
                         aantal = babies.GetValueOrDefault();
                         break;
                     }
-                case PrijsSoort.SeniorenPrijs:
+                case PrijsSoort.PerSenior:
                     {
                         aantal = seniors.GetValueOrDefault();
                         break;
                     }
-                case PrijsSoort.VolwassenenNacht:
+                case PrijsSoort.PerVolwassenePerDag:
                     {
                         aantal = adults.GetValueOrDefault(numberOfPersons.GetValueOrDefault()) * aantalNachten;
                         break;
                     }
-                case PrijsSoort.KindNacht:
+                case PrijsSoort.PerKindPerDag:
                     {
                         aantal = childs.GetValueOrDefault() * aantalNachten;
                         break;
                     }
-                case PrijsSoort.BabyNacht:
+                case PrijsSoort.PerBabyPerDag:
                     {
                         aantal = babies.GetValueOrDefault() * aantalNachten;
                         break;
                     }
-                case PrijsSoort.SeniorenNacht:
+                case PrijsSoort.PerSeniorPerDag:
                     {
                         aantal = seniors.GetValueOrDefault() * aantalNachten;
                         break;
                     }
-                case PrijsSoort.HuisdierenPrijs:
+                case PrijsSoort.PerHuisdier:
                     {
                         aantal = pets.GetValueOrDefault();
                         break;
                     }
-                case PrijsSoort.HuisdierenNacht:
+                case PrijsSoort.PerHuisdierPerdag:
                     {
                         aantal = pets.GetValueOrDefault() * aantalNachten;
                         break;
                     }
-                case PrijsSoort.EersteXNachtDezelfdePrijs:
+                case PrijsSoort.PerAccommodatiePerXDagen:
                     {
                         aantal = aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNacht:
+                case PrijsSoort.PerXDagen:
                     {
                         aantal = aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtPersoon:
+                case PrijsSoort.PerPesoonPerXDagen:
                     {
                         aantal = persons * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtVolwassenen:
+                case PrijsSoort.PerVolwassenePerXDagen:
                     {
                         aantal = adults.GetValueOrDefault(numberOfPersons.GetValueOrDefault()) * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtKinderen:
+                case PrijsSoort.PerKindPerXDagen:
                     {
                         aantal = childs.GetValueOrDefault() * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtBaby:
+                case PrijsSoort.PerBabyPerXDagen:
                     {
                         aantal = babies.GetValueOrDefault() * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtSeniors:
+                case PrijsSoort.PerSeniorPerXDagen:
                     {
                         aantal = seniors.GetValueOrDefault() * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtHuisdieren:
+                case PrijsSoort.PerHuisdierPerXDagen:
                     {
                         aantal = pets.GetValueOrDefault() * aantalXnachten;
                         break;
@@ -422,26 +422,26 @@ namespace Garrofen.Shared
             // Rounds up, so 10 nights with interval 3 gives 4 units.
             var aantalXnachten = (int)Math.Ceiling((decimal)aantalNachten / perXnights.GetValueOrDefault(1));
 
-            if (leeftijd != LeeftijdGroep.None)
+            if (leeftijd != LeeftijdGroep.Alle)
             {
                 persons = 0;
-                if (leeftijd.HasFlag(LeeftijdGroep.Babies))
+                if (leeftijd.HasFlag(LeeftijdGroep.Baby))
                 {
                     persons = persons + babies.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Kinderen))
+                if (leeftijd.HasFlag(LeeftijdGroep.Kind))
                 {
                     persons = persons + childs.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Jongeren))
+                if (leeftijd.HasFlag(LeeftijdGroep.Jongere))
                 {
                     persons = persons + youths.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Volwassenen))
+                if (leeftijd.HasFlag(LeeftijdGroep.Volwassene))
                 {
                     persons = persons + adults.GetValueOrDefault();
                 }
-                if (leeftijd.HasFlag(LeeftijdGroep.Senioren))
+                if (leeftijd.HasFlag(LeeftijdGroep.Senior))
                 {
                     persons = persons + seniors.GetValueOrDefault();
                 }
@@ -449,133 +449,133 @@ namespace Garrofen.Shared
             var aantal = 0L;
             switch (minPriceType)
             {
-                case PrijsSoort.Gratis:
+                case PrijsSoort.Handmatig:
                     {
                         aantal = 0;
                         break;
                     }
-                case PrijsSoort.Eenmalig:
+                case PrijsSoort.PerReservering:
                     {
                         aantal = 1;
                         break;
                     }
-                case PrijsSoort.TweedeNachtDezelfdePrijs:
+                case PrijsSoort.PerAccommodatiePerDag:
                     {
                         aantal = aantalNachten;
                         break;
                     }
-                case PrijsSoort.Nacht:
+                case PrijsSoort.PerDag:
                     {
                         aantal = aantalNachten;
                         break;
                     }
-                case PrijsSoort.PersoonPrijs:
+                case PrijsSoort.PerPersoon:
                     {
                         aantal = persons;
                         break;
                     }
-                case PrijsSoort.PersoonNacht:
+                case PrijsSoort.PerPesoonPerDag:
                     {
                         aantal = persons * aantalNachten;
                         break;
                     }
-                case PrijsSoort.Toeslag:
-                case PrijsSoort.Totaal:
+                case PrijsSoort.PerObject:
+                case PrijsSoort.PerAccommodatie:
                     {
                         aantal = 1;
                         break;
                     }
-                case PrijsSoort.GefraceerdGratis:
+                case PrijsSoort.HandmatigPerDag:
                     {
                         aantal = 0;
                         break;
                     }
-                case PrijsSoort.VolwassenenPrijs:
+                case PrijsSoort.PerVolwassene:
                     {
                         aantal = adults.GetValueOrDefault(numberOfPersons.GetValueOrDefault());
                         break;
                     }
-                case PrijsSoort.KinderenPrijs:
+                case PrijsSoort.PerKind:
                     {
                         aantal = childs.GetValueOrDefault();
                         break;
                     }
-                case PrijsSoort.BabyPrijs:
+                case PrijsSoort.PerBaby:
                     {
                         aantal = babies.GetValueOrDefault();
                         break;
                     }
-                case PrijsSoort.SeniorenPrijs:
+                case PrijsSoort.PerSenior:
                     {
                         aantal = seniors.GetValueOrDefault();
                         break;
                     }
-                case PrijsSoort.VolwassenenNacht:
+                case PrijsSoort.PerVolwassenePerDag:
                     {
                         aantal = adults.GetValueOrDefault(numberOfPersons.GetValueOrDefault()) * aantalNachten;
                         break;
                     }
-                case PrijsSoort.KindNacht:
+                case PrijsSoort.PerKindPerDag:
                     {
                         aantal = childs.GetValueOrDefault() * aantalNachten;
                         break;
                     }
-                case PrijsSoort.BabyNacht:
+                case PrijsSoort.PerBabyPerDag:
                     {
                         aantal = babies.GetValueOrDefault() * aantalNachten;
                         break;
                     }
-                case PrijsSoort.SeniorenNacht:
+                case PrijsSoort.PerSeniorPerDag:
                     {
                         aantal = seniors.GetValueOrDefault() * aantalNachten;
                         break;
                     }
-                case PrijsSoort.HuisdierenPrijs:
+                case PrijsSoort.PerHuisdier:
                     {
                         aantal = pets.GetValueOrDefault();
                         break;
                     }
-                case PrijsSoort.HuisdierenNacht:
+                case PrijsSoort.PerHuisdierPerdag:
                     {
                         aantal = pets.GetValueOrDefault() * aantalNachten;
                         break;
                     }
-                case PrijsSoort.EersteXNachtDezelfdePrijs:
+                case PrijsSoort.PerAccommodatiePerXDagen:
                     {
                         aantal = aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNacht:
+                case PrijsSoort.PerXDagen:
                     {
                         aantal = aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtPersoon:
+                case PrijsSoort.PerPesoonPerXDagen:
                     {
                         aantal = persons * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtVolwassenen:
+                case PrijsSoort.PerVolwassenePerXDagen:
                     {
                         aantal = adults.GetValueOrDefault(numberOfPersons.GetValueOrDefault()) * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtKinderen:
+                case PrijsSoort.PerKindPerXDagen:
                     {
                         aantal = childs.GetValueOrDefault() * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtBaby:
+                case PrijsSoort.PerBabyPerXDagen:
                     {
                         aantal = babies.GetValueOrDefault() * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtSeniors:
+                case PrijsSoort.PerSeniorPerXDagen:
                     {
                         aantal = seniors.GetValueOrDefault() * aantalXnachten;
                         break;
                     }
-                case PrijsSoort.XNachtHuisdieren:
+                case PrijsSoort.PerHuisdierPerXDagen:
                     {
                         aantal = pets.GetValueOrDefault() * aantalXnachten;
                         break;

@@ -16,19 +16,6 @@ namespace Garrofen.Data.Models
 		Kind = 2,
 		Jongere = 4,
 		Volwassene = 8,
-		Senior = 16,
-		/// <summary>
-		/// Other names for the values above, as 004 ExtraCostHelper and 030 write them (Overigen
-		/// are the youths).
-		/// </summary>
-		None = Alle,
-		Geen = Alle,
-		Babies = Baby,
-		Babys = Baby,
-		Kinderen = Kind,
-		Jongeren = Jongere,
-		Overigen = Jongere,
-		Volwassenen = Volwassene,
-		Senioren = Senior,
+		Senior = 16
 	}
 }
