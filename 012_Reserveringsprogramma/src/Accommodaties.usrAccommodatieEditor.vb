@@ -443,7 +443,5 @@ Partial Public Class usrAccommodatieEditor
     ''' varInViewUpdate is checked by the change handlers so that programmatic updates are not
     ''' written back to the controller.
     ''' </summary>
-    Private Property varInViewUpdate As Boolean
-    Private Property varInInit As Boolean
 
 End Class

@@ -4,10 +4,6 @@ Imports Garrofen.ReserveringsProgramma.Controllers
 Partial Public Class frmPrijzenAanpassen
     Inherits DevExpress.XtraEditors.XtraForm
 
-    ''' <summary>
-    ''' Filled only by a completed save. It holds every row that was updated or inserted.
-    ''' </summary>
-    Public Property ChangedPrices As List(Of Boekingstabel)
 
 
     Private Sub SimpleButton2_Click(sender As Object, e As EventArgs) Handles SimpleButton2.Click

@@ -344,7 +344,7 @@ Public Class frmRateplan
 
     End Sub
 
-    Public Property DisableNotify As Boolean
+    Public Property DisableNotify As Boolean Implements IObserver(Of Rateplan, ViewUpdateArgs).DisableNotify
 
 
 End Class

@@ -138,7 +138,7 @@ Partial Public Class frmReservering
         End If
     End Sub
 
-    Public Sub Read(ByVal id As Integer, Optional ByVal baseController As ReserveringBeheerController = Nothing) Implements Garrofen.ReserveringsProgramma.IObserver(Of Garrofen.Data.Models.Reservering, Garrofen.ReserveringsProgramma.ViewUpdateArgs).Read
+    Public Sub Read(ByVal id As Integer, Optional ByVal baseController As ReserveringBeheerController = Nothing)
         _baseController = baseController  'kijk of een mother reserveringEditor is meegegeven)
         ' Both the CP and the DTB new status mark the booking as downloaded.
         Dim status As ReserveringStatus = varController.Read(id)

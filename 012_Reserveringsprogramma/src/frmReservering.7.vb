@@ -39,7 +39,7 @@ Partial Public Class frmReservering
 		Me.Close()
 	End Sub
 
-	Public Property DisableNotify As Boolean
+	Public Property DisableNotify As Boolean Implements IObserver(Of Reservering, ViewUpdateArgs).DisableNotify
 
 	Private Sub btnEmailen_ItemClick(ByVal sender As System.Object, ByVal e As DevExpress.XtraBars.ItemClickEventArgs) Handles btnEmailen.ItemClick
 		'Wordt geactiveerd vanaf het dropdown menu
@@ -354,12 +354,12 @@ Partial Public Class frmReservering
 		Me.Close()
 	End Sub
 
-	Public Sub Copy(ByVal accommodatieId As Integer) Implements IObserver(Of Reservering, ViewUpdateArgs).Copy
+	Public Sub Copy(ByVal accommodatieId As Integer)
 		Dim newRes = varController.MaakKopie(accommodatieId)
 		Read(newRes)
 	End Sub
 
-	Public Function ChangeAccommodatie(ByVal oldId As Integer, ByVal newId As Integer, ByVal aankomstdatum As Date?, ByVal vertrekdatum As Date?) As Boolean Implements IObserver(Of Reservering, ViewUpdateArgs).ChangeAccommodatie
+	Public Function ChangeAccommodatie(ByVal oldId As Integer, ByVal newId As Integer, ByVal aankomstdatum As Date?, ByVal vertrekdatum As Date?) As Boolean
 		' Either the limited move permission or full new/edit permission is enough.
 		If (Not GebruikerBeheerController.ActieToegestaanV2("_Reservations_Limited_MoveAccommodation") AndAlso Not GebruikerBeheerController.ActieToegestaanV2("_Reservations_NewEdit")) Then
 			' Deze gebruiker mag de accommodatie niet wijzigen
@@ -397,18 +397,18 @@ Partial Public Class frmReservering
 			XtraMessageBox.Show(Me, ex.Message, UIStrings.FactuurNietAangepast, MessageBoxButtons.OK, MessageBoxIcon.Asterisk)
 		End Try
 	End Function
-	Public Sub VerwijderAccommodatie(ByVal accommodatieId As Integer) Implements IObserver(Of Reservering, ViewUpdateArgs).VerwijderAccommodatie
+	Public Sub VerwijderAccommodatie(ByVal accommodatieId As Integer)
 		varController.RemoveAccommodatie(accommodatieId, False)
 	End Sub
 
-	Public Sub AddAccommodatie(ByVal accommodatieId As Integer) Implements IObserver(Of Reservering, ViewUpdateArgs).AddAccommodatie
+	Public Sub AddAccommodatie(ByVal accommodatieId As Integer)
 		varController.AddAccommodatie(accommodatieId, True, Nothing, Nothing, False)
 	End Sub
 
-	Public Sub wijzigAankomstdatum(ByVal aankomst As Date) Implements IObserver(Of Reservering, ViewUpdateArgs).wijzigAankomstDatum
+	Public Sub wijzigAankomstdatum(ByVal aankomst As Date)
 		varController.WijzigAankomstDatum(aankomst)
 	End Sub
-	Public Sub wijzigVertrekdatum(ByVal vertrek As Date) Implements IObserver(Of Reservering, ViewUpdateArgs).wijzigVertrekDatum
+	Public Sub wijzigVertrekdatum(ByVal vertrek As Date)
 		varController.WijzigVertrekDatum(vertrek)
 	End Sub
 

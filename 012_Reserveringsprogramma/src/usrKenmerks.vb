@@ -125,7 +125,7 @@ Public Class usrKenmerks
 
     Private varDisableNotify As Boolean
 
-    Property DisableNotify As Boolean
+    Property DisableNotify As Boolean Implements IObserver(Of List(Of Kenmerk), ViewUpdateArgs).DisableNotify
         Get
             Return Me.varDisableNotify
 

@@ -164,7 +164,7 @@ Public Class usrLayoutBriefEditor
 
 #End Region
 
-    Public Property DisableNotify As Boolean
+    Public Property DisableNotify As Boolean Implements IObserver(Of LayoutBrief, ViewUpdateArgs).DisableNotify
 
     Private Sub txtNaam_EditValueChanged(sender As Object, e As EventArgs) Handles txtNaam.EditValueChanged
         If varInViewUpdate Then Exit Sub

@@ -114,7 +114,7 @@ Public Class usrLayoutBriefs
         End If
     End Sub
 
-    Public Property DisableNotify As Boolean
+    Public Property DisableNotify As Boolean Implements IObserver(Of List(Of LayoutBrief), ViewUpdateArgs).DisableNotify
         Get
             Return varDisableNotify
         End Get

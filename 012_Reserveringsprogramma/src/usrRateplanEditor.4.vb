@@ -65,7 +65,7 @@ Partial Public Class usrRateplanEditor
         End Try
     End Sub
 
-    Public Property DisableNotify As Boolean
+    Public Property DisableNotify As Boolean Implements IObserver(Of Rateplan, ViewUpdateArgs).DisableNotify
         Get
             Return varDisableNotifyAccommodatie
         End Get

@@ -28,8 +28,6 @@ Partial Public Class usrReserveringEditor
     Implements IObserver(Of BtwPercentage, ViewUpdateArgs)
     Implements IObserver(Of List(Of ReserveringLijstItem), ViewUpdateArgs)
 
-    Public Property Controller As ReserveringBeheerController
-
 #Region " view layout "
     Private Sub cmbAankomstdatum_Enter(sender As Object, e As EventArgs) Handles cmbAankomstdatum.Enter, cmbVertrekdatum.Enter
         ' Selects the first two characters so that typing replaces them at once.

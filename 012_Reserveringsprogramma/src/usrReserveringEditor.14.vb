@@ -17,8 +17,6 @@ Partial Public Class usrReserveringEditor
     Implements Garrofen.ReserveringsProgramma.IObserver(Of Garrofen.Data.Models.BtwPercentage, ViewUpdateArgs)
     Implements Garrofen.ReserveringsProgramma.IObserver(Of List(Of ReserveringLijstItem), ViewUpdateArgs)
 
-    Property Controller As ReserveringBeheerController
-
     Private Async Sub FillHistory()
         ' An unsaved booking (ID 0) has no audit trail yet, so the grid is cleared rather than
         ' queried.

@@ -306,7 +306,7 @@ Partial Public Class usrReserveringEditor
 
 #End Region
 
-    Public Property DisableNotify As Boolean Implements IObserver(Of Reservering, ViewUpdateArgs).DisableNotify
+    Public Property DisableNotify As Boolean Implements IObserver(Of List(Of ReserveringLijstItem), ViewUpdateArgs).DisableNotify
 
     Friend Property Accommodaties As BindingList(Of Accommodatie)
         Get

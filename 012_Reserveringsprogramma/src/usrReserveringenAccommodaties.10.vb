@@ -16,7 +16,7 @@ Partial Public Class usrReserveringenAccommodaties
 
 #Region "IObserver"
 
-    Async Sub UpdateKeyplan() Implements IObserver(Of List(Of ReserveringLijstItem), ViewUpdateArgs).UpdateKeyplan
+    Async Sub UpdateKeyplan()
         Try
             If LicentiecodeController.IsModuleActive(GarrofenModule.Keyplan) Then
                 Dim instellingBase = InstellingenBeheerController.InstanceGet.GetObservableObject

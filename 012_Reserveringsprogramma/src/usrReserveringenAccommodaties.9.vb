@@ -53,8 +53,6 @@ Partial Public Class usrReserveringenAccommodaties
     Implements Garrofen.ReserveringsProgramma.IObserver(Of List(Of Accommodatie), ViewUpdateArgs)
     Implements Garrofen.ReserveringsProgramma.IObserver(Of List(Of Vakantie), ViewUpdateArgs)
 
-    Private _colorsXml As Garrofen.Shared.ColorsXml
-
     Private Sub SetDayWidth()
         ' Scale 4 is resized only when at least five scales exist. The width is the control width
         ' divided by the day count, e.g. 1400 px with setting 2 gives 200 px per day.

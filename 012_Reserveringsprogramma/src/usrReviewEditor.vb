@@ -164,7 +164,7 @@ Public Class usrReviewEditor
     End Sub
 
     Private varDisableNotifyAccommodatie As Boolean
-    Public Property DisableNotify As Boolean
+    Public Property DisableNotify As Boolean Implements IObserver(Of Review, ViewUpdateArgs).DisableNotify
         Get
             Return varDisableNotifyAccommodatie
         End Get

@@ -193,7 +193,7 @@ Public Class usrTaakEditor
         Next
     End Sub
 
-    Public Property DisableNotify As Boolean
+    Public Property DisableNotify As Boolean Implements IObserver(Of TaakDefinitie, ViewUpdateArgs).DisableNotify
 
     ''' <summary>
     ''' All lists are filled before any value is set, because cmbBron is selected by searching its

@@ -101,7 +101,7 @@ Partial Public Class usrTouroperatorEditor : Inherits XtraUserControl
         ' call UpdateView.
         varController.AddObserver(Me)
     End Sub
-    Public Property DisableNotify As Boolean
+    Public Property DisableNotify As Boolean Implements IObserver(Of Touroperator, ViewUpdateArgs).DisableNotify
 
     ''' <summary>
     ''' Pushes the model into the controls. varInViewUpdate is True for the whole method, so the

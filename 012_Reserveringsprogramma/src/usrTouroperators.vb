@@ -187,7 +187,7 @@ Public Class usrTouroperators
         _controller.SetTouroperator(listObject)
     End Sub
 
-    Public Property DisableNotify As Boolean
+    Public Property DisableNotify As Boolean Implements IObserver(Of List(Of Touroperator), ViewUpdateArgs).DisableNotify
         Get
             Return varDisableNotify
         End Get

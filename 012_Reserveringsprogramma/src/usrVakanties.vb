@@ -131,7 +131,7 @@ Public Class usrVakanties
         End If
     End Sub
 
-    Public Property DisableNotify As Boolean
+    Public Property DisableNotify As Boolean Implements IObserver(Of List(Of Vakantie), ViewUpdateArgs).DisableNotify
         Get
             Return varDisableNotify
         End Get
