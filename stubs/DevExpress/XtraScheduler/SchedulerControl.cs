@@ -19,6 +19,7 @@ namespace DevExpress.XtraScheduler
             Views = new SchedulerViewRepository(this);
             DoubleBuffered = true;
             SelectedInterval = new TimeInterval(DateTime.Today, DateTime.Today.AddDays(1));
+            services.AddService(typeof(IMouseHandlerService), new SchedulerMouseHandlerService(this));
         }
 
         public SchedulerDataStorage DataStorage { get { return storage; } set { if (storage != null) storage.Changed -= OnStorageChanged; storage = value; if (value != null) value.Changed += OnStorageChanged; Invalidate(); } }
@@ -170,6 +171,13 @@ namespace DevExpress.XtraScheduler
             storage?.Appointments.WriteBack(source);
             AppointmentDrop?.Invoke(this, args);
             Invalidate();
+        }
+
+        /// <summary>The wheel goes to the registered mouse handler service.</summary>
+        protected override void OnMouseWheel(MouseEventArgs e)
+        {
+            base.OnMouseWheel(e);
+            (GetService(typeof(IMouseHandlerService)) as IMouseHandlerService)?.OnMouseWheel(new DevExpress.Portable.Input.PortableMouseEventArgs(e));
         }
 
         protected override void OnMouseDown(MouseEventArgs e)
