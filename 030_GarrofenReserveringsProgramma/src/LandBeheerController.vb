@@ -124,7 +124,7 @@ Public Class LandBeheerController
             If OnlineInstellingenBeheerController.InstanceGet().Park.GarrofenPlatformClient Then
 
                 AsyncHelpers.RunSync(Async Function()
-                                         Await _updateChannels.UpdateCountry({Channel.Garrofen}, varLand.ID)
+                                         Await _updateChannels.UpdateCountry({Channel.GarrofenPlatform}, varLand.ID)
                                      End Function)
 
             End If

@@ -194,7 +194,7 @@ Namespace Controllers
                 ' skips the notifications below.
                 If OnlineInstellingenBeheerController.InstanceGet.Park.GarrofenPlatformClient Then
                     AsyncHelpers.RunSync(Async Function()
-                                             Await _updateChannels.UpdateCost({Channel.Garrofen}, Me.varExtrakosten.ID)
+                                             Await _updateChannels.UpdateCost({Channel.GarrofenPlatform}, Me.varExtrakosten.ID)
                                          End Function)
 
                 End If

@@ -410,9 +410,9 @@ Public Class RateplanBeheerController : Inherits Observable(Of Data.Models.Ratep
     Private Function GetBookingComChannelSettings() As RateplanChannelSetting
         ' The Booking.com settings row is created the first time it is needed, so the setter never
         ' meets a missing row.
-        Dim x = (From pcs In Rateplan.RateplanChannelSettings Where pcs.ChannelType = Channel.Booking).FirstOrDefault
+        Dim x = (From pcs In Rateplan.RateplanChannelSettings Where pcs.ChannelType = Channel.BookingCom).FirstOrDefault
         If x Is Nothing Then
-            x = New RateplanChannelSetting With {.ChannelType = Channel.Booking}
+            x = New RateplanChannelSetting With {.ChannelType = Channel.BookingCom}
             Rateplan.RateplanChannelSettings.Add(x)
         End If
 
@@ -543,7 +543,7 @@ Public Class RateplanBeheerController : Inherits Observable(Of Data.Models.Ratep
             ' This push runs only after Commit has returned, so a failing commit never reaches the
             ' platform. RunSync blocks until the platform call finishes.
             If OnlineInstellingenBeheerController.InstanceGet.Park.GarrofenPlatformClient Then _
-                AsyncHelpers.RunSync(Async Function() Await _updateChannels.UpdateRateplan({Channel.Garrofen}, Rateplan.ID))
+                AsyncHelpers.RunSync(Function() _updateChannels.UpdateRateplan({Channel.GarrofenPlatform}, Rateplan.ID))
             ' The plan is reloaded after saving so its related collections come from the database
             ' and are not left as they were edited.
             Read(Rateplan.ID)

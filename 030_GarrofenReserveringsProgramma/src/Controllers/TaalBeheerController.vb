@@ -114,7 +114,7 @@ Namespace Controllers
             If toepassing.GarrofenPlatformClient Then
                 ' Blocks until the channel update finishes, so Notify runs only afterwards.
                 AsyncHelpers.RunSync(Async Function()
-                                         Await _updateChannels.UpdateLanguage(New Channel() {Channel.Garrofen}, varTaal.ID)
+                                         Await _updateChannels.UpdateLanguage(New Channel() {Channel.GarrofenPlatform}, varTaal.ID)
                                      End Function)
             End If
 
