@@ -10,5 +10,7 @@ namespace DevExpress.XtraGrid.Menu
     {
         public GridViewMenu(GridView view) { View = view; }
         public GridView View { get; private set; }
+        /// <summary>Shows the menu at a point of the view's grid control.</summary>
+        public void Show(System.Drawing.Point pos) { Show(View.GridControl, pos); }
     }
 }
