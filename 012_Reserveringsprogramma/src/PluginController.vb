@@ -74,8 +74,8 @@ Public Class PluginController
         Return _instance
     End Function
 
-    Private Function LoadPlugins() As List(Of IGarrofenPluginBase)
-        Dim plugins = New List(Of IGarrofenPluginBase)()
+    Private Function LoadPlugins() As List(Of IGarrofenPlugin)
+        Dim plugins = New List(Of IGarrofenPlugin)()
         Try
             ' Unlike the getters, the LongStay check here ignores the database name.
             If LicentiecodeController.IsModuleActive(GarrofenModule.LongStay) Then
