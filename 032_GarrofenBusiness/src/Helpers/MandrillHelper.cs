@@ -12,6 +12,7 @@ using System.Linq;
 using System.Net.Http;
 using System.Net.Mail;
 using System.Threading.Tasks;
+using Garrofen.ReserveringsProgramma.Controllers;
 
 namespace Garrofen.Business.Helpers
 {
@@ -23,7 +24,7 @@ namespace Garrofen.Business.Helpers
 
         public MandrillHelper(IProvideHttpClient provideHttpClient, ISettingsController settingscontroller)
         {
-            _httpClient = provideHttpClient.GetClient(HttpClientType.Mailchimp);
+            _httpClient = provideHttpClient.GetClient(HttpClientType.Mandrill);
             _instellingenOnline = settingscontroller.GetSettingsOnline();
             _instelling = settingscontroller.GetSettingsExtended();
         }
@@ -82,7 +83,7 @@ namespace Garrofen.Business.Helpers
                         Name = "GARROFEN_",
                         Content = reserveringPlaceholder
                     });
-                    response.Html = hbTemplate(new hf<object>(reserveringPlaceholder));
+                    response.Html = hbTemplate(new { GARROFEN_ = reserveringPlaceholder });
                 }
                 else if (placeholder.GetType() == typeof(ReserveringPlaceholder))
                 {
@@ -92,7 +93,7 @@ namespace Garrofen.Business.Helpers
                         Name = "GARROFEN_",
                         Content = reserveringPlaceholder
                     });
-                    response.Html = hbTemplate(new hf<object>(reserveringPlaceholder));
+                    response.Html = hbTemplate(new { GARROFEN_ = reserveringPlaceholder });
                 }
             }
             return response.Html;
