@@ -114,11 +114,11 @@ namespace Garrofen.Business
         }
 
         /// <summary>
-        /// Always queries with BusinessType.Owner, whatever kind of record the id belongs to.
+        /// Queries with BusinessType.Klanten: an owner is a Klant record, whose attachments are stored under that type.
         /// </summary>
         public Task<List<Bijlage>> GetBijlagen(int id)
         {
-            return _dispatcher.DispatchWithResultAsync(new GetBijlagenRequest() { BusinessType = BusinessType.Owner, Id = id });
+            return _dispatcher.DispatchWithResultAsync(new GetBijlagenRequest() { BusinessType = BusinessType.Klanten, Id = id });
         }
         /// <summary>
         /// Looks up by numeric id; the overload below looks up by openId with paging.

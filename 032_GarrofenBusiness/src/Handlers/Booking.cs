@@ -52,7 +52,7 @@ namespace Garrofen.Business.Handlers
             {
                 _controller.Create();
 
-                var klant = _customerController.CreateCustomer(KlantType.Particulier);
+                var klant = _customerController.CreateCustomer(KlantType.Klant);
                 //Kopieer klant gegevens naar klant object
 
                     klant.Contactpersoon = message.contactpersoon;
@@ -185,7 +185,7 @@ namespace Garrofen.Business.Handlers
             {
                 // A guest booking creates a new customer that takes the owner's language and
                 // country. The owner is set as the invoice customer.
-                var klant = _customerController.CreateCustomer(KlantType.Particulier);
+                var klant = _customerController.CreateCustomer(KlantType.Klant);
                 klant.Contactpersoon = message.Guestname;
                 klant.Memo = "Gast van " + owner.Contactpersoon;
                 klant.Taal = owner.Taal;

@@ -491,7 +491,7 @@ namespace Garrofen.Business.Handlers
         {
             // Every import creates a new private customer. Existing customers are never looked up
             // here.
-            var klant = _customerController.CreateCustomer(KlantType.Particulier);
+            var klant = _customerController.CreateCustomer(KlantType.Klant);
             klant.Code = null;
             _importReservationsHelper.FillKlantData(reservation, klant);
             _customerController.UpdateCustomer(klant);

@@ -215,7 +215,7 @@ namespace Garrofen.Business.Handlers
                         // Create must come first. Every Wijzig and Add call below works on the
                         // reservation it starts.
                         _reserveringController.Create();
-                        var klant = _customerController.CreateCustomer(KlantType.Particulier);
+                        var klant = _customerController.CreateCustomer(KlantType.Klant);
                         if (DecodeUTF8String(item.clientGender) == "m")
                         {
                             klant.Aanhef = "Dhr.";

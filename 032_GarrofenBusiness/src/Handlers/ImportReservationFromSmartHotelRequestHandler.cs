@@ -232,7 +232,7 @@ namespace Garrofen.Business.Handlers
                 try
                 {
                     _reserveringController.Create();
-                    Klant klant = _customerController.CreateCustomer(KlantType.Particulier);
+                    Klant klant = _customerController.CreateCustomer(KlantType.Klant);
                     // A first name of "m" or "v" is read as a gender marker and sets the
                     // salutation.
                     if(DecodeUTF8String(item.clientFirstname) == "m")

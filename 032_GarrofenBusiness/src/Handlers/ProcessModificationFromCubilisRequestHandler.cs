@@ -185,7 +185,7 @@ namespace Garrofen.Business.Handlers
             var reseringStatus = (ReserveringStatus)reservation.Status;
             // Only these statuses may be changed. Any other status leads to the failure mail and
             // an acknowledgement, with no change made.
-            if (reseringStatus == ReserveringStatus.Bevestigd || reseringStatus == ReserveringStatus.OptieZonderTermijn || reseringStatus == ReserveringStatus.Optie || reseringStatus == ReserveringStatus.Aanvraag || reseringStatus == ReserveringStatus.AanvraagOverschrijvingTermijn)
+            if (reseringStatus == ReserveringStatus.Bevestigd || reseringStatus == ReserveringStatus.Optie || reseringStatus == ReserveringStatus.Aanvraag || reseringStatus == ReserveringStatus.AanvraagOverschrijvingTermijn)
             {
                 _reserveringController.Read(reservation.ID);
 
@@ -383,7 +383,7 @@ namespace Garrofen.Business.Handlers
                     {
                         // Any price not described as "Accommodaties" becomes a general line. A
                         // cost code is attached when one matches the description.
-                        var regelIndex = _reserveringController.AddReserveringRegel(RegelSoort.Generaal);
+                        var regelIndex = _reserveringController.AddReserveringRegel(RegelSoort.Kosten);
 
                         var cost = _costController.GetByCodeOrDescription(price.description, accommodation.ID);
                         if (cost != null)

@@ -154,7 +154,7 @@ namespace Garrofen.Business.Handlers
                 // changes that same reservation.
                 _controller.Create();
                 // maak een nieuwe klant aan
-                var customer = _customerController.CreateCustomer(KlantType.Particulier);
+                var customer = _customerController.CreateCustomer(KlantType.Klant);
                 customer.Aanhef = message.CustomerTitle;
                 customer.Voornaam = message.CustomerFirstname;
                 customer.Achternaam = message.CustomerLastname;

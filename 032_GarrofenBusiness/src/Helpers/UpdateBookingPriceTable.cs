@@ -14,6 +14,7 @@ using Garrofen.Shared;
 using Garrofen.Shared.Interfaces;
 using ServiceStack;
 using ServiceStack.Logging;
+using ActionType = Garrofen.Shared.ActionType;
 
 namespace Garrofen.Business.Helpers
 {

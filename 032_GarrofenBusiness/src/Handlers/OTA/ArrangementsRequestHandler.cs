@@ -55,7 +55,7 @@ namespace Garrofen.Business.Handlers.OTA
                 arr.IsDeleted = item.IsDeleted;
                 // IsFixedPrice means one price for the whole stay; otherwise the price is charged
                 // per night.
-                arr.PriceType = item.IsFixedPrice ? Data.Models.PriceType.TotalStay : Data.Models.PriceType.PerNight;
+                arr.PriceType = item.IsFixedPrice ? Data.Models.PriceType.FixedTotalPrice : Data.Models.PriceType.FixedPrice;
                 arr.MaxAantalNachten = item.MaxNights;
                 arr.MinAantalNachten = item.MinNights;
                 arr.AantalPersonen = item.NumberOfPersons;
