@@ -9,5 +9,10 @@ namespace Garrofen.Shared
         {
             return Cryptography.Decrypt(text);
         }
+
+        public static bool IsNullOrEmptyOrWhiteSpace(this string text)
+        {
+            return string.IsNullOrWhiteSpace(text);
+        }
     }
 }

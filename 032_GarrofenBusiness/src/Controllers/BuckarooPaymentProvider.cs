@@ -20,6 +20,7 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Dto;
 using Newtonsoft.Json;
 using ServiceStack.Logging;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Controllers
 {

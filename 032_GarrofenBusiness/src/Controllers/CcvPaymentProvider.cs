@@ -12,6 +12,7 @@ using System.Security.Cryptography;
 using System.Text;
 using Newtonsoft.Json;
 using Garrofen.Business.Helpers;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Controllers
 {

@@ -16,6 +16,7 @@ using System.Data.Entity;
 using System.Linq;
 using System.Linq.Expressions;
 using System.Threading.Tasks;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

@@ -14,6 +14,7 @@ using Garrofen.Dto.Resources;
 using Garrofen.Gateways.Interfaces.Account;
 using Garrofen.Messaging.Interfaces;
 using ServiceStack.Logging;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

@@ -16,6 +16,7 @@ using System.Data.SqlClient;
 using System.Linq;
 using System.Threading.Tasks;
 using Z.EntityFramework.Plus;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

@@ -11,6 +11,7 @@ using System.Collections.Generic;
 using System.Data.Entity;
 using System.Linq;
 using Z.EntityFramework.Plus;
+using Garrofen.Shared;
 namespace Garrofen.Business.Handlers
 {
 	/// <summary>

@@ -12,6 +12,7 @@ using System.Data.Entity;
 using System.Linq;
 using System.Threading.Tasks;
 using Z.EntityFramework.Plus;
+using Garrofen.Shared;
 namespace Garrofen.Business.Handlers
 {
 

@@ -8,6 +8,7 @@ using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
 using ServiceStack.Logging;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

@@ -14,6 +14,7 @@ using Garrofen.Services.DbModel;
 using Newtonsoft.Json;
 using ServiceStack.Logging;
 using Z.EntityFramework.Plus;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

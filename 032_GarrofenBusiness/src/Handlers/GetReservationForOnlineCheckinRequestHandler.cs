@@ -13,6 +13,7 @@ using ServiceStack.Logging;
 using System.Collections.Generic;
 using System.Data.Entity;
 using Z.EntityFramework.Plus;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

@@ -13,6 +13,7 @@ using System.Collections.Generic;
 using System.Data.Entity;
 using System.Linq;
 using System.Threading.Tasks;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

@@ -19,6 +19,7 @@ using DevExtreme.AspNet.Data.Helpers;
 using DevExtreme.AspNet.Data.ResponseModel;
 using Fissoft.EntityFramework.Fts;
 using LinqKit;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

@@ -9,6 +9,7 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Data.Models;
 using ServiceStack.Logging;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

@@ -19,6 +19,7 @@ using Garrofen.ReserveringsProgramma.Controllers;
 using ServiceStack;
 using ServiceStack.Caching;
 using ServiceStack.Logging;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

@@ -21,6 +21,7 @@ using System.Linq;
 using System.Net.Mail;
 using System.Text;
 using System.Threading.Tasks;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

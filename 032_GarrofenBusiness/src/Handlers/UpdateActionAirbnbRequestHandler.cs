@@ -17,6 +17,7 @@ using IServicesUnitOfWork = Garrofen.Data.Interfaces.IServicesUnitOfWork;
 using Garrofen.Airbnb.Models;
 using Garrofen.Data;
 using ServiceStack.Caching;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {

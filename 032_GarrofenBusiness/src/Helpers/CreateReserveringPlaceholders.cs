@@ -14,6 +14,7 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Business.Interfaces;
 using Garrofen.Data.Models;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Helpers
 {

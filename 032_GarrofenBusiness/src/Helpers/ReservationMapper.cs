@@ -17,7 +17,7 @@ namespace Garrofen.Business.Helpers
         /// SubRegels, Acties, InformationalReservationLines, ReserveringReiziger, Betaling) are
         /// enumerated, so they must be loaded or lazily loadable.
         /// </summary>
-        public static OTA.Classes.Definitions.Reservation ToReservation(Data.Models.Reservering res)
+        public static OTA.Classes.Definitions.Reservation ToReservation(this Data.Models.Reservering res)
         {
             var reservation = new OTA.Classes.Definitions.Reservation
             {
@@ -152,7 +152,7 @@ namespace Garrofen.Business.Helpers
                     CountryId = traveler.Land,
                     Departure = traveler.Vertrek,
                     Name = traveler.Naam,
-                    Gender = traveler.Geslacht,
+                    Gender = (OTA.Classes.Definitions.Gender)traveler.Geslacht,
                     Phone = traveler.Telefoon,
                     Email = traveler.Email,
                     BirthDate = traveler.Geboortedatum,
@@ -208,7 +208,7 @@ namespace Garrofen.Business.Helpers
                 ArrangementAccommodatieID = regel.ArrangementAccommodationID,
                 Autoregel = regel.AutoLine,
                 Calculation = regel.Calculation,
-                RegelSoort = regel.LineType,
+                RegelSoort = (Data.Models.RegelSoort)regel.LineType,
                 Datum = regel.Date,
                 Regelnummer = regel.RowNumber,
                 Omschrijving = regel.Description,
@@ -249,7 +249,7 @@ namespace Garrofen.Business.Helpers
                 ArrangementAccommodationID = regel.ArrangementAccommodatieID,
                 AutoLine = regel.Autoregel,
                 Calculation = regel.Calculation,
-                LineType = regel.RegelSoort,
+                LineType = (OTA.Classes.Definitions.LineType)regel.RegelSoort,
                 Date = regel.Datum,
                 RowNumber = regel.Regelnummer,
                 Description = regel.Omschrijving,
@@ -275,7 +275,7 @@ namespace Garrofen.Business.Helpers
         /// lines are all fresh objects. The contract's Lines, SubLines, InformationalLines,
         /// Travelers and Payments must not be null, since each is enumerated directly.
         /// </summary>
-        public static Reservering ToReservering(OTA.Classes.Definitions.Reservation res)
+        public static Reservering ToReservering(this OTA.Classes.Definitions.Reservation res)
         {
             var reservation = new Reservering
             {
@@ -417,7 +417,7 @@ namespace Garrofen.Business.Helpers
                     Land = traveler.CountryId,
                     Vertrek = traveler.Departure,
                     Naam = traveler.Name,
-                    Geslacht = traveler.Gender,
+                    Geslacht = (Data.Models.Geslacht)traveler.Gender,
                     Telefoon = traveler.Phone,
                     Email = traveler.Email,
                     Geboortedatum = traveler.BirthDate,
@@ -476,7 +476,7 @@ namespace Garrofen.Business.Helpers
             mappedLine.Date = reservationLine.Datum;
             mappedLine.HideOnPrint = reservationLine.HideOnPrint;
             mappedLine.PercentageID = reservationLine.Percentage;
-            mappedLine.LineType = reservationLine.RegelSoort;
+            mappedLine.LineType = (OTA.Classes.Definitions.LineType)reservationLine.RegelSoort;
             
             return mappedLine;
         }
@@ -506,7 +506,7 @@ namespace Garrofen.Business.Helpers
             mappedLine.Datum = informationalLine.Date;
             mappedLine.HideOnPrint = informationalLine.HideOnPrint;
             mappedLine.Percentage = informationalLine.PercentageID;
-            mappedLine.RegelSoort = informationalLine.LineType;
+            mappedLine.RegelSoort = (Data.Models.RegelSoort)informationalLine.LineType;
             
             return mappedLine;
         }

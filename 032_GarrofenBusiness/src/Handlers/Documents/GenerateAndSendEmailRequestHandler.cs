@@ -21,6 +21,7 @@ using Garrofen.Gateways.Interfaces.StorageBlob;
 using Garrofen.Messaging.Interfaces;
 using DevExpress.XtraRichEdit;
 using ServiceStack.Logging;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers.Documents
 {
