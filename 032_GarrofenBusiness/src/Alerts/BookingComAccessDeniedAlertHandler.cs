@@ -70,7 +70,7 @@ namespace Garrofen.Business.Alerts
             // At most one open alert per object is updated; if several undeleted ones exist, only
             // the first returned is touched.
             var existingAlert = _unitOfWork.Alert.FirstOrDefault(a =>
-                    a.AlertType == (int)AlertType.BookingComConnectionFailure && a.DeletedOn == null && a.ObjectID == objectId);
+                    a.AlertType == (int)Garrofen.Business.Interfaces.Models.AlertType.BookingComConnectionFailure && a.DeletedOn == null && a.ObjectID == objectId);
 
             // Leaving an identical alert untouched keeps CreatedOn and avoids a needless save.
             if (existingAlert != null && existingAlert.Message == garrofenEvent.CustomProperties[CustomPropertyNames.Message])
@@ -89,11 +89,11 @@ namespace Garrofen.Business.Alerts
             {
                 garrofenEvent.CustomProperties.TryGetValue(CustomPropertyNames.Message, out string message);
                 //insert new alert
-                GarrofenModule? module = GarrofenModule.ChannelManager;
+                GarrofenModule? module = GarrofenModule.BookingCom;
                 
                 _unitOfWork.Alert.Add(new Alert
                 {
-                    AlertType = (int)AlertType.BookingComConnectionFailure,
+                    AlertType = (int)Garrofen.Business.Interfaces.Models.AlertType.BookingComConnectionFailure,
                     CreatedOn = DateTime.Now,
                     ObjectID = objectId,
                     Message = message, 
@@ -116,7 +116,7 @@ namespace Garrofen.Business.Alerts
             properties.TryGetValue(CustomPropertyNames.ConnectionId, out string connectionId);
             // A missing or non-numeric connection id parses to 0 and is treated as not BookingCom.
             int.TryParse(connectionId, out int connectionIdValue);
-            return connectionIdValue == (int)ConnectionType.BookingCom;
+            return connectionIdValue == (int)Garrofen.Data.Models.ChannelType.BookingCom;
         }
     }
 }

@@ -4,6 +4,7 @@ using System.Linq;
 using System.Threading.Tasks;
 using System;
 using Garrofen.Business.Interfaces;
+using Garrofen.Business.Interfaces.Models;
 using Garrofen.Data.Interfaces;
 using Garrofen.Events;
 using Garrofen.Models;
@@ -76,7 +77,7 @@ namespace Garrofen.Business.Alerts
         {
             properties.TryGetValue(CustomPropertyNames.ConnectionId, out string connectionId);
             int.TryParse(connectionId, out int connectionIdValue);
-            return connectionIdValue == (int)ConnectionType.BookingCom;
+            return connectionIdValue == (int)Garrofen.Data.Models.ChannelType.BookingCom;
         }
     }
 }

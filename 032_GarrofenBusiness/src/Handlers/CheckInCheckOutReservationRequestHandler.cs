@@ -67,7 +67,7 @@ namespace Garrofen.Business.Handlers
 			{
                 //Save the audit record for the state.
                 await _auditHelper.AddAuditRecordAsync(CrudAction.Updated,
-                    BusinessType.Reservation,
+                    BusinessType.Reserveringen,
                     "",
                     "",
                     reservering.ID,

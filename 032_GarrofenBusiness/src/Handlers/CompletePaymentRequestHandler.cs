@@ -247,7 +247,7 @@ namespace Garrofen.Business.Handlers
 
                                 _log.Debug("Comitted by updating reservation");
 
-                                await _auditHelper.AddAuditRecordAsync(CrudAction.Update, BusinessType.Boeking, oldReservering, StringUtils.ToJsonString(_controller.Reservering), _controller.Reservering.ID, "Boeking gewijzigd via completepayment");
+                                await _auditHelper.AddAuditRecordAsync(CrudAction.Update, BusinessType.Reserveringen, oldReservering, StringUtils.ToJsonString(_controller.Reservering), _controller.Reservering.ID, "Boeking gewijzigd via completepayment");
 
                                 // UpdateAsync has already saved the reservation together with the
                                 // payment status changes. Skipping the final commit avoids a

@@ -248,7 +248,7 @@ namespace Garrofen.Business.Handlers
                         // saved.
                         try
                         {
-                            await _auditController.AddAuditRecordAsync(CrudAction.Update, BusinessType.Reservation, original, _reserveringbeheercontroller.Reservering.ToJsonString(), _reserveringbeheercontroller.Reservering.ID, $"Gewijzigd door gast in mijn omgeving");
+                            await _auditController.AddAuditRecordAsync(CrudAction.Update, BusinessType.Reserveringen, original, _reserveringbeheercontroller.Reservering.ToJsonString(), _reserveringbeheercontroller.Reservering.ID, $"Gewijzigd door gast in mijn omgeving");
                         }
                         catch (Exception e)
                         {

@@ -81,7 +81,7 @@ namespace Garrofen.Business.Helpers
                     {
                         // Any audit failure is swallowed so that it cannot stop the mail from
                         // being sent.
-                        await _auditHelper.AddAuditRecordAsync( Business.Interfaces.Models.CrudAction.Update, BusinessType.Reservation, reservationjsonold, reservation.ToJsonString(), reservation.ID, "Confirmation sent by Task", oldDateTime, TimeZoneInfo.Utc );
+                        await _auditHelper.AddAuditRecordAsync( Business.Interfaces.Models.CrudAction.Update, BusinessType.Reserveringen, reservationjsonold, reservation.ToJsonString(), reservation.ID, "Confirmation sent by Task", oldDateTime, TimeZoneInfo.Utc );
                     }
                     catch
                     {

@@ -87,7 +87,7 @@ namespace Garrofen.Business.Helpers
                     try
                     {
                         // An audit failure is swallowed so that it does not stop the invoice mail.
-                        await _auditHelper.AddAuditRecordAsync(Interfaces.Models.CrudAction.Update, BusinessType.Reservation, oldJson, reservation.ToJsonString(),
+                        await _auditHelper.AddAuditRecordAsync(Interfaces.Models.CrudAction.Update, BusinessType.Reserveringen, oldJson, reservation.ToJsonString(),
                             reservation.ID, "Invoiced sent by Task", maakDatum);
                     }
                     catch

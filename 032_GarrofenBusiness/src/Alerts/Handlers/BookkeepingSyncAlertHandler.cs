@@ -38,7 +38,7 @@ namespace Garrofen.Business.Alerts.Handlers
                 }
 
                 var existingAlert = _unitOfWork.Alert.FirstOrDefault(a =>
-                    a.AlertType == (int)AlertType.BookkeepingSyncFailure && a.DeletedOn == null && a.ObjectID == objectId);
+                    a.AlertType == (int)Garrofen.Business.Interfaces.Models.AlertType.BookkeepingSyncFailure && a.DeletedOn == null && a.ObjectID == objectId);
 
                 // IsSuccess is required here; missing or non-boolean values throw, unlike the
                 // BookingCom handlers.
@@ -75,12 +75,12 @@ namespace Garrofen.Business.Alerts.Handlers
                     // module.
                     if (connection == "Exact")
                     {
-                        module = GarrofenModule.BookkeepingPms;
+                        module = GarrofenModule.Exact;
                     }
 
                     _unitOfWork.Alert.Add(new Alert
                     {
-                        AlertType = (int)AlertType.BookkeepingSyncFailure,
+                        AlertType = (int)Garrofen.Business.Interfaces.Models.AlertType.BookkeepingSyncFailure,
                         CreatedOn = System.DateTime.UtcNow,
                         Message = message,
                         ObjectID = objectId,

@@ -48,7 +48,7 @@ namespace Garrofen.Business.Handlers.Documents
 
         public async Task Handle(GenerateDocumentRequest message)
         {
-            const BusinessType businessType = BusinessType.Reservation;
+            const BusinessType businessType = BusinessType.Reserveringen;
             if (message.DocumentType == DocumentType.Brief)
             {
                 await _documentHelper.GenerateBrief(message, businessType);
@@ -93,7 +93,7 @@ namespace Garrofen.Business.Handlers.Documents
                 Message = documentName,
                 UserID = user.ID
             };
-            await _messageService.AddSystemMessageToThread(BusinessType.Reservation, request.ReservationID,
+            await _messageService.AddSystemMessageToThread(BusinessType.Reserveringen, request.ReservationID,
                 systemMessage);
             // The commit runs only after generation and the thread insert have both finished, so a
             // failed generation leaves no message.

@@ -465,7 +465,7 @@ namespace Garrofen.Business.Handlers.Reservation
                             await AddSatusChangedSystemMessage(message, (ReserveringStatus)reservation.Status, reservation);
 
                         _auditHelper.AddAuditRecord(CrudAction.Update,
-                            BusinessType.Reservation,
+                            BusinessType.Reserveringen,
                             string.Empty,
                             reservation.ToJsonString(),
                             reservation.ID,
@@ -568,7 +568,7 @@ namespace Garrofen.Business.Handlers.Reservation
                     GarrofenMessageType = GarrofenMessageType.NotApplicable
                 };
 
-                await _garrofenMessageService.AddSystemMessageToThread(BusinessType.Reservation, reservationId, message);
+                await _garrofenMessageService.AddSystemMessageToThread(BusinessType.Reserveringen, reservationId, message);
                 await _committer.CommitAsync();
             }
             catch (Exception ex)

@@ -111,7 +111,7 @@ namespace Garrofen.Business.Handlers.Reservation
         {
             try
             {
-                await _auditHelper.AddAuditRecordAsync(CrudAction.Update, BusinessType.Reservation,
+                await _auditHelper.AddAuditRecordAsync(CrudAction.Update, BusinessType.Reserveringen,
                     originalReservation,
                     reservation.ToJsonString(),
                     reservation.ID,
@@ -136,7 +136,7 @@ namespace Garrofen.Business.Handlers.Reservation
                     Message = $"[UserChangedStatusTo][{request.Status}]",
                     GarrofenMessageType = GarrofenMessageType.System
                 };
-                await _garrofenMessageService.AddSystemMessageToThread(BusinessType.Reservation, reservation.ID, message);
+                await _garrofenMessageService.AddSystemMessageToThread(BusinessType.Reserveringen, reservation.ID, message);
                 // Commit is awaited only after the message is added. A failure in either is logged
                 // and the status change still stands.
                 await _committer.CommitAsync();

@@ -101,7 +101,7 @@ namespace Garrofen.Business.Messaging.Services
 
             // ObjectID is nullable here; a null is skipped and never becomes a lookup for
             // reservation 0.
-            var reservationids = threadList.Where(t => t.BusinessType == Data.Models.BusinessType.Reservation && t.ObjectID != null).Select(t => t.ObjectID ?? 0).ToList();
+            var reservationids = threadList.Where(t => t.BusinessType == Data.Models.BusinessType.Reserveringen && t.ObjectID != null).Select(t => t.ObjectID ?? 0).ToList();
 
             var userIds = threadList.Where(t => t.LastMessage?.UserID != null).Select(t => t.LastMessage.UserID.Value).ToList();
 
