@@ -1,9 +1,14 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Threading.Tasks;
 using Garrofen.Business;
 using Garrofen.Business.Alerts.Parsers;
 using Garrofen.Business.Handlers;
+using Garrofen.Business.Handlers.Reports;
+using Garrofen.Business.Interfaces.Helpers;
+using Garrofen.Business.Interfaces.Models.Reports;
+using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Business.Interfaces.Models;
 using Garrofen.Business.Requests;
 using Garrofen.Data;
@@ -130,6 +135,62 @@ namespace Garrofen.Tests
 
             Assert.Equal("Versturen prijzen naar Booking.com mislukt: Toegang geweigerd voor synchronisatie met hotelcode '" + hotel
                 + "'. Stel Garrofen in als Connectivity provider in het extranet van Booking.com.", shown.Description);
+        }
+
+        // CreateReserveringPlaceholders (032) does not compile yet; this one turns ids into
+        // placeholders carrying the reservation number and arrival date.
+        private class Placeholders : ICreateReserveringPlaceholders
+        {
+            public List<ReserveringPlaceholder> CreatePlaceholdersByIds(List<int> ids, bool onlyOptionalCosts = false,
+                bool includeBronReservering = true, bool checkHideOnPrint = true, bool checkParent = false, bool forInvoice = false)
+            {
+                using (var uow = new UnitOfWork(new Connection().ConnectionString))
+                    return uow.Reservering.FindAll().Where(r => ids.Contains(r.ID)).ToList()
+                        .Select(r => new ReserveringPlaceholder { Reserveringnummer = r.Reserveringnummer, Aankomstdatum = r.Aankomstdatum }).ToList();
+            }
+            public Task<List<ReserveringPlaceholder>> CreatePlaceholdersByIdsAsync(List<int> ids, bool onlyOptionalCosts = false,
+                bool includeBronReservering = true, bool checkHideOnPrint = true, bool checkParent = false, bool forInvoice = false)
+                => Task.FromResult(CreatePlaceholdersByIds(ids));
+            public void Dispose() { }
+        }
+
+        [Fact]
+        public void TheListWithoutPaymentHoldsTheSelectedBookingsOnWhichNothingIsPaid()
+        {
+            var nr = new Random().Next(1000000, 9000000);
+            Reservering unpaid, neverPaid, partly, later;
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var klant = new Klant { Contactpersoon = "Wanbetaler", Land = 1, Taal = 1 };
+                Reservering Add(int n, int day, decimal? betaald)
+                {
+                    var r = new Reservering
+                    {
+                        Klant = klant, Reserveringnummer = nr + n, Aankomstdatum = new DateTime(2028, 3, day), Vertrekdatum = new DateTime(2028, 3, day + 7),
+                        TotaalInclusiefBtw = 300m, Betaald = betaald
+                    };
+                    uow.Reservering.Add(r);
+                    return r;
+                }
+                uow.Klant.Add(klant);
+                neverPaid = Add(0, 10, null);
+                unpaid = Add(1, 5, 0m);
+                partly = Add(2, 6, 100m);
+                later = Add(3, 20, 0m);
+                uow.Commit();
+            }
+            var dispatcher = Dispatcher(c =>
+            {
+                c.RegisterType<ICreateReserveringPlaceholders, Placeholders>();
+                c.RegisterType<IHandle<GetReserveringenZonderBetalingRequest, List<ReserveringPlaceholder>>, GetReserveringenZonderBetalingRequestHandler>();
+            });
+
+            var list = dispatcher.DispatchWithResult(new GetReserveringenZonderBetalingRequest
+            {
+                FromdId = nr, UntilId = nr + 3, From = new DateTime(2028, 3, 1), Until = new DateTime(2028, 3, 15)
+            });
+
+            Assert.Equal(new long?[] { nr + 1, nr }, list.Select(p => p.Reserveringnummer));
         }
     }
 }
