@@ -21,6 +21,10 @@ using Unity;
 using Unity.Lifetime;
 using Xunit;
 
+// Under Mono the test host crashed now and then (in mono_class_get_checked) when these handler
+// tests ran beside the other database tests; the test classes run one after another.
+[assembly: CollectionBehavior(DisableTestParallelization = true)]
+
 namespace Garrofen.Tests
 {
     // Handlers as the program reaches them: through the Dispatcher, registered as in 032's
