@@ -17,6 +17,7 @@ export MONO_IOMAP=all
 dotnet build Garrofen.sln -nologo -v:q
 # databases of the program and the tests, made anew when the model changed (README "SQL Server stand-in")
 mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe garrofen_test garrofen_services garrofen
+bash stubs/GarrofenServices/services.sh
 out=$(mktemp)
 set +e
 dotnet test Garrofen.sln --no-build -nologo 2>&1 | tee "$out"
