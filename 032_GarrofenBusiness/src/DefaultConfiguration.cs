@@ -14,7 +14,7 @@ namespace Garrofen.Business
         /// <summary>
         /// A missing key gives null, as AppSettings returns it; setting a value throws.
         /// </summary>
-        public string this[string key] { get => ConfigurationManager.AppSettings[key]; set => throw new NotSupportedException(); }
+        public string this[string key] { get => System.Configuration.ConfigurationManager.AppSettings[key]; set => throw new NotSupportedException(); }
 
         /// <summary>
         /// Sections, children and reload tokens are not supported, so any code that binds or

@@ -90,7 +90,7 @@ namespace Garrofen.Business
             }
             else if (commandType.StartsWith("Platform"))
             {
-                return _storageQueueGatewayProvider.GetQueue(StorageQueueGatewayType.Platform);
+                return _storageQueueGatewayProvider.GetQueue(StorageQueueGatewayType.ChannelManagerPlatform);
             }
             // Any other prefix is rejected here before a message is built or sent.
             throw new ArgumentOutOfRangeException($"CommandType {commandType} is not supported");

@@ -127,7 +127,7 @@ namespace Garrofen.Business.Controllers
         /// <summary>
         /// To determine which Arrangements can be booked via OTA for the specified user
         /// </summary>
-        public async Task<ArrangementsResponse> Arrangements(ArrangementsRequest request)
+        public async Task<ArrangementsResponse> Arrangements(Garrofen.OTA.Classes.ArrangementsRequest request)
         {
             var result = await _dispatcher.DispatchWithResultAsync(request);
             return result;

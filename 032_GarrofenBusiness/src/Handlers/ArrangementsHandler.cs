@@ -63,7 +63,7 @@ namespace Garrofen.Business.Handlers
 
             var now = DateTime.Now.Date;
 
-			List<Arrangement> arrangementenZonderHash = await this._cacheClient.GetOrAddWithDateChangedAsync(arrangementenZonderHashCacheKey, async (s, c) =>
+			List<Arrangement> arrangementenZonderHash = await this._cacheClient.GetOrAddWithDateChangedAsync<Arrangement>(arrangementenZonderHashCacheKey, async (s, c) =>
             {
                 DateTime changed = DateTime.MinValue;
                 List<Arrangement> originalArrangements = new List<Arrangement>();

@@ -63,7 +63,7 @@ namespace Garrofen.Business.Handlers
             using (var scope = _unitOfWork.BeginTransaction(System.Data.IsolationLevel.RepeatableRead)) {
                 _unitOfWork.LockTable(_unitOfWork.Betaling);
                 var settings = _unitOfWork.Instelling.AsNoTracking().FirstOrDefault();
-                var provider = (Controllers.CcvPaymentProvider)_paymentCreator.Create(PaymentProvider.CCVTerminal);
+                var provider = (Controllers.CcvPaymentProvider)_paymentCreator.Create(PaymentProvider.Ccv);
                 var auth = provider.GetApiKey(settings);
                 // The terminal's own answer is the source of truth; the request only supplies the
                 // payment id.

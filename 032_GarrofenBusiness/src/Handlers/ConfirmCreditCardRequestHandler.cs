@@ -160,7 +160,7 @@ namespace Garrofen.Business.Handlers
 
             // Option reservations take the country of the customer; other statuses prefer the
             // invoice customer's country when one is set.
-            if (reservation.Status == (short)ReserveringStatus.Option)
+            if (reservation.Status == (short)ReserveringStatus.Optie)
                 countryTwoLetterIsoCode = _unitOfWork.Land.FindWhere(l => l.ID == reservation.Klant.Land)
                     .Select(l => l.LandcodeTweeLetterig).FirstOrDefault();
             else

@@ -37,7 +37,7 @@ namespace Garrofen.Business.Handlers
 
             // Deferred query of the accommodation IDs tied to this listing through the Airbnb
             // channel setting; ListingId is compared as a string.
-            var accs = _UnitOfWork.AccommodatieChannelSetting.FindWhere(a => a.ChannelType == ChannelType.Airbnb
+            var accs = _UnitOfWork.AccommodatieChannelSetting.FindWhere(a => a.ChannelType == (int)ChannelType.Airbnb
             && a.ChannelAccommodatieIdentifier == message.ListingId.ToString()).Select(a => a.AccommodatieID);
 
             // The listing counts as online when at least one linked accommodation is available

@@ -74,7 +74,7 @@ namespace Garrofen.Business.Handlers
             // Extra costs are resolved through the link table, so editing a shared extra cost also
             // invalidates every accommodation list that uses it.
             var changedKosten = _UnitOfWork.ExtraKosten.FindWhere(k => cst.Contains(k.ID)).Select(b => b.DatumtijdLaatstGewijzigd).OrderByDescending(b => b).Take(1).FutureValue();
-            var cached = await _cacheClient.GetOrAddWithDateChangedAsync(outerKey, async (s, c) =>
+            var cached = await _cacheClient.GetOrAddWithDateChangedAsync<Accommodatie>(outerKey, async (s, c) =>
             {
                 // Parks are loaded once in full so each accommodation's ParkApiKey is looked up in
                 // memory rather than per row.

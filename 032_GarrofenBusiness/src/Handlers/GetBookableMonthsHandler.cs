@@ -66,7 +66,7 @@ namespace Garrofen.Business.Handlers
             var lastobj = (await _UnitOfWork.Accommodatie.FindAll().MaxAsync(b => b.DatumtijdLaatstGewijzigd)).GetValueOrDefault();
 
 
-            return await _cacheClient.GetOrAddWithDateChangedAsync(key, async (s, c) =>
+            return await _cacheClient.GetOrAddWithDateChangedAsync<DateTime>(key, async (s, c) =>
                 {
                     var anyarrangementid = message.Arrangements.Any();
 

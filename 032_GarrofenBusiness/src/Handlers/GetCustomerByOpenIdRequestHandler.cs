@@ -47,7 +47,7 @@ namespace Garrofen.Business.Handlers
             // the version.
             DateTime dateChanged = dateChangedList.GetValueOrDefault();
 
-            var customer = await _cacheClient.GetOrAddWithDateChangedAsync(cacheKey, async (s, c) =>
+            var customer = await _cacheClient.GetOrAddWithDateChangedAsync<Klant>(cacheKey, async (s, c) =>
             {
                 var klant = await _unitOfWork.Klant.FindAll()
                     .Include("ConnectedOwners")

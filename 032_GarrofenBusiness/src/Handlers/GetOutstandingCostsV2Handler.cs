@@ -133,7 +133,7 @@ namespace Garrofen.Business.Handlers
                     {
                         // Narrows each listed reservation's lines to extra-cost lines in the
                         // chosen groups, or to any group when none are chosen.
-                        res.ReserveringRegels = res.ReserveringRegels.Where(r => r.RegelSoort == Data.Models.RegelSoort.Extrakosten && r.ExtraKosten != null && (message.CostGroup.Count == 0 || message.CostGroup.Contains(r.ExtraKosten.Groep))).ToList();
+                        res.ReserveringRegels = res.ReserveringRegels.Where(r => r.RegelSoort == Data.Models.RegelSoort.ExtraKosten && r.ExtraKosten != null && (message.CostGroup.Count == 0 || message.CostGroup.Contains(r.ExtraKosten.Groep))).ToList();
                     }
                 }
             }

@@ -53,7 +53,7 @@ namespace Garrofen.Business.Handlers
 
             // Only view rows with RegelSoort 1 are returned; other line kinds of the same
             // reservations are left out.
-            var results = unitOfWork.ReserveringenView.AsNoTracking().Where(r => extraIds.Contains(r.ID) && r.RegelSoort == 1);
+            var results = unitOfWork.ReserveringenView.AsNoTracking().Where(r => extraIds.Contains(r.ID) && r.RegelSoort == Data.Models.RegelSoort.Accommodatie);
             // The anonymous projection keeps the SQL select to these columns; the view entity is
             // then built in memory so the date override below runs in C#, not in the query.
             return (await results.Select(r => new

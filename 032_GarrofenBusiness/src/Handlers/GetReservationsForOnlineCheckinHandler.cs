@@ -60,7 +60,7 @@ namespace Garrofen.Business.Handlers
             var statussen = new int[] { 7, 0, 1, 2, 16 };
             List<int> ids = await _UnitOfWork.Reservering.FindWhere(r => ((message.PlatformKey == null || message.PlatformKey == "") || (r.ParkID != null && parkIds.Contains(r.ParkID.Value))) && statussen.Contains(r.Status) && (klantIds.Contains(r.KlantID) || klantIds.Contains(r.FactuurKlantID.Value))).Select(r => r.ID).ToListAsync();
 
-            var query = _UnitOfWork.ReserveringenView.AsNoTracking().Where(r => r.Accommodatie != null && r.RegelSoort == 1 && r.HideOnPrint == false && ids.Contains(r.ID)).Select(r => new ReservationBaseInfo()
+            var query = _UnitOfWork.ReserveringenView.AsNoTracking().Where(r => r.Accommodatie != null && r.RegelSoort == Data.Models.RegelSoort.Accommodatie && r.HideOnPrint == false && ids.Contains(r.ID)).Select(r => new ReservationBaseInfo()
             {
                 ReservationNumber = (settingsOnline.ShowInvoiceNumber && r.Factuurnummer != null) ? r.Factuurnummer.Value : r.Reserveringnummer.Value,
                 ReservationGuid = r.OnlineCheckinId.ToString(),

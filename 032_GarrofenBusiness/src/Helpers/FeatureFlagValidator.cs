@@ -28,7 +28,7 @@ namespace Garrofen.Business.Helpers
 
         public FeatureFlagValidator(ICacheClient cacheClient, IHaveConnectionString connectionString, Interfaces.Helpers.IProvideHttpClient httpClient)
         {
-            _httpClient = httpClient.GetClient(Interfaces.Helpers.HttpClientType.RestService);
+            _httpClient = httpClient.GetClient(Interfaces.Helpers.HttpClientType.FeatureFlag);
             // Minutes is only the minutes part of the timeout, so anything from 1:00 to 1:59 is
             // cut to one second.
             if (_httpClient.Timeout.Minutes == 1)

@@ -27,7 +27,7 @@ namespace Garrofen.Business.Handlers.Documents
 			_unitOfWork = unitOfWork;
 			_logger = LogManager.GetLogger(GetType());
 			
-			_storageBlobGateway = storageBlobGatewayprovider.GetBlobGateway(StorageBlobGatewayType.GeneratedDocuments);
+			_storageBlobGateway = storageBlobGatewayprovider.GetBlobGateway(StorageBlobGatewayType.Documents);
 		}
 		
 		public async Task<Document> Handle(GetDocumentRequest message)

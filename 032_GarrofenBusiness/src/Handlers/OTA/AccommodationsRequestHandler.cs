@@ -79,7 +79,7 @@ namespace Garrofen.Business.Handlers.OTA
                     var acc = accs.FirstOrDefault(a => a.ExternID == item.Id);                                                                           
                     // IMPOSSIBLE TO GET FALSE HERE, GUARANTEED ACCO EXIST
                     acc.Naam = item.Name;                                                
-                    acc.AccommodationAvailability = item.AccommodationAvailability;                        
+                    acc.AccommodationAvailability = (Data.Models.AccommodationAvailability)item.AccommodationAvailability;                        
                     acc.Adres = item.Address;
                     acc.Aankomsttijd = item.ArrivalTime;
                     acc.LinkedAccommodations = item.LinkedAccommodations;

@@ -101,7 +101,7 @@ namespace Garrofen.Business.Handlers.Reports
                     {
                         if (lReserveringRegel.Accommodatie != null &&
                             !lReserveringRegel.HideOnPrint &&
-                            lReserveringRegel.RegelSoort == RegelSoort.Verblijfskosten) // Huuropbrengst
+                            lReserveringRegel.RegelSoort == RegelSoort.Huur) // Huuropbrengst
                         {
                             // With a unit filter, rent lines for other units in the same booking
                             // are left out of the total.

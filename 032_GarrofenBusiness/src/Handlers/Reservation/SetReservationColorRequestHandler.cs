@@ -44,9 +44,9 @@ namespace Garrofen.Business.Handlers.Reservation
                 // Empty before/after snapshots. The description shows the colour as formatted by
                 // Color, or blank when it was cleared.
                 await _auditHelper.AddAuditRecordAsync(CrudAction.Update, BusinessType.Reserveringen,
-                    originalObject: "",
-                    updatedObject: "",
-                    objectId: reservation.ID, $"Reservation color changed to: {request.Color}", DateTime.UtcNow, TimeZoneInfo.Utc,
+                    objectBefore: "",
+                    objectAfter: "",
+                    id: reservation.ID, $"Reservation color changed to: {request.Color}", DateTime.UtcNow, TimeZoneInfo.Utc,
                     request.UserId);
             }
             catch

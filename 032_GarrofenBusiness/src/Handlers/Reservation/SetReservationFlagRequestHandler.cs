@@ -44,9 +44,9 @@ namespace Garrofen.Business.Handlers.Reservation
                 // Empty before/after snapshots, because only the new flag value goes into the
                 // description text.
                 await _auditHelper.AddAuditRecordAsync(CrudAction.Update, BusinessType.Reserveringen,
-                    originalObject: "",
-                    updatedObject: "",
-                    objectId: reservation.ID, $"Reservation flag changed to: {request.FlagId}", DateTime.UtcNow, TimeZoneInfo.Utc, request.UserId);
+                    objectBefore: "",
+                    objectAfter: "",
+                    id: reservation.ID, $"Reservation flag changed to: {request.FlagId}", DateTime.UtcNow, TimeZoneInfo.Utc, request.UserId);
             }
             catch
             {
