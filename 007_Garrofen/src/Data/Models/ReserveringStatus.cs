@@ -51,10 +51,7 @@ namespace Garrofen.Data.Models
 		ExternalSearchingForReservation = 38,
 		TijdelijkAangevraagd = 39,
 		Lopend = 40,
-		/// <summary>
-		/// Other names for the stored values above, as 012 and 020 write them.
-		/// </summary>
-		Gefactureerd = Factuur,
-		Geannuleerd = Annulering,
+		Geannuleerd = 41,
+		Gefactureerd = 42,
 	}
 }
