@@ -19,6 +19,7 @@ using Garrofen.ReserveringsProgramma.Controllers;
 using ServiceStack;
 using ServiceStack.Caching;
 using ServiceStack.Logging;
+using Garrofen.Shared;
 
 namespace Garrofen.Business.Handlers
 {
@@ -491,7 +492,7 @@ namespace Garrofen.Business.Handlers
         {
             // Every import creates a new private customer. Existing customers are never looked up
             // here.
-            var klant = _customerController.CreateCustomer(KlantType.Particulier);
+            var klant = _customerController.CreateCustomer(KlantType.Klant);
             klant.Code = null;
             _importReservationsHelper.FillKlantData(reservation, klant);
             _customerController.UpdateCustomer(klant);
