@@ -70,7 +70,7 @@ Public Class ToeristenBelastingReportV2
             If paramInfo.Parameter.Name = "datumsoort" Then
                 Dim data As StaticListLookUpSettings = New StaticListLookUpSettings()
                 ' Every TouristTaxDateKind value is offered, shown by its enum name.
-                For Each val In System.Enum.GetValues(GetType(TouristTaxDateKind))
+                For Each val As Object In System.Enum.GetValues(GetType(TouristTaxDateKind))
                     Dim dateKind = CType(val, TouristTaxDateKind)
                     data.LookUpValues.Add(New LookUpValue(dateKind, dateKind.ToString()))
                 Next
