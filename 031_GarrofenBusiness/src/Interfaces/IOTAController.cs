@@ -18,7 +18,7 @@ namespace Garrofen.Business.Interfaces
         /// in GetUpdates.
         /// </summary>
         Task<bool> MarkUpdateRecieved(MarkUpdateReceived request);
-        Task<ArrangementsResponse> Arrangements(ArrangementsRequest request);
+        Task<ArrangementsResponse> Arrangements(Garrofen.OTA.Classes.ArrangementsRequest request);
         Task<AccommodationsResponse> Accommodations(AccommodationsRequest request);
         Task<ActionsResponse> Actions(ActionsRequest request);
         Task<RateplansResponse> Rateplans(RateplansRequest request);

@@ -27,7 +27,7 @@ namespace Garrofen.Business.Handlers
             string pass = Cryptography.Encrypt(message.Password);
             var user = await _UnitOfWork.User.AsNoTracking().Where(u => u.Username == message.UserName && u.Password == pass).Select(u => u.UserType).SingleOrDefaultAsync();
 
-            return (UserType)user;
+            return (Garrofen.Business.Interfaces.UserType)user;
         }
     }
 }

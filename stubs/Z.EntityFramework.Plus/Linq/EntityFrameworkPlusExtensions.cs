@@ -65,5 +65,14 @@ namespace System.Linq
                 : Expression.Call(typeof(Enumerable), nameof(Enumerable.Contains), new[] { typeof(TKey) }, Expression.Constant(keys.ToList()), key.Body);
             return query.Where(Expression.Lambda<Func<T, bool>>(contains, key.Parameters));
         }
+
+        /// <summary>
+        /// The same for a nullable key column matched against plain keys.
+        /// </summary>
+        public static IQueryable<T> WhereBulkContains<T, TKey>(this IQueryable<T> query, IEnumerable<TKey> keys, Expression<Func<T, TKey?>> key) where TKey : struct
+        {
+            IEnumerable<TKey?> nullableKeys = keys is IQueryable<TKey> keyQuery ? keyQuery.Select(k => (TKey?)k) : keys.Select(k => (TKey?)k);
+            return query.WhereBulkContains(nullableKeys, key);
+        }
     }
 }

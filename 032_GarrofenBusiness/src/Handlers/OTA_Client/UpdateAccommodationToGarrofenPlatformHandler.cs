@@ -46,7 +46,7 @@ namespace Garrofen.Business.Handlers.OTA_Client
                     {
                         Name = acc.Naam, 
                         Id = acc.ID.ToString(), 
-                        AccommodationAvailability = (OTA.Classes.Definitions.AccommodationAvailability)acc.AccommodationAvailability, 
+                        AccommodationAvailability = (Garrofen.OTA.Classes.Definitions.AccommodationAvailability)acc.AccommodationAvailability, 
                         Address = acc.Adres, 
                         ArrivalTime = acc.Aankomsttijd,
                         LinkedAccommodations = acc.LinkedAccommodations,
