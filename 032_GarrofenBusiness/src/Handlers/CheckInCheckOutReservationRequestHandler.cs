@@ -66,7 +66,7 @@ namespace Garrofen.Business.Handlers
 			try
 			{
                 //Save the audit record for the state.
-                await _auditHelper.AddAuditRecordAsync(CrudAction.Updated,
+                await _auditHelper.AddAuditRecordAsync(CrudAction.Update,
                     BusinessType.Reserveringen,
                     "",
                     "",

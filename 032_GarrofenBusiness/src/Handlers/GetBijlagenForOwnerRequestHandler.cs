@@ -44,7 +44,7 @@ namespace Garrofen.Business.Handlers
 
             // Left as a query so Contains becomes a subquery in the same SQL statement.
             var invoices = _UnitOfWork.Reservering.AsNoTracking().Where(r => r.Status == 10 && r.KlantID == message.Id).Select(r => r.ID);
-            var list =  _UnitOfWork.Bijlage.AsNoTracking().Where(b => (b.BusinessType == 2 && b.BusinessId == message.Id) || (b.BusinessType == 32 && invoices.Contains(b.BusinessId)))
+            var list =  _UnitOfWork.Bijlage.AsNoTracking().Where(b => (b.BusinessType == BusinessType.Klanten && b.BusinessId == message.Id) || (b.BusinessType == BusinessType.Reserveringen && invoices.Contains(b.BusinessId)))
                 .Select(b => new {b.Naam, b.ID, b.Datum});
             // Paging applies only when Count is positive; otherwise every match is returned
             // unordered. Page is zero-based, so Page 2 with Count 10 skips 20.

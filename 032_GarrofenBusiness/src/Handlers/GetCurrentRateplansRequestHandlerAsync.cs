@@ -46,7 +46,7 @@ namespace Garrofen.Business.Handlers
             // newest DatumtijdLaatstGewijzigd moves past the cached one, so any plan edit
             // refreshes all plans, while a change to a price, closure or land row alone leaves the
             // cached copy in place.
-            var Rateplans = _cacheClient.GetOrAddWithDateChanged(key, (k, v) =>
+            var Rateplans = _cacheClient.GetOrAddWithDateChanged<Rateplan>(key, (k, v) =>
             {
                 // Only plans with no IsDeleted value are loaded, and the image column is read only
                 // as its byte length, so Afbeelding stays empty in the cached plans.

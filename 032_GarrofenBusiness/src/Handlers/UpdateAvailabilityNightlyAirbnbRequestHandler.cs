@@ -42,7 +42,7 @@ namespace Garrofen.Business.Handlers
 
             // Exits before any storage or platform call when no Airbnb channel setting has a
             // listing identifier; null and empty identifiers are excluded.
-            if (!_unitOfWork.AccommodatieChannelSetting.AsNoTracking().Any(x => x.ChannelType == Data.Models.ChannelType.Airbnb && x.ChannelAccommodatieIdentifier != "" && x.ChannelAccommodatieIdentifier != null))
+            if (!_unitOfWork.AccommodatieChannelSetting.AsNoTracking().Any(x => x.ChannelType == (int)Data.Models.ChannelType.Airbnb && x.ChannelAccommodatieIdentifier != "" && x.ChannelAccommodatieIdentifier != null))
             {
                 return;
             }
@@ -61,7 +61,7 @@ namespace Garrofen.Business.Handlers
 
             // Distinct, so a listing linked to several accommodations is connected only once and
             // stored once.
-            string[] airbnbChannelCodes = _unitOfWork.AccommodatieChannelSetting.AsNoTracking().Where(x => x.ChannelType == Data.Models.ChannelType.Airbnb && x.ChannelAccommodatieIdentifier != "" && x.ChannelAccommodatieIdentifier != null)
+            string[] airbnbChannelCodes = _unitOfWork.AccommodatieChannelSetting.AsNoTracking().Where(x => x.ChannelType == (int)Data.Models.ChannelType.Airbnb && x.ChannelAccommodatieIdentifier != "" && x.ChannelAccommodatieIdentifier != null)
                 .Select(c => c.ChannelAccommodatieIdentifier).Distinct().ToArray();
 
             // Only changed in memory here; it is written back only when something was connected or

@@ -35,12 +35,12 @@ namespace Garrofen.Business.Handlers
 
 			// Returns early when no accommodation has a Booking channel setting, so the helper
 			// only runs when at least one exists.
-			if (!_unitOfWork.AccommodatieChannelSetting.AsNoTracking().Any(x => x.ChannelType == ChannelType.Booking))
+			if (!_unitOfWork.AccommodatieChannelSetting.AsNoTracking().Any(x => x.ChannelType == ChannelType.BookingCom))
 			{
 				return;
 			}
 
-			await _updateAvailabilityHelper.UpdateAvailability(ChannelType.Booking);
+			await _updateAvailabilityHelper.UpdateAvailability(ChannelType.BookingCom);
 		}
 	}
 }

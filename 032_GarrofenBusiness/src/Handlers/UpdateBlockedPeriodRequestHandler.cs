@@ -39,7 +39,7 @@ namespace Garrofen.Business.Handlers
 			var updateAvailabilityUntil = message.Until;
 			
 			AccommodatieBlokkering blokkering;
-			if (message.CrudAction == CrudAction.Insert)
+			if (message.CrudAction == CrudAction.Create)
 			{
 				// Dates are validated before anything is built or changed, so an invalid request
 				// leaves stored data untouched.
@@ -104,7 +104,7 @@ namespace Garrofen.Business.Handlers
 		{
 			// Until is inclusive, so one day is added to give the exclusive end.
 			_updateChannels.UpdateAvailabilityAsync(
-				from, until.AddDays(1), accommodationId, accommodationId, UpdateType.Update);
+				from, until.AddDays(1), accommodationId, accommodationId, UpdateType.Block);
 		}
 
 	

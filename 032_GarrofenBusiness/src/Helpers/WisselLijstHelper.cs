@@ -72,7 +72,7 @@ namespace Garrofen.Business.Helpers
                 {
                     // Only stay lines count. Units flagged IsObject and lines without a unit are
                     // skipped.
-                    if (reserveringsRegel.RegelSoort == RegelSoort.Verblijf && reserveringsRegel.Accommodatie != null && !((AccommodatiePlaceholderWithoutEigenaar)reserveringsRegel.Accommodatie).IsObject)
+                    if (reserveringsRegel.RegelSoort == RegelSoort.Huur && reserveringsRegel.Accommodatie != null && !((AccommodatiePlaceholderWithoutEigenaar)reserveringsRegel.Accommodatie).IsObject)
                     {
                         var wissellijstItem = new WissellijstItem
                         {
