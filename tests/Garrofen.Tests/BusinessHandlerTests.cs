@@ -196,5 +196,39 @@ namespace Garrofen.Tests
 
             Assert.Equal(new long?[] { nr + 1, nr }, list.Select(p => p.Reserveringnummer));
         }
+
+        [Fact]
+        public void AnOwnerSeesItsOwnAttachmentsAndThoseOfItsInvoicesOnly()
+        {
+            Bijlage own, ofInvoice, ofOtherReservation, ofOtherOwner;
+            int ownerId;
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var owner = new Klant { Contactpersoon = "Eigenaar", Land = 1, Taal = 1 };
+                var other = new Klant { Contactpersoon = "Ander", Land = 1, Taal = 1 };
+                var invoice = new Reservering { Klant = owner, Aankomstdatum = new DateTime(2028, 4, 1), Vertrekdatum = new DateTime(2028, 4, 8), Status = 10 };
+                var reservation = new Reservering { Klant = owner, Aankomstdatum = new DateTime(2028, 5, 1), Vertrekdatum = new DateTime(2028, 5, 8) };
+                uow.Klant.Add(owner);
+                uow.Klant.Add(other);
+                uow.Reservering.Add(invoice);
+                uow.Reservering.Add(reservation);
+                uow.Commit();
+                ownerId = owner.ID;
+                own = new Bijlage { BusinessType = BusinessType.Klanten, BusinessId = owner.ID, Naam = "contract", Datum = DateTime.Today };
+                ofInvoice = new Bijlage { BusinessType = BusinessType.Reserveringen, BusinessId = invoice.ID, Naam = "factuur", Datum = DateTime.Today };
+                ofOtherReservation = new Bijlage { BusinessType = BusinessType.Reserveringen, BusinessId = reservation.ID, Naam = "bevestiging", Datum = DateTime.Today };
+                ofOtherOwner = new Bijlage { BusinessType = BusinessType.Klanten, BusinessId = other.ID, Naam = "contract", Datum = DateTime.Today };
+                foreach (var b in new[] { own, ofInvoice, ofOtherReservation, ofOtherOwner })
+                {
+                    uow.Bijlage.Add(b);
+                }
+                uow.Commit();
+            }
+            var dispatcher = Dispatcher(c => c.RegisterType<IHandleAsync<GetBijlagenForOwnerRequest, List<Bijlage>>, GetBijlagenForOwnerRequestHandler>());
+
+            var shown = dispatcher.DispatchWithResultAsync(new GetBijlagenForOwnerRequest { Id = ownerId }).Result;
+
+            Assert.Equal(new[] { own.ID, ofInvoice.ID }, shown.Select(b => b.ID).OrderBy(i => i));
+        }
     }
 }
