@@ -24,8 +24,13 @@ namespace DevExpress.Utils
             if (Image != null) return Image;
             var fromList = ImageCollection.GetImageListImage(Images, ImageIndex);
             if (fromList != null) return fromList;
-            return SvgImage == null ? null : Svg.SvgImageExtension.Render(SvgImage, SvgImageSize.IsEmpty ? new Size(16, 16) : SvgImageSize);
+            if (SvgImage == null) return null;
+            var size = SvgImageSize.IsEmpty ? new Size(16, 16) : SvgImageSize;
+            if (rendered == null || renderedFrom != SvgImage || rendered.Size != size) { rendered = Svg.SvgImageExtension.Render(SvgImage, size); renderedFrom = SvgImage; }
+            return rendered;
         }
+        Image rendered;
+        Svg.SvgImage renderedFrom;
     }
 
     public enum SvgImageColorizationMode { Default, None, CommonPalette, Full }
