@@ -268,7 +268,7 @@ namespace Garrofen.Business.Handlers
                     _reserveringController.DisableBereken = true;
                     _reserveringController.DisableBerekenRegel = true;
                     _reserveringController.WijzigKlant(klant, true);
-                    _reserveringController.Reservering.Status = (int)ReservationStatus.Option;
+                    _reserveringController.Reservering.Status = (int)ReserveringStatus.Optie;
                     _reserveringController.WijzigAankomstDatum(aankomst);
                     _reserveringController.WijzigVertrekDatum(vertrek);
                     _reserveringController.WijzigBron(boekingTOR);
@@ -323,7 +323,7 @@ namespace Garrofen.Business.Handlers
                             // Other price lines start as a memo row, are then changed to the
                             // accommodation row type, and keep the channel amount in their
                             // description.
-                            int rowNumber = _reserveringController.AddReserveringRegel(RegelSoort.MemoRegel);
+                            int rowNumber = _reserveringController.AddReserveringRegel(RegelSoort.Tekst);
                             _reserveringController.WijzigRegelSoort(rowNumber, RegelSoort.Accommodatie);
                             _reserveringController.WijzigOmschrijving(rowNumber, price.description + string.Format(" ({0})", price.amount));
                         }
@@ -354,7 +354,7 @@ namespace Garrofen.Business.Handlers
 
                     // The status is set to Option again after calculation, so the saved
                     // reservation is always an option.
-                    _reserveringController.Reservering.Status = (int)ReservationStatus.Option;
+                    _reserveringController.Reservering.Status = (int)ReserveringStatus.Optie;
                     _reserveringController.Update(UpdateCheckAction.Conflicts, false, true);
                     var settingsOnline = _settingsController.GetSettingsOnline();
                     if (settingsOnline.SendMailAfterChannelBooking)

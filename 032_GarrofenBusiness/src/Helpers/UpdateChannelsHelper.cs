@@ -122,7 +122,7 @@ namespace Garrofen.Business.Helpers
 			return channels.ToArray();
 		}
 
-		public Task FetchReservations(Channel[] channels)
+		public Task FetchReservations(params Channel[] channels)
 		{
 			var updateChannelRecords = new List<UpdateChannels>();
 			foreach (var channel in channels)

@@ -33,7 +33,7 @@ public interface IUpdateChannelsHelper : IDisposable
     /// <summary>
     /// Pulls new reservations in from the given channels.
     /// </summary>
-    Task FetchReservations(Channel[] channels);
+    Task FetchReservations(params Channel[] channels);
     
     Task UpdateAvailabilityFullAsync(Channel[] channels);
 
