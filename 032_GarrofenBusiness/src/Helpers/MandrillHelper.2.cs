@@ -1,6 +1,7 @@
 using System.Linq;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Data.Models;
+using Garrofen.ReserveringsProgramma.Controllers;
 
 namespace Garrofen.Business.Helpers
 {
