@@ -49,7 +49,7 @@ namespace Garrofen.Business.Handlers
             // rebuild; when it is null, DateTime.Now is used instead.
             var dateChange = await _UnitOfWork.Instelling.FindAll().Select(i => i.DatumtijdLaatstGewijzigd).FirstOrDefaultAsync() ?? DateTime.Now;
 
-            var cachedSettings = await _CacheClient.GetOrAddWithDateChangedAsync(_key, async (s, c) =>
+            var cachedSettings = await _CacheClient.GetOrAddWithDateChangedAsync<Instelling>(_key, async (s, c) =>
             {
                 // AsNoTracking keeps the added live figures out of change tracking, so they are
                 // not saved back to the settings row.
@@ -74,7 +74,7 @@ namespace Garrofen.Business.Handlers
         {
             var dateChange = _UnitOfWork.Instelling.FindAll().Select(i => i.DatumtijdLaatstGewijzigd).FirstOrDefault() ?? DateTime.Now;
 
-            var cachedSettings = _CacheClient.GetOrAddWithDateChanged(_key, (s, c) =>
+            var cachedSettings = _CacheClient.GetOrAddWithDateChanged<Instelling>(_key, (s, c) =>
             {
                 var instelling = _UnitOfWork.Instelling.AsNoTracking().FirstOrDefault();
                 var accommodations = _UnitOfWork.Accommodatie.FindWhere(a => a.IsDeleted == null && a.OnlineBeschikbaar == true);

@@ -52,7 +52,7 @@ namespace Garrofen.Business.Handlers.OTA
                 kst.Eenheid = item.Unit;
                 kst.PrijsInclusiefBtw = item.PriceIncludingTax;
                 kst.AltijdToevoegen = item.Obligated;
-                kst.PrijsSoort = item.PriceType;
+                kst.PrijsSoort = (Data.Models.PrijsSoort)item.PriceType;
                 kst.Xdagen = item.Xdays;
                 kst.Memo = item.Memo;
                 kst.TeruggaveBijAnnuleren = item.RefundByCancellation;
@@ -62,11 +62,11 @@ namespace Garrofen.Business.Handlers.OTA
                 kst.SpecificatieCode = item.SpecificationCode;
                 kst.MaxPrijs = item.HasMaxPrice;
                 kst.PrijsInclusiefBtwMax = item.MaxPrice;
-                kst.MaxSoort = item.MaxPriceType;
+                kst.MaxSoort = (Data.Models.PrijsSoort)item.MaxPriceType;
                 kst.OmzetVoorEigenaar = item.OwnerRevenue;
                 kst.MinPrijs = item.HasMinPrice;
                 kst.PrijsInclusiefBtwMin = item.MinPrice;
-                kst.MinSoort = item.MinPriceType;
+                kst.MinSoort = (Data.Models.PrijsSoort)item.MinPriceType;
                 kst.MaxAantal = item.MaxAmount;
                 kst.IsDeleted = item.IsDeleted;
                 kst.InHuurVoorPercentage = item.InRentForPercentage;
@@ -75,7 +75,7 @@ namespace Garrofen.Business.Handlers.OTA
                 kst.Regelnummer = item.rowNumber;
                 kst.Voorraad = item.Stock;
                 kst.KostenSoortTD = item.CostTypeTD;
-                kst.IngebrepenBijHuur = item.IncludingRentType;
+                kst.IngebrepenBijHuur = (Data.Models.InbegrepenBijHuur)item.IncludingRentType;
                 kst.Group = item.Group;
                 kst.ProvisieBerekenen = item.CalculateProvision;
                 kst.KostenTouroperatorBerekenen = item.CalculateTouroperatorCosts;

@@ -238,7 +238,7 @@ namespace Garrofen.Business.Handlers.OTA
                     ml.Aantal = bc.Amount;
                     ml.Autoregel = bc.AutoLine;
                     ml.Calculation = bc.Calculation;
-                    ml.RegelSoort = bc.LineType;
+                    ml.RegelSoort = (Data.Models.RegelSoort)bc.LineType;
                     ml.Datum = bc.Date;
                     ml.Regelnummer = bc.RowNumber;
                     ml.Omschrijving = bc.Description;
@@ -317,7 +317,7 @@ namespace Garrofen.Business.Handlers.OTA
                 _mergeSubcollections.MergeCollections(model.ReserveringReiziger, item.Travelers, (a, b) => a.Geboortedatum == b.BirthDate,
                 (a, b) => {
                     a.Geboortedatum = b.BirthDate;
-                    a.Geslacht = b.Gender;
+                    a.Geslacht = (Data.Models.Geslacht)b.Gender;
                     a.Naam = b.Name;
                     a.Email = b.Email;
                     a.Telefoon = b.Phone;
@@ -327,7 +327,7 @@ namespace Garrofen.Business.Handlers.OTA
                     a.Kenteken = b.LicencePlate;
                     a.IdKaart = b.IdCard;
                     a.IdKaartDatum = b.IdCardExpiryDate;
-                    a.IdKaartType = b.IdCardType;
+                    a.IdKaartType = (Data.Models.IdKaartType)b.IdCardType;
                     // Country and accommodation are only overwritten when the traveller carries
                     // them. Otherwise the existing values stay.
                     if(b.CountryId != null)
