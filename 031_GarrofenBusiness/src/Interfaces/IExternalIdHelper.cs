@@ -11,21 +11,21 @@ namespace Garrofen.Business.Interfaces
     public interface IExternalIdHelper : IDisposable
     {
         /// <summary>
-        /// onlyId asks Init to load the ids only instead of whole entities.
+        /// onlyId asks Init to load the ids only instead of whole entities; left out, whole entities are loaded.
         /// </summary>
-        void InitParks(string[] accommodationIds, bool onlyId);
-        void InitAccommodations(string[] accommodationIds, bool onlyId);
-        void InitActions(string[] actions, bool onlyId);
-        void InitArrangements(string[] arrangementIds, bool onlyId);
+        void InitParks(string[] accommodationIds, bool onlyId = false);
+        void InitAccommodations(string[] accommodationIds, bool onlyId = false);
+        void InitActions(string[] actions, bool onlyId = false);
+        void InitArrangements(string[] arrangementIds, bool onlyId = false);
         void InitCosts(string[] costIds, bool onlyId);
         void InitGuests(string[] guestIds, bool onlyId);
         void InitCountries(bool onlyId);
-        void InitLanguages(bool onlyId);
-        void InitReservationGroups(string[] groupIds, bool onlyId);
-        void InitRateplans(string[] rateplanIds, bool onlyId);
-        void InitFeatures(string[] featureIds, bool onlyId);
+        void InitLanguages(bool onlyId = false);
+        void InitReservationGroups(string[] groupIds, bool onlyId = false);
+        void InitRateplans(string[] rateplanIds, bool onlyId = false);
+        void InitFeatures(string[] featureIds, bool onlyId = false);
         void InitReservations(string[] reservationIds, bool onlyId);
-        void InitBookingPrice(int[] bookingPriceIds, bool onlyId);
+        void InitBookingPrice(int[] bookingPriceIds, bool onlyId = false);
 
         /// <summary>
         /// The Get methods only return entities that already exist; they never create any.
