@@ -60,10 +60,10 @@ namespace Garrofen.Business.Handlers.OTA
                 // A description is matched by local language ID. New ones are added, and ones the
                 // channel no longer sends are deleted.
                 _mergeSubcollections.MergeCollections(
-                    targetCollection: reservationGroup.Omschrijvingen,
-                    sourceCollection: item.GroupDescriptions,
-                    merge: (a, b) => (a.TaalID == _findByExternalIds.GetOrCreateLanguage(b.LanguageId).ID),
-                    init: (a, b) =>
+                    destination: reservationGroup.Omschrijvingen,
+                    source: item.GroupDescriptions,
+                    itemExistsIndestination: (a, b) => (a.TaalID == _findByExternalIds.GetOrCreateLanguage(b.LanguageId).ID),
+                    setvalues: (a, b) =>
                     {
                         a.TaalID = _findByExternalIds.GetOrCreateLanguage(b.LanguageId).ID;
                         a.Naam = b.Description;
@@ -82,7 +82,7 @@ namespace Garrofen.Business.Handlers.OTA
                         }
                         _unitOfWork.ReserveringGroepOmschrijving.Update(a);
                     },
-                    delete: a =>
+                    onDelete: a =>
                     {
                         //Dit kunnen we niet beistein die haalt dan alles op. Als we het misschien willen gebruiken volledige omschrijving uit collection halen!!
                         a.Groep = null;
