@@ -230,5 +230,32 @@ namespace Garrofen.Tests
 
             Assert.Equal(new[] { own.ID, ofInvoice.ID }, shown.Select(b => b.ID).OrderBy(i => i));
         }
+
+        [Fact]
+        public void AGuestsPlainOldPasswordIsReplacedByTheNewOneEncrypted()
+        {
+            var email = Guid.NewGuid().ToString("N").Substring(0, 10) + "@example.nl";
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                uow.Klant.Add(new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1, Email = email, Wachtwoord = "oud" });
+                uow.Commit();
+            }
+            var dispatcher = Dispatcher(c => c.RegisterType<IHandle<ChangePasswordRequest, ChangePasswordResult>, Garrofen.Business.Handlers.MijnOmgeving.ChangePasswordRequestHandler>());
+            ChangePasswordResult Change(string original, string nieuw, string confirm) =>
+                dispatcher.DispatchWithResult(new ChangePasswordRequest { Email = email, OriginalPassword = original, NewPassword = nieuw, NewPasswordConfirm = confirm });
+
+            Assert.Equal(ChangePasswordResult.ConformationPasswordWrong, Change("oud", "nieuwwachtwoord", "anderwachtwoord"));
+            Assert.Equal(ChangePasswordResult.NewPasswordTooShort, Change("oud", "kort", "kort"));
+            Assert.Equal(ChangePasswordResult.UnkownError, Change("fout", "nieuwwachtwoord", "nieuwwachtwoord"));
+            Assert.Equal(ChangePasswordResult.Success, Change("oud", "nieuwwachtwoord", "nieuwwachtwoord"));
+
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var klant = uow.Klant.FindWhere(k => k.Email == email).Single();
+                Assert.Equal(Garrofen.Shared.Cryptography.Encrypt("nieuwwachtwoord"), klant.Password);
+                Assert.Equal("", klant.Wachtwoord);
+            }
+            Assert.Equal(ChangePasswordResult.Success, Change("nieuwwachtwoord", "nogeenwachtwoord", "nogeenwachtwoord"));
+        }
     }
 }

@@ -295,7 +295,7 @@ namespace Garrofen.Business.Controllers
             ConfiguredServiceTransaction transactionRequest2 = null;
             switch (paymentmethod)
             {
-                case OnlinePaymentMethods.iDeal:
+                case OnlinePaymentMethods.IDeal:
                     // iDeal without an issuer goes to the pay-per-email landing page rather than a
                     // direct bank redirect.
                     if (!bankId.IsNullOrEmptyOrWhiteSpace())
@@ -339,10 +339,10 @@ namespace Garrofen.Business.Controllers
                 case OnlinePaymentMethods.Paypal:
                     transactionRequest2 = transaction.PayPal().Pay(new PayPalPayRequest());
                     break;
-                case OnlinePaymentMethods.Sofort:
+                case OnlinePaymentMethods.SoFort:
                     transactionRequest2 = transaction.Sofort().Pay(new SofortPayRequest());
                     break;
-                case OnlinePaymentMethods.SimpleSepaDirectDebit:
+                case OnlinePaymentMethods.Incasso:
                     transactionRequest2 = transaction.SimpleSepaDirectDebit().Pay(new SimpleSepaDirectDebitPayRequest());
                     break;
                 default:

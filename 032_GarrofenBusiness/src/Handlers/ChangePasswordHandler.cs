@@ -27,12 +27,12 @@ namespace Garrofen.Business.Handlers
 
             if (message.NewPassword != message.NewPasswordConfirm)
             {
-                return ChangePasswordResult.NewPasswordAndConfirmDoNotMatch;
+                return ChangePasswordResult.ConformationPasswordWrong;
             }
 
             if (message.NewPassword.Length < 8)
             {
-                return ChangePasswordResult.NewPasswordPolicyMismatch;
+                return ChangePasswordResult.NewPasswordTooShort;
             }
 
             string password = Cryptography.Encrypt(message.OriginalPassword);
@@ -47,7 +47,7 @@ namespace Garrofen.Business.Handlers
             }
             if (user == null)
             {
-                return ChangePasswordResult.OriginalPasswordMismatch; // Original password not valid
+                return ChangePasswordResult.OriginalPasswordWrong; // Original password not valid
             }
 
             string newPassword = Cryptography.Encrypt(message.NewPassword);

@@ -25,7 +25,7 @@ namespace Garrofen.Business.Helpers
                         // example, 400x300 into 200x200 scales to about 267x200, then trims the
                         // width to 200.
                         var settings = new ProcessImageSettings { Width = maxWidth, Height = maxHeight };
-                        if (compressType == CompressType.Webp)
+                        if (compressType == CompressType.WebP)
                             settings.TrySetEncoderFormat("image/webp");
                         else if (compressType == CompressType.Jpeg)
                         {
@@ -48,7 +48,7 @@ namespace Garrofen.Business.Helpers
                         // A zero limit is left for the library to derive from the aspect ratio.
                         // For example, 800x600 with maxWidth 400 and maxHeight 0 gives 400x300.
                         var settings = new ProcessImageSettings { Width = maxWidth, Height = maxHeight };
-                        if (compressType == CompressType.Webp)
+                        if (compressType == CompressType.WebP)
                             settings.TrySetEncoderFormat("image/webp");
                         else if (compressType == CompressType.Jpeg)
                         {
@@ -66,7 +66,7 @@ namespace Garrofen.Business.Helpers
                     {
                         // Without any limits, a fixed 100 x 100 square crop is produced.
                         var settings = new ProcessImageSettings { Width = 100, Height = 100 };
-                        if (compressType == CompressType.Webp)
+                        if (compressType == CompressType.WebP)
                             settings.TrySetEncoderFormat("image/webp");
                         else if (compressType == CompressType.Jpeg)
                         {

@@ -29,7 +29,7 @@ namespace Garrofen.Business.Accommodations.Services
             GarrofenMessageThread thread = await _unitOfWork.GarrofenMessageThread.FindWhere(
                 b => b.BusinessType == businesstype &&
                 b.ObjectID == objectId &&
-                b.GarrofenMessageThreadType == GarrofenMessageThreadType.GarrofenSystemMessage)
+                b.GarrofenMessageThreadType == GarrofenMessageThreadType.System)
                 .FirstOrDefaultAsync();
 
             if (thread == null)
@@ -40,7 +40,7 @@ namespace Garrofen.Business.Accommodations.Services
                 {
                     ObjectID = objectId,
                     UserID = userId, 
-                    GarrofenMessageThreadType = GarrofenMessageThreadType.GarrofenSystemMessage,
+                    GarrofenMessageThreadType = GarrofenMessageThreadType.System,
                     BusinessType = businesstype
                 };
             }
@@ -68,7 +68,7 @@ namespace Garrofen.Business.Accommodations.Services
             GarrofenMessageThread thread = _unitOfWork.GarrofenMessageThread.FindWhere(
                 b => b.BusinessType == businesstype &&
                 b.ObjectID == objectId &&
-                b.GarrofenMessageThreadType == GarrofenMessageThreadType.GarrofenSystemMessage)
+                b.GarrofenMessageThreadType == GarrofenMessageThreadType.System)
                 .FirstOrDefault();
 
             if (thread == null)
@@ -77,7 +77,7 @@ namespace Garrofen.Business.Accommodations.Services
                 {
                     ObjectID = objectId,
                     UserID = userId,
-                    GarrofenMessageThreadType = GarrofenMessageThreadType.GarrofenSystemMessage,
+                    GarrofenMessageThreadType = GarrofenMessageThreadType.System,
                     BusinessType = businesstype
                 };
             }

@@ -32,14 +32,14 @@ namespace Garrofen.Business.Handlers.MijnOmgeving
 
 			if (flag)
 			{
-				result = ChangePasswordResult.ErrorNewPasswordsUnequal;
+				result = ChangePasswordResult.ConformationPasswordWrong;
 			}
 			else
 			{
 				bool flag2 = message.NewPassword.Length < 8;
 				if (flag2)
 				{
-					result = ChangePasswordResult.ToWeakPassword;
+					result = ChangePasswordResult.NewPasswordTooShort;
 				}
 				else
 				{
@@ -50,7 +50,7 @@ namespace Garrofen.Business.Handlers.MijnOmgeving
 					bool flag3 = entity == null;
 					if (flag3)
 					{
-						result = ChangePasswordResult.Error;
+						result = ChangePasswordResult.UnkownError;
 					}
 					else
 					{
@@ -63,7 +63,7 @@ namespace Garrofen.Business.Handlers.MijnOmgeving
 						_unitofwork.Klant.Update(entity);
 						_unitofwork.Commit();
 
-						result = ChangePasswordResult.Changed;
+						result = ChangePasswordResult.Success;
 					}
 				}
 			}
