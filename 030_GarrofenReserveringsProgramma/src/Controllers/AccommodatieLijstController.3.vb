@@ -21,6 +21,32 @@ Partial Public Class AccommodatieLijstController
         End If
     End Sub
 
+    Public Shared Sub FillHoofdafbeelding(accommodaties As List(Of Accommodatie), unitOfWork As IUnitOfWork)
+        Dim accommodatieIDs = accommodaties.Select(Function(a) a.ID).ToList
+        ' The main image is the accommodation's image with the lowest order number.
+        Dim dict = (From a In unitOfWork.AccommodatieAfbeelding.AsNoTracking
+                    Where accommodatieIDs.Contains(a.Accommodatie)
+                    Select New With {a.Accommodatie, a.ID, a.OrderNumber}).ToList.GroupBy(Function(a) a.Accommodatie).ToDictionary(Function(g) g.Key, Function(g) g.OrderBy(Function(a) a.OrderNumber).ThenBy(Function(a) a.ID).First.ID)
+        For Each accommodatie In accommodaties
+            accommodatie.HoofdAfbeeldingID = If(dict.ContainsKey(accommodatie.ID), dict(accommodatie.ID), CType(Nothing, Integer?))
+        Next
+    End Sub
+
+    Public Shared Sub FillLaatsteOvernachting(accommodaties As List(Of Accommodatie), unitOfWork As IUnitOfWork)
+        Dim accommodatieIDs = accommodaties.Select(Function(a) a.ID).ToList
+        Dim vandaag = Date.Today
+        Dim annulering = CInt(ReserveringStatus.Annulering), geannuleerdeFactuur = CInt(ReserveringStatus.GeannuleerdeFactuur)
+        ' The last night an accommodation was slept in: the night before departure of its latest
+        ' stay that has begun, or last night while the stay still runs. Cancelled bookings don't count.
+        Dim verblijven = (From r In unitOfWork.ReserveringRegel.AsNoTracking
+                          Where r.Accommodatie.HasValue AndAlso accommodatieIDs.Contains(r.Accommodatie.Value) AndAlso r.Reservering1.IsDeleted Is Nothing AndAlso r.Reservering1.Status <> annulering AndAlso r.Reservering1.Status <> geannuleerdeFactuur AndAlso r.Reservering1.Aankomstdatum < vandaag
+                          Select New With {.ID = r.Accommodatie.Value, r.Reservering1.Vertrekdatum}).ToList
+        Dim dict = verblijven.GroupBy(Function(v) v.ID).ToDictionary(Function(g) g.Key, Function(g) g.Max(Function(v) If(v.Vertrekdatum.Date < vandaag, v.Vertrekdatum.Date, vandaag).AddDays(-1)))
+        For Each accommodatie In accommodaties
+            accommodatie.LaatsteOvernachting = If(dict.ContainsKey(accommodatie.ID), dict(accommodatie.ID), CType(Nothing, Date?))
+        Next
+    End Sub
+
     Public Shared Sub FillAankomstDagen(accommodaties As List(Of Accommodatie), unitOfWork As UnitOfWork)
         Dim accommodatieIDs = accommodaties.Select(Function(a) a.ID)
         ' Subtracting one day keeps today's arrival dates. For example, at 10:00 today the cutoff
