@@ -53,7 +53,7 @@ Partial Public Class AccommodatieLijstController
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function GetByCubilisId(id As String) As List(Of Accommodatie)
-        Return FetchAll().Where(Function(a) a.Koppeling0Accommodatie = id).ToList
+        Return FetchAll().Where(Function(a) a.CubilisId = id).ToList
     End Function
 
     ''' <summary>
@@ -63,7 +63,7 @@ Partial Public Class AccommodatieLijstController
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function GetByWebhotelierCode(id As String) As List(Of Accommodatie)
-        Return FetchAll().Where(Function(a) a.HotelId = id).ToList
+        Return FetchAll().Where(Function(a) a.WebhotelierCode = id).ToList
     End Function
 
     Public Function GetByNaam(naam As String) As Accommodatie
@@ -98,8 +98,8 @@ Partial Public Class AccommodatieLijstController
 
 
     Public Function GetByTorCode(torCode As String) As List(Of Accommodatie)
-        ' Compares as text, so "007" does not match a TorId of 7.
-        Return FetchAll().Where(Function(a) a.TorId.ToString = torCode).ToList
+        ' Compares as text, so "007" does not match "7".
+        Return FetchAll().Where(Function(a) a.TorCode = torCode).ToList
     End Function
 
     ''' <summary>
@@ -135,7 +135,7 @@ Partial Public Class AccommodatieLijstController
     ''' <returns></returns>
     ''' <remarks></remarks>
     Public Function GetFromOwner(ownerId As Integer) As List(Of Accommodatie)
-        Return FetchAll.Where(Function(a) a.KlantID = ownerId).ToList
+        Return FetchAll.Where(Function(a) a.Eigenaar.HasValue AndAlso a.Eigenaar.Value = ownerId).ToList
     End Function
 
     Public Shared Function GetAccommodatieIds() As Integer()

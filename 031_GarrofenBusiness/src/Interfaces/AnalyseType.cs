@@ -2,7 +2,7 @@ namespace Garrofen.Business.Interfaces
 {
     /// <summary>
     /// Values are explicit and may be persisted or sent elsewhere, so existing numbers must never
-    /// be reused or changed. New members get the next free number, currently 54.
+    /// be reused or changed. New members get the next free number, currently 59.
     /// </summary>
     public enum AnalyseType
     {
@@ -64,5 +64,10 @@ namespace Garrofen.Business.Interfaces
         AccommodatieToeristenbelastingV2 = 51,
         OmzetverloopExtra = 52,
         Huurstand = 53,
+        Overboekingslijst = 54,
+        Verzonden_Bevestigingen = 55,
+        Bookingcom_Status = 56,
+        Bookingdotcom_Facturen = 57,
+        Taak_Lijst = 58,
     }
 }
