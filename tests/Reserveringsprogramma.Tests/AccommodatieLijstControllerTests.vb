@@ -1,0 +1,38 @@
+Imports Garrofen.Data
+Imports Garrofen.Data.Models
+Imports Garrofen.ReserveringsProgramma.Controllers
+Imports SqlServerStandIn
+Imports Xunit
+
+' Against the garrofen_test database that test.sh starts and seeds (README "SQL Server stand-in").
+Public Class AccommodatieLijstControllerTests
+    <Fact>
+    Public Sub TheConnectionStringNamesTheDatabase()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Assert.Equal("garrofen_test", DatabaseController.DatabaseName)
+    End Sub
+
+    <Fact>
+    Public Sub AnOwnersListHoldsHisAccommodationsButNoObjects()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim eigenaar As New Klant With {.Contactpersoon = "Eigenaar " & Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim ander As New Klant With {.Contactpersoon = "Ander " & Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim huis, object1, andermans As Accommodatie
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Klant.Add(eigenaar)
+            uow.Klant.Add(ander)
+            uow.Commit()
+            huis = New Accommodatie With {.Naam = "Huis " & eigenaar.ID, .Eigenaar = eigenaar.ID}
+            object1 = New Accommodatie With {.Naam = "Object " & eigenaar.ID, .Eigenaar = eigenaar.ID, .IsObject = True}
+            andermans = New Accommodatie With {.Naam = "Huis " & ander.ID, .Eigenaar = ander.ID}
+            uow.Accommodatie.Add(huis)
+            uow.Accommodatie.Add(object1)
+            uow.Accommodatie.Add(andermans)
+            uow.Commit()
+        End Using
+
+        Dim lijst = AccommodatieLijstController.InstanceGet().GetFromOwner(eigenaar.ID)
+
+        Assert.Equal({huis.ID}, lijst.Select(Function(a) a.ID).ToArray())
+    End Sub
+End Class
