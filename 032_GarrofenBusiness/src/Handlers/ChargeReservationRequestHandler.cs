@@ -16,6 +16,7 @@ using System.Data.Entity.Validation;
 using System.Linq;
 using System.Threading.Tasks;
 using Z.EntityFramework.Plus;
+using Garrofen.ReserveringsProgramma;
 
 namespace Garrofen.Business.Handlers {
     /// <summary>
@@ -128,7 +129,7 @@ namespace Garrofen.Business.Handlers {
                 {
                     _log.Info("ChargeReservationRequestHandler " + i.Naam + ": ticket", item);
 
-                    regelId = _controller.AddReserveringRegel(RegelSoort.Numeriek);
+                    regelId = _controller.AddReserveringRegel(RegelSoort.Kosten);
 
                     // Koppeling artikelnummer
                     var koppeling = await _unitOfWork.ExtraKosten.FindAll().IncludeOptimizedByPath("ExtraKostenLand").IncludeOptimizedByPath("ExtraKostenPrijs").Join(
