@@ -262,7 +262,7 @@ namespace Garrofen.Business.Handlers
             // handed to the channel helper one by one, and this handler sends nothing itself.
             if (message.Accommodatie == null)
             {
-                accommodaties = await _unitOfWork.Accommodatie.FindWhere(a => a.IsDeleted == null && a.TorPriceSyncType != TorPriceSyncType.Geen).ToListAsync();
+                accommodaties = await _unitOfWork.Accommodatie.FindWhere(a => a.IsDeleted == null && a.TorPriceSyncType != TorPriceSyncType.None).ToListAsync();
 
                 foreach (var accommodatie in accommodaties)
                 {
@@ -275,11 +275,11 @@ namespace Garrofen.Business.Handlers
 
             // When the given accommodation has syncing off, the others sharing its TorCode that do
             // have syncing on are processed instead.
-            if (message.Accommodatie.TorPriceSyncType != TorPriceSyncType.Geen)
+            if (message.Accommodatie.TorPriceSyncType != TorPriceSyncType.None)
                 accommodaties = new List<Accommodatie>() { message.Accommodatie };
             else
             {
-                accommodaties = _unitOfWork.Accommodatie.FindWhere(a => a.IsDeleted == null && a.TorCode == message.Accommodatie.TorCode && a.TorPriceSyncType != TorPriceSyncType.Geen).ToList();
+                accommodaties = _unitOfWork.Accommodatie.FindWhere(a => a.IsDeleted == null && a.TorCode == message.Accommodatie.TorCode && a.TorPriceSyncType != TorPriceSyncType.None).ToList();
             }
 
             if (message.ReportProgress != null)
@@ -318,7 +318,7 @@ namespace Garrofen.Business.Handlers
                 
                 // Prices are recomputed here instead of read from the table, with only the allowed
                 // discounts passed in.
-                if (acc.TorPriceSyncType == TorPriceSyncType.NieuwMelrevan || (acc.TorPriceSyncType != TorPriceSyncType.Geen && acc.TorType > 3))
+                if (acc.TorPriceSyncType == TorPriceSyncType.NieuwMelrevan || (acc.TorPriceSyncType != TorPriceSyncType.None && acc.TorType > 3))
                 {
                     // Two adults is the default. When minimum persons equals sleeping places, that
                     // number is used, then kept between the minimum and Slaapplaatsen.
@@ -421,7 +421,7 @@ namespace Garrofen.Business.Handlers
 
                 switch (acc.TorPriceSyncType)
                 {
-                    case TorPriceSyncType.Geen:
+                    case TorPriceSyncType.None:
                         continue;
                     case TorPriceSyncType.PerConfig:
                         SyncPerConfigPrices(acc, pricesToCompute);

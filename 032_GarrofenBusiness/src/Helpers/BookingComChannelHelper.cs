@@ -84,7 +84,7 @@ namespace Garrofen.Business.Helpers
 
             // LOS accounts get restrictions cleared before LOS prices are sent; all other pricing
             // models get nightly rates followed by restrictions.
-            if (account.BookingComPricingModel == Gateways.Interfaces.Account.BookingComPricingModel.Los)
+            if (account.BookingComPricingModel == Gateways.Interfaces.Account.BookingComPricingModel.LOS)
             {
                 await ClearRestrictions(boekingstabel, rateplans, channelSettings);
                 // Send LOS pricing
