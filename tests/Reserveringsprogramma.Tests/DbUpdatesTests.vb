@@ -1,0 +1,14 @@
+Imports Garrofen.ReserveringsProgramma.Controllers
+Imports SqlServerStandIn
+Imports Xunit
+
+' Against the seeded garrofen_test database that test.sh starts (README "SQL Server stand-in").
+Public Class DbUpdatesTests
+    <Fact>
+    Public Sub TheSeededDatabaseAtTheNewestStepHasNoUpgradeDue()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Assert.Equal(8.16D, InstellingenBeheerController.ReadVersie())
+        ' A due step would run its T-SQL through SqlClient, which cannot reach the stand-in, and throw.
+        DatabaseController.UpgradeDatabaseIfneeded(False)
+    End Sub
+End Class
