@@ -8,10 +8,6 @@ namespace Garrofen.Business.Handlers
 {
     public partial class GetBookedPeriodsHanderNormal : IHandle<GetBookedPeriodsRequest, List<BookedPeriod>>
     {
-        /// <summary>
-        /// Holds the dependencies for the synchronous counterpart of GetBookedPeriodsHander; Handle
-        /// is declared in another part.
-        /// </summary>
         private readonly ServiceStack.Logging.ILog _logger;
         private readonly IUnitOfWork _UnitOfWork;
 
@@ -23,6 +19,11 @@ namespace Garrofen.Business.Handlers
         {
             _UnitOfWork = unitOfWork;
             _logger = ServiceStack.Logging.LogManager.GetLogger(GetType());
+        }
+
+        public List<BookedPeriod> Handle(GetBookedPeriodsRequest message)
+        {
+            return GetBookedPeriodsHander.Find(_UnitOfWork, message);
         }
     }
 }

@@ -1,4 +1,5 @@
 using Garrofen.Business.Interfaces;
+using Garrofen.Business.Helpers;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;
 using Garrofen.Messaging.Interfaces;
@@ -30,7 +31,7 @@ namespace Garrofen.Business.Handlers
             var user = _UnitOfWork.User.FindWhere(u => u.Username == message.Email).FirstOrDefault();
             if (user == null)
             {
-                return ResetPasswordResult.EmailNotExisting;
+                return ResetPasswordResult.EmailAdressUnknown;
             }
 
             var password = Password.Generate(8, 12);

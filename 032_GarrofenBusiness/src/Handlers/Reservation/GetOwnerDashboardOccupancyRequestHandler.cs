@@ -86,7 +86,7 @@ namespace Garrofen.Business.Handlers.Reservation
 
             response.Occupancy.Add(new OwnerOccupancy()
             {
-                OwnerOccupancyType = OwnerOccupancyType.Booked,
+                OwnerOccupancyType = OwnerOccupancyType.Occupied,
                 BookedPeriods = items.Where(o => !o.IsOwner && !o.IsBlocked).ToList(),
                 Percentage = (items.Where(o => !o.IsOwner && !o.IsBlocked).Sum(o => (o.Departure - o.Arrival).Days) * 100 / totalDaysInIncomeYear)
             });
@@ -100,7 +100,7 @@ namespace Garrofen.Business.Handlers.Reservation
 
             response.Occupancy.Add(new OwnerOccupancy()
             {
-                OwnerOccupancyType = OwnerOccupancyType.Requested,
+                OwnerOccupancyType = OwnerOccupancyType.Ownbooking,
                 BookedPeriods = items.Where(o => o.IsOwner).ToList(),
                 Percentage = (items.Where(o => o.IsOwner).Sum(o => (o.Departure - o.Arrival).Days) * 100 / totalDaysInIncomeYear)
             });
