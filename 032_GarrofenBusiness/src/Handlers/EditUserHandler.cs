@@ -33,7 +33,7 @@ namespace Garrofen.Business.Handlers
                 {
                     Password    = "TEMP",
                     IsMainUser  = false,
-                    UserType = UserType.Customer,
+                    UserType = UserType.User,
                     AccountID   = message.User.AccountId,
                     Username    = message.User.UserName
                 };

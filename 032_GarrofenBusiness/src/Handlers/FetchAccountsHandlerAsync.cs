@@ -31,7 +31,7 @@ namespace Garrofen.Business.Handlers
 		public FetchAccountsHandlerAsync(IServicesUnitOfWork unitOfWork, IStorageTableGatewayProvider gatewayProvider)
 		{
 			_UnitOfWork = unitOfWork;
-			_gateway = gatewayProvider.GetGateway(StorageTableGatewayType.UnCosmo);
+			_gateway = gatewayProvider.GetGateway(StorageTableGatewayType.Account);
 			_log = LogManager.GetLogger(GetType());
 		}
 
@@ -92,7 +92,7 @@ namespace Garrofen.Business.Handlers
 						MainUsername = dbAccount.UserIdentity.SingleOrDefault(u => u.IsMainUser)?.Username,
 						NumberOfAccommodations = product.NumberOfAccommodations,
 						ProductName = product.Name,
-						Product = (GarrofenModule)product.Products,
+						Product = (Garrofen.Business.Interfaces.GarrofenModule)product.Products,
 						ProductId = product.ID,
 						ValidUntil = product.ValidUntil,
 						Id = dbAccount.ID,

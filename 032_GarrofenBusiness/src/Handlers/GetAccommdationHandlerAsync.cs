@@ -38,7 +38,7 @@ namespace Garrofen.Business.Handlers
             
             // The id is wrapped in a one-element array and 0 is passed as the second argument of
             // the batch request.
-            var acc = await _Dispatcher.DispatchWithResultAsync(new GetAccommodationsRequest(new[] { message.Id }, 0, message.IsObject, message.NewPricing));
+            var acc = await _Dispatcher.DispatchWithResultAsync(new GetAccommodationsRequest(new[] { message.Id }, 0, message.IsObject, message.NewPricing, false, null, false, true, 10));
 
             // First throws when the batch result is empty, so an unknown id surfaces as an
             // exception rather than null.

@@ -28,7 +28,7 @@ namespace Garrofen.Business.Handlers
             IStorageTableGatewayProvider gatewayProvider)
         {
             _UnitOfWork = unitOfWork;
-            _gateway = gatewayProvider.GetGateway(StorageTableGatewayType.MiscConfig);
+            _gateway = gatewayProvider.GetGateway(StorageTableGatewayType.Account);
             _log = LogManager.GetLogger(GetType());
         }
 
@@ -90,7 +90,7 @@ namespace Garrofen.Business.Handlers
                 MainUsername = account.UserIdentity.SingleOrDefault(u => u.IsMainUser).Username,
                 NumberOfAccommodations = product.NumberOfAccommodations,
                 ProductName = product.Name,
-                Product = (GarrofenModule)product.Products,
+                Product = (Garrofen.Business.Interfaces.GarrofenModule)product.Products,
                 ProductId = product.ID,
                 ValidUntil = product.ValidUntil,
                 DatabaseName = product.Database.DatabaseName,

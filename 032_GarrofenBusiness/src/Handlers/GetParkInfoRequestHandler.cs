@@ -45,7 +45,6 @@ namespace Garrofen.Business.Handlers
             {
                 //if the user uses the platform key to get the parkinfo load only based on the platformkey
                 parkInfos = await _UnitOfWork.Park
-                    .IncludeOptimized()
                     .IncludeOptimized(p => p.ParkLand)
                     .IncludeOptimized(p => p.ParkKenmerk)
                     .IncludeOptimized(p => p.ParkAfbeelding)

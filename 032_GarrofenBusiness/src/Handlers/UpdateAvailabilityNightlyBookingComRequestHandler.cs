@@ -35,7 +35,7 @@ namespace Garrofen.Business.Handlers
 
 			// Returns early when no accommodation has a Booking channel setting, so the helper
 			// only runs when at least one exists.
-			if (!_unitOfWork.AccommodatieChannelSetting.AsNoTracking().Any(x => x.ChannelType == ChannelType.BookingCom))
+			if (!_unitOfWork.AccommodatieChannelSetting.AsNoTracking().Any(x => x.ChannelType == (int)ChannelType.BookingCom))
 			{
 				return;
 			}

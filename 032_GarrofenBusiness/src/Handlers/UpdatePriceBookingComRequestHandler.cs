@@ -47,7 +47,7 @@ namespace Garrofen.Business.Handlers
             }
 
             // Stops when no accommodation in this database has a Booking.com channel setting.
-            if (!_unitOfWork.AccommodatieChannelSetting.AsNoTracking().Any(x => x.ChannelType == ChannelType.BookingCom))
+            if (!_unitOfWork.AccommodatieChannelSetting.AsNoTracking().Any(x => x.ChannelType == (int)ChannelType.BookingCom))
             {
                 return;
             }
@@ -74,9 +74,9 @@ namespace Garrofen.Business.Handlers
             if (from < DateTime.Now.Date)
                 from = DateTime.Now.Date;
 
-            if (account.BookingComPricingModel == BookingComPricingModel.MinPersons)
+            if (account.BookingComPricingModel == BookingComPricingModel.OBP)
             {
-                var bookingComIdentifier = accommodatie.AccommodatieChannelSettings.Where(s => s.ChannelType == ChannelType.BookingCom && !string.IsNullOrWhiteSpace(s.ChannelAccommodatieIdentifier)).FirstOrDefault();
+                var bookingComIdentifier = accommodatie.AccommodatieChannelSettings.Where(s => s.ChannelType == (int)ChannelType.BookingCom && !string.IsNullOrWhiteSpace(s.ChannelAccommodatieIdentifier)).FirstOrDefault();
                 var rates = new List<Boekingstabel>();
 
                 //Set default allowed actions
