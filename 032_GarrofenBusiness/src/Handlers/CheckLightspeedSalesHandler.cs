@@ -13,7 +13,6 @@ using Garrofen.Messaging.Interfaces;
 using Garrofen.Models;
 using HotelConcepts.Web.XmlPos.DataContracts;
 using ServiceStack.Logging;
-using ReservationPayment = Garrofen.Business.Interfaces.Models.Reservation.ReservationPayment;
 
 namespace Garrofen.Business.Handlers
 {

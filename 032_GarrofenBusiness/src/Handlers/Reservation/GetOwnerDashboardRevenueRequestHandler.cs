@@ -9,7 +9,6 @@ using System.Linq;
 using System.Threading.Tasks;
 using Garrofen.Business.Requests;
 using ServiceStack;
-using Book = Garrofen.Data.Models.Book;
 using Klant = Garrofen.Data.Models.Klant;
 using Garrofen.Data.Models;
 using System.Data.Entity;
