@@ -22,6 +22,8 @@ using Garrofen.Messaging.Interfaces;
 using Garrofen.Online.Models;
 using Garrofen.OTA.Classes.Definitions;
 using LinqKit;
+using Rateplan = Garrofen.Data.Models.Rateplan;
+using Reservation = Garrofen.OTA.Classes.Definitions.Reservation;
 
 #endregion
 
@@ -216,7 +218,7 @@ namespace Garrofen.Business
         /// and all paging, filtering, ordering and grouping values are forwarded unchanged, null
         /// meaning not set.
         /// </summary>
-        public Task<(IEnumerable<ReserveringenGroupedView> ViewItem, int? TotalCount, List<GroupByCount> Summary )>
+        public Task<(IEnumerable<ReserveringenGroupedView> ReserveringenGroupedViews, int?, List<GroupByCount> GroupByCounts)>
             GetReservations(bool requireTotalCount, string searchTerm = null, List<object> filterTerm = null,
                 int? skip = null, int? take = null, IEnumerable<OrderBy> orderBys = null,
                 IEnumerable<GroupBy> groupBys = null)

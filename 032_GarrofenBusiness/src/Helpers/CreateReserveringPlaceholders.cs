@@ -3,6 +3,7 @@ using Garrofen.Business.Interfaces.Models.Reports;
 using InformationalReservationLinePlaceholder = Garrofen.Business.Interfaces.Models.Reports.InformationalReservationLinePlaceholder;
 using ReserveringPlaceholder = Garrofen.Business.Interfaces.Models.Reports.ReserveringPlaceholder;
 using ReserveringregelPlaceholder = Garrofen.Business.Interfaces.Models.Reports.ReserveringregelPlaceholder;
+using Rateplan = Garrofen.Data.Models.Rateplan;
 using Garrofen.Data.Interfaces;
 using Garrofen.Models;
 using Garrofen.ReserveringsProgramma.Controllers;

@@ -347,6 +347,23 @@ namespace Garrofen.Business.Helpers
             return bookableAccommodation;
         }
 
+        /// <summary>
+        /// The rate plan whose channel manager code or channel rate code is the room's rate plan code
+        /// (case ignored, as the channel room screen matches), not deleted and open to the
+        /// accommodation (linked to it or to none); 0 when there is none.
+        /// </summary>
+        public int GetRatePlanId(ChannelReservation reservation, ChannelRoom room, int? accommodationId)
+        {
+            var code = room?.RatePlanCode;
+            if (string.IsNullOrWhiteSpace(code)) return 0;
+            var plan = _unitOfWork.Rateplan.AsNoTracking().Include(r => r.RateplanChannelSettings).Include(r => r.RateplanAccommodation)
+                .Where(r => r.IsDeleted == null).ToList()
+                .FirstOrDefault(r => (string.Equals(r.ChannelManagerCode, code, StringComparison.OrdinalIgnoreCase)
+                        || r.RateplanChannelSettings.Any(s => string.Equals(s.ChannelRateCode, code, StringComparison.OrdinalIgnoreCase)))
+                    && (accommodationId == null || !r.RateplanAccommodation.Any() || r.RateplanAccommodation.Any(a => a.AccommodationID == accommodationId)));
+            return plan?.ID ?? 0;
+        }
+
         public void SetPriceCalculation(ChannelReservation reservation, ChannelRoom room, int regel)
         {
             // Calculation text is written only when there are rates or a promotion name. The en-US

@@ -1,4 +1,5 @@
 using Garrofen.Data.Models;
+using Garrofen.Business.Interfaces.Models.Reports;
 
 namespace Garrofen.Business.Mappers;
 
