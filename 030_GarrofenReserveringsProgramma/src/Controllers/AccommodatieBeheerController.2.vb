@@ -164,7 +164,7 @@ Namespace Controllers
                 _UnitOfWork.Accommodatie.Update(Accommomodatie)
                 _UnitOfWork.Commit()
                 If OnlineInstellingenBeheerController.InstanceGet.Park.GarrofenPlatformClient Then
-                    AsyncHelpers.RunSync(Function() _UnitOfWork.UpdateOnEdgeIfNecessary)
+                    AsyncHelpers.RunSync(Function() _updateChannels.UpdateAccommodation({Channel.GarrofenPlatform}, Accommomodatie.ID))
                 End If
 
                 ' These are reset only after a successful commit, so a failed save keeps the

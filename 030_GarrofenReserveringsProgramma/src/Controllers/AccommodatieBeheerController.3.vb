@@ -60,7 +60,7 @@ Namespace Controllers
                 End Using
                 ' The audit record is written only after the commit succeeded. It is logged as an
                 ' update of the accommodation, not of the block.
-                AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Accommodatie, "", ObjectExtensions.ToDebugString(blokkering), accoId, $"Blokkering gewijzigd", 0, Nothing)
+                AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Accommodaties, "", ObjectExtensions.ToDebugString(blokkering), accoId, $"Blokkering gewijzigd", 0, Nothing)
 
                 ' Channel managers are updated after the commit and waited for synchronously, so
                 ' availability and views follow the finished update.
@@ -91,7 +91,7 @@ Namespace Controllers
                     uow.Accommodatie.Update(domainAccommodatie)
                     uow.Commit()
                 End Using
-                AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Accommodatie, "", ObjectExtensions.ToDebugString(blokkering), accoId, $"Blokkering verwijderd", 0, Nothing)
+                AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Accommodaties, "", ObjectExtensions.ToDebugString(blokkering), accoId, $"Blokkering verwijderd", 0, Nothing)
 
                 Using updateChannelsHelper = Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     AsyncHelpers.RunSync(Function() updateChannelsHelper.UpdateChannelForAccommodatie(accoId))
@@ -154,7 +154,7 @@ Namespace Controllers
                     uow.AccommodatieBlokkering.Add(dtb)
                     uow.Accommodatie.Update(dac)
                     uow.Commit()
-                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Accommodatie, "", ObjectExtensions.ToDebugString(dtb), accommodatieId, $"Blokkering toegevoegd", 0, Nothing)
+                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Accommodaties, "", ObjectExtensions.ToDebugString(dtb), accommodatieId, $"Blokkering toegevoegd", 0, Nothing)
                 End Using
 
                 Using updateChannelsHelper = Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()

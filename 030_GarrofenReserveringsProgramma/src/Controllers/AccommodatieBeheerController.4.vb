@@ -22,14 +22,14 @@ Namespace Controllers
             Dim instellingen = InstellingenBeheerController.InstanceGet.GetObservableObject()
             Dim btwTarief As BtwPercentage
             ' The VAT rate follows the line's cost code when it has one, using that cost's
-            ' BtwPercentageID. Without a code it uses the tariff whose percentage equals the
-            ' default in the settings. Either way, only tariffs valid on regel.Datum are
+            ' BtwPercentage. Without a code it uses the accommodation tariff set in the
+            ' settings. Either way, only tariffs valid on regel.Datum are
             ' candidates, so moving the date can change the rate.
             If regel.ExtraKosten.HasValue Then
                 Dim kostenCode = KostenLijstController.InstanceGet.GetKostenById(regel.ExtraKosten.Value, Nothing)
-                btwTarief = (BtwPercentageBeheerController.InstanceGet.GeldigeTarieven(regel.Datum).Where(Function(x) x.ID = kostenCode.BtwPercentageID).FirstOrDefault)
+                btwTarief = (BtwPercentageBeheerController.InstanceGet.GeldigeTarieven(regel.Datum).Where(Function(x) x.ID = kostenCode.BtwPercentage).FirstOrDefault)
             Else
-                btwTarief = BtwPercentageBeheerController.InstanceGet.GeldigeTarieven(regel.Datum).Where(Function(x) x.Percentage = instellingen.BtwPercentage).FirstOrDefault
+                btwTarief = BtwPercentageBeheerController.InstanceGet.GeldigeTarieven(regel.Datum).Where(Function(x) x.ID = instellingen.BtwPercentageAccommodaties).FirstOrDefault
             End If
             ' The stored percentage is the one the tariff has on the line's own date, so a rate
             ' change over time is picked up when the date is edited.
@@ -40,7 +40,7 @@ Namespace Controllers
 
             ' Commission VAT is looked up separately through BtwPercentageProvisie and can differ
             ' from the rate on the line itself.
-            Dim BtwPercentageProvisie = BtwPercentageBeheerController.InstanceGet.GeldigeTarieven(regel.Datum).Where(Function(x) x.Percentage = instellingen.BtwPercentageProvisie).FirstOrDefault
+            Dim BtwPercentageProvisie = BtwPercentageBeheerController.InstanceGet.GeldigeTarieven(regel.Datum).Where(Function(x) x.ID = instellingen.BtwPercentageEindafrekening).FirstOrDefault
 
             'Provisiebedrag IN en Ex BTW
             If instellingen.ProvisieOpBasisVanExclusiefBedrag Then

@@ -630,8 +630,8 @@ Public Class ActieBeheerController
         ' Channels are collected from the park setting, the licensed modules and the Actie's own
         ' send flags. The channel update is called only when at least one channel qualifies.
         If OnlineInstellingenBeheerController.InstanceGet.Park.GarrofenPlatformClient Then channels.Add(Channel.GarrofenPlatform)
-        If LicentiecodeController.IsModuleActive(Business.Interfaces.GarrofenModule.AirbnbPriceSync) AndAlso varActie.SendToAirbnb Then channels.Add(Channel.Airbnb)
-        If LicentiecodeController.IsModuleActive(Business.Interfaces.GarrofenModule.BookingComKortingsacties) AndAlso varActie.SendToBooking Then channels.Add(Channel.BookingComConnect)
+        If LicentiecodeController.IsModuleActive(Business.Interfaces.GarrofenModule.Airbnb) AndAlso varActie.SendToAirbnb Then channels.Add(Channel.Airbnb)
+        If LicentiecodeController.IsModuleActive(Business.Interfaces.GarrofenModule.BookingCom) AndAlso varActie.SendToBooking Then channels.Add(Channel.BookingCom)
         If channels.Any Then AsyncHelpers.RunSync(Function() _updateChannels.UpdateAction(New Channel() {Channel.GarrofenPlatform}, Actie.ID)) ' we sturen altijd ALLE channels synchroon bij en passen de periode aan
 
         Notify(varActie, New ViewUpdateArgs(True, CrudActie.Update, "Update()"))

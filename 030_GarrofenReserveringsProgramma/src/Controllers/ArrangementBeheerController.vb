@@ -506,7 +506,7 @@ Namespace Controllers
                 ' are skipped and the exception goes to the caller.
                 If OnlineInstellingenBeheerController.InstanceGet.Park.GarrofenPlatformClient Then
                     AsyncHelpers.RunSync(Async Function()
-                                             Await Me._updateChannels.UpdateArrangement({Channel.GarrofenConnect}, Me.Arrangement.ID)
+                                             Await Me._updateChannels.UpdateArrangement({Channel.GarrofenPlatform}, Me.Arrangement.ID)
                                          End Function)
                 End If
                 ' Reload after saving so the ID and prices match the database.

@@ -192,7 +192,7 @@ Public Class KlantBeheerController
                 Dim nieuweBijlage = New Bijlage
                 nieuweBijlage.Bestand = origineleBijlage.Bestand
                 nieuweBijlage.BusinessId = klantID
-                nieuweBijlage.BusinessType = BusinessType.Klant
+                nieuweBijlage.BusinessType = BusinessType.Klanten
                 nieuweBijlage.Datum = origineleBijlage.Datum
                 nieuweBijlage.Naam = origineleBijlage.Naam
                 uow.Bijlage.Add(nieuweBijlage)

@@ -595,7 +595,7 @@ Namespace Controllers
         End Sub
 
         Public Sub WijzigAccommodatie(accommodatie As Accommodatie, value As Boolean)
-            For Each kosten In varExtrakosten.AccommodatieKosten
+            For Each kosten As AccommodatieKosten In varExtrakosten.AccommodatieKosten
                 ' Removing a link leaves the loop straight away, because changing
                 ' AccommodatieKosten while For Each walks it would make the next iteration throw.
                 ' The row is removed from the unit of work as well as from the collection, so the

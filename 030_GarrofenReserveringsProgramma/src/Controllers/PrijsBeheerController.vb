@@ -36,6 +36,16 @@ Public Class PrijsBeheerController
     ''' </summary>
     Private _UnitOfWork As UnitOfWork = New UnitOfWork(DatabaseController.ConnectionStringEF)
 
+    ''' <summary>
+    ''' Recalculates the availability of one accommodation over a period, through the registered
+    ''' IPriceController.
+    ''' </summary>
+    Public Shared Sub BeschikbaarheidBijwerken(accommodatieId As Integer, vanaf As Date, totEnMet As Date)
+        Using priceController = Container.RootContainer.Resolve(Of IPriceController)()
+            priceController.UpdateAvailability(accommodatieId, vanaf, totEnMet)
+        End Using
+    End Sub
+
     Public Overrides Function GetObservableObject() As Prijs
         Return varPrijs
     End Function
@@ -1153,7 +1163,7 @@ Public Class PrijsBeheerController
     ''' weekday follows the new day price. accIds limits this to the listed objects, and Nothing
     ''' means all objects. Objects in the price without an entry for this weekday get one.
     ''' </summary>
-    Private Sub WijzigPrijs(editValue As Decimal?, accommodatieprijzenWijzigen As Boolean, dayOfWeek As DayOfWeek, currentPrice As Decimal?, action As Action, accIds As List(Of Integer))
+    Private Sub WijzigPrijs(editValue As Decimal?, accommodatieprijzenWijzigen As Boolean, dayOfWeek As DayOfWeek, currentPrice As Decimal?, action As System.Action, accIds As List(Of Integer))
         ' Code hieronder gefactored zodat huidigeprijsnaarvoren behouden blijft bij daar zonder prijs.
 
         If accommodatieprijzenWijzigen = True Then

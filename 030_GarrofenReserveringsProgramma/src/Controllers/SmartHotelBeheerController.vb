@@ -9,7 +9,7 @@ Namespace Controllers
         Public Shared Function PrijzenBijwerken(ByVal items As List(Of [Shared].RateBase), ByVal instelling As InstellingBase) As Boolean
             ' False means the module is not licensed or no SmartHotel password is set, and nothing
             ' was sent.
-            If LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerSmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.SmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
                 ' An empty list counts as success here and nothing is sent. This is only reached
                 ' once the module is licensed.
                 If items.Count = 0 Then Return True
@@ -28,7 +28,7 @@ Namespace Controllers
             ' An empty list returns False before the licence check, the same result as an inactive
             ' module.
             If Not restrities.Any Then Return False
-            If LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerSmartHotel) AndAlso Not String.IsNullOrWhiteSpace(setting.SmartHotelPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.SmartHotel) AndAlso Not String.IsNullOrWhiteSpace(setting.SmartHotelPassword) Then
                 ' eerst alle restricties instellen
                 Dim controller As New SmartHotelClasses.Classes.SmartHotelController
                 controller.SetRestrictionsNew(setting.SmartHotelHotelCode, setting.SmartHotelAgentSine, Cryptography.Decrypt(setting.SmartHotelPassword), restrities, setting.SmartHotelUrl, Cryptography.Decrypt(setting.SmartHotelAPIKey))
@@ -40,7 +40,7 @@ Namespace Controllers
 
         Public Shared Function BezettingBijwerken(items As List(Of [Shared].AllotmentBase), ByVal instelling As InstellingBase) As Boolean
             ' The items are sent even when the list is empty.
-            If LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerSmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.SmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
                 Dim controller As New SmartHotelClasses.Classes.SmartHotelController
                 controller.SetAvailability(instelling.SmartHotelHotelCode, instelling.SmartHotelAgentSine, Cryptography.Decrypt(instelling.SmartHotelPassword), items, instelling.SmartHotelUrl, Cryptography.Decrypt(instelling.SmartHotelAPIKey))
                 Return True
@@ -61,7 +61,7 @@ Namespace Controllers
             Dim result As New List(Of RateCode)
             ' When the module is inactive or no password is set, an empty list is returned instead
             ' of an error.
-            If LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerSmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.SmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
                 Dim controller As New SmartHotelClasses.Classes.SmartHotelController
                 Dim RatePlans As SmartHotelClasses.Classes.Dto.RatePlans = controller.GetRateCodes(instelling.SmartHotelHotelCode, instelling.SmartHotelAgentSine, Cryptography.Decrypt(instelling.SmartHotelPassword), instelling.SmartHotelUrl, Cryptography.Decrypt(instelling.SmartHotelAPIKey))
                 For Each ratePlan In RatePlans.RatePlan
@@ -82,7 +82,7 @@ Namespace Controllers
         Public Shared Function GetAccommodations() As List(Of Room)
             Dim result As New List(Of Room)
             Dim instelling = InstellingenBeheerController.InstanceGet.GetObservableObject
-            If LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerSmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.SmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
                 Dim controller As New SmartHotelClasses.Classes.SmartHotelController
                 Dim rooms As SmartHotelClasses.Classes.Dto.GuestRooms = controller.GetAccommodations(instelling.SmartHotelHotelCode, instelling.SmartHotelAgentSine, Cryptography.Decrypt(instelling.SmartHotelPassword), instelling.SmartHotelUrl, Cryptography.Decrypt(instelling.SmartHotelAPIKey))
                 For Each guestRoom In rooms.GuestRoom
@@ -102,7 +102,7 @@ Namespace Controllers
         Public Shared Function GetServices() As List(Of Room)
             Dim result As New List(Of Room)
             Dim instelling = InstellingenBeheerController.InstanceGet.GetObservableObject
-            If LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerSmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.SmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
                 Dim controller As New SmartHotelClasses.Classes.SmartHotelController
                 Dim services As SmartHotelClasses.Classes.Dto.HotelServices = SmartHotelClasses.Classes.SmartHotelController.GetServices(instelling.SmartHotelHotelCode, instelling.SmartHotelAgentSine, Cryptography.Decrypt(instelling.SmartHotelPassword), instelling.SmartHotelUrl, Cryptography.Decrypt(instelling.SmartHotelAPIKey))
                 For Each service In services.Service
@@ -122,7 +122,7 @@ Namespace Controllers
             ' nu nog meerdere accommodaties in koppelingen toestaan 
             ' 15-10-2015 start check of na dezet reservering een overboeking of groepsmutatie moet uitvoeren. Daarom apart bezetting ophalen. 
             If String.IsNullOrWhiteSpace(accommodatie.CubilisId) Then Return New List(Of AllotmentBase)
-            If LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerSmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.SmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
 
                 Dim beschikbaarheidAllItems As New List(Of Beschikbaarheid)
                 beschikbaarheidAllItems.AddRange(beschikbaarheidItems)
@@ -188,7 +188,7 @@ Namespace Controllers
             ' nu nog meerdere accommodaties in koppelingen toestaan 
             ' 15-10-2015 start check of na dezet reservering een overboeking of groepsmutatie moet uitvoeren. Daarom apart bezetting ophalen. 
             If String.IsNullOrWhiteSpace(accommodatie.CubilisId) Then Return New List(Of SmartHotelClasses.Classes.Allotment)
-            If LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerSmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.SmartHotel) AndAlso Not String.IsNullOrWhiteSpace(instelling.SmartHotelPassword) Then
 
                 Dim beschikbaarheidAllItems As New List(Of Beschikbaarheid)
                 beschikbaarheidAllItems.AddRange(beschikbaarheidItems)

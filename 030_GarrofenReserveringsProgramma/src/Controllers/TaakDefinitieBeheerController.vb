@@ -106,9 +106,9 @@ Namespace Controllers
             varTaakDefinitie.Herhaling = False
             varTaakDefinitie.ActiefAantal = 1
             varTaakDefinitie.ActiefTermijn = TaakTermijn.Uren
-            varTaakDefinitie.ActiefVeld = TaakVeld.ArrivalDate
+            varTaakDefinitie.ActiefVeld = TaakVeld.Aankomstdatum
             varTaakDefinitie.ActiefVoorNa = TaakVoorNa.Voor
-            varTaakDefinitie.TaakSoort = TaakSoort.InAppBericht
+            varTaakDefinitie.TaakSoort = TaakSoort.BerichtOpTaaklijst
             varTaakDefinitie.TaakDoel = 0
             varTaakDefinitie.TaakDoelWaarde = ""
             varTaakDefinitie.Bron = 0

@@ -159,7 +159,7 @@ Public Class TaakDefinitieLijstController
 
     Public Shared Function GetTaakLijsten() As String()
         Using unitOfWork = New UnitOfWork(DatabaseController.ConnectionStringEF)
-            Return unitOfWork.TaakDefinitie.FindAll.Where(Function(a) a.IsDeleted = Nothing AndAlso a.TaakSoort = TaakSoort.Lijst).Select(Function(a) a.TaakDoelWaarde).Distinct.ToArray
+            Return unitOfWork.TaakDefinitie.FindAll.Where(Function(a) a.IsDeleted = Nothing AndAlso a.TaakSoort = TaakSoort.BerichtOpTaaklijst).Select(Function(a) a.TaakDoelWaarde).Distinct.ToArray
         End Using
     End Function
 

@@ -121,7 +121,7 @@ Namespace Controllers
 				Return True
 			End If
 			' Init must run before the V3 dispatch, because both paths call NewAvailability.
-			channelCorrectionHelper.Init(Channel.TOR, accommodatie.TorCode, van, tot)
+			channelCorrectionHelper.Init(Channel.Travelbase, accommodatie.TorCode, van, tot)
 			System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls Or System.Net.SecurityProtocolType.Tls11 Or System.Net.SecurityProtocolType.Tls12
 			Dim tc As ITorClient = CType(CookComputing.XmlRpc.XmlRpcProxyGen.Create(GetType(ITorClient)), ITorClient)
 			If accommodatie.TorType = 1 Then

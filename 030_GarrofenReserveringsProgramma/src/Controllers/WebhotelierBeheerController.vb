@@ -27,7 +27,7 @@ Namespace Controllers
                 Return New List(Of AllotmentBase)
             End If
 
-            If LicentiecodeController.IsModuleActive(GarrofenModule.WebhotelierApi) AndAlso Not String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) AndAlso Not String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.Webhotelier) AndAlso Not String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) AndAlso Not String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then
 
                 Dim allItems As New List(Of Beschikbaarheid)
                 allItems.AddRange(beschikbaarheidItems)
@@ -107,7 +107,7 @@ Namespace Controllers
                 Return New List(Of AllotmentBase)
             End If
 
-            If LicentiecodeController.IsModuleActive(GarrofenModule.WebhotelierApi) AndAlso Not String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) AndAlso Not String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then
+            If LicentiecodeController.IsModuleActive(GarrofenModule.Webhotelier) AndAlso Not String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) AndAlso Not String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then
 
                 Dim allItems As New List(Of Beschikbaarheid)
                 allItems.AddRange(beschikbaarheidItems)
@@ -171,7 +171,7 @@ Namespace Controllers
         ''' credentials are empty.
         ''' </summary>
         Public Shared Async Function BezettingBijwerkenAsync(items As List(Of AllotmentBase), instelling As InstellingBase, httpClient As HttpClient) As Task(Of Boolean)
-            If Not LicentiecodeController.IsModuleActive(GarrofenModule.WebhotelierApi) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then Return False
+            If Not LicentiecodeController.IsModuleActive(GarrofenModule.Webhotelier) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then Return False
 
             Dim result = Await WebhotelierClasses.WebhotelierController.SetAvailabilityAsync(
                 instelling.WebhotelierUsername,
@@ -191,7 +191,7 @@ Namespace Controllers
         ''' credentials are missing.
         ''' </summary>
         Public Shared Async Function MarkAsSyncedAsync(instelling As InstellingBase, id As Integer, httpClient As HttpClient) As Task(Of Boolean)
-            If Not LicentiecodeController.IsModuleActive(GarrofenModule.WebhotelierApi) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then Return False
+            If Not LicentiecodeController.IsModuleActive(GarrofenModule.Webhotelier) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then Return False
 
             Dim result = Await WebhotelierClasses.WebhotelierController.MarkAsSyncedAsync(
                 instelling.WebhotelierUsername,
@@ -210,7 +210,7 @@ Namespace Controllers
         ''' Callers must check for this.
         ''' </summary>
         Public Shared Async Function GetReservationDetailsAsync(instelling As InstellingBase, id As Integer, httpClient As HttpClient) As Task(Of WebhotelierClasses.Data)
-            If Not LicentiecodeController.IsModuleActive(GarrofenModule.WebhotelierApi) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then Return Nothing
+            If Not LicentiecodeController.IsModuleActive(GarrofenModule.Webhotelier) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then Return Nothing
 
             Dim result = Await WebhotelierClasses.WebhotelierController.GetReservationDetailsAsync(
                 instelling.WebhotelierUsername,
@@ -228,7 +228,7 @@ Namespace Controllers
         ''' this apart from having no reservations.
         ''' </summary>
         Public Shared Async Function GetReservationsAsync(instelling As InstellingBase, httpClient As HttpClient) As Task(Of List(Of WebhotelierClasses.Reservation))
-            If Not LicentiecodeController.IsModuleActive(GarrofenModule.WebhotelierApi) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then Return New List(Of WebhotelierClasses.Reservation)
+            If Not LicentiecodeController.IsModuleActive(GarrofenModule.Webhotelier) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierUsername) OrElse String.IsNullOrWhiteSpace(instelling.WebhotelierPassword) Then Return New List(Of WebhotelierClasses.Reservation)
 
             Dim result = Await WebhotelierClasses.WebhotelierController.GetReservationsAsync(
                 instelling.WebhotelierUsername,

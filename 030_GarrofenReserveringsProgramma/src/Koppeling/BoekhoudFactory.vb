@@ -14,11 +14,11 @@ Public Class BoekhoudFactory
     Public Shared Function StartActions(ByVal accesscode As Object) As IBoekhoudController
         Dim controller As IBoekhoudController
 
-        If LicentiecodeController.IsModuleActive(GarrofenModule.BoekhoudKoppeling) Then
+        If LicentiecodeController.IsModuleActive(GarrofenModule.Exact) Then
             ' When the accounting module is active, accesscode must be a CustomExactOnlineClient,
             ' or DirectCast throws InvalidCastException.
             controller = New ExactController(DirectCast(accesscode, CustomExactOnlineClient))
-        ElseIf LicentiecodeController.IsModuleActive(GarrofenModule.KasboekKoppeling) Then
+        ElseIf LicentiecodeController.IsModuleActive(GarrofenModule.Cash) Then
             controller = New CashController()
         ElseIf CStr(accesscode) <> "" Then
             controller = New SnelStartAPIController("")

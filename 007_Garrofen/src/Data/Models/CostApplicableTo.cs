@@ -18,6 +18,12 @@ namespace Garrofen.Data.Models
         /// <summary>
         ///     Is possible/required for additional invoices.
         /// </summary>
-        ExtraInvoiceOnly = 2
-    }
+        ExtraInvoiceOnly = 2,
+        /// <summary>
+        /// Other names, as 030's KostenLijstController writes them: costs for the provider are kept
+        /// off additional invoices, costs for the renter only go on them.
+        /// </summary>
+        Aanbieder = ReservationOnly,
+        Huurder = ExtraInvoiceOnly,
+	}
 }

@@ -7,6 +7,10 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		NietInbegrepen,
 		OptellenBijHuur,
-		UitHuurHalen
+		UitHuurHalen,
+		/// <summary>
+		/// Other name of NietInbegrepen, as 030 writes it.
+		/// </summary>
+		Niet_Inbegrepen = NietInbegrepen,
 	}
 }

@@ -16,6 +16,13 @@ namespace Garrofen.Data.Models
 		/// <summary>
 		/// Vaste huur instellen.
 		/// </summary>
-		FixedTotalPrice
+		FixedTotalPrice,
+		/// <summary>
+		/// Other names, as 030's ArrangementBeheerController writes them: a new arrangement starts as
+		/// Onderverhuur (the default 0), and PackageDeal is the fixed total price that includes the
+		/// accommodation.
+		/// </summary>
+		Onderverhuur = Discount,
+		PackageDeal = FixedTotalPrice,
 	}
 }

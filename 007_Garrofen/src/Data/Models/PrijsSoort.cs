@@ -96,6 +96,11 @@ namespace Garrofen.Data.Models
 		PerSeniorPerXDagen,
 		PerHuisdierPerXDagen,
 		PerAccommodatiePerXDagen,
-		HandmatigPerDag
+		HandmatigPerDag,
+		/// <summary>
+		/// Names of the pet prices, as 030's KostenLijstController writes them.
+		/// </summary>
+		HuisdierenToeslag = PerHuisdier,
+		HuisDierenOnkostenVergoeding = PerHuisdierPerdag,
 	}
 }

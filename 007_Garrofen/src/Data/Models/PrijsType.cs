@@ -12,6 +12,19 @@ namespace Garrofen.Data.Models
 		ExtraPerson = 4,
 		Baby = 5,
 		Child = 6,
-		Senior = 7
+		Senior = 7,
+		/// <summary>
+		/// Other names for the values above, as 030's PrijsBeheerController and RateplanLijstController
+		/// write them (RateplanLijstController gives ErvaringsSleutel the extra-person surcharge, as
+		/// for Senior, the value after Child).
+		/// </summary>
+		Singlestay = SingeStay,
+		Accommodatie = Standaard,
+		AccommodatieSingle = SingeStay,
+		AccommodatieTriple = TripleStay,
+		AccommodatieQuadruple = QuadStay,
+		ExtraPersoon = ExtraPerson,
+		ExtraKind = Child,
+		ErvaringsSleutel = Senior,
 	}
 }

@@ -28,5 +28,12 @@ namespace Garrofen.Data.Models
 		BedragPerDag,
 		BedragPerPersoonPerDag,
 		PercentagePerDag,
+		/// <summary>
+		/// PerDag is 012's "Bedrag per dag"; per week and per weekend tiers come after the stored
+		/// values.
+		/// </summary>
+		PerDag = BedragPerDag,
+		PerWeek = 8,
+		PerWeekend = 9,
 	}
 }

@@ -12,6 +12,10 @@ namespace Garrofen.Data.Models
 		PerNight,
 		PerConfig,
 		PerSpot,
-		PerConfigCalculated
+		PerConfigCalculated,
+		/// <summary>
+		/// Other name of None, as 030 writes it.
+		/// </summary>
+		NoPriceSync = None,
 	}
 }

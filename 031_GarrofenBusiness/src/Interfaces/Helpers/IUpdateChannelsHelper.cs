@@ -17,6 +17,10 @@ public interface IUpdateChannelsHelper : IDisposable
     bool DeliverMessageDirect { get; set; }
         
     Task UpdateAvailabilityAsync(DateTime from, DateTime until, int accommodationId, int updateId, UpdateType updatetype);
+    /// <summary>
+    /// The same for the given channels only (030's ModuleCubilis and ModuleWebhotelier).
+    /// </summary>
+    Task UpdateAvailabilityAsync(DateTime from, DateTime until, int accommodationId, int updateId, UpdateType updatetype, Channel[] channels);
     
     /// <summary>
     /// Only this overload and the single-accommodation overload below take an updateId; the batch

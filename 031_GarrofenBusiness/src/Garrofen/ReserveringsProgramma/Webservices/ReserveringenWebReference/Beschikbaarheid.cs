@@ -149,5 +149,25 @@ namespace Garrofen.ReserveringsProgramma.Webservices.ReserveringenWebReference {
         /// Also outside the data contract, so it is false on any deserialized instance.
         /// </summary>
         public bool IsFout{get;set;}
+    
+        /// <summary>
+        /// The two values of Beschikbaar (numbered as BeschikbaarHeidEnum) that do not count as a
+        /// free unit, as 030's CubilisBeheerController names them: 2 (Aankomst) and 3
+        /// (Gereserveerd). 032's UpdateAvailabilityHelper counts 0, 1 and 4 as free.
+        /// </summary>
+        public enum BeschikbaarheidType
+        {
+            NoArrival = 2,
+            Reserveerbaar = 3,
+        }
+
+        /// <summary>
+        /// The same two values as 030's SmartHotelBeheerController names them.
+        /// </summary>
+        public enum BeschikbaarheidsCodes
+        {
+            Block = 2,
+            NotAvl = 3,
+        }
     }
 }
