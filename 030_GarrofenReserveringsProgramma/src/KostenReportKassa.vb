@@ -75,7 +75,7 @@ Public Class KostenReportKassa
                            .Name = "ExtraKosten",
                            .Type = GetType(String),
                            .Visible = True})
-        ElseIf _reportType = KostenReportType.ForAAllCosts Then
+        ElseIf _reportType = KostenReportType.PerCost Then
             Parameters.Add(New DevExpress.XtraReports.Parameters.Parameter() With {
                 .Description = My.Resources.ControllerStrings.Vanaf,
                 .Name = "DatumVanaf",
@@ -133,7 +133,7 @@ Public Class KostenReportKassa
                     parameterInfo.Parameter.LookUpSettings = listLookUpSettings
                     ' Clearing the value means no group is preselected.
                     parameterInfo.Parameter.Value = Nothing
-                ElseIf _reportType = KostenReportType.ForAAllCosts Then
+                ElseIf _reportType = KostenReportType.PerCost Then
                     Dim listLookUpSettings As New DevExpress.XtraReports.Parameters.DynamicListLookUpSettings()
                     ' Inserting at position 0 makes the all-costs entry the default choice. It
                     ' also means FirstOrDefault below always finds an item.
@@ -162,7 +162,7 @@ Public Class KostenReportKassa
                 lblHeader.Text = String.Format(My.Resources.ControllerStrings.GefactureerdeRegelsVanX0, CStr(Me.Parameters(2).Value))
             End If
             Me.DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder(), _reportController.GetReserveringenFacturenGefactureerdeKostenReport(CDate(Me.Parameters(0).Value), CDate(Me.Parameters(1).Value), CStr(Me.Parameters(2).Value)))
-        ElseIf Me._reportType = KostenReportType.ForAAllCosts Then
+        ElseIf Me._reportType = KostenReportType.PerCost Then
             ' Or evaluates both sides, but CInt of Nothing is 0 in Visual Basic, so a missing
             ' value does not throw.
             If (Me.Parameters(2).Value Is Nothing) Or (CInt(Me.Parameters(2).Value) = 0) Then

@@ -4,7 +4,7 @@ Public Class BetalingenExport
 
     Public Sub New()
         MyBase.New
-        _teExporterenBetalingen = False
+        _teExporterenBetalingen = True
         ' Called last, so setup sees the flag assigned just above.
         Initialize
     End Sub

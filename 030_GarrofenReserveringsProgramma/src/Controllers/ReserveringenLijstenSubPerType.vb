@@ -8,7 +8,7 @@ Namespace Controllers
     ''' Aankomstlijst klanten alle plaatsen
     ''' </summary>
     Public Class AankomstlijstGasten
-        Inherits Garrofen.Reserveringsprogramma.Controllers.ReserveringenLijstMetMemo
+        Inherits ReserveringenLijstMetMemo
         Public Sub New()
             MyBase.New()
             ' Sets the list type after the base constructor and before Initialize, so Initialize
@@ -22,7 +22,7 @@ Namespace Controllers
     ''' Vertreklijst klanten alle plaatsen
     ''' </summary>
     Public Class VertreklijstGasten
-        Inherits Garrofen.Reserveringsprogramma.Controllers.ReserveringenLijstMetMemo
+        Inherits ReserveringenLijstMetMemo
         Public Sub New()
             MyBase.New()
             _lijst = ReserveringLijstType.VertreklijstKlanten
@@ -34,7 +34,7 @@ Namespace Controllers
     ''' Guests-present list; only the list type differs from the base class.
     ''' </summary>
     Public Class Aanwezigheidslijst
-        Inherits Garrofen.Reserveringsprogramma.Controllers.ReserveringenLijstMetMemo
+        Inherits ReserveringenLijstMetMemo
         Public Sub New()
             MyBase.New()
             _lijst = ReserveringLijstType.Aanwezigheidslijst
@@ -46,7 +46,7 @@ Namespace Controllers
     ''' List of all reservations, set up like the other lists.
     ''' </summary>
     Public Class ReserveringenAlle
-        Inherits Garrofen.Reserveringsprogramma.Controllers.ReserveringenLijstMetMemo
+        Inherits ReserveringenLijstMetMemo
         Public Sub New()
             MyBase.New()
             _lijst = ReserveringLijstType.AlleReserveringen
