@@ -196,7 +196,7 @@ Public Class GanttViewerPerJaar
         ' end date is cleared, and a mouse-up outside the grid only drops the selection.
         Dim isEndDateBeforeStartDate As Boolean = True
 
-        For Each val In [Enum].GetValues(GetType(Maanden))
+        For Each val As Maanden In [Enum].GetValues(GetType(Maanden))
 
             Dim maandRect As Rectangle = New Rectangle(posX, posY, 60, varWidthRect)
             If maandRect.IntersectsWith(mouseRect) Then

@@ -203,7 +203,7 @@ Public Class frmEmailInstellingen
         If TypeOf (e.Value) Is String Then
             If txtMailchimpAudience.Properties.DataSource IsNot Nothing Then
                 'Kan zijn dat data van mailchimp nog niet binnen is
-                Dim varList As List = (From l As List In txtMailchimpAudience.Properties.DataSource Where l.Id = CStr(e.Value)).FirstOrDefault()
+                Dim varList As List = (From l As List In CType(txtMailchimpAudience.Properties.DataSource, IEnumerable) Where l.Id = CStr(e.Value)).FirstOrDefault()
                 e.DisplayText = varList?.Name
             End If
         End If
@@ -305,7 +305,7 @@ Public Class frmEmailInstellingen
 
         Try
             ' The resolved controller is disposed after the batch, including when it throws.
-            Using varMailchimpController = Container.RootContainer.Resolve(Of IMailchimpController)()
+            Using varMailchimpController = Garrofen.Shared.Container.RootContainer.Resolve(Of IMailchimpController)()
 
                 Await varMailchimpController.MailchimpNightlyBatch()
 

@@ -49,7 +49,7 @@ Public Class frmExportAvs
                         Dim files = folder.GetFiles($"{fileName}*", SearchOption.TopDirectoryOnly)
                         For Each file In files
                             fileNo = fileNo + 1
-                            Dim form = FromXmlString(Of Meldescheine)(file.ReadAllText)
+                            Dim form = StringUtils.FromXmlString(Of Meldescheine)(IO.File.ReadAllText(file.FullName))
                             For Each item In form.Meldeschein
                                 reserveringnummers.Add(item.ResIDBZ)
                             Next
@@ -124,7 +124,7 @@ Public Class frmExportAvs
                         Else
                             ' The file is written only when at least one new reservation was
                             ' found.
-                            Dim avsXml As String = ToXmlString(meldescheine)
+                            Dim avsXml As String = StringUtils.ToXmlString(meldescheine)
                             IO.File.WriteAllText(IO.Path.Combine(xtra.SelectedPath, $"{DatabaseController.DatabaseName}_{dtVanaf:yyMMdd}_{fileNo}.xml"), avsXml)
                         End If
                     End If

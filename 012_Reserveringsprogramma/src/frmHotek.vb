@@ -154,7 +154,7 @@ Public Class frmHotek
                     }
                 )
 
-                If r = HotekResponse.Success Then
+                If r = HotekResponse.Successful Then
                     LabelResult.ForeColor = Color.DarkGreen
                 Else
                     LabelResult.ForeColor = Color.DarkRed

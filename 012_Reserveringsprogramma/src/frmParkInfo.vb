@@ -48,7 +48,7 @@ Public Class frmParkInfo
             'admin mag alles
             If GebruikerBeheerController.ActieToegestaanV2("_Settings_Park") = False Then
                 'overige users mat alles alleen lezen
-                MakeAllReadyOnly(Me)
+                ControlHelper.MakeAllReadyOnly(Me)
                 btnClose.Enabled = True
             End If
 
@@ -205,7 +205,7 @@ Public Class frmParkInfo
 
         Try
             Dim top As Integer
-            top = PixelsToScreen(20)
+            top = DrawingUtils.PixelsToScreen(20)
             Dim l As LabelControl
             Dim ed As BaseEdit
             Dim maxlabelwidth As Integer
@@ -232,23 +232,23 @@ Public Class frmParkInfo
             Next
 
             For Each kvp In groepen
-                top += PixelsToScreen(10)
+                top += DrawingUtils.PixelsToScreen(10)
                 l = New LabelControl()
                 tabKenmerken.Controls.Add(l)
                 l.AutoSizeMode = LabelAutoSizeMode.Vertical
-                l.Left = PixelsToScreen(20)
+                l.Left = DrawingUtils.PixelsToScreen(20)
                 l.Top = top
                 l.Text = kvp.Key
                 l.Font = New Font(l.Font, FontStyle.Bold)
                 maxlabelwidth = Math.Max(maxlabelwidth, l.CalcBestSize.Width)
-                top += PixelsToScreen(20)
+                top += DrawingUtils.PixelsToScreen(20)
 
                 For Each k As Kenmerk In kvp.Value
                     l = New LabelControl()
                     tabKenmerken.Controls.Add(l)
                     With l
                         .AutoSizeMode = LabelAutoSizeMode.Vertical
-                        .Left = PixelsToScreen(20)
+                        .Left = DrawingUtils.PixelsToScreen(20)
                         .Top = top
                         If Not k.Soort = 0 Then
                             .Text = k.Naam
@@ -256,15 +256,15 @@ Public Class frmParkInfo
 
                         maxlabelwidth = Math.Max(maxlabelwidth, l.CalcBestSize.Width)
                     End With
-                    top += PixelsToScreen(20)
+                    top += DrawingUtils.PixelsToScreen(20)
                 Next
             Next
 
             'edits plaatsen
-            top = PixelsToScreen(18)
+            top = DrawingUtils.PixelsToScreen(18)
 
             For Each kvp In groepen
-                top += PixelsToScreen(30)
+                top += DrawingUtils.PixelsToScreen(30)
                 For Each k As Kenmerk In kvp.Value
                     ed = UIHelper.GetEditorForKenmerkSoort(k.Soort)
                     ed.Tag = k
@@ -275,9 +275,9 @@ Public Class frmParkInfo
 
                     tabKenmerken.Controls.Add(ed)
                     AddHandler ed.EditValueChanged, AddressOf DefaultValueChanged
-                    ed.Left = maxlabelwidth + PixelsToScreen(30)
+                    ed.Left = maxlabelwidth + DrawingUtils.PixelsToScreen(30)
                     ed.Top = top
-                    top += PixelsToScreen(20)
+                    top += DrawingUtils.PixelsToScreen(20)
 
 
                 Next

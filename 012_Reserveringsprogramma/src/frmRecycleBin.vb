@@ -92,7 +92,7 @@ Public Class frmRecycleBin
             ' Only bookings affect availability, so only they are pushed to every value of the
             ' Channel enum. RunSync blocks the form until all channels have been updated.
             If selectedItem.BusinessType = BusinessType.Reservering Then
-                Using updateChannels As IUpdateChannelsHelper = Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
+                Using updateChannels As IUpdateChannelsHelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     AsyncHelpers.RunSync(Async Function() Await updateChannels.UpdateReservation(CType([Enum].GetValues(GetType(Channel)), Channel()), selectedItem.ID))
                 End Using
             End If

@@ -7,7 +7,7 @@ Partial Class usrReview
     Protected Overrides Sub Dispose(ByVal disposing As Boolean)
         Try
             My.Settings.frmAccNavHorizontal = SplitContainer1.Horizontal
-            ReviewLijstController.InstanceGet.RemoveObserver(Me)
+            Controllers.ReviewLijstController.InstanceGet.RemoveObserver(Me)
             _controller?.Dispose()
             _controller = Nothing
             _control?.Dispose()

@@ -9,4 +9,7 @@ Public Enum CrudActie
 	Delete
 	Wijzigen = Update
 	Aanmaken = Create
+	Insert = Create
+	Toevoegen = Create
+	Bewerken = Update
 End Enum

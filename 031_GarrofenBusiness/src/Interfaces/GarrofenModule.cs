@@ -62,6 +62,14 @@ namespace Garrofen.Business.Interfaces
         ICYthermostaten = 1L << 41,
         Qenner = 1L << 42,
         Zapier = 1L << 43,
-        Avutec = 1L << 44
+        Avutec = 1L << 44,
+        /// <summary>
+        /// Other names, as 012 writes them.
+        /// </summary>
+        CRM_Mutatie = SnelStart,
+        IdealAvans = CCV,
+        SynchroniseerMailchimpLijsten = MailChimp,
+        ChannelManagerAirbnb = Airbnb,
+        ChannelManagerBookingCom = BookingCom
     }
 }

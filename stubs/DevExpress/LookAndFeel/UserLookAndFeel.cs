@@ -5,7 +5,7 @@ namespace DevExpress.LookAndFeel
     public enum LookAndFeelStyle { Flat, UltraFlat, Style3D, Office2003, WindowsXP, Skin }
 
     // Skin choice of a control, or of the whole program (Default); changes raise StyleChanged.
-    public class UserLookAndFeel
+    public class UserLookAndFeel : DevExpress.Skins.ISkinProvider
     {
         static readonly UserLookAndFeel defaultLookAndFeel = new UserLookAndFeel(null);
         string skinName = "Basic", paletteName = "";

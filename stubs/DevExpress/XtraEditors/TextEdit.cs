@@ -20,7 +20,7 @@ namespace DevExpress.XtraEditors
             Size = new System.Drawing.Size(100, 20);
         }
 
-        protected virtual TextBox CreateTextBox() { return new TextBox(); }
+        protected virtual TextBox CreateTextBox() { return new TextBoxMaskBox(); }
         /// Whether each keystroke updates the value (else leaving the editor does).
         protected virtual bool ParseWhileTyping { get { return true; } }
         protected override RepositoryItem CreateRepositoryItem() { return new RepositoryItemTextEdit(); }

@@ -22,5 +22,8 @@ namespace DevExpress.XtraEditors
         public string MdiChildCaptionFormatString { get; set; }
         public bool CloseBox { get { return ControlBox; } set { ControlBox = value; } }
         public static bool SuppressDeactivation { get; set; }
+        /// Designer-stored background image and its layout: the form's own ones.
+        public Image BackgroundImageStore { get { return BackgroundImage; } set { BackgroundImage = value; } }
+        public System.Windows.Forms.ImageLayout BackgroundImageLayoutStore { get { return BackgroundImageLayout; } set { BackgroundImageLayout = value; } }
     }
 }

@@ -30,5 +30,12 @@ namespace Garrofen.Data.Models
 		/// Other name of Reserveringen, as 012 and 030 write it.
 		/// </summary>
 		Reservering = Reserveringen,
+		/// <summary>
+		/// Other names, as 012 writes them.
+		/// </summary>
+		Accommodatie = Accommodaties,
+		Klant = Klanten,
+		Actie = Acties,
+		PaymentOption = Betaalwijze,
 	}
 }

@@ -7,6 +7,7 @@ namespace Garrofen.Data.Models
         /// while each number stays the same.
         /// </summary>
         None = 0,
+        NotSet = None,
         CoffeeTeamaker = 5001,//Koffiezetapparaat
         Minibar = 5003,
         Shower = 5004,//Douche

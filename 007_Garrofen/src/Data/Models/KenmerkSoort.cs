@@ -17,6 +17,17 @@ namespace Garrofen.Data.Models
 		/// <summary>
 		/// Text of User entered on the webinterface
 		/// </summary>
-		Text
+		Text,
+		/// <summary>
+		/// Other names for the values above, as 002 and 012 write them (a check box is Boolean).
+		/// </summary>
+		JaNee = Boolean,
+		Check = Boolean,
+		CheckBox = Boolean,
+		Kenmerk = Boolean,
+		GeheelGetal = Integer,
+		Decimaal = Decimal,
+		Bedrag = Currency,
+		Tekst = Text,
 	}
 }

@@ -46,5 +46,11 @@ namespace Garrofen.Data.Models
 		Huur = Accommodatie,
 		Extra = Kosten,
 		ExtraKosten = Kosten,
+		/// <summary>
+		/// As 012's split screen writes them: manual lines are cost lines, articles the rented
+		/// accommodation lines.
+		/// </summary>
+		Handmatig = Kosten,
+		Artikel = Accommodatie,
 	}
 }

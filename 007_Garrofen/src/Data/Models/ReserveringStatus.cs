@@ -53,5 +53,9 @@ namespace Garrofen.Data.Models
 		Lopend = 40,
 		Geannuleerd = 41,
 		Gefactureerd = 42,
+		/// <summary>
+		/// 012's e-mail templates call the additional order Order.
+		/// </summary>
+		Order = AanvullendeOrder,
 	}
 }

@@ -1,0 +1,8 @@
+namespace DevExpress.Skins
+{
+    // Something that names a skin (a look-and-feel).
+    public interface ISkinProvider
+    {
+        string SkinName { get; }
+    }
+}

@@ -1,0 +1,4 @@
+namespace DevExpress.Utils.CommonDialogs
+{
+    public enum FolderBrowserDialogStyle { Compact, Wide, SkinnedWide }
+}
