@@ -14,5 +14,25 @@ namespace Garrofen.Shared
         {
             return string.IsNullOrWhiteSpace(text);
         }
+
+        /// <summary>
+        /// The next code after this one: its trailing number plus one, keeping leading zeros
+        /// ("K0099" gives "K0100", "99" gives "100"); a code without a trailing number gets "1"
+        /// appended.
+        /// </summary>
+        public static string Increment(this string text)
+        {
+            var start = text.Length;
+            while (start > 0 && char.IsDigit(text[start - 1]))
+            {
+                start--;
+            }
+            if (start == text.Length)
+            {
+                return text + "1";
+            }
+            var digits = text.Substring(start);
+            return text.Substring(0, start) + (long.Parse(digits) + 1).ToString().PadLeft(digits.Length, '0');
+        }
     }
 }

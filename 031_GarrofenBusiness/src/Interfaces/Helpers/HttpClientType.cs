@@ -22,5 +22,6 @@ public enum HttpClientType
     StEnD = 13,
     Bookingcom = 14,
     BookingcomSecure = 15,
-    Reportserver = 16
+    Reportserver = 16,
+    Smtp2WebApi = 17
 }
