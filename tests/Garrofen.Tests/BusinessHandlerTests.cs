@@ -14,6 +14,7 @@ using Garrofen.Business.Requests;
 using Garrofen.Data;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
+using Garrofen.Dto;
 using Garrofen.Messaging.Interfaces;
 using ServiceStack.Caching;
 using SqlServerStandIn;
@@ -78,6 +79,54 @@ namespace Garrofen.Tests
             Assert.False(costs.Single(k => k.ID == removed.ID).AltijdToevoegen);
             Assert.True(costs.Single(k => k.ID == onTop.ID).AltijdToevoegen);
             Assert.True(costs.Single(k => k.ID == plain.ID).AltijdToevoegen);
+        }
+
+        [Fact]
+        public void BookedPeriodsLeaveOutCancelledBookingsAndMarkBlocksAndTheOwnersStays()
+        {
+            int acc;
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var owner = new Klant { Contactpersoon = "Eigenaar", Land = 1, Taal = 1 };
+                var guest = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
+                uow.Klant.Add(owner);
+                uow.Klant.Add(guest);
+                uow.Commit();
+                var accommodatie = new Accommodatie { Naam = "Chalet " + Guid.NewGuid().ToString("N").Substring(0, 8), ReserveringGroepID = 1, Eigenaar = owner.ID };
+                uow.Accommodatie.Add(accommodatie);
+                uow.Commit();
+                acc = accommodatie.ID;
+                var btw = uow.BtwPercentage.FindAll().First().ID;
+                void Book(Klant klant, int from, int until, ReserveringStatus status)
+                {
+                    var r = new Reservering { Klant = klant, Aankomstdatum = new DateTime(2029, 7, from), Vertrekdatum = new DateTime(2029, 7, until), Status = (int)status };
+                    uow.Reservering.Add(r);
+                    uow.ReserveringRegel.Add(new ReserveringRegel { Reservering1 = r, Accommodatie = acc, Percentage = btw });
+                }
+                Book(guest, 1, 8, ReserveringStatus.Reservering);
+                Book(guest, 8, 10, ReserveringStatus.Bevestiging);
+                Book(guest, 10, 20, ReserveringStatus.Annulering);
+                Book(owner, 20, 25, ReserveringStatus.Reservering);
+                uow.AccommodatieBlokkering.Add(new AccommodatieBlokkering { Accommodatie = acc, Vanaf = new DateTime(2029, 7, 25), TotEnMet = new DateTime(2029, 7, 28) });
+                uow.Commit();
+            }
+            // Registered as 032's DIContainerConfiguration registers both.
+            var dispatcher = Dispatcher(c =>
+            {
+                c.RegisterType<IHandleAsync<GetBookedPeriodsRequest, List<BookedPeriod>>, GetBookedPeriodsHander>();
+                c.RegisterType<IHandle<GetBookedPeriodsRequest, List<BookedPeriod>>, GetBookedPeriodsHanderNormal>();
+            });
+            GetBookedPeriodsRequest Request(bool concat) => new GetBookedPeriodsRequest
+            {
+                ObjectIds = new[] { acc }, From = new DateTime(2029, 7, 1), Until = new DateTime(2029, 8, 1), GetOwnBookings = true, ConcatPeriods = concat
+            };
+
+            var periods = dispatcher.DispatchWithResult(Request(false));
+            var joined = dispatcher.DispatchWithResultAsync(Request(true)).Result;
+
+            Assert.Equal(new[] { "1-8", "8-10", "20-25 owner", "25-28 blocked" },
+                periods.Select(p => p.Arrival.Day + "-" + p.Departure.Day + (p.IsOwner ? " owner" : "") + (p.IsBlocked ? " blocked" : "")));
+            Assert.Equal(new[] { "1-10", "20-25", "25-28" }, joined.Select(p => p.Arrival.Day + "-" + p.Departure.Day));
         }
 
         [Fact]

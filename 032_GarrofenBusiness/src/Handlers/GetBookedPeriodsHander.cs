@@ -51,16 +51,22 @@ namespace Garrofen.Business.Handlers
             var ids = message.ObjectIds?.ToList() ?? (string.IsNullOrEmpty(message.ObjectName) ? null
                 : unitOfWork.Accommodatie.AsNoTracking().Where(a => a.Naam == message.ObjectName && a.IsDeleted == null).Select(a => a.ID).ToList());
 
-            var result = unitOfWork.AccommodatieBlokkering.AsNoTracking()
-                .Where(b => (ids == null || ids.Contains(b.Accommodatie)) && b.Vanaf < message.Until && message.From < b.TotEnMet)
+            var blocks = unitOfWork.AccommodatieBlokkering.AsNoTracking().Where(b => b.Vanaf < message.Until && message.From < b.TotEnMet);
+            var lines = unitOfWork.ReserveringRegel.AsNoTracking().Where(r => r.Accommodatie != null);
+            if (ids != null)
+            {
+                blocks = blocks.Where(b => ids.Contains(b.Accommodatie));
+                lines = lines.Where(r => ids.Contains(r.Accommodatie.Value));
+            }
+
+            var result = blocks
                 .Select(b => new BookedPeriod { ID = b.ID, ObjectId = b.Accommodatie, Name = b.Accommodatie1.Naam, Arrival = b.Vanaf, Departure = b.TotEnMet, IsBlocked = true })
                 .ToList();
 
             if (!message.OnlyBlocked)
             {
-                result.AddRange(unitOfWork.ReserveringRegel.AsNoTracking()
-                    .Where(r => r.Accommodatie != null && (ids == null || ids.Contains(r.Accommodatie.Value))
-                                && r.Reservering1.IsDeleted == null && !Released.Contains(r.Reservering1.Status)
+                result.AddRange(lines
+                    .Where(r => r.Reservering1.IsDeleted == null && !Released.Contains(r.Reservering1.Status)
                                 && r.Reservering1.Aankomstdatum < message.Until && message.From < r.Reservering1.Vertrekdatum)
                     .Select(r => new
                     {
