@@ -1,3 +1,5 @@
+using System.Linq;
+using System;
 using System.Collections.Generic;
 
 using Garrofen.Data.Interfaces;
@@ -21,6 +23,18 @@ namespace Garrofen.Business.Handlers
         {
             _UnitOfWork = unitOfWork;
             _Logger = LogManager.GetLogger(GetType());
+        }
+
+        /// <summary>
+        /// Reservations still to come or under way (departure today or later) with their lines,
+        /// deleted ones too (a key system must drop them); with LastSync only those changed since.
+        /// </summary>
+        public List<Reservering> Handle(CurrentReservationsAndArrivalsRequest message)
+        {
+            var today = DateTime.Today;
+            return _UnitOfWork.Reservering.IncludeOptimized(r => r.ReserveringRegel)
+                .FindWhere(r => r.Vertrekdatum >= today && (message.LastSync == null || r.DatumtijdLaatstGewijzigd > message.LastSync))
+                .ToList();
         }
     }
 }
