@@ -55,9 +55,30 @@ namespace Garrofen.Business.Handlers
             //because we update the complete group, get first accommodation from a sorted list with Arrangementen first, so we know we get the correct api details.
             var acc = _unitOfWork.Accommodatie.AsNoTracking().OrderByDescending(a => a.IsMaster).ThenBy(a => a.ID).Where(a => accIds.Contains(a.ID)).FirstOrDefault();
 
-            // A sync update type requests a full update; any other type sends only the changed
+            // A full price update type requests a full update; any other type sends only the changed
             // period.
-            await UpdatePrices(acc.ID, message.UpdateChannel.From, message.UpdateChannel.Until, message.UpdateChannel.UpdateType == UpdateType.Sync);
+            await UpdatePrices(acc.ID, message.UpdateChannel.From, message.UpdateChannel.Until, message.UpdateChannel.UpdateType == UpdateType.PricesFull);
+        }
+
+        /// <summary>
+        /// Nightly: a full update of the next two years for each Airbnb listing, through its first
+        /// accommodation (masters first) as a single change does.
+        /// </summary>
+        public async Task Handle(UpdatePricesNightlyAirbnbRequest message)
+        {
+            _logger.Info("UpdatePricesNightlyAirbnbRequest", message);
+            var listings = _unitOfWork.AccommodatieChannelSetting.AsNoTracking()
+                .Where(a => a.ChannelType == (int)ChannelType.Airbnb && a.ChannelAccommodatieIdentifier != null && a.ChannelAccommodatieIdentifier != "")
+                .Select(a => new { a.ChannelAccommodatieIdentifier, a.AccommodatieID }).ToList();
+            var accommodations = _unitOfWork.Accommodatie.AsNoTracking().Where(a => a.IsDeleted == null).Select(a => new { a.ID, a.IsMaster }).ToList();
+            foreach (var listing in listings.GroupBy(l => l.ChannelAccommodatieIdentifier))
+            {
+                var acc = accommodations.Where(a => listing.Any(l => l.AccommodatieID == a.ID)).OrderByDescending(a => a.IsMaster).ThenBy(a => a.ID).FirstOrDefault();
+                if (acc != null)
+                {
+                    await UpdatePrices(acc.ID, DateTime.Now.Date, DateTime.Now.AddYears(2).AddDays(-1).Date, true);
+                }
+            }
         }
 
         /// <summary>
@@ -200,11 +221,11 @@ namespace Garrofen.Business.Handlers
                     }, _cacheClient);
                 // An event is published on success and also on failure, and the exception is
                 // rethrown so the caller still sees the failure.
-                _eventPublisher.Add(PriceSyncCompleted.CreateSucceeded(acc.ID, ChannelType.Airbnb));
+                _eventPublisher.Add(PriceSyncCompleted.CreateSucceeded(acc.ID, (int)ChannelType.Airbnb));
             }
             catch (Exception ex)
             {
-                _eventPublisher.Add(PriceSyncCompleted.CreateFailed(acc.ID, ChannelType.Airbnb, ex.Message));
+                _eventPublisher.Add(PriceSyncCompleted.CreateFailed(acc.ID, (int)ChannelType.Airbnb, ex.Message));
                 throw;
             }
         }
