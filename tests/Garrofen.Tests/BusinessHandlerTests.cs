@@ -247,6 +247,38 @@ namespace Garrofen.Tests
         }
 
         [Fact]
+        public void TheArrivalsListHoldsBookingsThatTakePlaceAndThoseStillReservedOnlyWhenAsked()
+        {
+            var nr = new Random().Next(1000000, 9000000);
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
+                uow.Klant.Add(klant);
+                void Add(int n, int month, int day, ReserveringStatus status) => uow.Reservering.Add(new Reservering
+                {
+                    Klant = klant, Reserveringnummer = nr + n, Aankomstdatum = new DateTime(2031, month, day), Vertrekdatum = new DateTime(2031, month, day + 7), Status = (int)status
+                });
+                Add(0, 5, 3, ReserveringStatus.Reservering);
+                Add(1, 5, 2, ReserveringStatus.Bevestiging);
+                Add(2, 5, 4, ReserveringStatus.Annulering);
+                Add(3, 6, 1, ReserveringStatus.Bevestiging);
+                uow.Commit();
+            }
+            var dispatcher = Dispatcher(c =>
+            {
+                c.RegisterType<ICreateReserveringPlaceholders, Placeholders>();
+                c.RegisterType<IHandle<GetAankomendeKlantenRequest, List<ReserveringPlaceholder>>, GetAankomendeKlantenRequestHandler>();
+            });
+            IEnumerable<long?> Arriving(bool inclusiefReserveringen) => dispatcher.DispatchWithResult(new GetAankomendeKlantenRequest
+            {
+                From = new DateTime(2031, 5, 1), Until = new DateTime(2031, 5, 31), InclusiefReserveringen = inclusiefReserveringen
+            }).Select(p => p.Reserveringnummer).Where(n => n >= nr && n <= nr + 3);
+
+            Assert.Equal(new long?[] { nr + 1 }, Arriving(false));
+            Assert.Equal(new long?[] { nr + 1, nr }, Arriving(true));
+        }
+
+        [Fact]
         public void AnOwnerSeesItsOwnAttachmentsAndThoseOfItsInvoicesOnly()
         {
             Bijlage own, ofInvoice, ofOtherReservation, ofOtherOwner;

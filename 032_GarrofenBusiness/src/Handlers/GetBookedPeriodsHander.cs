@@ -32,7 +32,7 @@ namespace Garrofen.Business.Handlers
         }
 
         // Statuses of reservations that no longer hold their accommodation.
-        private static readonly int[] Released =
+        internal static readonly int[] Released =
         {
             (int)ReserveringStatus.Annulering, (int)ReserveringStatus.GeannuleerdMetAlles, (int)ReserveringStatus.PreReservationCancelled,
             (int)ReserveringStatus.PreReservationIgnored, (int)ReserveringStatus.DeclinedByOwner, (int)ReserveringStatus.Cancelled,
