@@ -24,6 +24,9 @@ using Garrofen.OTA.Classes.Definitions;
 using LinqKit;
 using Rateplan = Garrofen.Data.Models.Rateplan;
 using Reservation = Garrofen.OTA.Classes.Definitions.Reservation;
+using GetAttachments = Garrofen.Business.Requests.GetAttachments;
+using AddAttachment = Garrofen.Business.Requests.AddAttachment;
+using GetSasTokenForUpload = Garrofen.Business.Requests.GetSasTokenForUpload;
 
 #endregion
 

@@ -61,7 +61,7 @@ namespace Garrofen.Business
                 Select(a => new { ReserveringGroepID = a.ReserveringGroepID, ID = a.ID }).GroupBy(b => b.ReserveringGroepID).ToDictionary(d => d.Key, d => d.Select(a => a.ID).ToList());
             // Bookings are fetched MaxBookNights beyond the window, so a gap starting near the end
             // can still find its next arrival.
-            var bookedPeriodsAll = _bookingPeriodController.GetBookedPeriodsSynced(result.SelectMany(a => a.Value).ToArray(), from, until.AddDays(maxBookNights), junior: false, showOffset: true);
+            var bookedPeriodsAll = _bookingPeriodController.GetBookedPeriodsSynced(result.SelectMany(a => a.Value).ToArray(), from, until.AddDays(maxBookNights), concatPeriods: false, getOwnBooking: true, isIcal: false);
             var aankomsttijd = _settingsController.GetSettings().Aankomsttijd ?? DateTime.MinValue;
             // A departure at or after the arrival hour blocks that day too. Its departure date
             // moves one day later, so the night is treated as occupied.

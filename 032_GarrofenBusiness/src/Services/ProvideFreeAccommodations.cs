@@ -41,6 +41,25 @@ public partial class ProvideFreeAccommodation : IProvideFreeAccommodation
       return freeAcc;
     }
 
+    /// <summary>
+    /// The accommodations that are neither blocked nor booked from arrival to departure, best fit
+    /// first: the fewest free days left between this stay and the bookings before and after it
+    /// (looked at up to 14 days either side), so the planning keeps few gaps; equal fits keep the
+    /// order given.
+    /// </summary>
+    private List<int> GetAccommodationSorted(List<int> accommodations, DateTime arrival, DateTime departure)
+    {
+      const int window = 14;
+      var free = GetAllNonBlocked(accommodations, arrival, departure);
+      if (!free.Any())
+        return free;
+      var booked = _bookingperiodController.GetBookedPeriodsSynced(free.ToArray(), arrival.AddDays(-window), departure.AddDays(window), false, true, false);
+      return free.Where(a => !booked.Any(b => b.ObjectId == a && b.Arrival < departure && arrival < b.Departure))
+        .OrderBy(a => booked.Where(b => b.ObjectId == a && b.Departure <= arrival).Select(b => Math.Min(window, (arrival.Date - b.Departure.Date).Days)).DefaultIfEmpty(window).Min()
+                    + booked.Where(b => b.ObjectId == a && b.Arrival >= departure).Select(b => Math.Min(window, (b.Arrival.Date - departure.Date).Days)).DefaultIfEmpty(window).Min())
+        .ToList();
+    }
+
     private bool IsPublicHoliday(DateTime dateTime)
     {
       // The holiday country is picked by database name, one database per park; any name not listed
