@@ -197,7 +197,7 @@ namespace Garrofen.Business.Helpers
         private async Task SendRates(List<Boekingstabel> boekingstabel, List<Rateplan> rateplans, AccommodatieChannelSetting channelSettings, Accommodatie accommodatie)
         {
             List<RateBase> rates = GetRates(boekingstabel, channelSettings.ChannelRateCode, channelSettings.ChannelAccommodatieIdentifier,
-                                            rateplans, recordAboveRateplan: true, stopSellValue: "0", accommodatie, ChannelType.BookingCom);
+                                            rateplans, substractDay: true, zeroPriceValue: "0", accommodatie, ChannelType.BookingCom);
 
             // Skip matching here is exact; codes are not trimmed before comparison, unlike in
             // SendLosRecords.
@@ -231,7 +231,7 @@ namespace Garrofen.Business.Helpers
         private async Task ClearRestrictions(List<Boekingstabel> boekingstabel, List<Rateplan> rateplans, AccommodatieChannelSetting channelSettings)
         {
             List<RestrictionBase> restrictions = GetRestrictions(boekingstabel, channelSettings.ChannelRateCode, channelSettings.ChannelAccommodatieIdentifier,
-                                                                 rateplans, recordAboveRateplan: true, ChannelType.BookingCom);
+                                                                 rateplans, substractDay: true, ChannelType.BookingCom);
             restrictions.RemoveAll(r => _skipRateplans.Contains(r.RatePlanCode));
 
             // With no restrictions left nothing is sent and no event is published.
@@ -257,7 +257,7 @@ namespace Garrofen.Business.Helpers
         private async Task SendRestrictions(List<Boekingstabel> boekingstabel, List<Rateplan> rateplans, AccommodatieChannelSetting channelSettings, bool isFullSync)
         {
             List<RestrictionBase> restrictions = GetRestrictions(boekingstabel, channelSettings.ChannelRateCode, channelSettings.ChannelAccommodatieIdentifier,
-                                                                 rateplans, recordAboveRateplan: true, ChannelType.BookingCom);
+                                                                 rateplans, substractDay: true, ChannelType.BookingCom);
             restrictions.RemoveAll(r => _skipRateplans.Contains(r.RatePlanCode));
 
             // With no restrictions left nothing is sent and no event is published.

@@ -80,7 +80,7 @@ namespace Garrofen.Business.Helpers
             List<RateBase> availablePrices = GetRates(boekingstabel, accommodatie.ChannelManagerRateCode, accommodatie.CubilisId,
                                            rateplans, false, "999900", accommodatie, ChannelType.Cubilis);
             List<RestrictionBase> availableRestrictions = GetRestrictions(boekingstabel, accommodatie.ChannelManagerRateCode, accommodatie.CubilisId,
-                                                                  rateplans, recordAboveRateplan: true, ChannelType.Cubilis);
+                                                                  rateplans, substractDay: true, ChannelType.Cubilis);
             var ratecodes = CubilisBeheerController.GetRateCodes(settings);
 
             // Let Cubilis validate the rates and restrictions so that the process doesn't crash if Cubilis doesn't accept something

@@ -19,7 +19,7 @@ namespace Garrofen.Business.Helpers
         /// </summary>
         public void Export(MailMessage message)
         {
-            RichEditServerMessageExporter ex = new RichEditServerMessageExporter(_server, message);
+            var ex = new Garrofen.ReserveringsProgramma.RichEditMailMessageExporter(_server, message);
             ex.Export();
         }
     }

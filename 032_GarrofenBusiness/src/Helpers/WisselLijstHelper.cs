@@ -210,7 +210,7 @@ namespace Garrofen.Business.Helpers
                         wissellijstItem.AccommodatieDetails = _accommodatiePlaceholderHelper.LoadAccommodatie(
                             new AccommodatiePlaceholder(),
                             acc,
-                            PlaatsType.Accommodaties,
+                            1,
                             _richEditDocumentServerHelper,
                             _klantPlaceholderHelper,
                             hotelNaam

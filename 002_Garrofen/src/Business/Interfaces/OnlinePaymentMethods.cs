@@ -21,6 +21,16 @@ namespace Garrofen.Business.Interfaces
         Paypal = 64,
         SoFort = 128,
         Belfius = 256,
-        Incasso = 512
+        Incasso = 512,
+        /// <summary>
+        /// Other names, as the payment providers write them (Bancontact is the Mister Cash scheme,
+        /// DirectDebit the incasso); KBC and FourWebs are methods of their own.
+        /// </summary>
+        Ideal = IDeal,
+        Bancontact = MrCash,
+        Sofort = SoFort,
+        DirectDebit = Incasso,
+        KBC = 1024,
+        FourWebs = 2048
     }
 }

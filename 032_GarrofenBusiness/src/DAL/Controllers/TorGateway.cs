@@ -9,6 +9,7 @@ using Garrofen.Data.Helpers;
 using Garrofen.Data.Interfaces;
 using Garrofen.Dto;
 using CookComputing.XmlRpc;
+using Garrofen.ReserveringsProgramma;
 
 namespace DAL.Controllers
 {

@@ -8,5 +8,6 @@ namespace Mollie.Api.Models.Refund
         public Amount Amount { get; set; }
         public string Description { get; set; }
         public string PaymentId { get; set; }
+        public System.DateTime? CreatedAt { get; set; }
     }
 }
