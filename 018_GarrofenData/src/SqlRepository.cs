@@ -64,11 +64,17 @@ namespace Garrofen.Data
             UpdateWithoutDateTime(entity);
         }
 
-        /// <summary>Marks the entity modified (attaching it when detached); new entities stay added.</summary>
+        /// <summary>
+        /// Marks the entity modified (attaching it when detached); new entities stay added, and a
+        /// detached one with ID 0 (never stored; the controllers save new records through Update)
+        /// is added.
+        /// </summary>
         public void UpdateWithoutDateTime(T entity)
         {
             var entry = _context.Entry(entity);
-            if (entry.State == EntityState.Detached)
+            if (entry.State == EntityState.Detached && entity is IBusinessEntity business && business.ID == 0)
+                _set.Add(entity);
+            else if (entry.State == EntityState.Detached)
                 _set.Attach(entity);
             if (entry.State != EntityState.Added)
                 entry.State = EntityState.Modified;
