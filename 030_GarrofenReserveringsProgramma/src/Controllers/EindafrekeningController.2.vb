@@ -17,12 +17,12 @@ Namespace Controllers
             If bestaandid = 0 Then
                 lq = (From r In unitOfWork.Reservering.FindAll()
                       Join rr In unitOfWork.ReserveringRegel.FindAll() On r.ID Equals rr.Reservering
-                      Where (r.Status = BookingStatus.Verwijderd) AndAlso (r.KlantID = eigenaar) AndAlso (rr.Omschrijving = conTotaalVooruitBetaald)
+                      Where (r.Status = ReserveringStatus.DTB_Deleted) AndAlso (r.KlantID = eigenaar) AndAlso (rr.Omschrijving = conTotaalVooruitBetaald)
                       Select rr.PrijsInclusief).AsQueryable
             Else
                 lq = (From r In unitOfWork.Reservering.FindAll()
                       Join rr In unitOfWork.ReserveringRegel.FindAll() On r.ID Equals rr.Reservering
-                      Where (r.ID <> bestaandid) AndAlso (r.Status = BookingStatus.Verwijderd) AndAlso (r.KlantID = eigenaar) AndAlso (rr.Omschrijving = conTotaalVooruitBetaald)
+                      Where (r.ID <> bestaandid) AndAlso (r.Status = ReserveringStatus.DTB_Deleted) AndAlso (r.KlantID = eigenaar) AndAlso (rr.Omschrijving = conTotaalVooruitBetaald)
                       Select rr.PrijsInclusief).AsQueryable
             End If
             Dim vorigeVoorschot As Decimal = 0
@@ -36,12 +36,12 @@ Namespace Controllers
             If bestaandid = 0 Then
                 lq = (From r In unitOfWork.Reservering.FindAll()
                       Join rr In unitOfWork.ReserveringRegel.FindAll() On r.ID Equals rr.Reservering
-                      Where (r.ID <> bestaandid) AndAlso (r.Status = BookingStatus.Verwijderd) AndAlso (r.KlantID = eigenaar) AndAlso (rr.Omschrijving = conTotaalVoorigVoorschot)
+                      Where (r.ID <> bestaandid) AndAlso (r.Status = ReserveringStatus.DTB_Deleted) AndAlso (r.KlantID = eigenaar) AndAlso (rr.Omschrijving = conTotaalVoorigVoorschot)
                       Select rr.PrijsInclusief).AsQueryable
             Else
                 lq = (From r In unitOfWork.Reservering.FindAll()
                       Join rr In unitOfWork.ReserveringRegel.FindAll() On r.ID Equals rr.Reservering
-                      Where (r.ID <> bestaandid) AndAlso (r.Status = BookingStatus.Verwijderd) AndAlso (r.KlantID = eigenaar) AndAlso (rr.Omschrijving = conTotaalVoorigVoorschot)
+                      Where (r.ID <> bestaandid) AndAlso (r.Status = ReserveringStatus.DTB_Deleted) AndAlso (r.KlantID = eigenaar) AndAlso (rr.Omschrijving = conTotaalVoorigVoorschot)
                       Select rr.PrijsInclusief).AsQueryable
             End If
             Dim gecorrigeerdeVoorschot As Decimal = 0
@@ -73,7 +73,7 @@ Namespace Controllers
                     ' A conflicting update throws here, so the audit record is written only after
                     ' a successful save.
                     .Update(UpdateCheckAction.ThrowException, False, True, True)
-                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.ReserveringProvisie, Nothing, Nothing, .Reservering.ID, "Provisies herberekend", 0, Nothing)
+                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Reserveringen, Nothing, Nothing, .Reservering.ID, "Provisies herberekend", 0, Nothing)
                 End With
             End Using
         End Sub

@@ -407,7 +407,7 @@ Public Class ExactController
                     Catch ex As Exception
                         OnProgressChanged($"Fout bij importeren factuur {context.Reservering.Factuurnummer}, {ex.Message}", 20, "", New Sync.Status(ImportStatus.DeelsGelukt, "Factuur importeren mislukt"))
                     End Try
-                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Betaling, Nothing, Nothing, exportFactuur.ID,
+                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Reserveringen, Nothing, Nothing, exportFactuur.ID,
                                                          "Betaling toegevoegd vanuit Exact Online", 0, Nothing)
                 End If
 

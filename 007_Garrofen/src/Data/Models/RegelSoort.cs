@@ -46,5 +46,26 @@ namespace Garrofen.Data.Models
 		Huur = Accommodatie,
 		Extra = Kosten,
 		ExtraKosten = Kosten,
+		/// <summary>
+		/// 030's names. Remark and description lines are text lines; ExactController sends the
+		/// lines with an accommodation or extra costs of kind Normaal or NogTeControleren, so
+		/// those are the rent and cost lines; VerzamelfactuurController's VAT lines are cost
+		/// lines.
+		/// </summary>
+		Opmerking = Tekst,
+		Beschrijving = Tekst,
+		Normaal = Accommodatie,
+		NogTeControleren = Kosten,
+		Product = Kosten,
+		/// <summary>
+		/// Kinds 030 names that have no stored value above: numbered on after Toeristenbelasting.
+		/// </summary>
+		Subtotaal = 8,
+		AccommodatieCorrectie = 9,
+		ExtraDagCorrectie = 10,
+		Afrekening = 11,
+		Commissie = 12,
+		ToeTeSlaan = 13,
+		Keuze = 14,
 	}
 }

@@ -53,5 +53,10 @@ namespace Garrofen.Data.Models
 		Lopend = 40,
 		Geannuleerd = 41,
 		Gefactureerd = 42,
+		/// <summary>
+		/// Other names, as 030 writes them.
+		/// </summary>
+		VerzamelReservering = VerzamelFactuur,
+		EindFactuur = EindAfrekening,
 	}
 }
