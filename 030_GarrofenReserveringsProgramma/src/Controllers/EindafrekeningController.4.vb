@@ -370,13 +370,13 @@ Partial Public Class EindafrekeningController
 
                 If instelling.BerekendeProvisieIsExclusiefBtw = True Then
                     ' de provisie wordt in 3.0 verstaan exclusief BTW, daarbij wordt het de btw van het jaar waarin de verhuur is gestart genomen, waardoor het een ruimere periode kan beslaan
-                    regel.ProvisieBtw = Math.Round(regel.Provisie * (1 + instelling.BtwPercentage1.GeldigPercentage(vanaf) / 100) - regel.Provisie, 2, MidpointRounding.AwayFromZero)
+                    regel.ProvisieBtw = Math.Round(CDec(regel.Provisie * (1 + instelling.BtwPercentage1.GeldigPercentage(vanaf) / 100) - regel.Provisie), 2, MidpointRounding.AwayFromZero)
                     regel.ProvisieExclusiefBtw = regel.Provisie
                     regel.ProvisieInclusiefBtw = regel.Provisie + regel.ProvisieBtw
                 Else
                     ' Here the commission already includes VAT. Example at 21%: 121 gives VAT
                     ' 21.00 and 100.00 excluding. Both branches use the rate valid on vanaf.
-                    regel.ProvisieBtw = Math.Round((regel.Provisie / (100 + instelling.BtwPercentage1.GeldigPercentage(vanaf))) * instelling.BtwPercentage1.GeldigPercentage(vanaf), 2, MidpointRounding.AwayFromZero)
+                    regel.ProvisieBtw = Math.Round(CDec((regel.Provisie / (100 + instelling.BtwPercentage1.GeldigPercentage(vanaf))) * instelling.BtwPercentage1.GeldigPercentage(vanaf)), 2, MidpointRounding.AwayFromZero)
                     regel.ProvisieExclusiefBtw = regel.Provisie - regel.ProvisieBtw
                     regel.ProvisieInclusiefBtw = regel.Provisie
                 End If

@@ -156,9 +156,9 @@ Namespace Controllers
             eindAfrekening.ProvisieInclusiefBtw() = eindAfrekening.ProvisieExclusiefBtw() + eindAfrekening.ProvisieBtw()
 
             ' Owed to the owner is rent plus extras (both including VAT) plus the advance, less
-            ' the provision including VAT, earlier advances and what the default member returns.
+            ' the provision including VAT, earlier advances and the invoices offset against it.
             ' For example 1000 + 100 + 50 - 121 - 30 - 0 = 999.
-            eindAfrekening.AfTeDragenOmzet() = totaalInclusiefBtw + extraOmzetInclusiefBtw + eindAfrekening.Voorschot - (eindAfrekening.ProvisieExclusiefBtw + eindAfrekening.ProvisieBtw()) - eindAfrekening.VerrekeningVorigVoorschot - eindAfrekening(instellingenController, customerController, paymentmethodsController).Sum(Function(r) r.TotaalInclusiefBtw) ' Bedrag openstaand van alle voorgaande facturen
+            eindAfrekening.AfTeDragenOmzet() = totaalInclusiefBtw + extraOmzetInclusiefBtw + eindAfrekening.Voorschot - (eindAfrekening.ProvisieExclusiefBtw + eindAfrekening.ProvisieBtw()) - eindAfrekening.VerrekeningVorigVoorschot - eindAfrekening.VerrekendeFacturen(instellingenController, customerController, paymentmethodsController).Sum(Function(r) r.TotaalInclusiefBtw) ' Bedrag openstaand van alle voorgaande facturen
 
             Return eindAfrekening
         End Function

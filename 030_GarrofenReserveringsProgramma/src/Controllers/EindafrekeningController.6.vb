@@ -28,12 +28,12 @@ Partial Public Class EindafrekeningController
 		' Related rows for each path are loaded in batched follow-up queries. This avoids loading
 		' them lazily per booking.
 		Dim reserveringen = unitOfWork.Reservering.IncludeOptimizedByPath("ReserveringRegel.ExtraKosten1").IncludeOptimizedByPath("ReserveringRegel.Accommodatie1").IncludeOptimizedByPath("ReserveringRegel.Actie").IncludeOptimizedByPath("Betaling").IncludeOptimizedByPath("ReserveringReiziger").IncludeOptimizedByPath("Klant.Taal1").IncludeOptimizedByPath("FactuurKlant.Taal1").IncludeOptimizedByPath("Klant.Land1").IncludeOptimizedByPath("FactuurKlant.Land1").Where(Function(r) reserveringsIds.Contains(r.ID)).Select(Function(r) r).ToList
-		' Only payments marked as settled count toward the settlement.
-		Dim betalingenToTal = (From b In mvrReservering.Betaling Where b.Voldaan = True).Select(Function(b) b.ID).ToList
+		' Only payments offset from another reservation (BetaaldViaReservering) count toward the settlement.
+		Dim betalingenToTal = (From b In mvrReservering.Betaling Where b.BetaaldViaReservering.HasValue).Select(Function(b) b.ID).ToList
 		' SingleOrDefault throws if the settlement has more than one commission line. With none
 		' the result is Nothing, which GetValueOrDefault turns into 0. The sign is flipped before
 		' it is passed on.
-		Dim provisie = -(From rr In mvrReservering.ReserveringRegel Where rr.IsProvisie = True).SingleOrDefault?.PrijsInclusief
+		Dim provisie = -(From rr In mvrReservering.ReserveringRegel Where rr.Omschrijving = conTotaalProvisie).SingleOrDefault?.PrijsInclusief
 		Dim reserveringregels = unitOfWork.AccommodatieEigenaarRegel.IncludeOptimizedByPath("Accommodatie1").Where(Function(r) r.VerwerktInEindafrekening = mvrReservering.ID).ToList
 
 		Dim ep As EindAfrekening = GenereerEindafrekening(mvrReservering.Aankomstdatum, mvrReservering.Vertrekdatum, reserveringen, mvrReservering.Klant, provisie.GetValueOrDefault(), betalingenToTal, New Integer?(mvrReservering.ID), unitOfWork, instelling, instellingenController, customerController, paymentmethodsController, False, reserveringregels, False)
@@ -51,15 +51,15 @@ Partial Public Class EindafrekeningController
 		ep.Nummer = If(mvrReservering.Factuurnummer, 0)
 		ep.TotEnMet = mvrReservering.Vertrekdatum
 		ep.Vanaf = mvrReservering.Aankomstdatum
-		ep.ProvisieExclusiefBtw = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(x) x.IsProvisie = True)?.PrijsExclusief).GetValueOrDefault
-		ep.ProvisieInclusiefBtw = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(x) x.IsProvisie = True)?.PrijsInclusief).GetValueOrDefault
-		ep.ProvisieBtwPercentage = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(x) x.IsProvisie = True)?.Btw).GetValueOrDefault
+		ep.ProvisieExclusiefBtw = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(x) x.Omschrijving = conTotaalProvisie)?.PrijsExclusief).GetValueOrDefault
+		ep.ProvisieInclusiefBtw = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(x) x.Omschrijving = conTotaalProvisie)?.PrijsInclusief).GetValueOrDefault
+		ep.ProvisieBtwPercentage = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(x) x.Omschrijving = conTotaalProvisie)?.Btw).GetValueOrDefault
 		' The tax amount is derived rather than stored, for example 121 - 100 = 21.
 		ep.ProvisieBtw = ep.ProvisieInclusiefBtw - ep.ProvisieExclusiefBtw
 		ep.ProvisiePercentage = mvrReservering.ProvisiePercentage
 		' Commission is deducted including tax. Example: rent 1000 + extras 100 + advance 0 - (100
 		' + 21) - previous advance 50 - offset invoices 30 = 899.
-		ep.AfTeDragenOmzet = ep.TotaalHuurInclusiefBtw + ep.TotaalExtraInclusiefBtw + ep.Voorschot - (ep.ProvisieExclusiefBtw + ep.ProvisieBtw) - ep.VerrekeningVorigVoorschot - ep.VerrekendeFacturen.Sum(Function(x) x.Bedrag)
+		ep.AfTeDragenOmzet = ep.TotaalHuurInclusiefBtw + ep.TotaalExtraInclusiefBtw + ep.Voorschot - (ep.ProvisieExclusiefBtw + ep.ProvisieBtw) - ep.VerrekeningVorigVoorschot - ep.VerrekendeFacturen.Sum(Function(x) x.TotaalInclusiefBtw)
 		ep.Id = mvrReservering.ID
 		Return ep
 	End Function

@@ -24,10 +24,10 @@ Partial Public Class EindafrekeningController
       Dim mcolReserveringRegels = (From r In uow.Reservering.IncludeOptimizedByPath("ReserveringRegel.ExtraKosten1").IncludeOptimizedByPath("ReserveringRegel.Accommodatie1") Where reserveringIds.Contains(r.ID) Select r).ToList
 
       Dim verrekendeBetalingen = mvrReservering.Betaling _
-                         .Where(Function(b) b.VerrekendInReserveringID.HasValue).Select(Function(b) b.ID).ToList()
+                         .Where(Function(b) b.BetaaldViaReservering.HasValue).Select(Function(b) b.ID).ToList()
       ' SingleOrDefault throws if there is more than one Provisie line. The amount is passed on
       ' negated, and as 0 when the line is missing.
-      Dim provisieExclusiefBtw = mvrReservering.ReserveringRegel.SingleOrDefault(Function(rr) rr.SoortRegel = ReserveringRegelType.Provisie)?.PrijsInclusief
+      Dim provisieExclusiefBtw = mvrReservering.ReserveringRegel.SingleOrDefault(Function(rr) rr.Omschrijving = conTotaalProvisie)?.PrijsInclusief
       Dim provisieBedrag As Decimal? = If(provisieExclusiefBtw Is Nothing, Nothing, -provisieExclusiefBtw)
 
       Dim mcolEigenaarRegels = uow.AccommodatieEigenaarRegel.IncludeOptimizedByPath("Accommodatie1") _
@@ -48,9 +48,9 @@ Partial Public Class EindafrekeningController
       mvrEindAfrekening.Nummer = If(mvrReservering.Factuurnummer, 0)
       mvrEindAfrekening.TotEnMet = mvrReservering.Vertrekdatum
       mvrEindAfrekening.Vanaf = mvrReservering.Aankomstdatum
-      mvrEindAfrekening.ProvisieExclusiefBtw = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(rr) rr.SoortRegel = ReserveringRegelType.Provisie)?.PrijsExclusief).GetValueOrDefault()
-      mvrEindAfrekening.ProvisieInclusiefBtw = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(rr) rr.SoortRegel = ReserveringRegelType.Provisie)?.PrijsInclusief).GetValueOrDefault()
-      mvrEindAfrekening.ProvisieBtwPercentage = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(rr) rr.SoortRegel = ReserveringRegelType.Provisie)?.Btw).GetValueOrDefault()
+      mvrEindAfrekening.ProvisieExclusiefBtw = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(rr) rr.Omschrijving = conTotaalProvisie)?.PrijsExclusief).GetValueOrDefault()
+      mvrEindAfrekening.ProvisieInclusiefBtw = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(rr) rr.Omschrijving = conTotaalProvisie)?.PrijsInclusief).GetValueOrDefault()
+      mvrEindAfrekening.ProvisieBtwPercentage = (mvrReservering.ReserveringRegel.FirstOrDefault(Function(rr) rr.Omschrijving = conTotaalProvisie)?.Btw).GetValueOrDefault()
       ' The commission VAT is the difference between the two prices, for example 181.50 − 150 =
       ' 31.50.
       mvrEindAfrekening.ProvisieBtw = mvrEindAfrekening.ProvisieInclusiefBtw - mvrEindAfrekening.ProvisieExclusiefBtw
@@ -60,7 +60,7 @@ Partial Public Class EindafrekeningController
       ' Payout is rent incl. VAT + extras incl. VAT + advance − commission incl. VAT − earlier
       ' advance settled − settled invoices. For example, 1000 + 200 + 0 − (150 + 31.50) − 0 − 0 =
       ' 1018.50. This must run after the commission fields above are set.
-      mvrEindAfrekening.AfTeDragenOmzet = mvrEindAfrekening.TotaalHuurInclusiefBtw + mvrEindAfrekening.TotaalExtraInclusiefBtw + mvrEindAfrekening.Voorschot - (mvrEindAfrekening.ProvisieExclusiefBtw + mvrEindAfrekening.ProvisieBtw) - mvrEindAfrekening.VerrekeningVorigVoorschot - (mvrEindAfrekening.VerrekendeFacturen.Sum(Function(vf) vf.TotaalBedrag))
+      mvrEindAfrekening.AfTeDragenOmzet = mvrEindAfrekening.TotaalHuurInclusiefBtw + mvrEindAfrekening.TotaalExtraInclusiefBtw + mvrEindAfrekening.Voorschot - (mvrEindAfrekening.ProvisieExclusiefBtw + mvrEindAfrekening.ProvisieBtw) - mvrEindAfrekening.VerrekeningVorigVoorschot - (mvrEindAfrekening.VerrekendeFacturen.Sum(Function(vf) vf.TotaalInclusiefBtw))
       mvrEindAfrekening.TotaalInclusiefBtw = mvrReservering.TotaalInclusiefBtw
       mvrEindAfrekening.Openstaand = mvrReservering.Openstaand
       mvrEindAfrekening.Betaald = mvrReservering.Betaald

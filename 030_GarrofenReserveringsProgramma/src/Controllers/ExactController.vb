@@ -633,7 +633,7 @@ Public Class ExactController
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
                                 End If
-                                If instelling.BoekhoudKoppelingType = Koppeling.BoekhoudKoppelingType.ExactSE Then
+                                If instelling.BoekhoudKoppelingType = InstellingenBeheerController.KoppelingSoort.OokFacturenWijzigen Then
                                     If exportFactuur.TotaalInclusiefBtw = 0 Then
                                         exportFactuur = EindafrekeningOpNulStellen(exportFactuur)
                                     Else
@@ -647,14 +647,14 @@ Public Class ExactController
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
                                 End If
-                                If instelling.BoekhoudKoppelingType = Koppeling.BoekhoudKoppelingType.ExactSE Then
+                                If instelling.BoekhoudKoppelingType = InstellingenBeheerController.KoppelingSoort.OokFacturenWijzigen Then
 
                                     exportFactuur = VerzamelFactuurWijzigen(exportFactuur)
                                 Else
                                     Continue For
                                 End If
                             Else
-                                If instelling.BoekhoudKoppelingType = Koppeling.BoekhoudKoppelingType.ExactSE Then
+                                If instelling.BoekhoudKoppelingType = InstellingenBeheerController.KoppelingSoort.OokFacturenWijzigen Then
                                     exportFactuur = FactuurWijzigen(exportFactuur, betalingenvanfactuur)
                                 Else
                                     Continue For

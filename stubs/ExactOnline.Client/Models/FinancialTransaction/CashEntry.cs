@@ -14,6 +14,8 @@ namespace ExactOnline.Client.Models.FinancialTransaction
         public short? FinancialPeriod { get; set; }
         public short? FinancialYear { get; set; }
         public short? Status { get; set; }
+        public int? EntryNumber { get; set; }
+        public string StatusDescription { get; set; }
         public List<CashEntryLine> CashEntryLines { get; set; }
     }
 }

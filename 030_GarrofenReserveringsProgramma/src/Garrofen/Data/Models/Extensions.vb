@@ -132,6 +132,14 @@ Public Module Extensions
         Return accs
     End Function
 
+    ''' <summary>
+    ''' Number and stay of a reservation, e.g. "1024 01-06-2026 - 08-06-2026" (dates in the current culture).
+    ''' </summary>
+    <Extension()>
+    Public Function ToCaption(reservering As Reservering) As String
+        Return $"{reservering.Reserveringnummer} {reservering.Aankomstdatum:d} - {reservering.Vertrekdatum:d}"
+    End Function
+
     <Extension()>
     Public Function ToCaption(periode As Models.Kortingperiode) As String
         Dim prijsStrings As New List(Of String)
