@@ -1,27 +1,9 @@
-Imports Garrofen.Business.Interfaces.Helpers
-Imports Garrofen.Data.Interfaces
 Imports Garrofen.Data.Models
 Imports Garrofen.ReserveringsProgramma.Controllers
-Imports Garrofen.Shared
-Imports Moq
-Imports ServiceStack.Caching
-Imports SqlServerStandIn
-Imports Unity
 Imports Xunit
 
-Public Class KostenControllerTests
-    ' The controllers resolve the channel helper and the cache from the root container; DatabaseController then also
-    ' hands the connection string to the registered IHaveConnectionString.
-    Private Shared Sub UseTestDatabase()
-        Dim c As New UnityContainer()
-        c.RegisterInstance(Of IHaveConnectionString)(New Mock(Of IHaveConnectionString)().SetupAllProperties().Object)
-        c.RegisterInstance(Of IUpdateChannelsHelper)(New Mock(Of IUpdateChannelsHelper)().Object)
-        c.RegisterInstance(Of ICacheClient)(New MemoryCacheClient())
-        Container.RootContainer = c
-        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
-    End Sub
-
-    ' Against the garrofen_test database that test.sh starts and seeds (README "SQL Server stand-in").
+' Jobs and rules of 030's master-data controllers; the database tests run against garrofen_test.
+Public Class BeheerControllerTests
     <Fact>
     Public Sub ASavedCostKeepsItsCodeAndStartsWithTheAccommodationVat()
         UseTestDatabase()
