@@ -47,6 +47,12 @@ namespace Garrofen.Data.Models
 		Extra = Kosten,
 		ExtraKosten = Kosten,
 		/// <summary>
+		/// As 012's split screen writes them: manual lines are cost lines, articles the rented
+		/// accommodation lines.
+		/// </summary>
+		Handmatig = Kosten,
+		Artikel = Accommodatie,
+		/// <summary>
 		/// 030's names. Remark and description lines are text lines; ExactController sends the
 		/// lines with an accommodation or extra costs of kind Normaal or NogTeControleren, so
 		/// those are the rent and cost lines; VerzamelfactuurController's VAT lines are cost

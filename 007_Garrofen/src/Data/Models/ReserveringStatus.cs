@@ -54,6 +54,10 @@ namespace Garrofen.Data.Models
 		Geannuleerd = 41,
 		Gefactureerd = 42,
 		/// <summary>
+		/// 012's e-mail templates call the additional order Order.
+		/// </summary>
+		Order = AanvullendeOrder,
+		/// <summary>
 		/// Other names, as 030 writes them.
 		/// </summary>
 		VerzamelReservering = VerzamelFactuur,
