@@ -648,7 +648,7 @@ Namespace Controllers
                     Accommomodatie.TorUsername = ""
                     Accommomodatie.TorPassword = ""
                     Accommomodatie.TorCode = ""
-                    Accommomodatie.TorPriceSyncType = TorPriceSyncType.NoPriceSync
+                    Accommomodatie.TorPriceSyncType = TorPriceSyncType.None
                 End If
                 Notify(Accommomodatie, New ViewUpdateArgs(True, CrudActie.None, "WijzigTorType", tortype))
             End If

@@ -37,7 +37,7 @@ Namespace Controllers
         Sub Create()
             'Maak nieuw object aan en stel alles in wat er nu niet aangepast kan worden, bijvoorbeeld defaultwaarden
             Arrangement = New Arrangement
-            Arrangement.PriceType = PriceType.Onderverhuur
+            Arrangement.PriceType = PriceType.Discount
             _Prijzen = New List(Of Prijs)
             _boekingTabel = New List(Of Boekingstabel)
             Notify(Arrangement, New ViewUpdateArgs(True, CrudActie.Create, "Create", ""))
@@ -313,9 +313,9 @@ Namespace Controllers
 
         Sub WijzigPrijsType(prijsType As PriceType)
             Arrangement.PriceType = prijsType
-            ' PackageDeal forces accommodation to be included; choosing another type leaves that
+            ' A fixed total price (package deal) forces accommodation to be included; another type leaves that
             ' flag as it is.
-            If prijsType = PriceType.PackageDeal Then Arrangement.IsAccommodationIncluded = True
+            If prijsType = PriceType.FixedTotalPrice Then Arrangement.IsAccommodationIncluded = True
             Notify(Arrangement, New ViewUpdateArgs(True, CrudActie.Read, "WijzigPrijsType", prijsType))
         End Sub
 

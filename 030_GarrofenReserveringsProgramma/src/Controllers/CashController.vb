@@ -278,7 +278,7 @@ Namespace Controllers
                         ' The builders rethrow on any error, so a single bad invoice stops
                         ' SyncFacturen before anything is sent to Cash.
                         factuur = EindafrekeningOpslaanInSnelStart(factuur, cashlijst)
-                    ElseIf factuur.Status = ReserveringStatus.VerzamelReservering Then
+                    ElseIf factuur.Status = ReserveringStatus.VerzamelFactuur Then
                         factuur = VerzamelFactuurOpslaan(factuur, cashlijst)
                     Else
                         factuur = FactuurOpslaan(factuur, cashlijst)

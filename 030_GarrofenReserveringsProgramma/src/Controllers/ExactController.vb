@@ -609,7 +609,7 @@ Public Class ExactController
                     If exportFactuur.Factuurnummer.HasValue Then
                         betalingenvanfactuur = (From b As Data.Models.Betaling In betalingen Where b.BetalingVanReservering = exportFactuur.ID).ToList()
                         If String.IsNullOrWhiteSpace(exportFactuur.ExternalBookkeepingId) Then
-                            If exportFactuur.Status = ReserveringStatus.EindFactuur Then
+                            If exportFactuur.Status = ReserveringStatus.EindAfrekening Then
                                 If betalingenvanfactuur.Count > 0 Then
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
@@ -628,7 +628,7 @@ Public Class ExactController
 
                             ' A final settlement already in Exact is only touched when its total
                             ' has dropped to 0, and then its lines are removed.
-                            If exportFactuur.Status = ReserveringStatus.EindFactuur Then
+                            If exportFactuur.Status = ReserveringStatus.EindAfrekening Then
                                 If betalingenvanfactuur.Count > 0 Then
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")

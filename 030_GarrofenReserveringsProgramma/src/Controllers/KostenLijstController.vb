@@ -109,7 +109,7 @@ Namespace Controllers
                         End If
 
                         ' de dieren kosten voor verhuurders kosten ingeschakeld maar accommodatie heeft huisdieren indicator niet aangevinkt
-                        If Not accommodatie.HuisdierenToegestaan AndAlso (kost.ExtraKosten1.PrijsSoort = PrijsSoort.HuisdierenToeslag OrElse kost.ExtraKosten1.PrijsSoort = PrijsSoort.HuisDierenOnkostenVergoeding) Then
+                        If Not accommodatie.HuisdierenToegestaan AndAlso (kost.ExtraKosten1.PrijsSoort = PrijsSoort.PerHuisdier OrElse kost.ExtraKosten1.PrijsSoort = PrijsSoort.PerHuisdierPerdag) Then
                             Continue For
                         End If
                     Else
@@ -258,7 +258,7 @@ Namespace Controllers
 
             ' For statuses 10, 9 and 12, costs for the provider and costs included in the rent are
             ' never offered.
-            If (kosten.CostApplicableTo = CostApplicableTo.Aanbieder OrElse kosten.IngebrepenBijHuur <> InbegrepenBijHuur.Niet_Inbegrepen) AndAlso
+            If (kosten.CostApplicableTo = CostApplicableTo.Aanbieder OrElse kosten.IngebrepenBijHuur <> InbegrepenBijHuur.NietInbegrepen) AndAlso
                 (reservering.Status = 10 OrElse reservering.Status = 9 OrElse reservering.Status = 12) Then
                 Return False
             End If

@@ -7,10 +7,6 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		NietInbegrepen,
 		OptellenBijHuur,
-		UitHuurHalen,
-		/// <summary>
-		/// Other name of NietInbegrepen, as 030 writes it.
-		/// </summary>
-		Niet_Inbegrepen = NietInbegrepen,
+		UitHuurHalen
 	}
 }

@@ -16,13 +16,6 @@ namespace Garrofen.Data.Models
 		/// <summary>
 		/// Vaste huur instellen.
 		/// </summary>
-		FixedTotalPrice,
-		/// <summary>
-		/// Other names, as 030's ArrangementBeheerController writes them: a new arrangement starts as
-		/// Onderverhuur (the default 0), and PackageDeal is the fixed total price that includes the
-		/// accommodation.
-		/// </summary>
-		Onderverhuur = Discount,
-		PackageDeal = FixedTotalPrice,
+		FixedTotalPrice
 	}
 }

@@ -96,11 +96,6 @@ namespace Garrofen.Data.Models
 		PerSeniorPerXDagen,
 		PerHuisdierPerXDagen,
 		PerAccommodatiePerXDagen,
-		HandmatigPerDag,
-		/// <summary>
-		/// Names of the pet prices, as 030's KostenLijstController writes them.
-		/// </summary>
-		HuisdierenToeslag = PerHuisdier,
-		HuisDierenOnkostenVergoeding = PerHuisdierPerdag,
+		HandmatigPerDag
 	}
 }

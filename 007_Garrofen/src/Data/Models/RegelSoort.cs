@@ -64,14 +64,15 @@ namespace Garrofen.Data.Models
 		NogTeControleren = Kosten,
 		Product = Kosten,
 		/// <summary>
-		/// Kinds 030 names that have no stored value above: numbered on after Toeristenbelasting.
+		/// Kinds 030's settlement and bookkeeping controllers name that have no stored value above;
+		/// 26 on, after the numbers 030's reservation controller takes (8 to 25).
 		/// </summary>
-		Subtotaal = 8,
-		AccommodatieCorrectie = 9,
-		ExtraDagCorrectie = 10,
-		Afrekening = 11,
-		Commissie = 12,
-		ToeTeSlaan = 13,
-		Keuze = 14,
+		Subtotaal = 26,
+		AccommodatieCorrectie = 27,
+		ExtraDagCorrectie = 28,
+		Afrekening = 29,
+		Commissie = 30,
+		ToeTeSlaan = 31,
+		Keuze = 32,
 	}
 }

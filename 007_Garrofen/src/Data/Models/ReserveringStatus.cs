@@ -57,10 +57,5 @@ namespace Garrofen.Data.Models
 		/// 012's e-mail templates call the additional order Order.
 		/// </summary>
 		Order = AanvullendeOrder,
-		/// <summary>
-		/// Other names, as 030 writes them.
-		/// </summary>
-		VerzamelReservering = VerzamelFactuur,
-		EindFactuur = EindAfrekening,
 	}
 }

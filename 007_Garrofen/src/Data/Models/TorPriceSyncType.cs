@@ -12,10 +12,6 @@ namespace Garrofen.Data.Models
 		PerNight,
 		PerConfig,
 		PerSpot,
-		PerConfigCalculated,
-		/// <summary>
-		/// Other name of None, as 030 writes it.
-		/// </summary>
-		NoPriceSync = None,
+		PerConfigCalculated
 	}
 }
