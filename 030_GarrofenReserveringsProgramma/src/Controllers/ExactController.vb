@@ -407,7 +407,7 @@ Public Class ExactController
                     Catch ex As Exception
                         OnProgressChanged($"Fout bij importeren factuur {context.Reservering.Factuurnummer}, {ex.Message}", 20, "", New Sync.Status(ImportStatus.DeelsGelukt, "Factuur importeren mislukt"))
                     End Try
-                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Betaling, Nothing, Nothing, exportFactuur.ID,
+                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Reserveringen, Nothing, Nothing, exportFactuur.ID,
                                                          "Betaling toegevoegd vanuit Exact Online", 0, Nothing)
                 End If
 
@@ -609,7 +609,7 @@ Public Class ExactController
                     If exportFactuur.Factuurnummer.HasValue Then
                         betalingenvanfactuur = (From b As Data.Models.Betaling In betalingen Where b.BetalingVanReservering = exportFactuur.ID).ToList()
                         If String.IsNullOrWhiteSpace(exportFactuur.ExternalBookkeepingId) Then
-                            If exportFactuur.Status = ReserveringStatus.EindFactuur Then
+                            If exportFactuur.Status = ReserveringStatus.EindAfrekening Then
                                 If betalingenvanfactuur.Count > 0 Then
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
@@ -628,12 +628,12 @@ Public Class ExactController
 
                             ' A final settlement already in Exact is only touched when its total
                             ' has dropped to 0, and then its lines are removed.
-                            If exportFactuur.Status = ReserveringStatus.EindFactuur Then
+                            If exportFactuur.Status = ReserveringStatus.EindAfrekening Then
                                 If betalingenvanfactuur.Count > 0 Then
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
                                 End If
-                                If instelling.BoekhoudKoppelingType = Koppeling.BoekhoudKoppelingType.ExactSE Then
+                                If instelling.BoekhoudKoppelingType = InstellingenBeheerController.KoppelingSoort.OokFacturenWijzigen Then
                                     If exportFactuur.TotaalInclusiefBtw = 0 Then
                                         exportFactuur = EindafrekeningOpNulStellen(exportFactuur)
                                     Else
@@ -647,14 +647,14 @@ Public Class ExactController
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).ImportStatus = ImportStatus.Mislukt
                                     DirectCast(exportFactuur.CustomTag, Sync.Status).Reden = String.Format("Kan geen betaalwijzen met alleen kruisposten toepassen op een eindafrekening")
                                 End If
-                                If instelling.BoekhoudKoppelingType = Koppeling.BoekhoudKoppelingType.ExactSE Then
+                                If instelling.BoekhoudKoppelingType = InstellingenBeheerController.KoppelingSoort.OokFacturenWijzigen Then
 
                                     exportFactuur = VerzamelFactuurWijzigen(exportFactuur)
                                 Else
                                     Continue For
                                 End If
                             Else
-                                If instelling.BoekhoudKoppelingType = Koppeling.BoekhoudKoppelingType.ExactSE Then
+                                If instelling.BoekhoudKoppelingType = InstellingenBeheerController.KoppelingSoort.OokFacturenWijzigen Then
                                     exportFactuur = FactuurWijzigen(exportFactuur, betalingenvanfactuur)
                                 Else
                                     Continue For
