@@ -48,7 +48,7 @@ Partial Public NotInheritable Class ReserveringLijstController
                 dag = reservering.Aankomstdatum.Date
                 ' The match comes from the list loaded above, not from the database. When nothing
                 ' matches, t is Nothing and Groep, Code and Id stay Nothing.
-                t = extraKostenList.Where(Function(krr) krr.ID = reservering.ExtraKosten1.ID).FirstOrDefault
+                t = extraKostenList.Where(Function(krr) krr.ID = reservering.Extrakosten).FirstOrDefault
 
                 ' The departure day is never reported. Nights run from the arrival day up to the
                 ' day before departure.

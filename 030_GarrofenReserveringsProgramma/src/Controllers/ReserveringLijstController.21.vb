@@ -40,11 +40,11 @@ Partial Public NotInheritable Class ReserveringLijstController
         Dim ids = reserveringen.Select(Function(ma) ma.ID)
         ' Contains becomes a single SQL IN over the reservation IDs. AsNoTracking means edits to
         ' these lines are not saved by this unit of work.
-        Dim resRegels As List(Of ReserveringRegel) = unitOfWork.ReserveringRegel.AsNoTracking.Where(Function(a) ids.Contains(a.Reservering.ID)).ToList()
+        Dim resRegels As List(Of ReserveringRegel) = unitOfWork.ReserveringRegel.AsNoTracking.Where(Function(a) ids.Contains(a.Reservering)).ToList()
 
         For Each res In reserveringen
             ' Every reservation gets a new list, empty when it has no lines.
-            res.ReserveringRegel = resRegels.Where(Function(a) a.Reservering.ID = res.ID).ToList()
+            res.ReserveringRegel = resRegels.Where(Function(a) a.Reservering = res.ID).ToList()
         Next
 
         Return reserveringen

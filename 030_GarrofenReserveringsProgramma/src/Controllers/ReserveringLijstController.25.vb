@@ -28,13 +28,13 @@ Namespace Controllers
                     ' Reset for each accommodation so the previous one's state does not carry
                     ' over.
                     isFout = False
-                    beschikbaar = BeschikbaarHeidEnum.Beschikbaar
+                    beschikbaar = BeschikbaarHeidEnum.Vrij
 
                     ' Accommodations that are not online bookable, and days after the online
                     ' booking limit, are blocked without looking at bookings. Nothing as the limit
                     ' means no last date.
                     If Not (acc.OnlineBeschikbaar AndAlso (onlineBoekenTotEnMet Is Nothing OrElse start <= onlineBoekenTotEnMet.GetValueOrDefault())) Then
-                        beschikbaar = BeschikbaarHeidEnum.Geblokkeerd
+                        beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                     Else
                         For idx2 As Integer = idx1 To beschikbaarheden.Count - 1
                             ' An entry with Status 5 never sets a state of its own; a match on it
@@ -64,7 +64,7 @@ Namespace Controllers
                                     If isBlok Then
                                         isFout = True
                                     Else
-                                        beschikbaar = BeschikbaarHeidEnum.Geblokkeerd
+                                        beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                     End If
 
                                     Exit For
@@ -73,19 +73,19 @@ Namespace Controllers
                                     ' Another entry already departs today, so with this arrival
                                     ' both halves of the day are taken and the whole day is
                                     ' blocked.
-                                    If beschikbaar = BeschikbaarHeidEnum.VertrekkendIsBeschikbaar Then
+                                    If beschikbaar = BeschikbaarHeidEnum.Vertrek Then
                                         If isBlok Then
                                             isFout = True
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.Geblokkeerd
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                         End If
 
                                         Exit For
-                                    ElseIf beschikbaar = BeschikbaarHeidEnum.Geblokkeerd Then
+                                    ElseIf beschikbaar = BeschikbaarHeidEnum.Gereserveerd Then
                                         If isBlok Then
                                             isFout = True
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.Geblokkeerd
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                         End If
 
                                         Exit For
@@ -96,9 +96,9 @@ Namespace Controllers
                                             ' Arrival and departure on the same day leave nothing
                                             ' free.
                                             If (start = vertrek) Then
-                                                beschikbaar = BeschikbaarHeidEnum.Geblokkeerd
+                                                beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                             Else
-                                                beschikbaar = BeschikbaarHeidEnum.AankomstIsGeblokkeerd
+                                                beschikbaar = BeschikbaarHeidEnum.Aankomst
                                             End If
                                         End If
                                     End If
@@ -106,24 +106,24 @@ Namespace Controllers
 
                                     ' Another entry already arrives today, so with this departure
                                     ' the day is fully taken.
-                                    If beschikbaar = BeschikbaarHeidEnum.AankomstIsGeblokkeerd Then
+                                    If beschikbaar = BeschikbaarHeidEnum.Aankomst Then
                                         If isBlok Then
                                             isFout = True
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.Geblokkeerd
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                         End If
 
                                         Exit For
-                                    ElseIf beschikbaar = BeschikbaarHeidEnum.Geblokkeerd Then
+                                    ElseIf beschikbaar = BeschikbaarHeidEnum.Gereserveerd Then
                                         If isBlok Then
                                             isFout = True
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.Geblokkeerd
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                         End If
 
                                         Exit For
                                     Else
-                                        beschikbaar = BeschikbaarHeidEnum.VertrekkendIsBeschikbaar
+                                        beschikbaar = BeschikbaarHeidEnum.Vertrek
                                     End If
                                 End If
 
@@ -139,7 +139,7 @@ Namespace Controllers
                     If Not isFout Then
                         wsResults.Add(New Beschikbaarheid() With {.Datum = start, .Accommodatie = acc.ID, .AccommodatieLocalID = acc.ID, .Beschikbaar = CInt(beschikbaar), .BeschikbaarEnum = beschikbaar, .IsFout = isFout, .IsAankomstdag = True})
                     Else
-                        beschikbaar = BeschikbaarHeidEnum.Geblokkeerd
+                        beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                         wsResults.Add(New Beschikbaarheid() With {.Datum = start, .Accommodatie = acc.ID, .AccommodatieLocalID = acc.ID, .Beschikbaar = CInt(beschikbaar), .BeschikbaarEnum = beschikbaar, .IsFout = isFout, .IsAankomstdag = True})
                     End If
                 Next

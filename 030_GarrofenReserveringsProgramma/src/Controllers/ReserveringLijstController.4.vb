@@ -17,7 +17,7 @@ Partial Public NotInheritable Class ReserveringLijstController
     Private Function GetReserveringenInGroup(vanaf As Date, totEnMet As Date, ids As Integer()) As List(Of Reservering)
         Dim dtos As List(Of Reservering)
 
-        Using uow = New UnitOfWork(ConnectionStringEF)
+        Using uow = New UnitOfWork(DatabaseController.ConnectionStringEF)
 
             Dim statussen = {0, 1, 2, 16, 7}
 

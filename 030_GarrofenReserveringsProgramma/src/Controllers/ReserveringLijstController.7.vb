@@ -119,56 +119,56 @@ Namespace Controllers
                                         foutAanwezig = True
                                         Exit For
                                     Else
-                                        beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                        beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                         Exit For
                                     End If
 
                                 ElseIf huidigeDag = aankomstDateReserveringRij Then
-                                    If beschikbaar = BeschikbaarHeidEnum.Beschikbaar Then
+                                    If beschikbaar = BeschikbaarHeidEnum.Vertrek Then
                                         If gefilterdeReservering = True Then
                                             foutAanwezig = True
                                             Exit For
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                             Exit For
                                         End If
-                                    ElseIf beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar Then
+                                    ElseIf beschikbaar = BeschikbaarHeidEnum.Gereserveerd Then
                                         If gefilterdeReservering = True Then
                                             foutAanwezig = True
                                             Exit For
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                             Exit For
                                         End If
                                     Else
                                         If gefilterdeReservering = True Then
                                             foutAanwezig = True
                                         ElseIf huidigeDag = vertrekDateReserveringRij Then
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.Deels
+                                            beschikbaar = BeschikbaarHeidEnum.Aankomst
                                         End If
                                     End If
 
                                 ElseIf huidigeDag = vertrekDateReserveringRij Then
-                                    If beschikbaar = BeschikbaarHeidEnum.Deels Then
+                                    If beschikbaar = BeschikbaarHeidEnum.Aankomst Then
                                         If gefilterdeReservering = True Then
                                             foutAanwezig = True
                                             Exit For
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                             Exit For
                                         End If
-                                    ElseIf beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar Then
+                                    ElseIf beschikbaar = BeschikbaarHeidEnum.Gereserveerd Then
                                         If gefilterdeReservering = True Then
                                             foutAanwezig = True
                                             Exit For
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                             Exit For
                                         End If
                                     Else
-                                        beschikbaar = BeschikbaarHeidEnum.Beschikbaar
+                                        beschikbaar = BeschikbaarHeidEnum.Vertrek
                                     End If
                                 End If
 
@@ -190,7 +190,7 @@ Namespace Controllers
                                                                                                                               .IsAankomstdag = True
                                                                                                                               })
                         Else
-                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                             beschikbaarheidenAccommodatie.Add(New Webservices.ReserveringenWebReference.Beschikbaarheid With {.Datum = huidigeDag,
                                                                                                                               .Accommodatie = acc.ID,
                                                                                                                               .AccommodatieLocalID = acc.ID,
@@ -201,7 +201,7 @@ Namespace Controllers
                                                                                                                               })
                         End If
                     Else
-                        beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                        beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                         beschikbaarheidenAccommodatie.Add(New Webservices.ReserveringenWebReference.Beschikbaarheid With {.Datum = huidigeDag,
                                                                                                                           .Accommodatie = acc.ID,
                                                                                                                           .AccommodatieLocalID = acc.ID,
@@ -254,7 +254,7 @@ Namespace Controllers
 
                     ' Only cost lines for this accommodation are taken. A line without an
                     ' accommodation reads as 0 here.
-                    If regel.Accommodatie.GetValueOrDefault = accommodatie.ID AndAlso regel.RegelSoort = RegelSoort.Kostenrijen Then
+                    If regel.Accommodatie.GetValueOrDefault = accommodatie.ID AndAlso regel.RegelSoort = RegelSoort.Kosten Then
                         Dim reserveringsregel As New BeschikbaarheidReservering()
 
                         reserveringsregel.Aankomst = reservering.Aankomstdatum
@@ -318,55 +318,55 @@ Namespace Controllers
                                         foutGevonden = True
                                         Exit For
                                     Else
-                                        beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                        beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                         Exit For
                                     End If
 
                                 ElseIf huidigeDag = aankomstDateReserveringRij Then
-                                    If beschikbaar = BeschikbaarHeidEnum.Beschikbaar Then
+                                    If beschikbaar = BeschikbaarHeidEnum.Vertrek Then
                                         If gefilterdeReservering = True Then
                                             foutGevonden = True
                                             Exit For
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                             Exit For
                                         End If
-                                    ElseIf beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar Then
+                                    ElseIf beschikbaar = BeschikbaarHeidEnum.Gereserveerd Then
                                         If gefilterdeReservering = True Then
                                             foutGevonden = True
                                             Exit For
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                             Exit For
                                         End If
                                     Else
                                         If gefilterdeReservering = True Then
                                             foutGevonden = True
                                         ElseIf huidigeDag = vertrekDateReserveringRij Then
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.Deels
+                                            beschikbaar = BeschikbaarHeidEnum.Aankomst
                                         End If
                                     End If
                                 ElseIf huidigeDag = vertrekDateReserveringRij Then
-                                    If beschikbaar = BeschikbaarHeidEnum.Deels Then
+                                    If beschikbaar = BeschikbaarHeidEnum.Aankomst Then
                                         If gefilterdeReservering = True Then
                                             foutGevonden = True
                                             Exit For
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                             Exit For
                                         End If
-                                    ElseIf beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar Then
+                                    ElseIf beschikbaar = BeschikbaarHeidEnum.Gereserveerd Then
                                         If gefilterdeReservering = True Then
                                             foutGevonden = True
                                             Exit For
                                         Else
-                                            beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                            beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                                             Exit For
                                         End If
                                     Else
-                                        beschikbaar = BeschikbaarHeidEnum.Beschikbaar
+                                        beschikbaar = BeschikbaarHeidEnum.Vertrek
                                     End If
                                 End If
 
@@ -381,7 +381,7 @@ Namespace Controllers
                             ' available, regardless of the block's own dates. This is checked only
                             ' when no fault was found.
                             If acc.AccommodatieBlokkering.Any(Function(a) a.Sluit = True) Then
-                                beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                                beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                             End If
                             beschikbarheden.Add(New Webservices.ReserveringenWebReference.Beschikbaarheid With {.Datum = huidigeDag,
                                                                                                                 .Accommodatie = acc.ID,
@@ -392,7 +392,7 @@ Namespace Controllers
                                                                                                                 .IsAankomstdag = True
                                                                                                                 })
                         Else
-                            beschikbaar = Webservices.ReserveringenWebReference.BeschikbaarHeidEnum.BezetNietBeschikbaar
+                            beschikbaar = Webservices.ReserveringenWebReference.BeschikbaarHeidEnum.Gereserveerd
                             beschikbarheden.Add(New Webservices.ReserveringenWebReference.Beschikbaarheid With {.Datum = huidigeDag,
                                                                                                                 .Accommodatie = acc.ID,
                                                                                                                 .AccommodatieLocalID = acc.ID,
@@ -404,7 +404,7 @@ Namespace Controllers
                         End If
 
                     Else
-                        beschikbaar = BeschikbaarHeidEnum.BezetNietBeschikbaar
+                        beschikbaar = BeschikbaarHeidEnum.Gereserveerd
                         beschikbarheden.Add(New Webservices.ReserveringenWebReference.Beschikbaarheid With {.Datum = huidigeDag,
                                                                                                             .Accommodatie = acc.ID,
                                                                                                             .AccommodatieLocalID = acc.ID,

@@ -16,7 +16,7 @@ Partial Public NotInheritable Class ReserveringLijstController
     End Sub
 
     Private Shared varController As ReserveringLijstController
-    Private Shared varLock As Object
+    Private Shared varLock As New Object
     Public Shared Function InstanceGet() As ReserveringLijstController
 
         SyncLock varLock
@@ -164,6 +164,105 @@ Partial Public NotInheritable Class ReserveringLijstController
 
         Return result
 
+    End Function
+
+    ''' <summary>
+    ''' One item per row of ReserveringenView (a reservation line) of the reservations overlapping
+    ''' [vanaf, totEnMet], narrowed by filter when given. Columns are copied to the item's
+    ''' properties of the same name; the line's accommodation goes to ObjectID for object lines and
+    ''' to AccommodatieID otherwise, and its price counts as rent on such lines, else as costs.
+    ''' </summary>
+    Public Shared Function FetchAll(vanaf As Date, totEnMet As Date, filter As System.Linq.Expressions.Expression(Of Func(Of ReserveringenView, Boolean))) As List(Of ReserveringLijstItem)
+        Using uw As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim rijen = uw.ReserveringenView.FindWhere(Function(r) r.Aankomstdatum <= totEnMet AndAlso r.Vertrekdatum >= vanaf)
+            If filter IsNot Nothing Then rijen = rijen.Where(filter)
+            Dim eigenschappen = GetType(ReserveringLijstItem).GetProperties().Where(Function(p) p.CanWrite).ToList()
+            Dim result As New List(Of ReserveringLijstItem)
+            For Each rij In rijen.ToList()
+                Dim item As New ReserveringLijstItem
+                For Each bron In GetType(ReserveringenView).GetProperties()
+                    Dim doel = eigenschappen.FirstOrDefault(Function(p) p.Name = bron.Name)
+                    Dim waarde = bron.GetValue(rij)
+                    If doel Is Nothing OrElse waarde Is Nothing Then Continue For
+                    Dim doelType = If(Nullable.GetUnderlyingType(doel.PropertyType), doel.PropertyType)
+                    If doelType.IsEnum Then
+                        doel.SetValue(item, [Enum].ToObject(doelType, waarde))
+                    ElseIf doelType.IsAssignableFrom(waarde.GetType()) Then
+                        doel.SetValue(item, waarde)
+                    End If
+                Next
+                If rij.Accommodatie.HasValue Then
+                    If rij.RegelSoort = RegelSoort.Object Then item.ObjectID.Add(rij.Accommodatie.Value) Else item.AccommodatieID.Add(rij.Accommodatie.Value)
+                End If
+                If rij.Accommodatie.HasValue AndAlso (rij.RegelSoort = RegelSoort.Accommodatie OrElse rij.RegelSoort = RegelSoort.Object) Then
+                    item.HuurInclusief = rij.PrijsInclusief.GetValueOrDefault()
+                    item.HuurInclusiefVoorKorting = item.HuurInclusief
+                    item.HuurExclusief = rij.PrijsExclusief.GetValueOrDefault()
+                Else
+                    item.KostenInclusief = rij.PrijsInclusief.GetValueOrDefault()
+                    item.KostenExclusief = rij.PrijsExclusief.GetValueOrDefault()
+                End If
+                result.Add(item)
+            Next
+            Return result
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The lines of the given accommodations on reservations that hold them (reservation,
+    ''' confirmation, invoice, downloaded, part invoice) or are in error (status 5), overlapping
+    ''' [vanaf, totEnMet], ordered by arrival. AddBlokkeringen adds the blocks.
+    ''' </summary>
+    Public Shared Function ReserveringenVoorBeschikbaarheid(accommodaties As List(Of Integer), vanaf As Date, totEnMet As Date, unitOfWork As Data.Interfaces.IUnitOfWork) As List(Of BeschikbaarheidReservering)
+        Return BeschikbaarheidQuery(accommodaties, vanaf, totEnMet, unitOfWork).ToList()
+    End Function
+
+    Public Shared Function ReserveringenVoorBeschikbaarheidAsync(accommodaties As List(Of Integer), vanaf As Date, totEnMet As Date, unitOfWork As Data.Interfaces.IUnitOfWork) As Task(Of List(Of BeschikbaarheidReservering))
+        Return BeschikbaarheidQuery(accommodaties, vanaf, totEnMet, unitOfWork).ToListAsync()
+    End Function
+
+    Private Shared Function BeschikbaarheidQuery(accommodaties As List(Of Integer), vanaf As Date, totEnMet As Date, unitOfWork As Data.Interfaces.IUnitOfWork) As IQueryable(Of BeschikbaarheidReservering)
+        Dim statussen As Integer() = {0, 1, 2, 5, 7, 16}
+        Dim van = vanaf.Date
+        Dim tot = totEnMet.Date.AddDays(1)
+        Return From rr In unitOfWork.ReserveringRegel.FindAll()
+               Join r In unitOfWork.Reservering.FindAll() On rr.Reservering Equals r.ID
+               Where rr.Accommodatie.HasValue AndAlso accommodaties.Contains(rr.Accommodatie.Value) AndAlso r.IsDeleted Is Nothing AndAlso
+                     statussen.Contains(r.Status) AndAlso r.Aankomstdatum < tot AndAlso r.Vertrekdatum >= van
+               Order By r.Aankomstdatum
+               Select New BeschikbaarheidReservering With {.Status = r.Status, .Accommodatie = rr.Accommodatie.Value, .AankomstRegel = rr.KostenVanaf,
+                                                           .VertrekRegel = rr.KostenTotEnMet, .Aankomst = r.Aankomstdatum, .Vertrek = r.Vertrekdatum, .Resnr = r.Reserveringnummer}
+    End Function
+
+    ''' <summary>
+    ''' The payments to send to the bookkeeping: paid with a method that has a ledger account,
+    ''' changed after laatsteExport or never booked, on an invoice dated after exportVanaf whose
+    ''' status is an invoice kind (2, 3, 8, 10, 11, 13, 15, 17).
+    ''' </summary>
+    Public Shared Function BetalingenVoorExportSnelStart(laatsteExport As Date, exportVanaf As Date) As List(Of Betaling)
+        Return BetalingenVoorExport(laatsteExport, exportVanaf, Nothing)
+    End Function
+
+    ''' <summary>
+    ''' As BetalingenVoorExportSnelStart, for the invoices (reservation IDs) given only.
+    ''' </summary>
+    Public Shared Function BetalingenVoorToevoegingFactuur(laatsteExport As Date, exportVanaf As Date, reserveringIds As List(Of Integer)) As List(Of Betaling)
+        Return BetalingenVoorExport(laatsteExport, exportVanaf, reserveringIds)
+    End Function
+
+    Private Shared Function BetalingenVoorExport(laatsteExport As Date, exportVanaf As Date, reserveringIds As List(Of Integer)) As List(Of Betaling)
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim betaalwijzen = From bw In uow.Betaalwijze.FindAll()
+                               Where bw.Grootboekrekening IsNot Nothing And bw.IsDeleted Is Nothing
+                               Select bw.ID
+            Dim factuurStatussen As Integer() = {2, 3, 8, 10, 11, 13, 15, 17}
+            Dim reserveringen = uow.Reservering.FindAll().Where(Function(r) r.Factuurdatum > exportVanaf AndAlso r.Factuurnummer.HasValue AndAlso factuurStatussen.Contains(r.Status))
+            If reserveringIds IsNot Nothing Then reserveringen = reserveringen.Where(Function(r) reserveringIds.Contains(r.ID))
+            Return (From b In uow.Betaling.FindAll()
+                    Join r In reserveringen On b.BetalingVanReservering Equals r.ID
+                    Where betaalwijzen.Contains(b.Via) And (b.DatumtijdLaatstGewijzigd.Value > laatsteExport Or b.Journaalpost Is Nothing)
+                    Select b).ToList()
+        End Using
     End Function
 End Class
 End Namespace
