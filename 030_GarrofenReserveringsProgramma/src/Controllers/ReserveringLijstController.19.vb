@@ -14,7 +14,7 @@ Namespace Controllers
 
         Public Shared AlleBetalingen As List(Of Betaling)
         Private Shared _LastDate As Date
-        Private Shared _planboardcache As ServiceStack.Caching.MemoryCacheClient
+        Private Shared _planboardcache As New ServiceStack.Caching.MemoryCacheClient
 
         Public Shared Function BedragBetaaldViaBetaalwijze(betaalwijze As Integer, reservering As Integer) As Decimal
             ' Loaded only while AlleBetalingen is Nothing, then reused on every call, so payments
@@ -27,9 +27,9 @@ Namespace Controllers
             Dim lijst As IEnumerable(Of Decimal)
             ' A negative betaalwijze totals payments of every method for the reservation.
             If betaalwijze < 0 Then
-                lijst = AlleBetalingen.Where(Function(x) x.Reservering = reservering).Select(Function(b) b.Bedrag)
+                lijst = AlleBetalingen.Where(Function(x) x.BetalingVanReservering = reservering).Select(Function(b) b.Bedrag)
             Else
-                lijst = AlleBetalingen.Where(Function(x) x.Reservering = reservering AndAlso x.Betaalwijze = betaalwijze).Select(Function(b) b.Bedrag)
+                lijst = AlleBetalingen.Where(Function(x) x.BetalingVanReservering = reservering AndAlso x.Via = betaalwijze).Select(Function(b) b.Bedrag)
             End If
             Dim ret As Decimal
             If lijst.Count > 0 Then ret = lijst.Sum Else ret = 0
@@ -55,8 +55,8 @@ Namespace Controllers
 
         Public Shared Sub RemoveReserveringFromCache(id As Integer)
             For Each key As String In _planboardcache.GetAllKeys()
-                Dim l As List(Of PlanboardViewModel) = CType(_planboardcache.Get(key), List(Of PlanboardViewModel))
-                If l.Any(Function(x As PlanboardViewModel) x.Reservering.ID = id) Then _planboardcache.Remove(key)
+                Dim l As List(Of PlanboardViewModel) = _planboardcache.Get(Of List(Of PlanboardViewModel))(key)
+                If l.Any(Function(x As PlanboardViewModel) x.ID = id) Then _planboardcache.Remove(key)
             Next
         End Sub
 
@@ -66,12 +66,12 @@ Namespace Controllers
             If item Is Nothing AndAlso action = CrudActie.None Then
                 _planboardcache.FlushAll()
             Else
-                If item.RegelSoort = RegelSoort.Reservering Then
+                If item.RegelSoort = RegelSoort.Accommodatie Then
                     For Each key As String In _planboardcache.GetAllKeys()
-                        Dim l As List(Of PlanboardViewModel) = CType(_planboardcache.Get(key), List(Of PlanboardViewModel))
-                        ' Entries with no reservation for the same accommodation are dropped too,
-                        ' so that month's empty slots are rebuilt alongside the changed booking.
-                        If l.Any(Function(x As PlanboardViewModel) x.AccommodatieID = item.AccommodatieID AndAlso (x.Reservering Is Nothing OrElse x.Reservering.ID = item.ReserveringID)) Then _planboardcache.Remove(key)
+                        Dim l As List(Of PlanboardViewModel) = _planboardcache.Get(Of List(Of PlanboardViewModel))(key)
+                        ' A month holding this booking on one of its accommodations is dropped, so it
+                        ' is rebuilt with the change.
+                        If l.Any(Function(x As PlanboardViewModel) item.AccommodatieID.Contains(x.Accommodatie.GetValueOrDefault()) AndAlso x.ID = item.ID) Then _planboardcache.Remove(key)
                     Next
                     ' Cache keys are month-year strings such as "03-" plus the four-digit year, so
                     ' the arrival and departure months are removed even if the scan above missed

@@ -52,7 +52,7 @@ Namespace Controllers
                     ' that first loaded it.
                     Dim cacheKey = refreshDate.ToString("MM-yyyy")
 
-                    Dim keyedData As IEnumerable(Of PlanboardViewModel) = CType(_planboardcache.Get(cacheKey), List(Of PlanboardViewModel))
+                    Dim keyedData As IEnumerable(Of PlanboardViewModel) = _planboardcache.Get(Of List(Of PlanboardViewModel))(cacheKey)
 
                     If keyedData IsNot Nothing Then
                         planboardVms.AddRange(keyedData)
