@@ -305,7 +305,7 @@ namespace Garrofen.Online.Mapping
                     Sequence = kenmerk.Sortering,
                     Priority = kenmerk.Priority ?? 0,
                     UseForFilter = kenmerk.UseForFilter,
-                    IsBoolean = kenmerk.Soort == Data.Models.KenmerkSoort.CheckBox,
+                    IsBoolean = kenmerk.Soort == (int)Data.Models.KenmerkSoort.Boolean,
                     PossibleValues = kenmerk.PossibleValues?.ToList(),
                     Texts = new List<FeatureText>()
                 };
@@ -904,7 +904,7 @@ namespace Garrofen.Online.Mapping
                         Nights = regel.AantalNachten,
                         Action = regel.ToegepasteActie,
                         Actions = actions.Where(a => a.Bedrag > 0).Select(a => a.ActieID).Distinct().ToList(),
-                        ActionAmounts = actions.Where(a => a.Bedrag > 0).Select(a => new Dto.ActionAmount {  Id = a.ActieID, Amount = a.Bedrag }).Distinct().ToList(),
+                        ActionAmounts = actions.Where(a => a.Bedrag > 0).Select(a => new Dto.ActionAmount {  Id = a.ActieID, Amount = a.Bedrag.Value }).Distinct().ToList(),
                         Rateplan = regel.ToegepasteRateplan.HasValue ? regel.ToegepasteRateplan : regel.SubRegels.Where(s => s.ToegepasteRateplan.HasValue).Select(s => s.ToegepasteRateplan).FirstOrDefault(),
                         TypeId = regel.ArrangementID ?? (regel.Accommodatie ?? regel.Extrakosten ?? 0)
                     });
@@ -970,7 +970,7 @@ namespace Garrofen.Online.Mapping
             e.XNights = extrakosten.Xdagen;
             e.CanSpecifyDate = extrakosten.CanSpecifyDate.GetValueOrDefault(false);
             e.UnitName = extrakosten.Eenheid;
-            e.IsPartOfRent = extrakosten.IngebrepenBijHuur != Data.Models.IngebrepenBedragen.NoRent;
+            e.IsPartOfRent = extrakosten.IngebrepenBijHuur != Data.Models.InbegrepenBijHuur.NietInbegrepen;
 
             foreach (var kl in extrakosten.ExtraKostenLand)
             {
@@ -1015,7 +1015,7 @@ namespace Garrofen.Online.Mapping
             }
 
             e.ExtraCostType = ConvertPrijsSoortToType(extrakosten.PrijsSoort);
-            e.AgeGroup = extrakosten.Leeftijdgroepen;
+            e.AgeGroup = (Dto.AgeGroup)extrakosten.Leeftijdgroepen;
             e.Id = extrakosten.ID;
             e.ParkID = extrakosten.ParkID;
 
@@ -1068,34 +1068,34 @@ namespace Garrofen.Online.Mapping
         {
             switch (prijssoort)
             {
-                case Data.Models.PrijsSoort.Aantal: return Dto.ExtraCostType.Manual;
-                case Data.Models.PrijsSoort.AantalPerNacht: return Dto.ExtraCostType.ManualPerNight;
-                case Data.Models.PrijsSoort.PerBoeking: return Dto.ExtraCostType.PerReservation;
+                case Data.Models.PrijsSoort.Handmatig: return Dto.ExtraCostType.Manual;
+                case Data.Models.PrijsSoort.HandmatigPerDag: return Dto.ExtraCostType.ManualPerNight;
+                case Data.Models.PrijsSoort.PerReservering: return Dto.ExtraCostType.PerReservation;
                 case Data.Models.PrijsSoort.PerAccommodatie: return Dto.ExtraCostType.PerAccommodation;
-                case Data.Models.PrijsSoort.PerAccommodatiePerNacht: return Dto.ExtraCostType.PerAccommodationPerNight;
+                case Data.Models.PrijsSoort.PerAccommodatiePerDag: return Dto.ExtraCostType.PerAccommodationPerNight;
                 case Data.Models.PrijsSoort.PerObject: return Dto.ExtraCostType.PerObject;
                 case Data.Models.PrijsSoort.PerPersoon: return Dto.ExtraCostType.PerPerson;
-                case Data.Models.PrijsSoort.PerNacht: return Dto.ExtraCostType.PerNight;
-                case Data.Models.PrijsSoort.PerPersoonPerNacht: return Dto.ExtraCostType.PerPersonPerNight;
-                case Data.Models.PrijsSoort.Percentage: return Dto.ExtraCostType.PercentageOfRent;
+                case Data.Models.PrijsSoort.PerDag: return Dto.ExtraCostType.PerNight;
+                case Data.Models.PrijsSoort.PerPesoonPerDag: return Dto.ExtraCostType.PerPersonPerNight;
+                case Data.Models.PrijsSoort.PercentageVanHuur: return Dto.ExtraCostType.PercentageOfRent;
                 case Data.Models.PrijsSoort.PerVolwassene: return Dto.ExtraCostType.perAdult;
                 case Data.Models.PrijsSoort.PerKind: return Dto.ExtraCostType.PerChild;
                 case Data.Models.PrijsSoort.PerBaby: return Dto.ExtraCostType.PerBaby;
-                case Data.Models.PrijsSoort.PerVolwassenePerNacht: return Dto.ExtraCostType.PerAdultPerNight;
-                case Data.Models.PrijsSoort.PerKindPerNacht: return Dto.ExtraCostType.PerChildPerNight;
-                case Data.Models.PrijsSoort.PerBabyPerNacht: return Dto.ExtraCostType.PerBabyPerNight;
+                case Data.Models.PrijsSoort.PerVolwassenePerDag: return Dto.ExtraCostType.PerAdultPerNight;
+                case Data.Models.PrijsSoort.PerKindPerDag: return Dto.ExtraCostType.PerChildPerNight;
+                case Data.Models.PrijsSoort.PerBabyPerDag: return Dto.ExtraCostType.PerBabyPerNight;
                 case Data.Models.PrijsSoort.PerSenior: return Dto.ExtraCostType.PerSenior;
-                case Data.Models.PrijsSoort.PerSeniorPerNacht: return Dto.ExtraCostType.PerSeniorPerNight;
+                case Data.Models.PrijsSoort.PerSeniorPerDag: return Dto.ExtraCostType.PerSeniorPerNight;
                 case Data.Models.PrijsSoort.PerHuisdier: return Dto.ExtraCostType.PerPet;
-                case Data.Models.PrijsSoort.PerHuisdierPerNacht: return Dto.ExtraCostType.PerPetPerNight;
-                case Data.Models.PrijsSoort.PerPersoon_Per_X_Nachten: return Dto.ExtraCostType.PerPersonPerXNights;
-                case Data.Models.PrijsSoort.PerVolwassene_Per_X_Nachten: return Dto.ExtraCostType.PerAdultPerXNights;
-                case Data.Models.PrijsSoort.PerKind_Per_X_Nachten: return Dto.ExtraCostType.PerChildPerXNights;
-                case Data.Models.PrijsSoort.PerBaby_Per_X_Nachten: return Dto.ExtraCostType.PerBabyPerXNights;
-                case Data.Models.PrijsSoort.PerSenior_Per_X_Nachten: return Dto.ExtraCostType.PerSeniorPerXNights;
-                case Data.Models.PrijsSoort.PerHuisdier_Per_X_Nachten: return Dto.ExtraCostType.PerPetPerXNights;
-                case Data.Models.PrijsSoort.PerAccommodatie_Per_X_Nachten: return Dto.ExtraCostType.PerAccommodationPerXNights;
-                case Data.Models.PrijsSoort.PerX_Nachten: return Dto.ExtraCostType.PerXNights;
+                case Data.Models.PrijsSoort.PerHuisdierPerdag: return Dto.ExtraCostType.PerPetPerNight;
+                case Data.Models.PrijsSoort.PerPesoonPerXDagen: return Dto.ExtraCostType.PerPersonPerXNights;
+                case Data.Models.PrijsSoort.PerVolwassenePerXDagen: return Dto.ExtraCostType.PerAdultPerXNights;
+                case Data.Models.PrijsSoort.PerKindPerXDagen: return Dto.ExtraCostType.PerChildPerXNights;
+                case Data.Models.PrijsSoort.PerBabyPerXDagen: return Dto.ExtraCostType.PerBabyPerXNights;
+                case Data.Models.PrijsSoort.PerSeniorPerXDagen: return Dto.ExtraCostType.PerSeniorPerXNights;
+                case Data.Models.PrijsSoort.PerHuisdierPerXDagen: return Dto.ExtraCostType.PerPetPerXNights;
+                case Data.Models.PrijsSoort.PerAccommodatiePerXDagen: return Dto.ExtraCostType.PerAccommodationPerXNights;
+                case Data.Models.PrijsSoort.PerXDagen: return Dto.ExtraCostType.PerXNights;
                 // Unknown price kinds are treated as manual.
                 default: return Dto.ExtraCostType.Manual;
             }
@@ -1109,7 +1109,7 @@ namespace Garrofen.Online.Mapping
                 case Data.Models.RegelSoort.Accommodatie: return Dto.ReservationLineType.Accommodation;
                 case Data.Models.RegelSoort.AccommodatieBasisPrijs: return Dto.ReservationLineType.Accommodation;
                 case Data.Models.RegelSoort.Object: return Dto.ReservationLineType.Object;
-                case Data.Models.RegelSoort.ExtraItem: return Dto.ReservationLineType.ExtraItem;
+                case Data.Models.RegelSoort.Kosten: return Dto.ReservationLineType.ExtraItem;
                 case Data.Models.RegelSoort.Arrangement: return Dto.ReservationLineType.Arrangement;
                 // Unknown line kinds are shown as text.
                 default: return Dto.ReservationLineType.Text;
@@ -1144,7 +1144,7 @@ namespace Garrofen.Online.Mapping
                     r.PrijsInclusief = null;
                 }
 
-                if (r.RegelSoort == Data.Models.RegelSoort.ExtraItem)
+                if (r.RegelSoort == Data.Models.RegelSoort.Kosten)
                 {
                     if (!r.Extrakosten.HasValue)
                     {

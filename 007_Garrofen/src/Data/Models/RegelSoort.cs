@@ -41,6 +41,11 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		Toeristenbelasting,
 		/// <summary>
+		/// Base-price line of an accommodation: 002 ConvertExtensions lists it beside Accommodatie
+		/// in one switch (so it is its own number) and hands it out as an accommodation line.
+		/// </summary>
+		AccommodatieBasisPrijs,
+		/// <summary>
 		/// Other names for the values above, as 016, 020, 030 and 032 write them.
 		/// </summary>
 		Huur = Accommodatie,

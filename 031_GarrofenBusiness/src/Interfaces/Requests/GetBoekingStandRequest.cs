@@ -10,11 +10,11 @@ namespace Garrofen.Business.Interfaces.Requests
     {
         public GetBoekingStandRequest()
         {
-            // The list starts with Particulier and Zakelijk, so both customer types are counted
+            // The list starts with Klant and Eigenaar, so both stored customer types are counted
             // unless a caller changes it.
             this.KlantType = new List<KlantType>();
-            this.KlantType.Add(Garrofen.Data.Models.KlantType.Particulier);
-            this.KlantType.Add(Garrofen.Data.Models.KlantType.Zakelijk);
+            this.KlantType.Add(Garrofen.Data.Models.KlantType.Klant);
+            this.KlantType.Add(Garrofen.Data.Models.KlantType.Eigenaar);
         }
 
         public int Year { get; set; }
