@@ -153,7 +153,7 @@ Public Class AccommodatiePlaceholder
     ''' </summary>
     Public Function GetSchoonMaakStatus(acco As Accommodatie) As SchoonmaakStatus
         If acco Is Nothing Then
-            Return SchoonmaakStatus.Undefined
+            Return SchoonmaakStatus.None
         Else
             ' Only units with the NotAvailableForSronline state take their cleaning status from
             ' the header colour. OnRequest maps to Available, and every other state maps to
@@ -163,19 +163,19 @@ Public Class AccommodatiePlaceholder
                 ' The same RGB stored with another alpha falls through to Undefined, and so does a
                 ' ColorHeader of Nothing, because the comparison then yields Nothing.
                 If acco.ColorHeader = Drawing.Color.IndianRed.ToArgb Then
-                    Return SchoonmaakStatus.NotAvailable
+                    Return SchoonmaakStatus.Rood
                 ElseIf acco.ColorHeader = Drawing.Color.SandyBrown.ToArgb Then
-                    Return SchoonmaakStatus.OnRequest
+                    Return SchoonmaakStatus.Oranje
                 ElseIf acco.ColorHeader = Drawing.Color.MediumSeaGreen.ToArgb Then
-                    Return SchoonmaakStatus.Available
+                    Return SchoonmaakStatus.Groen
                 Else
-                    Return SchoonmaakStatus.Undefined
+                    Return SchoonmaakStatus.None
 
                 End If
             ElseIf acco.AccommodationAvailability = Garrofen.Data.Models.AccommodationAvailability.OnRequest Then
-                Return SchoonmaakStatus.Available
+                Return SchoonmaakStatus.Groen
             Else
-                Return SchoonmaakStatus.NotAvailable
+                Return SchoonmaakStatus.Rood
             End If
         End If
     End Function

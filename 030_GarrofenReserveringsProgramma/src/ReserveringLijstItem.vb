@@ -798,7 +798,7 @@ Public Class ReserveringLijstItem
 		Dim result As New List(Of ReserveringLijstItem)
 		Dim rLijstItem As New ReserveringLijstItem
 		For Each regel In reservering.ReserveringRegel
-            If regel.RegelSoort = Garrofen.Data.Models.RegelSoort.NotitieRegel Then
+            If regel.RegelSoort = Garrofen.Data.Models.RegelSoort.Tekst Then
                 Continue For
             End If
             ' Each line needs its own instance, because every item goes into the result.
@@ -883,7 +883,7 @@ Public Class ReserveringLijstItem
                 rLijstItem.Mailen = klant.Mailen
                 rLijstItem.KlantID = reservering.KlantID
                 ' A customer without a type counts as Particulier.
-                rLijstItem.KlantType = If(klant.KlantType, Garrofen.Data.Models.KlantType.Particulier)
+                rLijstItem.KlantType = If(klant.KlantType, Garrofen.Data.Models.KlantType.Klant)
                 ' The holiday lookup has its own handler, so a failure there does not throw away
                 ' the customer fields already copied.
                 Try
@@ -980,7 +980,7 @@ Public Class ReserveringLijstItem
                     rLijstItem.Vertrekdatum = regel.KostenTotEnMet.Value 'als dat aanwezig is
                 End If
 
-            ElseIf regel.RegelSoort = Garrofen.Data.Models.RegelSoort.Objecten AndAlso regel.Accommodatie.HasValue Then
+            ElseIf regel.RegelSoort = Garrofen.Data.Models.RegelSoort.Object AndAlso regel.Accommodatie.HasValue Then
                 'Datzelfde idem voor objecten als een accommodatie gekoppeld in zit de reserveringregel
                 Dim obj = _
                         controllers.AccommodatieLijstController.InstanceGet.GetObjectById(regel.Accommodatie.Value)
@@ -995,7 +995,7 @@ Public Class ReserveringLijstItem
                 ' non-note line that has an accommodation set, of any kind and hidden or not.
                 ' Example: one visible accommodation line and two object lines give 3 here, while
                 ' the accommodation item divides by 1.
-                Dim aantalaccommodaties = reservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso Not r.RegelSoort = Garrofen.Data.Models.RegelSoort.NotitieRegel).Count
+                Dim aantalaccommodaties = reservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso Not r.RegelSoort = Garrofen.Data.Models.RegelSoort.Tekst).Count
                 If aantalaccommodaties = 0 Then
                     'foutvangst
                     aantalaccommodaties = 1
@@ -1016,7 +1016,7 @@ Public Class ReserveringLijstItem
                 rLijstItem.KostenInclusief = regel.PrijsInclusief
                 rLijstItem.KostenExclusief = regel.PrijsExclusief
                 'foutvangst
-                If reservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso Not r.RegelSoort = Garrofen.Data.Models.RegelSoort.NotitieRegel).Count = 0 Then
+                If reservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso Not r.RegelSoort = Garrofen.Data.Models.RegelSoort.Tekst).Count = 0 Then
                     ' The divisor counts all lines of the booking, note lines included. Example:
                     ' two cost lines and one note line with a total of 600 give 200 per cost item.
                     ' Inside the loop the booking has at least one line, so this count is never

@@ -53,7 +53,7 @@ Namespace Controllers
                     For Each cost In touroperator.Costs
                         ' Extra-cost rows of the new operator are removed from the booking.
                         ' Cost-covering and booking-fee costs are added instead.
-                        If cost.TourOperatorCostType = TourOperatorCostType.Extra_Kosten Then
+                        If cost.TourOperatorCostType = TourOperatorCostType.RemoveFromReservation Then
                             For i As Integer = varReservering.ReserveringRegel.Count - 1 To 0 Step -1
                                 If varReservering.ReserveringRegel(i).Extrakosten = cost.CostID Then
                                     RemoveReserveringRegel(i)
@@ -62,11 +62,11 @@ Namespace Controllers
                                     i = varReservering.ReserveringRegel.Count - 1
                                 End If
                             Next
-                        ElseIf cost.TourOperatorCostType = TourOperatorCostType.Kosten_Dekkend_Product Then
+                        ElseIf cost.TourOperatorCostType = TourOperatorCostType.AddOnTopOfRent Then
                             ' Adds the cost only if it is available for this booking and no row
                             ' for it exists yet, so repeated calls add no duplicates.
                             If extra_kosten_list.Any(Function(k) k.ID = cost.CostID) AndAlso Not varReservering.ReserveringRegel.Any(Function(rr) rr.Extrakosten = cost.CostID) Then
-                                Dim regel_index = AddReserveringRegel(RegelSoort.ExtraKostenRegel)
+                                Dim regel_index = AddReserveringRegel(RegelSoort.Kosten)
                                 ' Suppresses per-row accommodation and total recalculation while
                                 ' the cost code is applied. Both flags are cleared in Finally,
                                 ' even on failure.
@@ -89,8 +89,8 @@ Namespace Controllers
                                     _disableAccommodationCalculation = False
                                 End Try
                             End If
-                        ElseIf cost.TourOperatorCostType = TourOperatorCostType.Boekingskosten AndAlso extra_kosten_list.Any(Function(k) k.ID = cost.CostID) AndAlso Not varReservering.ReserveringRegel.Any(Function(rr) rr.Extrakosten = cost.CostID) Then
-                            Dim regel_index = AddReserveringRegel(RegelSoort.ExtraKostenRegel)
+                        ElseIf cost.TourOperatorCostType = TourOperatorCostType.AddAndSubstractFromRent AndAlso extra_kosten_list.Any(Function(k) k.ID = cost.CostID) AndAlso Not varReservering.ReserveringRegel.Any(Function(rr) rr.Extrakosten = cost.CostID) Then
+                            Dim regel_index = AddReserveringRegel(RegelSoort.Kosten)
                             WijzigCode(regel_index, cost.CostID)
                             Dim regel = varReservering.ReserveringRegel(regel_index)
                             If regel.Aantal > 0 Then
@@ -106,7 +106,7 @@ Namespace Controllers
                         End If
                     Next
                     'Het kosten dekkende product prijs wordt verdeeld over de accommodaties 
-                    Dim RegelsAccommodaties = From r In varReservering.ReserveringRegel Where r.RegelSoort = RegelSoort.ArrangementAccommodatie AndAlso Not r.HideOnPrint
+                    Dim RegelsAccommodaties = From r In varReservering.ReserveringRegel Where r.RegelSoort = RegelSoort.Accommodatie AndAlso Not r.HideOnPrint
                     Dim count = RegelsAccommodaties.Count
                     For i As Integer = count - 1 To 0 Step -1
                         Dim regel = RegelsAccommodaties(i)
@@ -166,7 +166,7 @@ Namespace Controllers
 
                 If Regel.Accommodatie = sourceAccommodationId Then
                     Regel.Accommodatie = targetAccommodationId
-                    If Regel.RegelSoort = RegelSoort.ArrangementAccommodatie OrElse Regel.RegelSoort = RegelSoort.GewensteAccommodatie Then
+                    If Regel.RegelSoort = RegelSoort.Accommodatie OrElse Regel.RegelSoort = RegelSoort.Accommodatie Then
                         Regel.Omschrijving = OmschrijvingVerplaatsNaar
                     End If
                 End If
@@ -190,7 +190,7 @@ Namespace Controllers
                     Dim regel = New ReserveringRegel() With {
                                                 .Accommodatie = accom,
                                                 .Autoregel = True,
-                                                .RegelSoort = RegelSoort.ArrangementAccommodatie,
+                                                .RegelSoort = RegelSoort.Accommodatie,
                                                 .HideOnPrint = True,
                                                .Percentage = 1,
                                                .Regelnummer = -1,
@@ -209,7 +209,7 @@ Namespace Controllers
 
                 If Regel.Accommodatie = targetAccommodationId Then
                     Regel.Accommodatie = sourceAccommodationId
-                    If Regel.RegelSoort = RegelSoort.ArrangementAccommodatie OrElse Regel.RegelSoort = RegelSoort.GewensteAccommodatie Then
+                    If Regel.RegelSoort = RegelSoort.Accommodatie OrElse Regel.RegelSoort = RegelSoort.Accommodatie Then
                         Regel.Omschrijving = OmschrijvingVerplaatsVan
                     End If
                 End If
@@ -229,7 +229,7 @@ Namespace Controllers
                     Dim regel = New ReserveringRegel() With {
                                                  .Accommodatie = accom,
                                                  .Autoregel = True,
-                                                 .RegelSoort = RegelSoort.ArrangementAccommodatie,
+                                                 .RegelSoort = RegelSoort.Accommodatie,
                                                  .HideOnPrint = True,
                                                 .Regelnummer = -1,
                                                 .Percentage = 1,
@@ -314,7 +314,7 @@ Namespace Controllers
             For Each regel In Reservering.ReserveringRegel
                 ' The base is made of accommodation rows plus extra-cost rows whose cost is
                 ' flagged for operator calculation.
-                If (regel.Accommodatie.HasValue AndAlso regel.RegelSoort = RegelSoort.ArrangementAccommodatie) OrElse (regel.Extrakosten.HasValue AndAlso GetCostById(regel.Extrakosten.Value).KostenTouroperatorBerekenen) Then
+                If (regel.Accommodatie.HasValue AndAlso regel.RegelSoort = RegelSoort.Accommodatie) OrElse (regel.Extrakosten.HasValue AndAlso GetCostById(regel.Extrakosten.Value).KostenTouroperatorBerekenen) Then
                     If ProvisieBerekenHuur Then
                         BasisVoorBerekenProvisie += regel.PrijsExclusief
                     Else

@@ -334,7 +334,7 @@ Partial Public Class ReserveringBeheerController
         If Me._allCosts.Value.ContainsKey(id) Then
             Dim cost = Me._allCosts.Value(id)
             If _isOwner AndAlso cost.IsOptionalForOwner Then
-                cost.IngebrepenBijHuur = InbegrepenBijHuur.Nee
+                cost.IngebrepenBijHuur = InbegrepenBijHuur.NietInbegrepen
             End If
             Return cost
         End If

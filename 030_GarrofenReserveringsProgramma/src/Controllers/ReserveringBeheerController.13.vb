@@ -167,7 +167,7 @@ Partial Public Class ReserveringBeheerController
                 End If
             Next
         End If
-        If extraKosten.PrijsSoort = PrijsSoort.Percentage Then
+        If extraKosten.PrijsSoort = PrijsSoort.PercentageVanHuur Then
             For Each regel In varReservering.ReserveringRegel
                 ' If the current row belongs to an arrangement, only lines with the same parent
                 ' count toward the total. With no row given (index below 0), or a row outside an
@@ -226,7 +226,7 @@ Partial Public Class ReserveringBeheerController
 
     Private Function GetTotaalAantalObjecten() As Integer
         ' Lines hidden on print are not counted.
-        Return varReservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso r.RegelSoort = RegelSoort.AccommodatieObject AndAlso Not r.HideOnPrint).Count()
+        Return varReservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso r.RegelSoort = RegelSoort.Object AndAlso Not r.HideOnPrint).Count()
     End Function
 
     Private Function GetTotaalAantalAccommodaties(ByVal extraKosten As ExtraKosten, ByVal regelindex As Integer) As Integer
@@ -271,21 +271,21 @@ Partial Public Class ReserveringBeheerController
         totaal = volwassenen + kinderen + babys + overigen + senioren
         ' Age groups narrow only the total used by the per-person types. The per-group types use
         ' their own counts.
-        If extrakosten.Leeftijdgroepen <> LeeftijdGroep.Geen Then
+        If extrakosten.Leeftijdgroepen <> LeeftijdGroep.Alle Then
             totaal = 0
-            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Kinderen) = LeeftijdGroep.Kinderen Then
+            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Kind) = LeeftijdGroep.Kind Then
                 totaal += kinderen
             End If
-            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Babys) = LeeftijdGroep.Babys Then
+            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Baby) = LeeftijdGroep.Baby Then
                 totaal += babys
             End If
-            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Overigen) = LeeftijdGroep.Overigen Then
+            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Jongere) = LeeftijdGroep.Jongere Then
                 totaal += overigen
             End If
-            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Volwassenen) = LeeftijdGroep.Volwassenen Then
+            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Volwassene) = LeeftijdGroep.Volwassene Then
                 totaal += volwassenen
             End If
-            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Senioren) = LeeftijdGroep.Senioren Then
+            If (extrakosten.Leeftijdgroepen And LeeftijdGroep.Senior) = LeeftijdGroep.Senior Then
                 totaal += senioren
             End If
         End If
@@ -312,21 +312,21 @@ Partial Public Class ReserveringBeheerController
                 If totaal + correctie > 0 Then
                     aantal = vastAantal.GetValueOrDefault(totaal) + correctie
                 End If
-            Case PrijsSoort.PerSeniorPerNacht
+            Case PrijsSoort.PerSeniorPerDag
                 If senioren + correctie > 0 Then
                     aantal = vastAantal.GetValueOrDefault(senioren) + correctie
                 End If
             Case PrijsSoort.PerSenior
                 aantal = senioren + correctie
-            Case PrijsSoort.PerKindPerNacht
+            Case PrijsSoort.PerKindPerDag
                 If kinderen + correctie > 0 Then
                     aantal = vastAantal.GetValueOrDefault(kinderen) + correctie
                 End If
-            Case PrijsSoort.PerBabyPerNacht
+            Case PrijsSoort.PerBabyPerDag
                 If babys + correctie > 0 Then
                     aantal = vastAantal.GetValueOrDefault(babys) + correctie
                 End If
-            Case PrijsSoort.PerVolwassenePerNacht
+            Case PrijsSoort.PerVolwassenePerDag
                 If volwassenen + correctie > 0 Then
                     aantal = vastAantal.GetValueOrDefault(volwassenen) + correctie
                 End If
@@ -336,7 +336,7 @@ Partial Public Class ReserveringBeheerController
                 aantal = babys + correctie
             Case PrijsSoort.PerVolwassene
                 aantal = volwassenen + correctie
-            Case PrijsSoort.PerPersoonPerNacht
+            Case PrijsSoort.PerPesoonPerDag
                 If totaal + correctie > 0 Then
                     aantal = vastAantal.GetValueOrDefault(totaal) + correctie
                 End If

@@ -88,7 +88,7 @@ Partial Public Class ReserveringBeheerController
               Continue For
             End If
           ' These two types count every traveller. All other types add no nights.
-          Case PrijsSoort.PerPersoonNacht, PrijsSoort.PerPersoonNachtKind
+          Case PrijsSoort.PerPesoonPerDag, PrijsSoort.PerPersoonNachtKind
           Case Else
             Continue For
         End Select
@@ -186,10 +186,10 @@ Partial Public Class ReserveringBeheerController
         Case PrijsSoort.PerAccommodatie
           WijzigAantalInternal(regelIndex, GetTotaalAantalAccommodaties(kosten, regelIndex) + correctie)
           WijzigTermijnInternal(regelIndex, Nothing)
-        Case PrijsSoort.PerNacht
+        Case PrijsSoort.PerDag
           WijzigAantalInternal(regelIndex, 1 + correctie)
           WijzigTermijnInternal(regelIndex, termijn)
-        Case PrijsSoort.PerNachtAccommodatie
+        Case PrijsSoort.PerAccommodatiePerDag
           WijzigAantalInternal(regelIndex, GetTotaalAantalAccommodaties(kosten, regelIndex) + correctie)
           WijzigTermijnInternal(regelIndex, termijn)
         Case PrijsSoort.PerPersoon
@@ -198,7 +198,7 @@ Partial Public Class ReserveringBeheerController
         Case PrijsSoort.PerEenheid, PrijsSoort.PerKind
           WijzigAantalInternal(regelIndex, 1 + correctie)
           WijzigTermijnInternal(regelIndex, Nothing)
-        Case PrijsSoort.PerPersoonNacht
+        Case PrijsSoort.PerPesoonPerDag
           WijzigAantalInternal(regelIndex, GetAantalForPerPersoon(regelIndex, soort, kosten))
           WijzigTermijnInternal(regelIndex, GetTermijnForPerPersoon(regelIndex, soort, termijn, kosten))
         Case PrijsSoort.PerPersoonKind
@@ -228,14 +228,14 @@ Partial Public Class ReserveringBeheerController
         Case PrijsSoort.PerHuisdier
           WijzigAantalInternal(regelIndex, varReservering.Huisdier.GetValueOrDefault() + correctie)
           WijzigTermijnInternal(regelIndex, Nothing)
-        Case PrijsSoort.PerHuisdierNacht
+        Case PrijsSoort.PerHuisdierPerdag
           WijzigAantalInternal(regelIndex, varReservering.Huisdier.GetValueOrDefault() + correctie)
           WijzigTermijnInternal(regelIndex, termijn)
         Case PrijsSoort.PerNachtVakantiePark
           WijzigAantalInternal(regelIndex, 1 + correctie)
           ' These types charge per period of Xdagen nights instead of per night.
           WijzigTermijnInternal(regelIndex, xdagenvalue)
-        Case PrijsSoort.PerAccommodatieNacht
+        Case PrijsSoort.PerAccommodatiePerDag
           WijzigAantalInternal(regelIndex, GetTotaalAantalAccommodaties(kosten, regelIndex) + correctie)
           WijzigTermijnInternal(regelIndex, xdagenvalue)
         Case PrijsSoort.PerPersoonNachtKind

@@ -524,15 +524,15 @@ Namespace Controllers
             ' to Bevestig only when there is no BronReserveringID; otherwise the status stays, and
             ' Notify still fires. Default, Factuur and Contracten are left unchanged.
             Select Case varReservering.Status
-                Case ReserveringStatus.Bevestig
-                    varReservering.Status = ReserveringStatus.Default
+                Case ReserveringStatus.Bevestiging
+                    varReservering.Status = ReserveringStatus.Reservering
                     varReservering.Bevestigingdatum = Nothing
                 Case ReserveringStatus.Annulering
                     If Not varReservering.BronReserveringID.HasValue Then
-                        varReservering.Status = ReserveringStatus.Bevestig
+                        varReservering.Status = ReserveringStatus.Bevestiging
                         varReservering.Annuleringdatum = Nothing
                     End If
-                Case ReserveringStatus.Default, ReserveringStatus.Factuur, ReserveringStatus.Contracten
+                Case ReserveringStatus.Reservering, ReserveringStatus.Factuur, ReserveringStatus.Contracten
                 Case Else
                     ' Any other status throws before Notify is reached.
                     Throw New NotImplementedException(My.Resources.ControllerStrings.GeenImplementatieVoorHetVerwijderenVanDeze)

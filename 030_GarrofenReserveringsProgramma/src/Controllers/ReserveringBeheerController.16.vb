@@ -241,7 +241,7 @@ Namespace Controllers
 
                 If berekenArrangement Then BerekenArrangementPrijs(varReservering)
 
-                If cost IsNot Nothing AndAlso cost.IngebrepenBijHuur <> InbegrepenBijHuur.Nee Then KostenInHuurSamenvoegen()
+                If cost IsNot Nothing AndAlso cost.IngebrepenBijHuur <> InbegrepenBijHuur.NietInbegrepen Then KostenInHuurSamenvoegen()
 
                 If regel.Parent IsNot Nothing Then KostenInHuurBerekenen()
                 ' Totals come last so they include the arrangement and rent-cost updates made

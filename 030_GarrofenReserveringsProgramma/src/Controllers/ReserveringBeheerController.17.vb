@@ -115,7 +115,7 @@ Namespace Controllers
                    varReservering.ReserveringRegel.Any(Function(r)
                                                            If r.Extrakosten.HasValue Then
                                                                Dim extraKost = Me.GetCostById(r.Extrakosten.Value)
-                                                               If extraKost.IngebrepenBijHuur <> InbegrepenBijHuur.Niet_in_huur_inbegrepen Then
+                                                               If extraKost.IngebrepenBijHuur <> InbegrepenBijHuur.NietInbegrepen Then
                                                                    Return True
                                                                End If
                                                            End If
@@ -131,10 +131,10 @@ Namespace Controllers
                     If regel.Lock Then Continue For
                     If regel.Extrakosten.HasValue Then
                         Dim extraKost = Me.GetCostById(regel.Extrakosten.Value)
-                        If extraKost.IngebrepenBijHuur <> InbegrepenBijHuur.Niet_in_huur_inbegrepen Then
+                        If extraKost.IngebrepenBijHuur <> InbegrepenBijHuur.NietInbegrepen Then
                             ' Only one-off and per-item costs are recalculated here; other price
                             ' kinds keep their current values.
-                            If extraKost.PrijsSoort = PrijsSoort.Eenmalig OrElse extraKost.PrijsSoort = PrijsSoort.Per_Stuk Then
+                            If extraKost.PrijsSoort = PrijsSoort.PerReservering OrElse extraKost.PrijsSoort = PrijsSoort.Per_Stuk Then
                                 ' The quantity is forced to 1 unless quantity determination is
                                 ' switched off.
                                 If Not Me.DisableBerekenKostenInHuurAantalBepaling Then

@@ -49,7 +49,7 @@ Namespace Controllers
 
 
                             ' Only costs included in the rent are grouped.
-                            If ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefTotaal OrElse ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefPerStuk Then
+                            If ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen OrElse ek.IngebrepenBijHuur = InbegrepenBijHuur.OptellenBijHuur Then
 
                                 ' Locked lines keep their price but are still grouped below.
                                 If Reservering.ReserveringRegel(i).Lock = False Then
@@ -76,7 +76,7 @@ Namespace Controllers
 
                                         Dim rr = varReservering.ReserveringRegel(ii)
 
-                                        If rr.Accommodatie.HasValue AndAlso Not rr.RegelSoort = RegelSoort.AccommodatieKosten Then
+                                        If rr.Accommodatie.HasValue AndAlso Not rr.RegelSoort = RegelSoort.Kosten Then
 
                                             ' Rows are skipped only when they are both locked and
                                             ' hidden on print.
@@ -98,12 +98,12 @@ Namespace Controllers
 
                                                     If ek.AccommodatieKosten.Any(Function(ak) ak.Accommodatie = rr.Accommodatie) Then
                                                         'Voeg CombiRegel toe
-                                                        Dim indexCombiRegel = Me.varReservering.ReserveringRegel.IndexOf(Me.varReservering.ReserveringRegel.FirstOrDefault(Function(sr) sr.RegelSoort = RegelSoort.AccommodatieKosten AndAlso sr.Accommodatie = rr.Accommodatie))
+                                                        Dim indexCombiRegel = Me.varReservering.ReserveringRegel.IndexOf(Me.varReservering.ReserveringRegel.FirstOrDefault(Function(sr) sr.RegelSoort = RegelSoort.Kosten AndAlso sr.Accommodatie = rr.Accommodatie))
 
                                                         If indexCombiRegel < 0 Then
                                                             ' The new combined row takes this accommodation and
                                                             ' the rent row becomes its first sub row.
-                                                            indexCombiRegel = AddReserveringRegel(RegelSoort.AccommodatieKosten)
+                                                            indexCombiRegel = AddReserveringRegel(RegelSoort.Kosten)
                                                             rr.Parent = Reservering.ReserveringRegel(indexCombiRegel)
                                                             Reservering.ReserveringRegel(indexCombiRegel).Accommodatie = rr.Accommodatie
                                                             Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Add(rr)
@@ -138,12 +138,12 @@ Namespace Controllers
                                                             ' For InclusiefTotaal the cost is taken out of the
                                                             ' rent, e.g. rent 500 with a cost line of 40 leaves
                                                             ' 460; for InclusiefPerStuk the rent stays as it is.
-                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefTotaal, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(count).PrijsInclusief, rr.PrijsInclusief)
+                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(count).PrijsInclusief, rr.PrijsInclusief)
                                                         Else
-                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefTotaal, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(count).PrijsExclusief, rr.PrijsExclusief)
+                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(count).PrijsExclusief, rr.PrijsExclusief)
                                                         End If
-                                                        rr.PrijsInclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefTotaal, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(count).PrijsInclusief, rr.PrijsInclusief)
-                                                        rr.PrijsExclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefTotaal, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(count).PrijsExclusief, rr.PrijsExclusief)
+                                                        rr.PrijsInclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(count).PrijsInclusief, rr.PrijsInclusief)
+                                                        rr.PrijsExclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(count).PrijsExclusief, rr.PrijsExclusief)
                                                     End If
                                                     ' Rows without a parent are done here; the branch
                                                     ' below is only for grouped rows.
@@ -153,7 +153,7 @@ Namespace Controllers
                                                 ' Rows with no parent always leave at the Continue
                                                 ' For above, so this branch only sees cost rows
                                                 ' grouped under an AccommodatieKosten row.
-                                                If rr.RegelSoort = RegelSoort.Kosten AndAlso If(rr.Parent Is Nothing, False, rr.Parent.RegelSoort <> RegelSoort.AccommodatieKosten) = False Then
+                                                If rr.RegelSoort = RegelSoort.Kosten AndAlso If(rr.Parent Is Nothing, False, rr.Parent.RegelSoort <> RegelSoort.Kosten) = False Then
 
                                                     ' If this row or its combined parent already holds a
                                                     ' line for this cost, that counts as one of the
@@ -163,7 +163,7 @@ Namespace Controllers
                                                         Continue For
                                                     End If
 
-                                                    If rr.Parent IsNot Nothing AndAlso rr.Parent.RegelSoort = RegelSoort.AccommodatieKosten Then
+                                                    If rr.Parent IsNot Nothing AndAlso rr.Parent.RegelSoort = RegelSoort.Kosten Then
                                                         If rr.Parent.SubRegels.Any(Function(sr) sr.Extrakosten = ek.ExtraKostenID) Then
                                                             count2 -= 1
                                                             Continue For
@@ -188,9 +188,9 @@ Namespace Controllers
                                                         End If
 
                                                         'Voeg CombiRegel toe
-                                                        Dim indexCombiRegel = Me.varReservering.ReserveringRegel.IndexOf(Me.varReservering.ReserveringRegel.FirstOrDefault(Function(sr) sr.RegelSoort = RegelSoort.AccommodatieKosten AndAlso sr.Accommodatie = rr.Accommodatie))
+                                                        Dim indexCombiRegel = Me.varReservering.ReserveringRegel.IndexOf(Me.varReservering.ReserveringRegel.FirstOrDefault(Function(sr) sr.RegelSoort = RegelSoort.Kosten AndAlso sr.Accommodatie = rr.Accommodatie))
                                                         If indexCombiRegel < 0 Then
-                                                            indexCombiRegel = AddReserveringRegel(RegelSoort.AccommodatieKosten)
+                                                            indexCombiRegel = AddReserveringRegel(RegelSoort.Kosten)
 
                                                             rr.Parent = Reservering.ReserveringRegel(indexCombiRegel)
                                                             Reservering.ReserveringRegel(indexCombiRegel).Accommodatie = rr.Accommodatie
@@ -210,13 +210,13 @@ Namespace Controllers
                                                             ' Here the deduction is the sum of all lines of this
                                                             ' cost under the combined row, not only the line at
                                                             ' count.
-                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefTotaal, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsInclusief), rr.PrijsInclusief)
+                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsInclusief), rr.PrijsInclusief)
                                                         Else
-                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefTotaal, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsExclusief), rr.PrijsExclusief)
+                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsExclusief), rr.PrijsExclusief)
                                                         End If
 
-                                                        rr.PrijsInclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefTotaal, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsInclusief), rr.PrijsInclusief)
-                                                        rr.PrijsExclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.InclusiefTotaal, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsExclusief), rr.PrijsExclusief)
+                                                        rr.PrijsInclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsInclusief), rr.PrijsInclusief)
+                                                        rr.PrijsExclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsExclusief), rr.PrijsExclusief)
 
                                                         Me.Reservering.ReserveringRegel(indexCombiRegel).Regelnummer = rr.Regelnummer
 
@@ -307,7 +307,7 @@ Namespace Controllers
             For Each rr In reservering.ReserveringRegel
 
                 ' Remark and combined rows add nothing to the totals or the VAT split.
-                If rr.RegelSoort <> RegelSoort.remark AndAlso rr.RegelSoort <> RegelSoort.AccommodatieKosten Then
+                If rr.RegelSoort <> RegelSoort.Tekst AndAlso rr.RegelSoort <> RegelSoort.Kosten Then
 
                     reservering.TotaalInclusiefBtw += rr.PrijsInclusief
                     reservering.TotaalExclusiefBtw += rr.PrijsExclusief

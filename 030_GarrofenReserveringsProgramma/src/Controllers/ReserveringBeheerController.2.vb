@@ -175,7 +175,7 @@ Namespace Controllers
         Public Function AutoAssignTravelers() As List(Of AccommodationWithTravelers) Implements IReserveringBeheerController.AutoAssignTravelers
             Dim billNumberOfPersons = Reservering.AantalPersonen
 
-            Dim regels = Reservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso r.RegelSoort = RegelSoort.Accommodaties AndAlso Not r.HideOnPrint)
+            Dim regels = Reservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso r.RegelSoort = RegelSoort.Accommodatie AndAlso Not r.HideOnPrint)
 
             Dim accommodaties As New List(Of AccommodatieMetAankomstVertrek)
             Dim percentage As Integer = 0

@@ -72,7 +72,7 @@ Partial Public Class ReserveringBeheerController
 
 
                 End If
-                regel.PrijsStatus = Data.Models.Status.Ok
+                regel.PrijsStatus = Data.Models.Status.Normaal
                 If accommodatie.BtwTarief Is Nothing Then
                     WijzigBtwInternal(regelNr, GetInstellingen.BtwPercentageAccommodaties)
                 Else

@@ -32,7 +32,7 @@ Partial Public Class ReserveringBeheerController
                 regel = varReservering.ReserveringRegel(index)
                 If regel.RegelSoort <> RegelSoort.Accommodatie Then Continue For
                 If Not regel.Accommodatie.HasValue Then Continue For
-                accommodation = GetAccommodationById(regel.Accommodatie.Value, regel.RegelSoort = RegelSoort.InformatieveAccommodatie)
+                accommodation = GetAccommodationById(regel.Accommodatie.Value, regel.RegelSoort = RegelSoort.Accommodatie)
                 If accommodation Is Nothing Then Continue For
                 CalcuateAndApplyCommission(regel.Accommodatie.Value)
 

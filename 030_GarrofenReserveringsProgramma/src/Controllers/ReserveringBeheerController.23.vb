@@ -159,9 +159,9 @@ inViaGetBoekingsTabel:
             prijsResultaat.Prijs = PriceCalculator.BepaalAccommodatiePrijs(sendBoekingsTabel, aankomstdatum, vertrekdatum, adults, children, seniors, babies, extraBeds, actionsShared, sendActions, sendRateplans, sendChosenRateplan, _settingsOnline.Value.OnlyUseMinstayForArrivalDay, _settings.Value.RoundPricesTo)
         End If
 
-        ' A zero price counts as unknown, so a free stay never gets Status.Ok.
+        ' A zero price counts as unknown, so a free stay never gets Status.Normaal.
         If prijsResultaat.Prijs.Price <> 0 Then
-            prijsResultaat.Status = Status.Ok
+            prijsResultaat.Status = Status.Normaal
         Else
             prijsResultaat.Status = Status.UnknownPrice
         End If

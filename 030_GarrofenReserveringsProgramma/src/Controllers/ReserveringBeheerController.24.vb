@@ -73,7 +73,7 @@ Partial Public Class ReserveringBeheerController
     Public Sub MaakFactuur(datum As Date) Implements IReserveringBeheerController.MaakFactuur
         ' Cancelled and credit reservations cannot be invoiced.
         If varReservering.Status = ReserveringStatus.Geannuleerd OrElse
-           varReservering.Status = ReserveringStatus.CreditFactuur OrElse
+           varReservering.Status = ReserveringStatus.Creditering OrElse
            varReservering.Status = ReserveringStatus.Credit OrElse
            varReservering.Status = ReserveringStatus.GeboekteCredit Then
             Throw New AnnuleringException(My.Resources.ControllerStrings.UKuntEenAnnuleringNietFactureren)
@@ -124,7 +124,7 @@ Partial Public Class ReserveringBeheerController
     Public Sub BtwTarievenCorrigeren() Implements IReserveringBeheerController.BtwTarievenCorrigeren
         If Not ControleerBtw() Then
             ' A missing invoice date becomes Date.MinValue. This happens when the setting is
-            ' BepaalFactuurDatum.Factuurdatum and no date is stored yet, so rates are then looked
+            ' BepaalFactuurdatum.FactuurdatumOvernemenVanFactuur and no date is stored yet, so rates are then looked
             ' up for Date.MinValue.
             Dim btwDatum = GetFactuurDatum(varReservering).GetValueOrDefault(Date.MinValue)
             Dim btwTarievenDict = _vatController.ValidPercentages(btwDatum)
@@ -179,7 +179,7 @@ Partial Public Class ReserveringBeheerController
                 ' NeedsSave1 is put back to its earlier value, so adding the placeholder line
                 ' alone does not change the save flag.
                 Dim needsSave = NeedsSave1
-                AddReserveringRegel(RegelSoort.Regel)
+                AddReserveringRegel(RegelSoort.Tekst)
                 NeedsSave1 = needsSave
             Finally
                 DisableBerekenRegel = False
@@ -195,11 +195,11 @@ Partial Public Class ReserveringBeheerController
         If reservering.Factuurdatum IsNot Nothing Then Return reservering.Factuurdatum
         Dim uitvoerenOp As BepaalFactuurDatum = GetInstellingen.BepaalFactuurDatum
         Select Case uitvoerenOp
-            Case BepaalFactuurDatum.AankomstDatum
+            Case BepaalFactuurdatum.AankomstdatumIsFactuurdatum
                 Return reservering.Aankomstdatum
-            Case BepaalFactuurDatum.VertrekDatum
+            Case BepaalFactuurdatum.VertrekdatumIsFactuurdatum
                 Return reservering.Vertrekdatum
-            Case BepaalFactuurDatum.Factuurdatum
+            Case BepaalFactuurdatum.FactuurdatumOvernemenVanFactuur
                 Return reservering.Factuurdatum
             Case Else
                 Return Date.Now
@@ -211,7 +211,7 @@ Partial Public Class ReserveringBeheerController
         For Each regel In varReservering.ReserveringRegel
             If Not regel.Accommodatie Is Nothing Then
 
-                Dim accommodatie = GetAccommodationById(regel.Accommodatie.Value, regel.RegelSoort = RegelSoort.Boekingsregel)
+                Dim accommodatie = GetAccommodationById(regel.Accommodatie.Value, regel.RegelSoort = RegelSoort.Accommodatie)
                 ' Only the first line whose accommodation can be loaded decides departure. The
                 ' method returns right after it.
                 If accommodatie Is Nothing Then Continue For
@@ -250,7 +250,7 @@ Partial Public Class ReserveringBeheerController
 
     Public Sub MaakBevestiging(datum As Date) Implements IReserveringBeheerController.MaakBevestiging
         If varReservering.Status = ReserveringStatus.Geannuleerd OrElse
-           varReservering.Status = ReserveringStatus.CreditFactuur OrElse
+           varReservering.Status = ReserveringStatus.Creditering OrElse
            varReservering.Status = ReserveringStatus.Credit OrElse
            varReservering.Status = ReserveringStatus.GeboekteCredit Then
             Throw New AnnuleringException(My.Resources.ControllerStrings.UKuntEenAnnuleringNietFactureren)

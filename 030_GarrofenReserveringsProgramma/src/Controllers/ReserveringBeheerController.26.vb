@@ -167,7 +167,7 @@ Partial Public Class ReserveringBeheerController
                 ' Extra-cost lines are matched while the old status still applies, before it
                 ' becomes Download.
                 MatchExtraKostenRegels()
-                varReservering.Status = ReserveringStatus.Download
+                varReservering.Status = ReserveringStatus.Gedownload
             End If
         End If
 
@@ -233,7 +233,7 @@ Partial Public Class ReserveringBeheerController
             If Regel.Accommodatie IsNot Nothing Then
                 ' The second argument is True when the line holds a unit type rather than a
                 ' specific unit.
-                If Not GetAccommodationById(Regel.Accommodatie.Value, Regel.RegelSoort = RegelSoort.AccommodatieType).MagReserverenOpMetVertrekDatum(varReservering.Vertrekdatum) Then
+                If Not GetAccommodationById(Regel.Accommodatie.Value, Regel.RegelSoort = RegelSoort.Accommodatie).MagReserverenOpMetVertrekDatum(varReservering.Vertrekdatum) Then
 
                     ' The method returns at the first unit that refuses the departure date. An
                     ' empty string means all units accept it.
@@ -264,7 +264,7 @@ Partial Public Class ReserveringBeheerController
                     ' customer owns.
                     For Each oRegel As ReserveringRegel In reservation.ReserveringRegel
                         If oRegel.Accommodatie IsNot Nothing Then
-                            If GetAccommodationById(oRegel.Accommodatie.Value, oRegel.RegelSoort = RegelSoort.AccommodatieType).Eigenaar = varReservering.KlantID Then
+                            If GetAccommodationById(oRegel.Accommodatie.Value, oRegel.RegelSoort = RegelSoort.Accommodatie).Eigenaar = varReservering.KlantID Then
                                 greenlight = True
                                 Exit For
                             End If
@@ -308,7 +308,7 @@ Partial Public Class ReserveringBeheerController
                 ' nights against a minimum of 4 for the arrival date warns, and the check stops at
                 ' the first failing line.
                 If DateDiff(DateInterval.Day, varReservering.Aankomstdatum.Date, varReservering.Vertrekdatum.Date) _
-                    < GetAccommodationById(Regel.Accommodatie.Value, Regel.RegelSoort = RegelSoort.AccommodatieType).MinimumAantalNachten(varReservering.Aankomstdatum.Date) Then
+                    < GetAccommodationById(Regel.Accommodatie.Value, Regel.RegelSoort = RegelSoort.Accommodatie).MinimumAantalNachten(varReservering.Aankomstdatum.Date) Then
 
                     Return My.Resources.ControllerStrings.HetAantalNachtenVanDezeReserveringOverschr & vbCrLf
                 End If

@@ -160,7 +160,7 @@ Namespace Controllers
                         End If
                     End If
 
-                    If mvrRegel.RegelSoort = RegelSoort.Samengesteld AndAlso mvrRegel.SubRegels.Count = 0 Then
+                    If mvrRegel.RegelSoort = RegelSoort.AccommodatieSamengesteld AndAlso mvrRegel.SubRegels.Count = 0 Then
                         Throw New ReserveringNummerException(String.Format(My.Resources.ControllerStrings.RegelX0IsEenSamengesteldeRegelZonderSubreg, mvrRegel.Omschrijving))
                     End If
 
@@ -221,7 +221,7 @@ Namespace Controllers
 
                     If mvrRegel.Accommodatie.HasValue Then
 
-                        If mvrRegel.RegelSoort <> RegelSoort.Samengesteld AndAlso mvrRegel.RegelSoort <> RegelSoort.OneroWinst Then
+                        If mvrRegel.RegelSoort <> RegelSoort.AccommodatieSamengesteld AndAlso mvrRegel.RegelSoort <> RegelSoort.OneroWinst Then
 
                             If mvrRegel.RegelSoort = RegelSoort.Object AndAlso Not mvrRegel.KostenVanaf.HasValue AndAlso mvrRegel.KostenTotEnMet.HasValue Then
                                 Throw New ReserveringNummerException(My.Resources.ControllerStrings.BijObjectenMoetZowelDeVanafAlsDeTotEnMetDa)

@@ -110,12 +110,12 @@ Namespace Controllers
             Dim aanwezig As Boolean = False
             For Each item As ReserveringRegel In reservation.ReserveringRegel
                 If item.Accommodatie IsNot Nothing AndAlso
-                    item.RegelSoort = RegelSoort.Verhuur Then
+                    item.RegelSoort = RegelSoort.Accommodatie Then
                     aanwezig = False
                     For Each oldItem As ReserveringRegel In oldReservation.ReserveringRegel
                         If item.Accommodatie = oldItem.Accommodatie AndAlso
-                           item.RegelSoort = RegelSoort.Verhuur AndAlso
-                            oldItem.RegelSoort = RegelSoort.Verhuur Then
+                           item.RegelSoort = RegelSoort.Accommodatie AndAlso
+                            oldItem.RegelSoort = RegelSoort.Accommodatie Then
                             ' A missing KostenVanaf or KostenTotEnMet counts as the reservation's
                             ' arrival or departure date. The first old rental line for the same
                             ' unit with a different period returns True, even if a later old line

@@ -94,14 +94,14 @@ Namespace Controllers
                 If regel.Accommodatie IsNot Nothing AndAlso regel.RegelSoort <> RegelSoort.SchoonmaakKosten Then
                     ' Lines without their own dates fall back to the arrival and departure of the
                     ' reservation.
-                    Await _UpdateChannels.UpdateAvailabilityAsync(regel.KostenVanaf.GetValueOrDefault(varReservering.Aankomstdatum), regel.KostenTotEnMet.GetValueOrDefault(varReservering.Vertrekdatum), regel.Accommodatie.Value, varReservering.Reserveringnummer.GetValueOrDefault, UpdateType.Normal)
+                    Await _UpdateChannels.UpdateAvailabilityAsync(regel.KostenVanaf.GetValueOrDefault(varReservering.Aankomstdatum), regel.KostenTotEnMet.GetValueOrDefault(varReservering.Vertrekdatum), regel.Accommodatie.Value, varReservering.Reserveringnummer.GetValueOrDefault, UpdateType.Reservation)
 
                     'prices updaten
                     If LicentiecodeController.IsModuleActive(GarrofenModule.Tor) Then
                         Await _UpdateChannels.UpdatePrices(regel.KostenVanaf.GetValueOrDefault(varReservering.Aankomstdatum), regel.KostenTotEnMet.GetValueOrDefault(varReservering.Vertrekdatum), regel.Accommodatie.Value, varReservering.Reserveringnummer.GetValueOrDefault, {Channel.Tor})
                     End If
 
-                    Await _UpdateChannels.UpdatePrices(regel.KostenVanaf.GetValueOrDefault(varReservering.Aankomstdatum), regel.KostenTotEnMet.GetValueOrDefault(varReservering.Vertrekdatum), regel.Accommodatie.Value, varReservering.Reserveringnummer.GetValueOrDefault, {Channel.BookingNl})
+                    Await _UpdateChannels.UpdatePrices(regel.KostenVanaf.GetValueOrDefault(varReservering.Aankomstdatum), regel.KostenTotEnMet.GetValueOrDefault(varReservering.Vertrekdatum), regel.Accommodatie.Value, varReservering.Reserveringnummer.GetValueOrDefault, {Channel.BookingCom})
 
                 End If
             Next

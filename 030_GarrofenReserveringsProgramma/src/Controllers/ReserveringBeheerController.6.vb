@@ -77,8 +77,8 @@ Partial Public Class ReserveringBeheerController
 #End Region
 
 #Region "Publieke functies"
-    Public Function GetReportPlaceholder() As Garrofen.WebApi.ServiceModel.ReportPlaceholder
-        Dim placeholder = New Garrofen.WebApi.ServiceModel.ReportPlaceholder
+    Public Function GetReportPlaceholder() As ReportPlaceholder
+        Dim placeholder = New ReportPlaceholder
         placeholder.LoadPlaceholder(Me.Reservering, _settingsController, _customerController, _bookkeepingConroller, _UnitOfWork)
         Return placeholder
     End Function
@@ -93,10 +93,10 @@ Partial Public Class ReserveringBeheerController
         Dim report As DevExpress.XtraReports.UI.XtraReport
         Dim reportLayoutType As LayoutType
         Select Case status
-            Case Garrofen.Data.Models.ReserveringStatus.BasisReservering
+            Case Garrofen.Data.Models.ReserveringStatus.Bevestiging
                 report = New Garrofen.Reserveringsprogramma.Controllers.BevestigingReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
                 reportLayoutType = LayoutType.Bevestiging
-            Case Garrofen.Data.Models.ReserveringStatus.Eindfactuur
+            Case Garrofen.Data.Models.ReserveringStatus.EindAfrekening
                 ' The final settlement report is bound to a settlement built from this booking,
                 ' not to the placeholder.
                 report = New Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport() With {.BindingSource1 = {.DataSource = EindafrekeningController.GetEindafrekeningFromReservering(Me.Reservering, _UnitOfWork, _UpdateChannels, _settingsController, _customerController, _bookkeepingConroller)}}
@@ -107,7 +107,7 @@ Partial Public Class ReserveringBeheerController
             Case Garrofen.Data.Models.ReserveringStatus.Factuur
                 report = New Garrofen.Reserveringsprogramma.Controllers.FactuurReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
                 reportLayoutType = LayoutType.Factuur
-            Case Garrofen.Data.Models.ReserveringStatus.Order
+            Case Garrofen.Data.Models.ReserveringStatus.AanvullendeOrder
                 report = New Garrofen.Reserveringsprogramma.Controllers.OrderReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
                 reportLayoutType = LayoutType.Order
             Case Garrofen.Data.Models.ReserveringStatus.Verzamelfactuur, Garrofen.Data.Models.ReserveringStatus.Definitief
@@ -180,7 +180,7 @@ Partial Public Class ReserveringBeheerController
     Public Function GetFirstEigenaarInReservering() As Integer? Implements IReserveringBeheerController.GetFirstEigenaarInReservering
         For Each regel In Me.Reservering.ReserveringRegel
             If regel.Accommodatie.HasValue Then
-                Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur)
+                Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie)
                 If acc.Eigenaar.HasValue Then
                     Return acc.Eigenaar
                 End If
@@ -198,7 +198,7 @@ Partial Public Class ReserveringBeheerController
         Dim resultList As New List(Of Accommodatie)
         For Each regel In Me.Reservering.ReserveringRegel
             If regel.Accommodatie.HasValue AndAlso regel.HideOnPrint = False AndAlso regel.RegelSoort <> RegelSoort.Accommodatie.Attractie Then
-                resultList.Add(Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur))
+                resultList.Add(Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie))
             End If
         Next
 
@@ -214,7 +214,7 @@ Partial Public Class ReserveringBeheerController
         Dim resultList As New List(Of Accommodatie)
         For Each regel In Me.Reservering.ReserveringRegel
             If regel.Accommodatie.HasValue AndAlso regel.HideOnPrint = False AndAlso regel.RegelSoort <> RegelSoort.Accommodatie.Attractie Then
-                Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur)
+                Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie)
                 If acc IsNot Nothing Then
                     resultList.Add(acc)
                 End If
@@ -225,7 +225,7 @@ Partial Public Class ReserveringBeheerController
                 Dim bronReservering = ReserveringLijstController.FetchByID(Reservering.BronReserveringID.Value, "ReserveringRegel", _UnitOfWork)
                 For Each regel In bronReservering.ReserveringRegel
                     If regel.Accommodatie.HasValue AndAlso regel.HideOnPrint = False AndAlso regel.RegelSoort <> RegelSoort.Accommodatie.Attractie Then
-                        Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur)
+                        Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie)
                         If acc IsNot Nothing Then
                             resultList.Add(acc)
                         End If
@@ -244,7 +244,7 @@ Partial Public Class ReserveringBeheerController
         Dim resultList As New List(Of Accommodatie)
         For Each regel In Me.Reservering.ReserveringRegel
             If regel.Accommodatie.HasValue AndAlso regel.RegelSoort <> RegelSoort.Accommodatie.Attractie Then
-                resultList.Add(Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur))
+                resultList.Add(Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie))
             End If
         Next
         Return resultList

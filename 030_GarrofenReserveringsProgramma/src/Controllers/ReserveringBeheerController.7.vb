@@ -464,13 +464,13 @@ Partial Public Class ReserveringBeheerController
             For Each templateRegel In templateReservering.ReserveringRegel
                 ' Only visible accommodation lines are copied, as fresh entities with price 0.
                 ' Hidden cost lines and all other line kinds are dropped.
-                If templateRegel.RegelSoort = RegelSoort.Accommodatieregel AndAlso templateRegel.HideOnPrint = False Then
+                If templateRegel.RegelSoort = RegelSoort.Accommodatie AndAlso templateRegel.HideOnPrint = False Then
                     Dim newRegel As ReserveringRegel = New ReserveringRegel
                     varReservering.ReserveringRegel.Add(newRegel)
                     newRegel.Accommodatie = templateRegel.Accommodatie
                     newRegel.Omschrijving = templateRegel.Omschrijving
                     newRegel.Autoregel = True
-                    newRegel.RegelSoort = RegelSoort.Accommodatieregel
+                    newRegel.RegelSoort = RegelSoort.Accommodatie
                     newRegel.Btw = templateRegel.Btw
                     newRegel.Percentage = templateRegel.Percentage
                     newRegel.EenheidPrijs = 0

@@ -355,7 +355,7 @@ Namespace Controllers
                     If regelindex >= 0 AndAlso i <> regelindex Then Continue For
 
                     If regel.Accommodatie IsNot Nothing Then
-                        If (reserveringKlant IsNot Nothing AndAlso reserveringKlant.KlantType = 1) AndAlso GetAccommodationById(regel.Accommodatie.Value, regel.RegelSoort = RegelSoort.Reservering).Eigenaar = varReservering.KlantID Then
+                        If (reserveringKlant IsNot Nothing AndAlso reserveringKlant.KlantType = 1) AndAlso GetAccommodationById(regel.Accommodatie.Value, regel.RegelSoort = RegelSoort.Accommodatie).Eigenaar = varReservering.KlantID Then
                             WijzigKortingInternal(i, KortingEigengebruik)
                         ElseIf (varReservering.FactuurNaar = True AndAlso varReservering.FactuurKlantID IsNot Nothing) Then
                             Dim factuurklant As Klant = _customerController.FetchByID(varReservering.FactuurKlantID.Value)

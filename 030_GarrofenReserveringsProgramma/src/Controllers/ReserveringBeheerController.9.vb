@@ -26,7 +26,7 @@ Partial Public Class ReserveringBeheerController
     Public Sub ConvertArrangement() Implements IReserveringBeheerController.ConvertArrangement
         If varReservering.ArrangementID Is Nothing Then Return
         varReservering.ReserveringRegel.Where(Function(r) r.RegelSoort = RegelSoort.Arrangement).FirstOrDefault.ArrangementID = varReservering.ArrangementID
-        Dim Arrangementregel As ReserveringRegel = varReservering.ReserveringRegel.Where(Function(r) r.RegelSoort = RegelSoort.AccommodatieHuur).FirstOrDefault
+        Dim Arrangementregel As ReserveringRegel = varReservering.ReserveringRegel.Where(Function(r) r.RegelSoort = RegelSoort.Accommodatie).FirstOrDefault
         Dim Arrangement As Arrangement = GetArrangement(varReservering.ArrangementID)
 
         For i = varReservering.ReserveringRegel.Count - 1 To 0 Step -1
@@ -133,9 +133,9 @@ Partial Public Class ReserveringBeheerController
                     ' The rent line is matched first on Accommodatie, then on RefId. A match on
                     ' RefId is nested under the package line. A match on Accommodatie hands its
                     ' sub lines to the package line and is then deleted.
-                    Dim accommdationRegel = varReservering.ReserveringRegel.Where(Function(reg) reg.RegelSoort = RegelSoort.AccommodatieHuur AndAlso reg.Accommodatie = FixedAccommodations.Accommodatie).FirstOrDefault
+                    Dim accommdationRegel = varReservering.ReserveringRegel.Where(Function(reg) reg.RegelSoort = RegelSoort.Accommodatie AndAlso reg.Accommodatie = FixedAccommodations.Accommodatie).FirstOrDefault
                     If accommdationRegel Is Nothing Then
-                        accommdationRegel = varReservering.ReserveringRegel.Where(Function(reg) reg.RegelSoort = RegelSoort.AccommodatieHuur AndAlso reg.RefId = FixedAccommodations.Accommodatie).FirstOrDefault
+                        accommdationRegel = varReservering.ReserveringRegel.Where(Function(reg) reg.RegelSoort = RegelSoort.Accommodatie AndAlso reg.RefId = FixedAccommodations.Accommodatie).FirstOrDefault
                         If accommdationRegel IsNot Nothing Then
                             accommdationRegel.Parent = varReservering.ReserveringRegel(Nr)
                             varReservering.ReserveringRegel(Nr).SubRegels.Add(accommdationRegel)
@@ -169,7 +169,7 @@ Partial Public Class ReserveringBeheerController
                     Nr = varReservering.ReserveringRegel.FindIndex(Function(r) r.ArrangementAccommodatieID = FixedAccommodations.Accommodatie AndAlso r.ArrangementID = FixedAccommodations.Arrangement)
                     If idx < 0 Then
                         If varReservering.ReserveringRegel(Nr).SubRegels.Any(Function(sr) sr.Extrakosten = ArrKosten.ExtraKosten AndAlso sr.IsArrangementOptie) Then Continue For
-                        idx = AddReserveringRegel(RegelSoort.ExtraKostenArrangement)
+                        idx = AddReserveringRegel(RegelSoort.Arrangement)
                     End If
                     Dim Cost As ExtraKosten = GetCostById(ArrKosten.ExtraKosten)
                     ' A cost tied to specific accommodations is skipped for any other

@@ -49,7 +49,7 @@ Partial Public Class ReserveringBeheerController
                         If reserveringController.Reservering.ReserveringRegel(index).RegelSoort = RegelSoort.Blokkering Then reserveringController.LockRow(index, True)
                     Next
                     ' The returned ID ties the charge in WijzigCode to this new line.
-                    resregID = reserveringController.AddReserveringRegel(RegelSoort.Extras)
+                    resregID = reserveringController.AddReserveringRegel(RegelSoort.Kosten)
                     reserveringController.WijzigBlokkering(False, False)
                     reserveringController.WijzigCode(resregID, kosten)
                     reserveringController.Update(UpdateCheckAction.ThrowException, False, True, False)

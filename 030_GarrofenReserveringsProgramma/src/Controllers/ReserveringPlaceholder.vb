@@ -635,7 +635,7 @@ Namespace Controllers
             Datum = .Datum
           Case ReserveringStatus.Bevestigd
             Datum = .Bevestigingdatum
-          Case ReserveringStatus.VerwerktInFactuur
+          Case ReserveringStatus.Gefactureerd
             Datum = .Factuurdatum
           Case ReserveringStatus.Geannuleerd
             Datum = .Annuleringdatum
@@ -862,7 +862,7 @@ Namespace Controllers
             ' GetValueOrDefault turns that into False, so the traveller is not counted.
             regelKey.AantalPersonen = reservering.ReserveringReiziger.Where(Function(rr2) rr2.Accommodatie.HasValue AndAlso (rr2.Accommodatie = rr.Accommodatie OrElse rr2.Accommodatie = rr.ArrangementAccommodatieID).GetValueOrDefault()).Count()
 
-            If rr.RegelSoort = RegelSoort.Dagarrangement Then
+            If rr.RegelSoort = RegelSoort.Arrangement Then
               ' Haal alle accommodatieproducten op bij dagarrangementen, anders scheelt het de aantalpersonen.
               If Not rr.SubRegels.Where(Function(a) a.Accommodatie IsNot Nothing).Any Then
                 regelKey.AantalPersonen = Nothing

@@ -10,6 +10,8 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		None,
 		Available,
-		NotAvailable
+		NotAvailable,
+		NotAvailableForSronline,
+		OnRequest
 	}
 }

@@ -49,6 +49,11 @@ namespace Garrofen.Data.Models
             return PercentageHuidig;
         }
 
+        /// <summary>
+        /// IDs of the low, high and other (margin) rate rows, as SnelStart numbers them (Laag 1, Hoog 2, Overig 3).
+        /// </summary>
+        public const int Low = 1, High = 2, Marge = 3;
+
         public override string ToString()
         {
             return Omschrijving;

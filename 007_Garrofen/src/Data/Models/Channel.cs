@@ -19,6 +19,7 @@ namespace Garrofen.Data.Models
 		GarrofenPlatform,
 		Ical,
 		Local,
-        Airbnb
+        Airbnb,
+		Tor
 	}
 }

@@ -7,6 +7,11 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		NietInbegrepen,
 		OptellenBijHuur,
-		UitHuurHalen
+		UitHuurHalen,
+		/// <summary>
+		/// Included without saying how, as 030 tests it (no stored number).
+		/// </summary>
+		Ja,
+		inbegrepen
 	}
 }

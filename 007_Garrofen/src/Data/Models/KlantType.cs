@@ -16,6 +16,10 @@ namespace Garrofen.Data.Models
 		/// <summary>
 		/// Gast: the same value as Klant (012 lists guests with Klant where 032 uses Gast for the same list).
 		/// </summary>
-		Gast = Klant
+		Gast = Klant,
+		/// <summary>
+		/// Internal customer (own use), as 030's reservation list tells it apart.
+		/// </summary>
+		Intern = 2
 	}
 }

@@ -16,6 +16,16 @@ namespace Garrofen.Data.Models
 		/// <summary>
 		/// Vaste huur instellen.
 		/// </summary>
-		FixedTotalPrice
+		FixedTotalPrice,
+		/// <summary>
+		/// Arrangement price kinds 030's reservation controller tests (no stored number).
+		/// </summary>
+		Normal,
+		Arrangement,
+		ArrangementAccom,
+		AllInclusiveArrangement,
+		Dynamic,
+		inclusief,
+		optie
 	}
 }

@@ -96,6 +96,36 @@ namespace Garrofen.Data.Models
 		PerSeniorPerXDagen,
 		PerHuisdierPerXDagen,
 		PerAccommodatiePerXDagen,
-		HandmatigPerDag
+		HandmatigPerDag,
+		/// <summary>
+		/// Price kinds 030's reservation controller counts, numbered after the stored ones.
+		/// </summary>
+		GeenExtraKosten,
+		PerArrangement,
+		PerBabyPerWeek,
+		PerEenheid,
+		PerHuisdierVakantiePark,
+		PerHuishouden,
+		PerInwonerOfKind,
+		PerInwonerOfSenior,
+		PerKamer,
+		PerKindPerWeek,
+		PerNachtVakantiePark,
+		PerPersoonAanvullendBed,
+		PerPersoonBabyStoel,
+		PerPersoonBabybed,
+		PerPersoonKampvuur,
+		PerPersoonKampvuurVoet,
+		PerPersoonKind,
+		PerPersoonNachtAanvullendBed,
+		PerPersoonNachtKampvuur,
+		PerPersoonNachtKampvuurVoet,
+		PerPersoonNachtKind,
+		PerPersoonPerWeek,
+		PerPersoonSenior,
+		PerSeniorPerWeek,
+		PerVolwassenePerWeek,
+		Per_Stuk,
+		PercentageVanPrijsVanAccommodatieEnSpecifiekeArrangementen
 	}
 }

@@ -46,5 +46,26 @@ namespace Garrofen.Data.Models
 		Huur = Accommodatie,
 		Extra = Kosten,
 		ExtraKosten = Kosten,
+		/// <summary>
+		/// Line kinds 030's reservation controller adds or tests, numbered after the stored ones.
+		/// </summary>
+		AccommodatieInclExtraNacht = 8,
+		Accommodatieproduct = 9,
+		Attractie = 10,
+		Battement = 11,
+		BattementInclusief = 12,
+		Blokkering = 13,
+		Hoeveelheid = 14,
+		Korting = 15,
+		Kortingsproduct = 16,
+		OneroWinst = 17,
+		Ontheffing = 18,
+		OptieAchteraf = 19,
+		PakketSom = 20,
+		SchoonmaakKosten = 21,
+		SubRegel = 22,
+		Uitchecken = 23,
+		Verkoop = 24,
+		genexLein = 25,
 	}
 }

@@ -21,5 +21,10 @@ namespace Garrofen.Data.Models
 		/// Kan geen correcte periode tot stand brengen met deze aankomstdag.
 		/// </summary>
 		GeenAankomstdag,
+		/// <summary>
+		/// Not yet calculated, and no price found, as 030's reservation controller sets them.
+		/// </summary>
+		Unknown,
+		UnknownPrice,
 	}
 }

@@ -10,28 +10,28 @@ Public Module Extensions
     <Extension()>
     Public Function GetPrijsSoortText(prijssoort As PrijsSoort) As String
         Select Case prijssoort
-            Case PrijsSoort.EuroPerReservering : Return My.Resources.ControllerStrings.EuroPerReservering
-            Case PrijsSoort.EuroPerAccommodatie : Return My.Resources.ControllerStrings.EuroPerAccommodatie
+            Case PrijsSoort.PerReservering : Return My.Resources.ControllerStrings.EuroPerReservering
+            Case PrijsSoort.PerAccommodatie : Return My.Resources.ControllerStrings.EuroPerAccommodatie
             ' Not taken from resources, so this label and the " per dag" suffix below stay
             ' untranslated.
-            Case PrijsSoort.EuroPerObject : Return "Euro per object"
-            Case PrijsSoort.EuroPerDag : Return My.Resources.ControllerStrings.EuroPerDag
-            Case PrijsSoort.EuroPerPersoon : Return My.Resources.ControllerStrings.EuroPerPersoon
-            Case PrijsSoort.EuroPerPersoonPerDag : Return My.Resources.ControllerStrings.EuroPerPersoonPerDag
-            Case PrijsSoort.EuroAantalHandmatigInvoerenPerDag : Return My.Resources.ControllerStrings.EuroAantalHandmatigInvoeren & " per dag"
-            Case PrijsSoort.EuroAantalHandmatigInvoeren : Return My.Resources.ControllerStrings.EuroAantalHandmatigInvoeren
-            Case PrijsSoort.ProcentVanDeHuur : Return My.Resources.ControllerStrings.ProcentVanDeHuur
-            Case PrijsSoort.EuroPerVolwassene : Return My.Resources.ControllerStrings.EuroPerVolwassene
-            Case PrijsSoort.EuroPerKind : Return My.Resources.ControllerStrings.EuroPerKind
-            Case PrijsSoort.EuroPerBaby : Return My.Resources.ControllerStrings.EuroPerBaby
-            Case PrijsSoort.EuroPerVolwassenePerDag : Return My.Resources.ControllerStrings.EuroPerVolwassenePerDag
-            Case PrijsSoort.EuroPerAccommodatiePerDag : Return My.Resources.ControllerStrings.EuroPerAccommodatiePerDag
-            Case PrijsSoort.EuroPerKindPerDag : Return My.Resources.ControllerStrings.EuroPerKindPerDag
-            Case PrijsSoort.EuroPerBabyPerDag : Return My.Resources.ControllerStrings.EuroPerBabyPerDag
-            Case PrijsSoort.EuroPerSenior : Return My.Resources.ControllerStrings.EuroPerSenior
-            Case PrijsSoort.EuroPerSeniorPerDag : Return My.Resources.ControllerStrings.EuroPerSeniorPerDag
-            Case PrijsSoort.EuroPerHuisdier : Return My.Resources.ControllerStrings.EuroPerHuisdier
-            Case PrijsSoort.EuroPerHuisdierPerDag : Return My.Resources.ControllerStrings.EuroPerHuisdierPerDag
+            Case PrijsSoort.PerObject : Return "Euro per object"
+            Case PrijsSoort.PerDag : Return My.Resources.ControllerStrings.EuroPerDag
+            Case PrijsSoort.PerPersoon : Return My.Resources.ControllerStrings.EuroPerPersoon
+            Case PrijsSoort.PerPesoonPerDag : Return My.Resources.ControllerStrings.EuroPerPersoonPerDag
+            Case PrijsSoort.HandmatigPerDag : Return My.Resources.ControllerStrings.EuroAantalHandmatigInvoeren & " per dag"
+            Case PrijsSoort.Handmatig : Return My.Resources.ControllerStrings.EuroAantalHandmatigInvoeren
+            Case PrijsSoort.PercentageVanHuur : Return My.Resources.ControllerStrings.ProcentVanDeHuur
+            Case PrijsSoort.PerVolwassene : Return My.Resources.ControllerStrings.EuroPerVolwassene
+            Case PrijsSoort.PerKind : Return My.Resources.ControllerStrings.EuroPerKind
+            Case PrijsSoort.PerBaby : Return My.Resources.ControllerStrings.EuroPerBaby
+            Case PrijsSoort.PerVolwassenePerDag : Return My.Resources.ControllerStrings.EuroPerVolwassenePerDag
+            Case PrijsSoort.PerAccommodatiePerDag : Return My.Resources.ControllerStrings.EuroPerAccommodatiePerDag
+            Case PrijsSoort.PerKindPerDag : Return My.Resources.ControllerStrings.EuroPerKindPerDag
+            Case PrijsSoort.PerBabyPerDag : Return My.Resources.ControllerStrings.EuroPerBabyPerDag
+            Case PrijsSoort.PerSenior : Return My.Resources.ControllerStrings.EuroPerSenior
+            Case PrijsSoort.PerSeniorPerDag : Return My.Resources.ControllerStrings.EuroPerSeniorPerDag
+            Case PrijsSoort.PerHuisdier : Return My.Resources.ControllerStrings.EuroPerHuisdier
+            Case PrijsSoort.PerHuisdierPerdag : Return My.Resources.ControllerStrings.EuroPerHuisdierPerDag
             Case PrijsSoort.PerXDagen : Return My.Resources.ControllerStrings.PerXDagen
             Case PrijsSoort.PerAccommodatiePerXDagen : Return My.Resources.ControllerStrings.PerAccommodatiePerXDagen
             Case PrijsSoort.PerBabyPerXDagen : Return My.Resources.ControllerStrings.PerBabyPerXDagen
