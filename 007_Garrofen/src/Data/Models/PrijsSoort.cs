@@ -126,6 +126,11 @@ namespace Garrofen.Data.Models
 		PerSeniorPerWeek,
 		PerVolwassenePerWeek,
 		Per_Stuk,
-		PercentageVanPrijsVanAccommodatieEnSpecifiekeArrangementen
+		PercentageVanPrijsVanAccommodatieEnSpecifiekeArrangementen,
+		/// <summary>
+		/// Names of the pet prices, as 030's KostenLijstController writes them.
+		/// </summary>
+		HuisdierenToeslag = PerHuisdier,
+		HuisDierenOnkostenVergoeding = PerHuisdierPerdag,
 	}
 }

@@ -47,25 +47,31 @@ namespace Garrofen.Data.Models
 		Extra = Kosten,
 		ExtraKosten = Kosten,
 		/// <summary>
-		/// Line kinds 030's reservation controller adds or tests, numbered after the stored ones.
+		/// Line kinds 030's reservation controller adds or tests, numbered on after 030's other kinds (8-14).
 		/// </summary>
-		AccommodatieInclExtraNacht = 8,
-		Accommodatieproduct = 9,
-		Attractie = 10,
-		Battement = 11,
-		BattementInclusief = 12,
-		Blokkering = 13,
-		Hoeveelheid = 14,
-		Korting = 15,
-		Kortingsproduct = 16,
-		OneroWinst = 17,
-		Ontheffing = 18,
-		OptieAchteraf = 19,
-		PakketSom = 20,
-		SchoonmaakKosten = 21,
-		SubRegel = 22,
-		Uitchecken = 23,
-		Verkoop = 24,
-		genexLein = 25,
+		AccommodatieInclExtraNacht = 15,
+		Accommodatieproduct = 16,
+		Attractie = 17,
+		Battement = 18,
+		BattementInclusief = 19,
+		Blokkering = 20,
+		Hoeveelheid = 21,
+		Korting = 22,
+		Kortingsproduct = 23,
+		OneroWinst = 24,
+		Ontheffing = 25,
+		OptieAchteraf = 26,
+		PakketSom = 27,
+		SchoonmaakKosten = 28,
+		SubRegel = 29,
+		Uitchecken = 30,
+		Verkoop = 31,
+		genexLein = 32,
+		/// <summary>
+		/// As 012's split screen writes them: manual lines are cost lines, articles the rented
+		/// accommodation lines.
+		/// </summary>
+		Handmatig = Kosten,
+		Artikel = Accommodatie,
 	}
 }

@@ -85,5 +85,9 @@ namespace Garrofen.Data.Models
 		Wachtlijst = 69,
 		WachtlijstUitzondering = 70,
 		WijzigingGeweigerd = 71,
+		/// <summary>
+		/// 012's e-mail templates call the additional order Order.
+		/// </summary>
+		Order = AanvullendeOrder,
 	}
 }
