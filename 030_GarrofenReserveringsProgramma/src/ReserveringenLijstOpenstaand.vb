@@ -223,17 +223,17 @@ Public Class ReserveringenLijstOpenstaand
                 ' Parameters(0) to (3) are read by position as NrVanaf, NrTotEnMet, DatumVanaf and
                 ' DatumTotEnMet. Every list type handled here adds them first and in that order,
                 ' so reordering SetParameters changes the query arguments.
-                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder, _reportController.GetReserveringenOpenstaandReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
+                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder, _reportController.GetReserveringenOpenstaandReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
             Case ReserveringLijstType.OpenstaandMetBetaling
-                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder, _reportController.GetReserveringenMetAanbetalingReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
+                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder, _reportController.GetReserveringenMetAanbetalingReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
             Case ReserveringLijstType.ReserveringenZonderBetaling
-                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder, _reportController.GetReserveringenZonderBetalingReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
+                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder, _reportController.GetReserveringenZonderBetalingReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
             Case ReserveringLijstType.NietGefactureerd
-                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder, _reportController.GetReserveringenNietGefactuureerdReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
+                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder, _reportController.GetReserveringenNietGefactuureerdReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
             Case ReserveringLijstType.ReserveringenVervallenAanbetaling
-                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder, _reportController.GetReserveringenMetVervallenAanbetalingReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
+                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder, _reportController.GetReserveringenMetVervallenAanbetalingReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
             Case ReserveringLijstType.ReserveringenVervallenRestbetaling
-                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder, _reportController.GetReserveringenMetVervallenRestbetalingReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
+                DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder, _reportController.GetReserveringenMetVervallenRestbetalingReport(Parameters(0).Value, Parameters(1).Value, Parameters(2).Value, Parameters(3).Value))
             ' These list types assign no DataSource here, so the report keeps the DataSource it
             ' already had.
             Case ReserveringLijstType.AankomstlijstKlanten

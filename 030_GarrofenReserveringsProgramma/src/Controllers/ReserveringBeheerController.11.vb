@@ -24,7 +24,7 @@ Namespace Controllers
                 ' payment dates as they are.
                 Dim changedDate As Boolean = varReservering.Vertrekdatum.Date <> datum.Date
                 varReservering.Vertrekdatum = datum
-                If varReservering.Factuurdatum.HasValue AndAlso GetInstellingen.BepaalFactuurDatum = BepaalFactuurDatumInstelling.VertrekDatum Then
+                If varReservering.Factuurdatum.HasValue AndAlso GetInstellingen.BepaalFactuurDatum = BepaalFactuurdatum.VertrekdatumIsFactuurdatum Then
                     varReservering.Factuurdatum = varReservering.Vertrekdatum
                 End If
                 If changedDate Then
@@ -70,7 +70,7 @@ Namespace Controllers
                 ' Seconds are always zero. For example, 14 March with a departure time of 10:30
                 ' gives 14 March 10:30:00.
                 varReservering.Vertrekdatum = New DateTime(datum.Year, datum.Month, datum.Day, vertrekTijd.GetValueOrDefault().Hour, vertrekTijd.GetValueOrDefault().Minute, 0)
-                If varReservering.Factuurdatum.HasValue AndAlso GetInstellingen.BepaalFactuurDatum = BepaalFactuurDatumInstelling.VertrekDatum Then
+                If varReservering.Factuurdatum.HasValue AndAlso GetInstellingen.BepaalFactuurDatum = BepaalFactuurdatum.VertrekdatumIsFactuurdatum Then
                     varReservering.Factuurdatum = varReservering.Vertrekdatum
                 End If
 

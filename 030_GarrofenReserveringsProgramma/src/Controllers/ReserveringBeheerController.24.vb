@@ -99,11 +99,11 @@ Partial Public Class ReserveringBeheerController
                 Dim processReservering As Reservering = _UnitOfWork.Reservering.FindById(varReservering.BronReserveringID.Value)
 
                 Select Case GetInstellingen.BepaalAanvullendeFactuurDatum
-                    Case BepaalAanvullendeFactuurDatum.AankomstDatum
+                    Case BepaalFactuurdatum.AankomstdatumIsFactuurdatum
                         varReservering.Factuurdatum = processReservering.Aankomstdatum
-                    Case BepaalAanvullendeFactuurDatum.VertrekDatum
+                    Case BepaalFactuurdatum.VertrekdatumIsFactuurdatum
                         varReservering.Factuurdatum = processReservering.Vertrekdatum
-                    Case BepaalAanvullendeFactuurDatum.Factuurdatum
+                    Case BepaalFactuurdatum.FactuurdatumOvernemenVanFactuur
                         ' The current time is used when the source has no invoice date.
                         varReservering.Factuurdatum = If(processReservering.Factuurdatum, Date.Now)
                     Case Else 'BepaalAanvullendeFactuurDatum.VandaagsDatum
