@@ -24,6 +24,16 @@ namespace Garrofen.Gateways.Interfaces.ChannelManagers
         [Description("Airbnb"), Display(Name = "Airbnb")]
         Airbnb = 5,
         [Description("Belvilla"), Display(Name = "Belvilla")]
-        Belvilla = 6
+        Belvilla = 6,
+        [Description("Hotelier.io"), Display(Name = "Hotelier.io")]
+        HotelierIo = 7,
+        [Description("Atraveo"), Display(Name = "Atraveo")]
+        Atraveo = 8,
+        [Description("Etraveli"), Display(Name = "Etraveli")]
+        Etraveli = 9,
+        /// <summary>
+        /// Other name of Tor, as ReadTorV3Reservations writes it (Tor displays as Travelbase).
+        /// </summary>
+        Travelbase = Tor
     }
 }

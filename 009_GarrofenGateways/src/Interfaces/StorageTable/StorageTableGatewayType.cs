@@ -9,6 +9,10 @@ namespace Garrofen.Gateways.Interfaces.StorageTable
         Account = 1,
         BookingComReservation = 2,
         ContentChanges = 3,
-        ContentChangesArchive = 4
+        ContentChangesArchive = 4,
+        /// <summary>
+        /// Other name of Account, as AirbnbHelper writes it: it reads the account rows.
+        /// </summary>
+        AccountDetailsGateway = Account
     }
 }

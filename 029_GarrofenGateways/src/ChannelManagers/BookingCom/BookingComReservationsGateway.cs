@@ -22,6 +22,7 @@ using Newtonsoft.Json;
 using Garrofen.Gateways.Interfaces.Account;
 using System.Text.RegularExpressions;
 using Unity.Lifetime;
+using Unity.Injection;
 using Garrofen.Business;
 
 namespace Garrofen.Gateways.ChannelManagers.BookingCom
