@@ -66,7 +66,7 @@ Public Class FactuurLijst
             Case Else : facturen = _reportController.GetEindafrekeningenReport(datumVanaf, datumTotEnMet)
         End Select
 
-        DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder, facturen)
+        DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder, facturen)
     End Sub
 
 End Class

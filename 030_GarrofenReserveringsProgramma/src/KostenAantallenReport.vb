@@ -70,7 +70,7 @@ Public Class KostenAantallenReport
             _reportController.GetAankomstKostenReport(datumVanaf, datumTotEnMet, groep),
             _reportController.GetVertrekKostenReport(datumVanaf, datumTotEnMet, groep))
 
-        DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder, reserveringen).KostenTotalen(False)
+        DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder, reserveringen).KostenTotalen(False)
     End Sub
 
 End Class

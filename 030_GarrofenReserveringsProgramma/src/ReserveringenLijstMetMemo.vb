@@ -797,22 +797,22 @@ Public Class ReserveringenLijstMetMemo
         ' type. Otherwise the value silently falls back to Nothing.
         Select Case _lijst
             Case ReserveringLijstType.AankomstlijstKlanten
-                Me.DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder,
+                Me.DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder,
                     _reportController.GetAankomendeKlantenReport(datumVanaf, datumTotEnMet, inclusiefStatusReservering,
                     alleenOptioneleKosten, aangepastVanaf))
 
             Case ReserveringLijstType.VertreklijstKlanten
-                Me.DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder,
+                Me.DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder,
                     _reportController.GetVertrekkendeKlantenReport(datumVanaf, datumTotEnMet, inclusiefStatusReservering, alleenOptioneleKosten,
                     aangepastVanaf))
 
             Case ReserveringLijstType.Aanwezigheidslijst
-                Me.DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder,
+                Me.DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder,
                     _reportController.GetAanwezigheidslijstReport(datum, inclusiefStatusReservering, ingechecked, alleenOptioneleKosten,
                     aangepastVanaf))
 
             Case ReserveringLijstType.AlleReserveringen
-                Me.DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New ReserveringlijstPlaceholder,
+                Me.DataSource = _reserveringlijstPlaceholderHelper.LoadReserveringlijstPlaceholder(New Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder,
                     _reportController.GetAlleReserveringenReport(datumVanaf, datumTotEnMet, alleenOptioneleKosten, _deleted,
                     aangepastVanaf, vertrekVanaf, vertrekTotEnMet, boekVanaf, boekTotEnMet))
 

@@ -14,5 +14,9 @@ namespace Garrofen.Models
         public int CommissionAgreementID { get; set; }
         public DateTime? ValidFrom { get; set; }
         public virtual Accommodatie Accommodation { get; set; }
+        /// <summary>
+        /// The agreement CommissionAgreementID points at; 030 reads its commission percentages.
+        /// </summary>
+        public virtual CommisionAgreement CommissionAgreement { get; set; }
     }
 }

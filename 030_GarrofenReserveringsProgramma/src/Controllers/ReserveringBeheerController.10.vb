@@ -277,7 +277,7 @@ Namespace Controllers
             If touroperatorId.HasValue Then
                 ' Loads prices, stock and costs up front, because WijzigTouroperator iterates the
                 ' operator's Costs. An unknown ID passes Nothing on.
-                Dim touroperator = _UnitOfWork.Touroperator.IncludeOptimized(Of TouroperatorPrijs)(Function(t) t.Prijzen).IncludeOptimized(Of IList(Of TouroperatorVoorraad))(Function(t) t.Voorraad).IncludeOptimized(Of IList(Of TouroperatorCosts))(Function(t) t.Costs).FirstOrDefault(Function(t) t.ID = touroperatorId.Value)
+                Dim touroperator = _UnitOfWork.Touroperator.IncludeOptimized(Function(t) t.Prijzen).IncludeOptimized(Of IList(Of TouroperatorVoorraad))(Function(t) t.Voorraad).IncludeOptimized(Of IList(Of TouroperatorCosts))(Function(t) t.Costs).FirstOrDefault(Function(t) t.ID = touroperatorId.Value)
                 WijzigTouroperator(touroperator)
             Else 'Geen touroperator
                 ' Without an operator, the commission percentage is cleared and the operator is

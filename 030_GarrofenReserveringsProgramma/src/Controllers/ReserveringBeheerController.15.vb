@@ -292,9 +292,9 @@ Namespace Controllers
                     ' PriceType.Arrangement, that arrangement's KortingHuur is added to the
                     ' entered discount. For example, 5 entered plus KortingHuur 10 stores 15. A
                     ' null entry counts as 0.
-                    If varReservering.ReserveringRegel(regelIndex).Accommodatie IsNot Nothing AndAlso varReservering.ReserveringRegel.Any(Function(r) r.Parent IsNot Nothing AndAlso r.Parent.Accommodatie = varReservering.ReserveringRegel(regelIndex).Accommodatie AndAlso r.RegelSoort = RegelSoort.Object) Then
+                    If varReservering.ReserveringRegel(regelIndex).Accommodatie IsNot Nothing AndAlso varReservering.ReserveringRegel.Any(Function(r) r.Parent IsNot Nothing AndAlso r.Parent.Accommodatie.Equals(varReservering.ReserveringRegel(regelIndex).Accommodatie) AndAlso r.RegelSoort = RegelSoort.Object) Then
                         Dim ArrangementID = (From r In varReservering.ReserveringRegel
-                                             Where r.Parent IsNot Nothing AndAlso r.Parent.Accommodatie = varReservering.ReserveringRegel(regelIndex).Accommodatie AndAlso r.RegelSoort = RegelSoort.Object AndAlso r.ArrangementID IsNot Nothing
+                                             Where r.Parent IsNot Nothing AndAlso r.Parent.Accommodatie.Equals(varReservering.ReserveringRegel(regelIndex).Accommodatie) AndAlso r.RegelSoort = RegelSoort.Object AndAlso r.ArrangementID IsNot Nothing
                                              Select arrId = r.ArrangementID).FirstOrDefault()
 
 

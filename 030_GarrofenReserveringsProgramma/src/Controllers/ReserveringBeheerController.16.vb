@@ -49,14 +49,14 @@ Namespace Controllers
             ' When at least one traveller is flagged as a baby, the traveller flags replace the
             ' earlier counts. Adults are then taken from the reservation total again, which also
             ' overrides the per-accommodation count above.
-            If varReservering.ReserveringReiziger.Any AndAlso varReservering.ReserveringReiziger.Any(Function(r) r.IsBaby) Then
-                baby = varReservering.ReserveringReiziger.Where(Function(r) r.IsBaby).Count
-                kinderen = varReservering.ReserveringReiziger.Where(Function(r) r.IsKind).Count
-                jongeren = varReservering.ReserveringReiziger.Where(Function(r) r.IsJongere).Count
+            If varReservering.ReserveringReiziger.Any AndAlso varReservering.ReserveringReiziger.Any(Function(r) r.Baby(_settings.Value) = 1) Then
+                baby = varReservering.ReserveringReiziger.Where(Function(r) r.Baby(_settings.Value) = 1).Count
+                kinderen = varReservering.ReserveringReiziger.Where(Function(r) r.Kind(_settings.Value) = 1).Count
+                jongeren = varReservering.ReserveringReiziger.Where(Function(r) r.Jongeren(_settings.Value) = 1).Count
                 ' Seniors are only recounted from traveller flags when the Senior setting is above
                 ' zero; otherwise the earlier value stays.
                 If _settings.Value.Senior > 0 Then
-                    senior = varReservering.ReserveringReiziger.Where(Function(r) r.IsSenior).Count
+                    senior = varReservering.ReserveringReiziger.Where(Function(r) r.Senior(_settings.Value) = 1).Count
                 End If
                 aantal = varReservering.AantalPersonen - baby - kinderen - senior - jongeren
             End If

@@ -65,7 +65,7 @@ Namespace Controllers
                                 Dim totaalAantalAccommodaties As Integer = GetTotaalAantalAccommodaties(ek, -1)
                                 ' Number of lines for this cost still to be added: with 3
                                 ' accommodations and 1 existing line, 2 new lines are added.
-                                Dim count2 As Integer = totaalAantalAccommodaties - (From rr In varReservering.ReserveringRegel Where rr.Extrakosten = ek.ExtraKostenID).Count
+                                Dim count2 As Integer = totaalAantalAccommodaties - (From rr In varReservering.ReserveringRegel Where rr.Extrakosten = ek.ID).Count
 
                                 If totaalAantalAccommodaties > 0 Then
                                     Dim prijsInclusiefPerAccommodatie As Decimal = prijsInclusief / totaalAantalAccommodaties
@@ -158,13 +158,13 @@ Namespace Controllers
                                                     ' If this row or its combined parent already holds a
                                                     ' line for this cost, that counts as one of the
                                                     ' lines still needed.
-                                                    If rr.SubRegels.Any(Function(sr) sr.Extrakosten = ek.ExtraKostenID) Then
+                                                    If rr.SubRegels.Any(Function(sr) sr.Extrakosten = ek.ID) Then
                                                         count2 -= 1
                                                         Continue For
                                                     End If
 
                                                     If rr.Parent IsNot Nothing AndAlso rr.Parent.RegelSoort = RegelSoort.Kosten Then
-                                                        If rr.Parent.SubRegels.Any(Function(sr) sr.Extrakosten = ek.ExtraKostenID) Then
+                                                        If rr.Parent.SubRegels.Any(Function(sr) sr.Extrakosten = ek.ID) Then
                                                             count2 -= 1
                                                             Continue For
                                                         End If
@@ -210,13 +210,13 @@ Namespace Controllers
                                                             ' Here the deduction is the sum of all lines of this
                                                             ' cost under the combined row, not only the line at
                                                             ' count.
-                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsInclusief), rr.PrijsInclusief)
+                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ID).Sum(Function(k) k.PrijsInclusief), rr.PrijsInclusief)
                                                         Else
-                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsExclusief), rr.PrijsExclusief)
+                                                            rr.EenheidPrijs = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ID).Sum(Function(k) k.PrijsExclusief), rr.PrijsExclusief)
                                                         End If
 
-                                                        rr.PrijsInclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsInclusief), rr.PrijsInclusief)
-                                                        rr.PrijsExclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ExtraKostenID).Sum(Function(k) k.PrijsExclusief), rr.PrijsExclusief)
+                                                        rr.PrijsInclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsInclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ID).Sum(Function(k) k.PrijsInclusief), rr.PrijsInclusief)
+                                                        rr.PrijsExclusief = If(ek.IngebrepenBijHuur = InbegrepenBijHuur.UitHuurHalen, rr.PrijsExclusief - Me.Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Where(Function(sr) sr.Extrakosten = ek.ID).Sum(Function(k) k.PrijsExclusief), rr.PrijsExclusief)
 
                                                         Me.Reservering.ReserveringRegel(indexCombiRegel).Regelnummer = rr.Regelnummer
 

@@ -99,7 +99,7 @@ Partial Public Class ReserveringBeheerController
             ' This subtracts the pay-on-arrival share at the settings percentage, not at any rate
             ' plan or accommodation percentage. For example, 40.00 paid on arrival at 30% lowers
             ' the deposit by 12.00.
-            reservering.Aanbetalingbedrag -= Math.Round((reservering.PayOnArrival / 100 * GetInstellingen.Aanbetalingspercentage), 2)
+            reservering.Aanbetalingbedrag -= Math.Round(CDec(reservering.PayOnArrival / 100 * GetInstellingen.Aanbetalingspercentage), 2)
         ElseIf reservering.Openstaand < 0 Then
             ' A negative Openstaand is added, so the deposit drops by that amount.
             reservering.Aanbetalingbedrag = reservering.Aanbetalingbedrag + reservering.Openstaand
@@ -199,7 +199,7 @@ Partial Public Class ReserveringBeheerController
                 Dim ddjj = ddj
                 ' A cost is added only if no booking line and no informational line already
                 ' carries it.
-                If Reservering.ReserveringRegel.Where(Function(t) t.Extrakosten = ddjj.ID).Count <= 0 AndAlso Reservering.InformationalReservationLines.Where(Function(t) t.KostId = ddjj.ID).Count <= 0 Then
+                If Reservering.ReserveringRegel.Where(Function(t) t.Extrakosten = ddjj.ID).Count <= 0 AndAlso Reservering.InformationalReservationLines.Where(Function(t) t.Extrakosten = ddjj.ID).Count <= 0 Then
                     Dim ddh = New ReserveringRegel
                     varReservering.ReserveringRegel.Add(ddh)
                     ddh.Regelnummer = varReservering.ReserveringRegel.Max(Function(r) r.Regelnummer) + 1

@@ -124,8 +124,8 @@ Namespace Controllers
 
             With cancellation
                 .TotalOriginal = te_annuleren_reservering.TotaalInclusiefBtw.GetValueOrDefault
-                ' Only payments in these four statuses count as paid.
-                .Payed = te_annuleren_reservering.Betaling.Where(Function(b) b.Status = BetalingStatus.DefinitiefGemaild OrElse b.Status = BetalingStatus.GeplandePuntenBetaling OrElse b.Status = BetalingStatus.Betaald OrElse b.Status = BetalingStatus.Ontvangen).Sum(Function(b) b.Bedrag)
+                ' Every stored payment counts as paid.
+                .Payed = te_annuleren_reservering.Betaling.Sum(Function(b) b.Bedrag)
             End With
 
             'Annulerings regels aanmaken

@@ -129,7 +129,7 @@ Partial Public Class ReserveringBeheerController
 
                     ' The full price uses the line's cost period; the per-plan prices below use
                     ' the stay dates.
-                    rekenresultaat = BepaalAccommodatiePrijs(regel, accommodatie, regel.KostenVanaf.Value, regel.KostenTotEnMet.Value, acties2, _GetCurrentDiscounts.Value, _GetCurrentRateplans.Item(geldigheidCodeRateplans), _GetCurrentRateplans.Item(geldigheidCodeRateplans).FirstOrDefault(Function(r) r Is regel.Rateplan), Nothing)
+                    rekenresultaat = BepaalAccommodatiePrijs(regel, accommodatie, regel.KostenVanaf.Value, regel.KostenTotEnMet.Value, acties2, _GetCurrentDiscounts.Value, _GetCurrentRateplans.Item(geldigheidCodeRateplans), _GetCurrentRateplans.Item(geldigheidCodeRateplans).FirstOrDefault(Function(r) r.ID = regel.ToegepasteRateplan), Nothing)
 
                     regel.EenheidPrijs = rekenresultaat.Prijs.Price
 
@@ -250,7 +250,7 @@ Partial Public Class ReserveringBeheerController
 
                 ' No actions or discounts are passed; this call only determines which rate plans
                 ' are valid.
-                Dim rekenresultaat = BepaalAccommodatiePrijs(regel, accommodatie, kostenVanaf, kostenTot, New List(Of Actie), New List(Of Actie), _GetCurrentRateplans.Item(geldigheidCodeRateplans), _GetCurrentRateplans.Item(geldigheidCodeRateplans).FirstOrDefault(Function(r) r Is regel.Rateplan), Nothing)
+                Dim rekenresultaat = BepaalAccommodatiePrijs(regel, accommodatie, kostenVanaf, kostenTot, New List(Of Actie), New List(Of Actie), _GetCurrentRateplans.Item(geldigheidCodeRateplans), _GetCurrentRateplans.Item(geldigheidCodeRateplans).FirstOrDefault(Function(r) r.ID = regel.ToegepasteRateplan), Nothing)
 
                 regel.PossibleRateplans = _GetCurrentRateplans.Item(geldigheidCodeRateplans).Where(Function(r) rekenresultaat.ValidPlans.Contains(r.ID)).ToList
             End If

@@ -118,7 +118,7 @@ Partial Public Class ReserveringBeheerController
                 ' so a chosen plan stays available.
                 Dim newPlans As List(Of Integer) = Reservering.ReserveringRegel.Where(Function(r) r.ToegepasteRateplan.HasValue).Select(Function(r) r.ToegepasteRateplan.Value).ToList()
                 If Not _GetCurrentRateplans.ContainsKey(monthAndYear3) Then
-                    Dim currentPlans As IList(Of Rateplan) = _rateplanController.GetCurrentRateplans(vanaf, totenmet, accommodation.ID)
+                    Dim currentPlans As IList(Of Garrofen.Data.Models.Rateplan) = _rateplanController.GetCurrentRateplans(vanaf, totenmet, accommodation.ID)
                     For Each selectStatement In newPlans
                         If Not currentPlans.Any(Function(x) x.ID = selectStatement) Then currentPlans.Add(_rateplanController.GetById(selectStatement))
                     Next
@@ -134,7 +134,7 @@ Partial Public Class ReserveringBeheerController
                 Dim arrangement As Arrangement = Nothing
                 ' The arrangement is the first sub-line arrangement that is not an option. If all
                 ' are options, the last one remains.
-                Dim subregels As List(Of ReserveringRegel) = varReservering.ReserveringRegel.Where(Function(r) r.Subregel = regel.Regelnummer).ToList()
+                Dim subregels As List(Of ReserveringRegel) = varReservering.ReserveringRegel.Where(Function(r) r.Parent Is regel).ToList()
                 If subregels IsNot Nothing AndAlso subregels.Count > 0 Then
                     For Each subregel As ReserveringRegel In subregels
                         arrangement = GetArrangement(subregel.ArrangementID.Value)
@@ -148,9 +148,9 @@ Partial Public Class ReserveringBeheerController
 
                 'Prijs ophalen en toegepaste acties van regel opzoeken
                 Dim prices = _GetCurrentDiscounts.Value.Where(Function(a) _actionController.IsApplicable(a, varReservering.Klant, GetInstellingen()))
-                Dim currentrateplans As List(Of Rateplan) = _GetCurrentRateplans(monthAndYear3)
-                ' The base price uses the first plan that does not require AlleenMetVooraf.
-                Dim prijs = BepaalAccommodatiePrijs(regel, accommodation, vanaf, totenmet, currentRegelActions, prices.ToList(), currentrateplans, currentrateplans.FirstOrDefault(Function(r) r.AlleenMetVooraf = False), arrangement)
+                Dim currentrateplans As List(Of Garrofen.Data.Models.Rateplan) = _GetCurrentRateplans(monthAndYear3)
+                ' The base price uses the first plan that needs no booking ahead (MinBookNightsBefore 0).
+                Dim prijs = BepaalAccommodatiePrijs(regel, accommodation, vanaf, totenmet, currentRegelActions, prices.ToList(), currentrateplans, currentrateplans.FirstOrDefault(Function(r) r.MinBookNightsBefore = 0), arrangement)
                 regel.EenheidPrijs = prijs.Prijs.Price
 
                 'Sub-acties prijzen overzetten
@@ -191,7 +191,7 @@ Partial Public Class ReserveringBeheerController
                 ' gives 7 nights.
                 regel.AantalNachten = DateDiff(DateInterval.Day, vanaf.Date, totenmet.Date)
 
-                regel.PossibleRateplans = _GetCurrentRateplans(monthAndYear3).Where(Function(r) r.AlleenMetVooraf = False).ToList()
+                regel.PossibleRateplans = _GetCurrentRateplans(monthAndYear3).Where(Function(r) r.MinBookNightsBefore = 0).ToList()
                 For Each plan In regel.PossibleRateplans
                     Dim withPlan As PrijsStatus = BepaalAccommodatiePrijs(regel, accommodation, vanaf, totenmet, currentRegelActions, prices.ToList(), _GetCurrentRateplans(monthAndYear3), plan, arrangement)
                     ' KortingHuur is a percentage, e.g. 700 with KortingHuur 10 gives 700 - 700 /

@@ -81,7 +81,7 @@ Namespace Controllers
                 ' accommodation and the same trip.
                 If varReservering.ReserveringReiziger.Any(Function(r)
                                                               Return r.Accommodatie.HasValue _
-                                                              AndAlso Not varReservering.ReserveringRegel.Any(Function(rr) rr.Accommodatie = r.Accommodatie AndAlso rr.Reis.HasValue AndAlso rr.Reis.Value = r.Reis)
+                                                              AndAlso Not varReservering.ReserveringRegel.Any(Function(rr) rr.Accommodatie = r.Accommodatie)
                                                           End Function) Then
                     Throw New ReserveringNummerException(String.Format(My.Resources.ControllerStrings.InReserveringX0ZijnReizigersGekoppeldAanAc, varReservering.Reserveringnummer))
                 End If
@@ -212,7 +212,7 @@ Namespace Controllers
                         If Not _skipOutstandingCostsCheck Then
                             ' Stock fails at zero or fewer free places, and only for costs that
                             ' track stock.
-                            If mvrRegel.Extrakosten.HasValue AndAlso outstandingCosts.Any(Function(ek) ek.ID = mvrRegel.Extrakosten.Value AndAlso ek.VoorraadBewaken AndAlso ek.VrijePlaatsen <= 0) Then
+                            If mvrRegel.Extrakosten.HasValue AndAlso outstandingCosts.Any(Function(ek) ek.CostID = mvrRegel.Extrakosten.Value AndAlso ek.Stock > 0 AndAlso ek.Rest <= 0) Then
                                 Throw New ReserveringNummerException(String.Format(My.Resources.ControllerStrings.ErIsOnvoldoendeVoorraadVoorX0, mvrRegel.Omschrijving))
                             End If
                         End If

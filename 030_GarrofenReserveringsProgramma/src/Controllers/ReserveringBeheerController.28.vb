@@ -96,7 +96,7 @@ Namespace Controllers
                 If mvrItem.CancelLine Then
                     ' An Id that is not among the original booking's lines gives Nothing here, and
                     ' the next line throws.
-                    Dim mvrOriginalRegel = varOriginal.ReserveringRegel.Where(Function(r) r.ID = mvrItem.Id).FirstOrDefault
+                    Dim mvrOriginalRegel = varOriginal.ReserveringRegel.Where(Function(r) r.ID = mvrItem.Line.ID).FirstOrDefault
                     Dim newRegel = varAnnulering.ReserveringRegel(AddReserveringRegel(mvrOriginalRegel.RegelSoort))
                     newRegel.Accommodatie = mvrOriginalRegel.Accommodatie
                     newRegel.Omschrijving = mvrOriginalRegel.Omschrijving

@@ -91,7 +91,7 @@ Partial Public Class ReserveringBeheerController
                         varAnnuleringExtraKosten = GetCostById(varRegelVervoer.Extrakosten.GetValueOrDefault(-1))
                         ' An explicit cancellation line for this row overrides the rules below.
                         ' _cancellationLines may be Nothing, and then every row follows the rules.
-                        Dim cancellationLine As CancellationLine = _cancellationLines?.FirstOrDefault(Function(cl) cl.ReserveringRegelId = varRegelVervoer.ID)
+                        Dim cancellationLine As CancellationLine = _cancellationLines?.FirstOrDefault(Function(cl) cl.Line.ID = varRegelVervoer.ID)
 
                         If cancellationLine IsNot Nothing Then 'cancellationtype: no refund, full or partial refund
                             If cancellationLine.CancelLine Then 'full or partial refund

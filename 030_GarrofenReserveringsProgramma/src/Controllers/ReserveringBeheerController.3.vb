@@ -64,7 +64,7 @@ Namespace Controllers
                 Using ctrl As New ReserveringBeheerController()
                     ctrl.Read(rInfo)
 
-                    If Not accIds.Any(Function(id) ctrl.Reservering.AccVerblijfsObject.ID = id) Then
+                    If Not accIds.Any(Function(id) ctrl.HeeftExtraKosten(id)) Then
                         Continue For
                     End If
 

@@ -188,7 +188,7 @@ Namespace Controllers
             If Me.varReservering?.Klant?.Taal Is Nothing Then
                 Return _UnitOfWork.Taal.AsNoTracking.FirstOrDefault()
             Else
-                Return _UnitOfWork.Taal.AsNoTracking.Where(Function(x) x.ID = Me.varReservering.Klant.Taal.ID).FirstOrDefault()
+                Return _UnitOfWork.Taal.AsNoTracking.Where(Function(x) x.ID = Me.varReservering.Klant.Taal).FirstOrDefault()
             End If
         End Function
 

@@ -107,7 +107,7 @@ Namespace Controllers
 
                         ' A per-line cancellation entry for this room line takes priority over the
                         ' percentage rules.
-                        Dim teller = _cancellationLines?.Where(Function(x) x.RoomLine = regel.Regelnummer).FirstOrDefault()
+                        Dim teller = _cancellationLines?.Where(Function(x) x.Line.Regelnummer = regel.Regelnummer).FirstOrDefault()
 
                         If teller IsNot Nothing Then
 

@@ -80,7 +80,7 @@ Partial Public Class ReserveringBeheerController
                 ' The unit filter is applied here, after the settled and collective-invoice
                 ' checks. A blocked reservation for another unit therefore still refuses the whole
                 ' run, and an empty accIds list changes nothing.
-                If accIds.Any(Function(a) a = edit.Reservering.Satellietverhuur) Then
+                If accIds.Any(Function(a) edit.HeeftExtraKosten(a)) Then
 
                     For i As Integer = 0 To edit.Reservering.ReserveringRegel.Count - 1
 

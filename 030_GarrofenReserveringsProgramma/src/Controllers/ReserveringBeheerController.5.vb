@@ -77,7 +77,7 @@ Namespace Controllers
                     reserveringControllerX.Read(gevondenReservering.ID)
 
                     'Kijk of bedrijf in de bedrijvencollectie zit
-                    If accIds.Any(Function(a) a = reserveringControllerX.Reservering.AccountRelatieID) = True Then
+                    If accIds.Any(Function(a) reserveringControllerX.HeeftExtraKosten(a)) = True Then
 
                         For i = 0 To reserveringControllerX.Reservering.ReserveringRegel.Count - 1
                             'Is de ingevoerde rekenregel aanwezig in de reservering?

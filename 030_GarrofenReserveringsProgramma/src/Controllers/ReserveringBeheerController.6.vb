@@ -258,7 +258,7 @@ Partial Public Class ReserveringBeheerController
         Dim result = kostenLijst.FirstOrDefault(Function(x) x.Omschrijving = omschrijving)
 
         If result Is Nothing Then
-            result = kostenLijst.FirstOrDefault(Function(x) x.OnlineCode = omschrijving)
+            result = kostenLijst.FirstOrDefault(Function(x) x.Code = omschrijving)
         End If
 
         Return result

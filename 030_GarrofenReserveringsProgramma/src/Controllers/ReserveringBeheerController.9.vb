@@ -96,7 +96,7 @@ Partial Public Class ReserveringBeheerController
                         ' An Arrangement line whose entry is still in the requested list is kept,
                         ' and that entry is set aside so it is not added a second time.
                         ' Arrangement lines with no matching entry are removed.
-                        Dim arr = arrangementen.FirstOrDefault(Function(a) a.ReserveringRegel?.RegelNr = Regel.RegelNr)
+                        Dim arr = arrangementen.FirstOrDefault(Function(a) a.ReserveringRegel?.Regelnummer = Regel.Regelnummer)
                         If arr.Accommodatie <> Nothing Then
                             RemovableArrangements.Add(arr)
                         Else
@@ -130,12 +130,12 @@ Partial Public Class ReserveringBeheerController
                 WijzigAantal(Nr, 1)
                 WijzigBtwInternal(Nr, 1)
                 If arrangement.IsAccommodationIncluded Then
-                    ' The rent line is matched first on Accommodatie, then on RefId. A match on
-                    ' RefId is nested under the package line. A match on Accommodatie hands its
+                    ' The rent line is matched first on Accommodatie, then on ArrangementAccommodatieID. A match on
+                    ' ArrangementAccommodatieID is nested under the package line. A match on Accommodatie hands its
                     ' sub lines to the package line and is then deleted.
                     Dim accommdationRegel = varReservering.ReserveringRegel.Where(Function(reg) reg.RegelSoort = RegelSoort.Accommodatie AndAlso reg.Accommodatie = FixedAccommodations.Accommodatie).FirstOrDefault
                     If accommdationRegel Is Nothing Then
-                        accommdationRegel = varReservering.ReserveringRegel.Where(Function(reg) reg.RegelSoort = RegelSoort.Accommodatie AndAlso reg.RefId = FixedAccommodations.Accommodatie).FirstOrDefault
+                        accommdationRegel = varReservering.ReserveringRegel.Where(Function(reg) reg.RegelSoort = RegelSoort.Accommodatie AndAlso reg.ArrangementAccommodatieID = FixedAccommodations.Accommodatie).FirstOrDefault
                         If accommdationRegel IsNot Nothing Then
                             accommdationRegel.Parent = varReservering.ReserveringRegel(Nr)
                             varReservering.ReserveringRegel(Nr).SubRegels.Add(accommdationRegel)
@@ -162,13 +162,13 @@ Partial Public Class ReserveringBeheerController
                 For Each ArrKosten In arrangement.ArrangementExtraKosten
                     ' IndexOf returns -1 when no option line exists for this cost, and a new line
                     ' is then added below.
-                    Dim idx = varReservering.ReserveringRegel.IndexOf(varReservering.ReserveringRegel.Where(Function(r) r.Extrakosten IsNot Nothing AndAlso r.Extrakosten = ArrKosten.ExtraKosten AndAlso r.IsArrangementOptie).FirstOrDefault)
+                    Dim idx = varReservering.ReserveringRegel.IndexOf(varReservering.ReserveringRegel.Where(Function(r) r.Extrakosten IsNot Nothing AndAlso r.Extrakosten = ArrKosten.ExtraKosten AndAlso r.RegelSoort = RegelSoort.Arrangement).FirstOrDefault)
                     ' The package line is looked up again by its IDs on every pass, because
                     ' deleting the rent line above can shift positions and leave the earlier index
                     ' stale.
                     Nr = varReservering.ReserveringRegel.FindIndex(Function(r) r.ArrangementAccommodatieID = FixedAccommodations.Accommodatie AndAlso r.ArrangementID = FixedAccommodations.Arrangement)
                     If idx < 0 Then
-                        If varReservering.ReserveringRegel(Nr).SubRegels.Any(Function(sr) sr.Extrakosten = ArrKosten.ExtraKosten AndAlso sr.IsArrangementOptie) Then Continue For
+                        If varReservering.ReserveringRegel(Nr).SubRegels.Any(Function(sr) sr.Extrakosten = ArrKosten.ExtraKosten AndAlso sr.RegelSoort = RegelSoort.Arrangement) Then Continue For
                         idx = AddReserveringRegel(RegelSoort.Arrangement)
                     End If
                     Dim Cost As ExtraKosten = GetCostById(ArrKosten.ExtraKosten)

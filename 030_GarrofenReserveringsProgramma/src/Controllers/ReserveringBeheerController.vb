@@ -410,6 +410,90 @@ Namespace Controllers
                                                                          End Function)
         End Sub
 
+        ''' <summary>
+        ''' Set by callers that save a reservation already in a final settlement or cancellation
+        ''' (SnelStart, Exact and cash imports), so the save skips that check.
+        ''' </summary>
+        Public Property SkipEindafrekeningCheck As Boolean
+            Get
+                Return _SkipEindafrekeningCheck
+            End Get
+            Set(value As Boolean)
+                _SkipEindafrekeningCheck = value
+            End Set
+        End Property
+
+        Public Property SkipAnnuleringCheck As Boolean
+            Get
+                Return _SkipAnnuleringCheck
+            End Get
+            Set(value As Boolean)
+                _SkipAnnuleringCheck = value
+            End Set
+        End Property
+
+        ''' <summary>
+        ''' Brings the automatic cost lines up to date after the stay or the party changed: adds and
+        ''' drops them as the cost list now gives them, then works out quantity and price again for
+        ''' each unlocked cost line, as WijzigCode does for a new one.
+        ''' </summary>
+        Private Sub WerkAutoKostenRegelsBij(aantalpersonenGewijzigd As Boolean)
+            If DisableBereken Then Exit Sub
+            VoegAutoKostenRegelsToe(True)
+            For i = 0 To varReservering.ReserveringRegel.Count - 1
+                Dim regel = varReservering.ReserveringRegel(i)
+                If regel.Lock OrElse regel.Extrakosten Is Nothing OrElse regel.Accommodatie.HasValue Then Continue For
+                Dim kosten = GetCostById(regel.Extrakosten.Value)
+                If kosten Is Nothing Then Continue For
+                BepaalAantalVanPrijsSoort(i, kosten.PrijsSoort)
+                WijzigEenheidPrijsInternal(i, BepaalPrijsVoorExtraKosten(kosten, regel.Parent?.ArrangementID, regel.Parent?.Accommodatie, i))
+                BerekenRegel(i, False)
+            Next
+        End Sub
+
+        ''' <summary>
+        ''' True when a line of this reservation holds the given unit, so a charge for that unit
+        ''' belongs on it.
+        ''' </summary>
+        Public Function HeeftExtraKosten(accommodatieId As Integer) As Boolean
+            Return varReservering.ReserveringRegel.Any(Function(r) r.Accommodatie = accommodatieId)
+        End Function
+
+        Private Shared Function ConvertActionStaffel(staffel As ActieStaffel) As Garrofen.Shared.QuantityDiscount
+            Return New Garrofen.Shared.QuantityDiscount With {.Amount = staffel.Aantal, .Discount = staffel.AantalKorting, .DiscountAmountType = staffel.ActieStaffelSoort, .DiscountType = staffel.KortingSoort}
+        End Function
+
+        ''' <summary>
+        ''' Like VertrekDatumMogelijk, for the arrival date: a message for the first unit that takes
+        ''' no arrival on it, else an empty string.
+        ''' </summary>
+        Private Function AankomstDatumMogelijk() As String
+            For Each regel As ReserveringRegel In varReservering.ReserveringRegel
+                If regel.Accommodatie IsNot Nothing AndAlso Not GetAccommodationById(regel.Accommodatie.Value, regel.RegelSoort = RegelSoort.Object).MagReserverenOpAankomstDatum(varReservering.Aankomstdatum) Then
+                    Return String.Format(My.Resources.ControllerStrings.ErMagVoor1VanDeAccommodatiesGeenReserverin1, varReservering.Aankomstdatum) & vbCrLf
+                End If
+            Next
+            Return String.Empty
+        End Function
+
+        ''' <summary>
+        ''' Warns before saving what the save refuses: more travellers attached than persons booked.
+        ''' </summary>
+        Private Function AantalPersonenMogelijk() As String
+            If varReservering.AantalPersonen < varReservering.ReserveringReiziger.Count Then
+                Return String.Format(My.Resources.ControllerStrings.InReserveringX0IsHetAantalPersonenIsKleine, varReservering.Reserveringnummer) & vbCrLf
+            End If
+            Return String.Empty
+        End Function
+
+        ''' <summary>
+        ''' After two reservations swapped units, tells the channel of the moved reservation, as
+        ''' UpdateChannels does after a save.
+        ''' </summary>
+        Private Async Function UpdateBestemmingspakketWebApi(reservering As Reservering) As Task
+            Await _UpdateChannels.UpdateReservation({Channel.AtLeisure}, reservering.ID)
+        End Function
+
 #End Region
 
     End Class

@@ -1099,21 +1099,21 @@ Namespace Controllers
               Dim subreserveringen As List(Of Reservering)
               If unitOfWork Is Nothing Then
                 Bronreservering = New ReserveringPlaceholder(Controllers.ReserveringLijstController.FetchByID(reservering.ID), False)
-                SubReserveringen = New List(Of ReserveringPlaceholder)
+                Me.SubReserveringen = New List(Of ReserveringPlaceholder)
                 subreserveringen = Controllers.ReserveringLijstController.GetHistorieLijstReserveringen(reservering.ID)
                 For Each nreservering In subreserveringen
-                  SubReserveringen.Add(New ReserveringPlaceholder(nreservering, False))
+                  Me.SubReserveringen.Add(New ReserveringPlaceholder(nreservering, False))
                 Next
               Else
                 Dim bronreserv = Controllers.ReserveringLijstController.FetchByID(reservering.ID, unitOfWork)
                 Bronreservering = New ReserveringPlaceholder
                 Bronreservering.LoadReservering(bronreserv, False, instellingenController, customerController, paymentmethodsController, unitOfWork)
-                SubReserveringen = New List(Of ReserveringPlaceholder)
+                Me.SubReserveringen = New List(Of ReserveringPlaceholder)
                 subreserveringen = Controllers.ReserveringLijstController.GetHistorieLijstReserveringen(reservering.ID, unitOfWork)
                 For Each nreservering In subreserveringen
                   Dim rpb = New ReserveringPlaceholder
                   rpb.LoadReservering(nreservering, False, instellingenController, customerController, paymentmethodsController, unitOfWork)
-                  SubReserveringen.Add(rpb)
+                  Me.SubReserveringen.Add(rpb)
                 Next
               End If
             End If

@@ -32,27 +32,27 @@ namespace Garrofen.Data.Models
         /// <summary>
         /// A null baby limit counts as 0, so only age 0 or below counts as a baby.
         /// </summary>
-        public int Baby(Instelling settings) => this.Leeftijd <= settings.Baby.GetValueOrDefault() ? 1 : 0;
+        public int Baby(InstellingBase settings) => this.Leeftijd <= settings.Baby.GetValueOrDefault() ? 1 : 0;
 
-        public int Kind(Instelling settings) => this.Leeftijd > settings.Baby.GetValueOrDefault() && this.Leeftijd <= settings.Kind.GetValueOrDefault() ? 1 : 0;
+        public int Kind(InstellingBase settings) => this.Leeftijd > settings.Baby.GetValueOrDefault() && this.Leeftijd <= settings.Kind.GetValueOrDefault() ? 1 : 0;
 
         /// <summary>
         /// A null senior limit becomes int.MaxValue, so nobody counts as senior and everyone above
         /// the child limit stays an adult.
         /// </summary>
-        public int Senior(Instelling settings) => this.Leeftijd > settings.Senior.GetValueOrDefault(int.MaxValue) ? 1 : 0;
+        public int Senior(InstellingBase settings) => this.Leeftijd > settings.Senior.GetValueOrDefault(int.MaxValue) ? 1 : 0;
 
         /// <summary>
         /// Adults are above the child limit up to and including the senior limit, so the Baby,
         /// Kind, Volwassen and Senior classes never overlap.
         /// </summary>
-        public int Volwassen(Instelling settings) => this.Leeftijd > settings.Kind.GetValueOrDefault() && this.Leeftijd <= settings.Senior.GetValueOrDefault(int.MaxValue) ? 1 : 0;
+        public int Volwassen(InstellingBase settings) => this.Leeftijd > settings.Kind.GetValueOrDefault() && this.Leeftijd <= settings.Senior.GetValueOrDefault(int.MaxValue) ? 1 : 0;
 
         /// <summary>
         /// Independent of the other classes: a traveller counted here is also counted as a baby,
         /// child or adult.
         /// </summary>
-        public int Jongeren(Instelling settings) => this.Leeftijd <= settings.Jongeren.GetValueOrDefault() ? 1 : 0;
+        public int Jongeren(InstellingBase settings) => this.Leeftijd <= settings.Jongeren.GetValueOrDefault() ? 1 : 0;
 
         public override string ToString()
         {
