@@ -158,12 +158,12 @@ Partial Public Class ReserveringBeheerController
                     ' Only the date parts count, so arrival on the 1st and departure on the 5th
                     ' give 4 nights whatever the times.
                     regel.AantalNachten = DateDiff(DateInterval.Day, varReservering.Aankomstdatum.Date, varReservering.Vertrekdatum.Date)
-                    regel.PossibleRateplans = _GetCurrentRateplans.Item(geldigheidCodeRateplans).Where(Function(r) rekenresultaat.ValidPlans.Contains(r.ID)).ToList
+                    regel.PossibleRateplans = _GetCurrentRateplans.Item(geldigheidCodeRateplans).Where(Function(r) rekenresultaat.Prijs.PossibleRateplans.Any(Function(p) p.RateplanID = r.ID)).ToList
                     For Each rateplan In regel.PossibleRateplans
 
-                        ' Only discounts tied to this same accommodation object apply to the
+                        ' Only discounts linked to this accommodation apply to the
                         ' per-plan price.
-                        rateplan.PriceAfterPlan = BepaalAccommodatiePrijs(regel, accommodatie, varReservering.Aankomstdatum, varReservering.Vertrekdatum, acties2, _GetCurrentDiscounts.Value.Where(Function(d) d.ValidForAccommodation Is accommodatie).ToList, _GetCurrentRateplans.Item(geldigheidCodeRateplans), rateplan, Nothing).Prijs.Price
+                        rateplan.PriceAfterPlan = BepaalAccommodatiePrijs(regel, accommodatie, varReservering.Aankomstdatum, varReservering.Vertrekdatum, acties2, _GetCurrentDiscounts.Value.Where(Function(d) d.ActieAccommodatie.Any(Function(aa) aa.Accommodatie = accommodatie.ID)).ToList, _GetCurrentRateplans.Item(geldigheidCodeRateplans), rateplan, Nothing).Prijs.Price
 
                         rateplan.ForAccommodation = regel.Accommodatie.Value
                     Next
@@ -252,7 +252,7 @@ Partial Public Class ReserveringBeheerController
                 ' are valid.
                 Dim rekenresultaat = BepaalAccommodatiePrijs(regel, accommodatie, kostenVanaf, kostenTot, New List(Of Actie), New List(Of Actie), _GetCurrentRateplans.Item(geldigheidCodeRateplans), _GetCurrentRateplans.Item(geldigheidCodeRateplans).FirstOrDefault(Function(r) r.ID = regel.ToegepasteRateplan), Nothing)
 
-                regel.PossibleRateplans = _GetCurrentRateplans.Item(geldigheidCodeRateplans).Where(Function(r) rekenresultaat.ValidPlans.Contains(r.ID)).ToList
+                regel.PossibleRateplans = _GetCurrentRateplans.Item(geldigheidCodeRateplans).Where(Function(r) rekenresultaat.Prijs.PossibleRateplans.Any(Function(p) p.RateplanID = r.ID)).ToList
             End If
 
         Next

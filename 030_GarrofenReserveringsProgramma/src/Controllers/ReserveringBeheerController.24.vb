@@ -332,10 +332,10 @@ Partial Public Class ReserveringBeheerController
             End If
         Next
 
-        ' A matching Periode is preferred. Without a periode, or with no match, the first period
+        ' A matching BoekbaarPerioden is preferred. Without a periode, or with no match, the first period
         ' covering the date is used, in kortingPerioden order. No covering period gives Nothing.
         If periode.HasValue Then
-            Dim prelist As IEnumerable(Of Kortingperiode) = returnList.Where(Function(p As Kortingperiode) p.Periode = periode)
+            Dim prelist As IEnumerable(Of Kortingperiode) = returnList.Where(Function(p As Kortingperiode) p.BoekbaarPerioden = periode)
             Dim regelToUse As Kortingperiode = prelist.Select(Function(p) p).FirstOrDefault
 
             If regelToUse IsNot Nothing Then

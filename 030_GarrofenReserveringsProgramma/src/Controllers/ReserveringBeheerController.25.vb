@@ -25,7 +25,7 @@ Namespace Controllers
 
             Using UoW As New UnitOfWork(DatabaseController.ConnectionStringEF)
                 huidigeReservering = UoW.Reservering.IncludeOptimizedByPath("ReserveringRegel").FirstOrDefault(Function(k) k.ID = varReservering.ID)
-                huidigeReservering.Status = ReserveringStatus.NIEUW
+                huidigeReservering.Status = ReserveringStatus.Reservering
                 Dim RegelsVanHuidigeReservering = huidigeReservering.ReserveringRegel
                 ' The lines are taken off the reservation and registered one by one further down,
                 ' after their ID and accommodation are reset.
@@ -168,7 +168,7 @@ Namespace Controllers
         End Function
 
         Public Function Read(id As Integer) As ReserveringStatus Implements IReserveringBeheerController.Read
-            If id = 0 Then Return ReserveringStatus.NIEUW
+            If id = 0 Then Return ReserveringStatus.Reservering
 
             Return SetReservering(GetByID(id))
 
@@ -234,7 +234,7 @@ Namespace Controllers
         End Sub
 
         Public Function ReadByNumber(number As Integer) As ReserveringStatus Implements IReserveringBeheerController.ReadByNumber
-            If number = Nothing Then Return ReserveringStatus.NIEUW
+            If number = Nothing Then Return ReserveringStatus.Reservering
 
             Return SetReservering(GetByNumber(number))
 

@@ -40,12 +40,12 @@ Partial Public Class ReserveringBeheerController
                 ' invoice number.
                 varNieuweReservering.ID = 0
                 varNieuweReservering.Betaling.Clear()
-                varNieuweReservering.FactuurNummerRecord = New Data.Models.FactuurNummer
+                varNieuweReservering.FactuurNummerRecord = New Garrofen.Models.FactuurNummer
                 varNieuweReservering.FactuurNummerId = Nothing
-                varNieuweReservering.ReserveringNummerRecord = New Data.Models.ReserveringNummer
+                varNieuweReservering.ReserveringNummerRecord = New Garrofen.Models.ReserveringNummer
                 varNieuweReservering.ReserveringNummerId = Nothing
                 varNieuweReservering.Annuleringdatum = varReservering.Annuleringdatum
-                If _settings.Value.BepaalAnulleringFactuurDatum = Data.Models.Enums.BepalingAnnuleringsFactuurDatum.ZelfDeZelfdeDatumAlsEersteReservering Then
+                If _settings.Value.BepaalAnulleringFactuurDatum = 0 Then
                     varNieuweReservering.Factuurdatum = varReservering.Factuurdatum
                 Else
                     varNieuweReservering.Factuurdatum = Date.Now.Date

@@ -433,7 +433,7 @@ Partial Public Class ReserveringBeheerController
         varReservering.KlantID = templateReservering.KlantID
         varReservering.FactuurNaar = templateReservering.FactuurNaar
         varReservering.FactuurKlantID = templateReservering.FactuurKlantID
-        varReservering.Status = Enums.ReserveringStatus.nieuw
+        varReservering.Status = ReserveringStatus.Reservering
 
         ' A past arrival moves to today, or to the day before departure if departure has also
         ' passed, keeping the template's time of day with seconds set to 0. For example, arrival
@@ -498,7 +498,7 @@ Partial Public Class ReserveringBeheerController
         ' This replaces the current booking outright. It takes a new number from the settings, one
         ' adult, and a stay running from today for seven days.
         varReservering = New Reservering
-        varReservering.Status = Enums.ReserveringStatus.nieuw
+        varReservering.Status = ReserveringStatus.Reservering
 
 
         '// nieuwe teller (volgendeResrNr génereren
@@ -538,7 +538,7 @@ Partial Public Class ReserveringBeheerController
 
         varReservering.BronAccommodatieID = accommodatieId
         varReservering.KlantID = templateFromAccommodation.Eigenaar.Value
-        varReservering.Status = Enums.ReserveringStatus.nieuw
+        varReservering.Status = ReserveringStatus.Reservering
         varReservering.Datum = Date.Now
 
         Notify(varReservering, New ViewUpdateArgs(True, CrudActie.Create, "SetOrderAccommodatie()", accommodatieId))

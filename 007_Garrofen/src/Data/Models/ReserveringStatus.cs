@@ -72,7 +72,6 @@ namespace Garrofen.Data.Models
 		InUitvoering = 56,
 		InVoorbereiding = 57,
 		LuxeReizen = 58,
-		NIEUW = 59,
 		OptieBactief = 60,
 		OptieLijst = 61,
 		Oud = 62,
