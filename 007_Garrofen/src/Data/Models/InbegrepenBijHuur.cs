@@ -12,10 +12,6 @@ namespace Garrofen.Data.Models
 		/// Included without saying how, as 030 tests it (no stored number).
 		/// </summary>
 		Ja,
-		inbegrepen,
-		/// <summary>
-		/// Other name of NietInbegrepen, as 030 writes it.
-		/// </summary>
-		Niet_Inbegrepen = NietInbegrepen,
+		inbegrepen
 	}
 }

@@ -26,13 +26,6 @@ namespace Garrofen.Data.Models
 		AllInclusiveArrangement,
 		Dynamic,
 		inclusief,
-		optie,
-		/// <summary>
-		/// Other names, as 030's ArrangementBeheerController writes them: a new arrangement starts as
-		/// Onderverhuur (the default 0), and PackageDeal is the fixed total price that includes the
-		/// accommodation.
-		/// </summary>
-		Onderverhuur = Discount,
-		PackageDeal = FixedTotalPrice,
+		optie
 	}
 }

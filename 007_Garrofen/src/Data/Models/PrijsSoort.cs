@@ -126,11 +126,6 @@ namespace Garrofen.Data.Models
 		PerSeniorPerWeek,
 		PerVolwassenePerWeek,
 		Per_Stuk,
-		PercentageVanPrijsVanAccommodatieEnSpecifiekeArrangementen,
-		/// <summary>
-		/// Names of the pet prices, as 030's KostenLijstController writes them.
-		/// </summary>
-		HuisdierenToeslag = PerHuisdier,
-		HuisDierenOnkostenVergoeding = PerHuisdierPerdag,
+		PercentageVanPrijsVanAccommodatieEnSpecifiekeArrangementen
 	}
 }

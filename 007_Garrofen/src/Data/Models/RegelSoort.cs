@@ -41,6 +41,11 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		Toeristenbelasting,
 		/// <summary>
+		/// Base-price line of an accommodation: 002 ConvertExtensions lists it beside Accommodatie
+		/// in one switch (so it is its own number) and hands it out as an accommodation line.
+		/// </summary>
+		AccommodatieBasisPrijs,
+		/// <summary>
 		/// Other names for the values above, as 016, 020, 030 and 032 write them.
 		/// </summary>
 		Huur = Accommodatie,
@@ -73,5 +78,27 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		Handmatig = Kosten,
 		Artikel = Accommodatie,
+		/// <summary>
+		/// 030's names. Remark and description lines are text lines; ExactController sends the
+		/// lines with an accommodation or extra costs of kind Normaal or NogTeControleren, so
+		/// those are the rent and cost lines; VerzamelfactuurController's VAT lines are cost
+		/// lines.
+		/// </summary>
+		Opmerking = Tekst,
+		Beschrijving = Tekst,
+		Normaal = Accommodatie,
+		NogTeControleren = Kosten,
+		Product = Kosten,
+		/// <summary>
+		/// Kinds 030's settlement and bookkeeping controllers name that have no stored value above;
+		/// 26 on, after the numbers 030's reservation controller takes (8 to 25).
+		/// </summary>
+		Subtotaal = 26,
+		AccommodatieCorrectie = 27,
+		ExtraDagCorrectie = 28,
+		Afrekening = 29,
+		Commissie = 30,
+		ToeTeSlaan = 31,
+		Keuze = 32,
 	}
 }
