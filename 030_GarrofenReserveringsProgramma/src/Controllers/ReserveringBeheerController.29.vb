@@ -40,12 +40,12 @@ Partial Public Class ReserveringBeheerController
                 ' invoice number.
                 varNieuweReservering.ID = 0
                 varNieuweReservering.Betaling.Clear()
-                varNieuweReservering.FactuurNummerRecord = New Data.Models.FactuurNummer
+                varNieuweReservering.FactuurNummerRecord = New Garrofen.Models.FactuurNummer
                 varNieuweReservering.FactuurNummerId = Nothing
-                varNieuweReservering.ReserveringNummerRecord = New Data.Models.ReserveringNummer
+                varNieuweReservering.ReserveringNummerRecord = New Garrofen.Models.ReserveringNummer
                 varNieuweReservering.ReserveringNummerId = Nothing
                 varNieuweReservering.Annuleringdatum = varReservering.Annuleringdatum
-                If _settings.Value.BepaalAnulleringFactuurDatum = Data.Models.Enums.BepalingAnnuleringsFactuurDatum.ZelfDeZelfdeDatumAlsEersteReservering Then
+                If _settings.Value.BepaalAnulleringFactuurDatum = 0 Then
                     varNieuweReservering.Factuurdatum = varReservering.Factuurdatum
                 Else
                     varNieuweReservering.Factuurdatum = Date.Now.Date
@@ -91,7 +91,7 @@ Partial Public Class ReserveringBeheerController
                         varAnnuleringExtraKosten = GetCostById(varRegelVervoer.Extrakosten.GetValueOrDefault(-1))
                         ' An explicit cancellation line for this row overrides the rules below.
                         ' _cancellationLines may be Nothing, and then every row follows the rules.
-                        Dim cancellationLine As CancellationLine = _cancellationLines?.FirstOrDefault(Function(cl) cl.ReserveringRegelId = varRegelVervoer.ID)
+                        Dim cancellationLine As CancellationLine = _cancellationLines?.FirstOrDefault(Function(cl) cl.Line.ID = varRegelVervoer.ID)
 
                         If cancellationLine IsNot Nothing Then 'cancellationtype: no refund, full or partial refund
                             If cancellationLine.CancelLine Then 'full or partial refund
