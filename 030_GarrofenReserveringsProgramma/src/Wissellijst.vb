@@ -31,14 +31,14 @@ Public Class Wissellijst
             .KlantAankomst = "",
             .KlantVertrek = String.Format("{0} ({1})", _Reservering.Klant.Contactpersoon, _Reservering.AantalPersonen),
             .KlantGegevensVertrek = KlantPlaceholderHelper.LoadKlant(_Reservering.Klant),
-            .ReserveringVertrek = New ReserveringPlaceholder(_Reservering, False)
+            .ReserveringVertrek = New Controllers.ReserveringPlaceholder(_Reservering, False)
           }
 
           ' Each unit row of the booking gets all of its extras, so a two-unit booking lists them
           ' on both rows.
           For Each rro In _Reservering.ReserveringRegel
             If rro.Extrakosten IsNot Nothing AndAlso Not rro.ExtraKosten1.AltijdToevoegen Then
-              Dim drkptok As New ReserveringregelPlaceholder
+              Dim drkptok As New Controllers.ReserveringregelPlaceholder
               drkptok.LoadReserveringRegel(rro, 1, instellingenOnline, Nothing)
 
               item.VertrekKosten.Add(drkptok)
@@ -143,12 +143,12 @@ Public Class WissellijstItem
 
   Public Property Vertrek As Date?
 
-  Public Property ReserveringAankomst As ReserveringPlaceholder
+  Public Property ReserveringAankomst As Controllers.ReserveringPlaceholder
 
-  Public Property ReserveringVertrek As ReserveringPlaceholder
+  Public Property ReserveringVertrek As Controllers.ReserveringPlaceholder
 
-  Public Property ReserveringBezet As ReserveringPlaceholder
+  Public Property ReserveringBezet As Controllers.ReserveringPlaceholder
 
-  Public Property AankomstKosten As New List(Of ReserveringregelPlaceholder)
-  Public Property VertrekKosten As New List(Of ReserveringregelPlaceholder)
+  Public Property AankomstKosten As New List(Of Controllers.ReserveringregelPlaceholder)
+  Public Property VertrekKosten As New List(Of Controllers.ReserveringregelPlaceholder)
 End Class
