@@ -221,7 +221,7 @@ Partial Public Class frmOnlineInstellingen
         Dim lInstelling As Instelling = varInstellingenController.GetObservableObject
         ' CCV is only used once the API key field is empty. While a key is still filled in, the
         ' provider reverts to the one loaded from the database.
-        If lInstelling.OnlineBetalenProvider = PaymentProvider.CCV AndAlso lInstelling.OnlinebetalenLogin.IsNullOrEmptyOrWhiteSpace = False Then
+        If lInstelling.OnlineBetalenProvider = PaymentProvider.CCV AndAlso String.IsNullOrWhiteSpace(lInstelling.OnlinebetalenLogin) = False Then
             XtraMessageBox.Show(Me,
                                 "Let op: omdat er nog steeds een API-Key is ingevuld voor " & currentPaymentProviderInDatabase.ToString & " blijft dit de actieve payment provider voor online betalingen." & Environment.NewLine &
                                 "Maak dit veld leeg als u CCV als actieve payment provider wilt gebruiken.",

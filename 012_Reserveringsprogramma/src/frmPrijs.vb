@@ -252,7 +252,7 @@ Public Class frmPrijs
                            Select b.Datum.AddDays(b.AantalNachten)).Max()
 
             Try
-                Using updateChannelsHelper = Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
+                Using updateChannelsHelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     ' Blocks the UI thread until the channel update has finished. Any error from
                     ' it is ignored by the empty catch.
                     AsyncHelpers.RunSync(Async Function()

@@ -145,7 +145,7 @@ Partial Public Class usrArrangementEditor
             ' The handle check is needed because BeginInvoke fails without a window handle; the
             ' call runs after the resize event has finished.
             SchedulerControl2.BeginInvoke(New MethodInvoker(Sub()
-                                                                pd()
+                                                                RecountResources()
                                                             End Sub))
         End If
     End Sub
@@ -424,7 +424,7 @@ Partial Public Class usrArrangementEditor
         ' whether the arrangement links this cost.
         Dim extra = CType(e.Row, ExtraKosten)
         Dim image =
-                (From mItem In varController.Arrangement.ArrangementExtraKosten Where mItem.ExtraKostenID = extra.id
+                (From mItem In varController.Arrangement.ArrangementExtraKosten Where mItem.ExtraKosten = extra.id
                     Select mItem).FirstOrDefault()
         If e.Column.FieldName = "CheckMarkSelection" Then
             If image IsNot Nothing Then

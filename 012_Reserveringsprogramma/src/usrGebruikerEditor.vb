@@ -178,7 +178,7 @@ Public Class usrGebruikerEditor
                 Me.txtGarrofenUsername.Enabled = varController.NoChildren()
 
                 Me.CheckEdit1.Enabled = varController.NoChildren AndAlso observable.Naam <> "Beheerder"
-                Me.TextEdit1.Enabled = Not observable.GarrofenAccountName.IsNullOrEmptyOrWhiteSpace OrElse varController.NoChildren()
+                Me.TextEdit1.Enabled = Not String.IsNullOrWhiteSpace(observable.GarrofenAccountName) OrElse varController.NoChildren()
             Else
                 Me.gpActie.Text = My.Resources.UIStrings.Gebruiker
                 Me.GroupControl1.Visible = True
@@ -251,7 +251,7 @@ Public Class usrGebruikerEditor
                 ' from nobody themselves. The current source is preselected; if it isn't in the
                 ' list, the selection stays empty.
                 For Each user In GebruikerLijstController.InstanceGet.FetchAll
-                    If user.ID <> observable.ID AndAlso user.SourceRights Is Nothing AndAlso user.IsV2 AndAlso user.GarrofenAccountName.IsNullOrEmptyOrWhiteSpace Then
+                    If user.ID <> observable.ID AndAlso user.SourceRights Is Nothing AndAlso user.IsV2 AndAlso String.IsNullOrWhiteSpace(user.GarrofenAccountName) Then
                         Me.TextEdit1.Properties.Items.Add(user)
                         If user.ID = observable.SourceRights Then
                             gebruiker = user

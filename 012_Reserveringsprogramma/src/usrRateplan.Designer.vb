@@ -5,7 +5,7 @@ Partial Class usrRateplan
     Protected Overrides Sub Dispose(disposing As Boolean)
         Try
             My.Settings.frmAccNavHorizontal = SplitContainer1.Horizontal
-            RateplanLijstController.InstanceGet.RemoveObserver(Me)
+            Controllers.RateplanLijstController.InstanceGet.RemoveObserver(Me)
             _controller?.Dispose()
             _controller = Nothing
             _control?.Dispose()

@@ -12,4 +12,10 @@ Public Enum CrudActie
 	Insert = Create
 	Toevoegen = Create
 	Bewerken = Update
+	Add = Create
+	Edit = Update
+	' A rate plan copied from another (usrRateplanEditor) and all rights of a user set to their
+	' default (usrGebruikerEditor).
+	Copy = 5
+	AlleRechtenStandaardAan = 6
 End Enum

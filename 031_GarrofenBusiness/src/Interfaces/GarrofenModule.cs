@@ -70,6 +70,30 @@ namespace Garrofen.Business.Interfaces
         IdealAvans = CCV,
         SynchroniseerMailchimpLijsten = MailChimp,
         ChannelManagerAirbnb = Airbnb,
-        ChannelManagerBookingCom = BookingCom
+        ChannelManagerBookingCom = BookingCom,
+        ChannelManagerOnline = BookingCom,
+        TorBoekingsModule = Tor,
+        BookingChannelManager = BookingCom,
+        /// <summary>
+        /// Modules 012 asks for that no licence knows: Geen, so they are never active. All is
+        /// every bit (any module active).
+        /// </summary>
+        ChannelManagerHotels = Geen,
+        ChannelManagerVakantieVeilingNl = Geen,
+        ChannelManagerVRBO = Geen,
+        ChannelManagerGoogleHotels = Geen,
+        ChannelManagerExpedia = Geen,
+        ChannelManagerAircop = Geen,
+        ChannelManagerVrboCom = Geen,
+        PreferredPromotion = Geen,
+        KortingOpMeerAvonden = Geen,
+        BellBoekingsModule = Geen,
+        AutoChannel = Geen,
+        KampioenSelfservice = Geen,
+        MarovaSelfservice = Geen,
+        SvrSelfservice = Geen,
+        AvantioSelfservice = Geen,
+        CheckinCheckOutSelfservice = Geen,
+        All = -1L
     }
 }

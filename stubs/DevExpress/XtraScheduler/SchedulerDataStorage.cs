@@ -52,6 +52,8 @@ namespace DevExpress.XtraScheduler
             return result;
         }
         public AppointmentBaseCollection GetAppointments(DateTime start, DateTime end) { return GetAppointments(new TimeInterval(start, end)); }
+        /// The flag asks for recurring series too; appointments here do not recur.
+        public AppointmentBaseCollection GetAppointments(DateTime start, DateTime end, bool recurring) { return GetAppointments(start, end); }
 
         /// <summary>Resources the FilterResource handlers keep.</summary>
         internal IEnumerable<Resource> VisibleResources() { return Resources.Items.Where(r => r.Visible && !Filtered(r, FilterResource)); }

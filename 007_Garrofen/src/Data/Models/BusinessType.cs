@@ -37,5 +37,6 @@ namespace Garrofen.Data.Models
 		Klant = Klanten,
 		Actie = Acties,
 		PaymentOption = Betaalwijze,
+		Prices = Prijs,
 	}
 }

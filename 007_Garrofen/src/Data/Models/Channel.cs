@@ -19,6 +19,28 @@ namespace Garrofen.Data.Models
 		GarrofenPlatform,
 		Ical,
 		Local,
-        Airbnb
+        Airbnb,
+        /// <summary>
+        /// Channels 012 names that have no value above, and 012's names for the own channels
+        /// (always updated, like 032's Garrofen and Website).
+        /// </summary>
+        Hotels,
+        Vakantieveiling,
+        VRBO,
+        Google,
+        Expedia,
+        Aircop,
+        VrboCom,
+        Autoped,
+        Garrofen,
+        Marova,
+        ShortStayVacationRentals,
+        Avantio,
+        CheckInCheckOut,
+        Zelf = Local,
+        KamperenNl = GarrofenPlatform,
+        ChannelGateway = Local,
+        Minrausch = GarrofenPlatform,
+        GoogleVacation = Local,
 	}
 }

@@ -18,6 +18,14 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		FixedTotalPrice,
 		/// <summary>
+		/// As 012's arrangement screens write them: Geen and PerWeek (discount on the rent, no
+		/// prices of its own), PerPerson (prices per person), PerAdultChild (fixed total price).
+		/// </summary>
+		Geen = Discount,
+		PerWeek = Discount,
+		PerPerson = FixedPrice,
+		PerAdultChild = FixedTotalPrice,
+		/// <summary>
 		/// Other names, as 030's ArrangementBeheerController writes them: a new arrangement starts as
 		/// Onderverhuur (the default 0), and PackageDeal is the fixed total price that includes the
 		/// accommodation.

@@ -33,6 +33,11 @@ namespace Garrofen.Data.Models
 		/// values.
 		/// </summary>
 		PerDag = BedragPerDag,
+		ProcentKorting = Percentage,
+		BedragKorting = Bedrag,
+		PerPersoon = BedragPerPersoon,
+		PerPersoonPerDag = BedragPerPersoonPerDag,
+		PercentageKortingPerDag = PercentagePerDag,
 		PerWeek = 8,
 		PerWeekend = 9,
 	}
