@@ -239,9 +239,9 @@ Public Class frmPrijs
             If LicentiecodeController.IsModuleActive(GarrofenModule.CheckinCheckOutSelfservice) Then channels.Add(Channel.CheckInCheckOut)
 
             ' Minrausch and GoogleVacation are always added, whatever the licence says.
-            channels.Add(Channel.Minrausch)
+            channels.Add(Channel.GarrofenPlatform)
 
-            channels.Add(Channel.GoogleVacation)
+            channels.Add(Channel.Local)
 
             Dim priceFrom = (From b In boekingsTabel
                              Select b.Datum).Min()

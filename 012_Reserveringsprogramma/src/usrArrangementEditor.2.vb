@@ -222,7 +222,7 @@ Partial Public Class usrArrangementEditor
             cmbPrijstype.SelectedIndex = observable.PriceType
             ' Discount, periods, night limits and arrival days are shown only for the PerWeek
             ' price type.
-            Dim isType1 = observable.PriceType = PriceType.PerWeek
+            Dim isType1 = observable.PriceType = PriceType.Discount
             txtKortingHuur.Visible = isType1
             LabelControl2.Visible = isType1
             LabelControl5.Visible = isType1 'Actief van
@@ -247,12 +247,12 @@ Partial Public Class usrArrangementEditor
             chkShowOnArrangementPage.Checked = observable.ShowOnArrangementPage = "1"
 
             ' The price tab is shown only for the per-person and per-adult/child price types.
-            tabPrijzen.PageVisible = observable.PriceType = PriceType.PerPerson OrElse observable.PriceType = PriceType.PerAdultChild
+            tabPrijzen.PageVisible = observable.PriceType = PriceType.FixedPrice OrElse observable.PriceType = PriceType.FixedTotalPrice
             cmbVerplichtRateplan.Visible = observable.IsAccommodationIncluded
             lblVerplichtRateplan.Visible = observable.IsAccommodationIncluded
 
             ' For PerAdultChild the checkbox is disabled and keeps the stored value.
-            chkAccommodationIncluded.Enabled = observable.PriceType <> PriceType.PerAdultChild
+            chkAccommodationIncluded.Enabled = observable.PriceType <> PriceType.FixedTotalPrice
 
             ' Every day is unchecked first, so days from the previously shown arrangement don't
             ' stay checked.

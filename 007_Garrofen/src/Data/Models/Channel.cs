@@ -20,9 +20,9 @@ namespace Garrofen.Data.Models
 		Ical,
 		Local,
         Airbnb,
+		Tor,
         /// <summary>
-        /// Channels 012 names that have no value above, and 012's names for the own channels
-        /// (always updated, like 032's Garrofen and Website).
+        /// Channels 012 names that have no value above.
         /// </summary>
         Hotels,
         Vakantieveiling,
@@ -36,11 +36,6 @@ namespace Garrofen.Data.Models
         Marova,
         ShortStayVacationRentals,
         Avantio,
-        CheckInCheckOut,
-        Zelf = Local,
-        KamperenNl = GarrofenPlatform,
-        ChannelGateway = Local,
-        Minrausch = GarrofenPlatform,
-        GoogleVacation = Local,
+        CheckInCheckOut
 	}
 }

@@ -54,6 +54,38 @@ namespace Garrofen.Data.Models
 		Geannuleerd = 41,
 		Gefactureerd = 42,
 		/// <summary>
+		/// Statuses 030's reservation controller sets or tests that no stored number stands for.
+		/// </summary>
+		Contracten = 43,
+		Credit = 44,
+		Definitief = 45,
+		FactuurInRekening = 46,
+		GEANNULEERD_GEANNULEERD = 47,
+		GEANNULEERD_MET_KOSTEN = 48,
+		GeboektGevraagdeOptie = 49,
+		GeboekteCredit = 50,
+		Gecheckt = 51,
+		Geoptioneerd = 52,
+		Gereserveerd = 53,
+		Giftbox_gekocht = 54,
+		INFORMATIEF = 55,
+		InUitvoering = 56,
+		InVoorbereiding = 57,
+		LuxeReizen = 58,
+		NIEUW = 59,
+		OptieBactief = 60,
+		OptieLijst = 61,
+		Oud = 62,
+		Overgeschreven = 63,
+		PreReservationMatching = 64,
+		ReserveringLijst = 65,
+		Vertrokken = 66,
+		Verzonden = 67,
+		VraagLijst = 68,
+		Wachtlijst = 69,
+		WachtlijstUitzondering = 70,
+		WijzigingGeweigerd = 71,
+		/// <summary>
 		/// 012's e-mail templates call the additional order Order.
 		/// </summary>
 		Order = AanvullendeOrder,
