@@ -53,7 +53,18 @@ namespace Garrofen.Shared
         Donderdag = 1 << 3,
         Vrijdag = 1 << 4,
         Zaterdag = 1 << 5,
-        Zondag = 1 << 6
+        Zondag = 1 << 6,
+        /// <summary>
+        /// English names, as 032's ChannelHelperBase writes them.
+        /// </summary>
+        None = none,
+        Monday = Maandag,
+        Tuesday = Dinsdag,
+        Wednesday = Woensdag,
+        Thursday = Donderdag,
+        Friday = Vrijdag,
+        Saturday = Zaterdag,
+        Sunday = Zondag
     }
 
     [Flags]

@@ -26,5 +26,13 @@ namespace Garrofen.Data.Models
 		ExtraPersoon = ExtraPerson,
 		ExtraKind = Child,
 		ErvaringsSleutel = Senior,
+		/// <summary>
+		/// As 032's ChannelHelperBase names the channel rates: the single, nightly (standard),
+		/// triple and quad price of a booking table row.
+		/// </summary>
+		SinglePrice = SingeStay,
+		NightlyPrice = Standaard,
+		TriplePrice = TripleStay,
+		QuadPrice = QuadStay,
 	}
 }
