@@ -52,7 +52,7 @@ namespace Garrofen.Data.Models
 		Extra = Kosten,
 		ExtraKosten = Kosten,
 		/// <summary>
-		/// Line kinds 030's reservation controller adds or tests, numbered on after 030's other kinds (8-14).
+		/// Line kinds 030's reservation controller adds or tests, from 15 on.
 		/// </summary>
 		AccommodatieInclExtraNacht = 15,
 		Accommodatieproduct = 16,
@@ -91,14 +91,14 @@ namespace Garrofen.Data.Models
 		Product = Kosten,
 		/// <summary>
 		/// Kinds 030's settlement and bookkeeping controllers name that have no stored value above;
-		/// 26 on, after the numbers 030's reservation controller takes (8 to 25).
+		/// 33 on, after the numbers taken above (8 and 15 to 32).
 		/// </summary>
-		Subtotaal = 26,
-		AccommodatieCorrectie = 27,
-		ExtraDagCorrectie = 28,
-		Afrekening = 29,
-		Commissie = 30,
-		ToeTeSlaan = 31,
-		Keuze = 32,
+		Subtotaal = 33,
+		AccommodatieCorrectie = 34,
+		ExtraDagCorrectie = 35,
+		Afrekening = 36,
+		Commissie = 37,
+		ToeTeSlaan = 38,
+		Keuze = 39,
 	}
 }
