@@ -90,7 +90,7 @@ Namespace Controllers
                                                         count2 -= 1
                                                     Else
                                                         'Zoek nieuwe index voor regel.
-                                                        count = Me.Reservering.ReserveringRegel.FindIndex(Function(rrr As ReserveringRegel) EqualityComparer(Of Nullable(Of Integer)).Default.Equals(rrr.Accommodatie, ek.Accommodatie))
+                                                        count = Me.Reservering.ReserveringRegel.FindIndex(Function(rrr As ReserveringRegel) EqualityComparer(Of Nullable(Of Integer)).Default.Equals(rrr.Extrakosten, ek.ID))
                                                         ' Without a matching row this rent row is left
                                                         ' alone.
                                                         If count < 0 Then Continue For
@@ -182,7 +182,7 @@ Namespace Controllers
                                                             count2 -= 1
                                                         Else
                                                             'Zoek nieuwe index voor regel.
-                                                            count = Me.Reservering.ReserveringRegel.FindIndex(Function(rrr As ReserveringRegel) EqualityComparer(Of Nullable(Of Integer)).Default.Equals(rrr.Accommodatie, ek.Accommodatie))
+                                                            count = Me.Reservering.ReserveringRegel.FindIndex(Function(rrr As ReserveringRegel) EqualityComparer(Of Nullable(Of Integer)).Default.Equals(rrr.Extrakosten, ek.ID))
                                                             If count < 0 Then Continue For
 
                                                         End If

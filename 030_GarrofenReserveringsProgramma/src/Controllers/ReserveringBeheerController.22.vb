@@ -147,7 +147,7 @@ Partial Public Class ReserveringBeheerController
                 End If
 
                 'Prijs ophalen en toegepaste acties van regel opzoeken
-                Dim prices = _GetCurrentDiscounts.Value.Where(Function(a) _actionController.IsApplicable(a, varReservering.Klant, GetInstellingen()))
+                Dim prices = _GetCurrentDiscounts.Value
                 Dim currentrateplans As List(Of Garrofen.Data.Models.Rateplan) = _GetCurrentRateplans(monthAndYear3)
                 ' The base price uses the first plan that needs no booking ahead (MinBookNightsBefore 0).
                 Dim prijs = BepaalAccommodatiePrijs(regel, accommodation, vanaf, totenmet, currentRegelActions, prices.ToList(), currentrateplans, currentrateplans.FirstOrDefault(Function(r) r.MinBookNightsBefore = 0), arrangement)

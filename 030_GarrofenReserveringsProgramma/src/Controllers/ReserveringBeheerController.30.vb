@@ -295,8 +295,8 @@ Namespace Controllers
                     ReserveringLijstController.RemoveReserveringFromCache(varReservering.ID)
                     If Me.DisableNotify = False Then
                         Me.Notify(varReservering, New ViewUpdateArgs(True, CrudActie.None, "Delete()", varReservering.ID))
-                        For Each reserveringLijstItem In ReserveringLijstItem.ConvertToLijstItems(Me.GetByID(varReservering.ID))
-                            ReserveringLijstController.InstanceGet.Notify(reserveringLijstItem, CrudActie.Delete)
+                        For Each lijstItem In ReserveringLijstItem.ConvertToLijstItems(Me.GetByID(varReservering.ID))
+                            ReserveringLijstController.InstanceGet.Notify(lijstItem, CrudActie.Delete)
                         Next
 
                     End If

@@ -94,7 +94,7 @@ Partial Public Class ReserveringBeheerController
         Dim reportLayoutType As LayoutType
         Select Case status
             Case Garrofen.Data.Models.ReserveringStatus.Bevestiging
-                report = New Garrofen.Reserveringsprogramma.Controllers.BevestigingReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New BevestigingReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
                 reportLayoutType = LayoutType.Bevestiging
             Case Garrofen.Data.Models.ReserveringStatus.EindAfrekening
                 ' The final settlement report is bound to a settlement built from this booking,
@@ -102,19 +102,19 @@ Partial Public Class ReserveringBeheerController
                 report = New Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport() With {.BindingSource1 = {.DataSource = EindafrekeningController.GetEindafrekeningFromReservering(Me.Reservering, _UnitOfWork, _UpdateChannels, _settingsController, _customerController, _bookkeepingConroller)}}
                 reportLayoutType = LayoutType.Eindafrekening
             Case Garrofen.Data.Models.ReserveringStatus.Geannuleerd
-                report = New Garrofen.Reserveringsprogramma.Controllers.AnnuleringReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New AnnuleringReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
                 reportLayoutType = LayoutType.Annulering
             Case Garrofen.Data.Models.ReserveringStatus.Factuur
-                report = New Garrofen.Reserveringsprogramma.Controllers.FactuurReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New FactuurReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
                 reportLayoutType = LayoutType.Factuur
             Case Garrofen.Data.Models.ReserveringStatus.AanvullendeOrder
-                report = New Garrofen.Reserveringsprogramma.Controllers.OrderReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New OrderReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
                 reportLayoutType = LayoutType.Order
             Case Garrofen.Data.Models.ReserveringStatus.Verzamelfactuur, Garrofen.Data.Models.ReserveringStatus.Definitief
-                report = New Garrofen.Reserveringsprogramma.Controllers.FactuurOrderReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New FactuurOrderReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
                 reportLayoutType = LayoutType.FactuurOrder
             Case Else
-                report = New Garrofen.Reserveringsprogramma.Controllers.ReserveringReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New ReserveringReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
                 reportLayoutType = LayoutType.Reservering
         End Select
 

@@ -1091,7 +1091,7 @@ Namespace Controllers
               If unitOfWork Is Nothing Then
                 Bronreservering = New ReserveringPlaceholder(Controllers.ReserveringLijstController.FetchByID(.BronReserveringID), False)
               Else
-                Dim bronreserv = Controllers.ReserveringLijstController.FetchByID(.BronReserveringID, unitOfWork)
+                Dim bronreserv = Controllers.ReserveringLijstController.FetchByID(.BronReserveringID.Value, unitOfWork)
                 Bronreservering = New ReserveringPlaceholder
                 Bronreservering.LoadReservering(bronreserv, True, instellingenController, customerController, paymentmethodsController, unitOfWork)
               End If
