@@ -94,27 +94,27 @@ Partial Public Class ReserveringBeheerController
         Dim reportLayoutType As LayoutType
         Select Case status
             Case Garrofen.Data.Models.ReserveringStatus.Bevestiging
-                report = New BevestigingReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New BevestigingReport() : CType(report, BevestigingReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Bevestiging
             Case Garrofen.Data.Models.ReserveringStatus.EindAfrekening
                 ' The final settlement report is bound to a settlement built from this booking,
                 ' not to the placeholder.
-                report = New Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport() With {.BindingSource1 = {.DataSource = EindafrekeningController.GetEindafrekeningFromReservering(Me.Reservering, _UnitOfWork, _UpdateChannels, _settingsController, _customerController, _bookkeepingConroller)}}
+                report = New Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport() : CType(report, Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport).BindingSource1.DataSource = EindafrekeningController.GetEindafrekeningFromReservering(Me.Reservering, _UnitOfWork, _UpdateChannels, _settingsController, _customerController, _bookkeepingConroller)
                 reportLayoutType = LayoutType.Eindafrekening
             Case Garrofen.Data.Models.ReserveringStatus.Geannuleerd
-                report = New AnnuleringReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New AnnuleringReport() : CType(report, AnnuleringReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Annulering
             Case Garrofen.Data.Models.ReserveringStatus.Factuur
-                report = New FactuurReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New FactuurReport() : CType(report, FactuurReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Factuur
             Case Garrofen.Data.Models.ReserveringStatus.AanvullendeOrder
-                report = New OrderReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New OrderReport() : CType(report, OrderReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Order
             Case Garrofen.Data.Models.ReserveringStatus.Verzamelfactuur, Garrofen.Data.Models.ReserveringStatus.Definitief
-                report = New FactuurOrderReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New FactuurOrderReport() : CType(report, FactuurOrderReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.FactuurOrder
             Case Else
-                report = New ReserveringReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New ReserveringReport() : CType(report, ReserveringReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Reservering
         End Select
 

@@ -84,6 +84,7 @@ namespace Garrofen.Data.Models
 		Wachtlijst = 69,
 		WachtlijstUitzondering = 70,
 		WijzigingGeweigerd = 71,
+		Online = 72,
 		/// <summary>
 		/// 012's e-mail templates call the additional order Order.
 		/// </summary>
