@@ -117,7 +117,7 @@ Namespace Controllers
                 ' the rest are sorted by earliest arrival.
                 result = _unitOfWork.ReserveringenGroupedView.FindAll _
                     .Where(Function(r) ids.Contains(r.ID) AndAlso
-                     Not ({ReserveringStatus.Gereserveerd, ReserveringStatus.Ingecheckt, ReserveringStatus.Uitgecheckt}.Contains(r.Status))) _
+                     Not ({ReserveringStatus.Gereserveerd, ReserveringStatus.Checkedin, ReserveringStatus.Checkedout}.Contains(r.Status))) _
                     .Where(Function(mvrReservering) mvrReservering.Accommodaties.Contains(id.ToString)) _
                     .OrderBy(Function(mvrReservering) mvrReservering.Aankomstdatum) _
                     .ToList()

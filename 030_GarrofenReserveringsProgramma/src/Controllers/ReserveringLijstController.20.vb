@@ -19,7 +19,7 @@ Namespace Controllers
 #End Region
 
         Public Shared Function GefactureerdeKostenRegels(vanaf As Date, totEnMet As Date, extrakosten As Integer) As List(Of Reservering)
-            Dim geselecteerdeStatussen = {ReserveringStatus.Vastgelegd, ReserveringStatus.Ingecheckt, ReserveringStatus.Uitgecheckt}
+            Dim geselecteerdeStatussen = {ReserveringStatus.Vastgelegd, ReserveringStatus.Checkedin, ReserveringStatus.Checkedout}
             Dim output As New List(Of Reservering)
             Dim aLijst As List(Of Integer)
 
@@ -61,7 +61,7 @@ Namespace Controllers
         End Function
 
         Public Shared Function FacturenReserveringenEnBevestigingenVoorAccommodatie(id As Long) As List(Of Reservering)
-            Dim geselecteerdeStatussen = {ReserveringStatus.Vastgelegd, ReserveringStatus.Optie, ReserveringStatus.Geannuleerd, ReserveringStatus.Uitgecheckt}
+            Dim geselecteerdeStatussen = {ReserveringStatus.Vastgelegd, ReserveringStatus.Optie, ReserveringStatus.Geannuleerd, ReserveringStatus.Checkedout}
             Dim output As List(Of Reservering)
 
             Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
@@ -96,8 +96,8 @@ Namespace Controllers
 
         Public Shared Function ReserveringenVoorAccommodatie(id As Integer, van As Date, totEnMet As Date) As List(Of ReserveringenGroupedView)
             Dim output = From r In ReserveringenVoorAccommodatie(id)
-                         Where r.Vanaf >= van _
-                         AndAlso r.Totenmet <= totEnMet
+                         Where r.Aankomstdatum >= van _
+                         AndAlso r.Vertrekdatum <= totEnMet
                          Select r
 
             Return output.ToList

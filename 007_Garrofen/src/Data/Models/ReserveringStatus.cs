@@ -85,6 +85,18 @@ namespace Garrofen.Data.Models
 		WachtlijstUitzondering = 70,
 		WijzigingGeweigerd = 71,
 		/// <summary>
+		/// Statuses 030's reservation list controller tests that no stored number stands for.
+		/// </summary>
+		Anbo = 72,
+		GoedKeuringAanvraag = 73,
+		InJournaalGeboekt = 74,
+		Afgemeld = 75,
+		Betaald = 76,
+		GedeeltelijkBetaald = 77,
+		DefinitiefAnnulering = 78,
+		VoorVertrekAnnulering = 79,
+		Vastgelegd = 80,
+		/// <summary>
 		/// 012's e-mail templates call the additional order Order.
 		/// </summary>
 		Order = AanvullendeOrder,
