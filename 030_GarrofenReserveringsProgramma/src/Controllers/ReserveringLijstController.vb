@@ -264,5 +264,33 @@ Partial Public NotInheritable Class ReserveringLijstController
                     Select b).ToList()
         End Using
     End Function
+
+    ''' <summary>
+    ''' Reservations within the number and arrival ranges (both inclusive, dates only) that have an
+    ''' amount to pay and nothing paid yet, ordered by arrival, with their lines and travellers.
+    ''' </summary>
+    Public Shared Function ReserveringenZonderBetaling(vanafNr As Integer, totNr As Integer, aankomstVanaf As Date, aankomstTotEnMet As Date) As List(Of Reservering)
+        Using uw = New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Return uw.Reservering.FindAll().Include("ReserveringRegel.ExtraKosten1.ExtraKostenLand").Include("ReserveringReiziger").
+                Where(Function(r) r.IsDeleted Is Nothing AndAlso r.Reserveringnummer >= vanafNr AndAlso r.Reserveringnummer <= totNr AndAlso
+                          DbFunctions.TruncateTime(r.Aankomstdatum) >= aankomstVanaf.Date AndAlso DbFunctions.TruncateTime(r.Aankomstdatum) <= aankomstTotEnMet.Date AndAlso
+                          If(r.TotaalInclusiefBtw, 0D) <> 0D AndAlso If(r.Betaald, 0D) = 0D).
+                OrderBy(Function(r) r.Aankomstdatum).ToList()
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' The owner's extra lines (AccommodatieEigenaarRegel of his accommodations) dated in [vanaf,
+    ''' totEnMet] by whole days; outside a year overview only those not yet in a settlement.
+    ''' </summary>
+    Public Shared Function AlleExtraRegelsVoorEindAfrekening(eigenaar As Integer, vanaf As Date, totEnMet As Date, isJaarOverzicht As Boolean) As List(Of AccommodatieEigenaarRegel)
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim accommodaties = uow.Accommodatie.FindAll().Where(Function(a) If(a.Eigenaar = eigenaar, False)).Select(Function(a) a.ID)
+            Return uow.AccommodatieEigenaarRegel.FindAll().
+                Where(Function(r) accommodaties.Contains(r.Accommodatie) AndAlso (isJaarOverzicht OrElse r.VerwerktInEindafrekening Is Nothing) AndAlso
+                          DbFunctions.TruncateTime(r.Datum) >= vanaf.Date AndAlso DbFunctions.TruncateTime(r.Datum) <= totEnMet.Date).
+                OrderBy(Function(r) r.Datum).ToList()
+        End Using
+    End Function
 End Class
 End Namespace
