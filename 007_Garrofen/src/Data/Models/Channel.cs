@@ -20,6 +20,22 @@ namespace Garrofen.Data.Models
 		Ical,
 		Local,
         Airbnb,
-		Tor
+		Tor,
+        /// <summary>
+        /// Channels 012 names that have no value above.
+        /// </summary>
+        Hotels,
+        Vakantieveiling,
+        VRBO,
+        Google,
+        Expedia,
+        Aircop,
+        VrboCom,
+        Autoped,
+        Garrofen,
+        Marova,
+        ShortStayVacationRentals,
+        Avantio,
+        CheckInCheckOut
 	}
 }
