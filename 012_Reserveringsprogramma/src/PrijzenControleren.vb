@@ -46,7 +46,7 @@ Public Class PrijzenControleren
                 For Each var In con.PrijzenOverlappen
                     MarqueeProgressBarControl1.Text = var
                     Dim tekst As String = var
-                    Me.Invoke(varDelegate, New ProgressChangedEventArgs(tekst, 0, tekst, New Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, tekst)))
+                    Me.Invoke(varDelegate, New ProgressChangedEventArgs(tekst, 0, tekst, New Sync.Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, tekst)))
                 Next
             End Using
 
@@ -56,7 +56,7 @@ Public Class PrijzenControleren
                     If con.NietAllePrijzenGevuld Then
                         MarqueeProgressBarControl1.Text = "Bezig met controleren... " & String.Format("{0} heeft actieve dagen zonder prijzen.", con.Prijs.Naam)
                         Dim tekst As String = con.Prijs.Naam & " heeft actieve dagen zonder prijzen."
-                        Me.Invoke(varDelegate, New ProgressChangedEventArgs(tekst, varPrijs, tekst, New Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, tekst)))
+                        Me.Invoke(varDelegate, New ProgressChangedEventArgs(tekst, varPrijs, tekst, New Sync.Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, tekst)))
                     End If
                     Dim groepsafwijkingen = con.PrijzenBinnenGroepVerkeerd
                     ' Group deviations are only reported when booking per group is enabled.
@@ -64,7 +64,7 @@ Public Class PrijzenControleren
                         MarqueeProgressBarControl1.Text = "Bezig met controleren... " & String.Format("{0} heeft accommodaties binnen een groep met afwijkende prijzen.", con.Prijs.Naam)
                         For Each groepsafwijking In groepsafwijkingen
                             Dim tekst As String = con.Prijs.Naam & String.Format(" heeft accommodaties binnen een groep met afwijkende prijzen. {0}", groepsafwijking)
-                            Me.Invoke(varDelegate, New ProgressChangedEventArgs(tekst, varPrijs, tekst, New Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, tekst)))
+                            Me.Invoke(varDelegate, New ProgressChangedEventArgs(tekst, varPrijs, tekst, New Sync.Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, tekst)))
                         Next
                     End If
                     Dim minMaxSelected As New List(Of String)
@@ -77,7 +77,7 @@ Public Class PrijzenControleren
                             ' and date message is reported only once.
                             If Not minMaxSelected.Contains(tekst) Then
                                 minMaxSelected.Add(tekst)
-                                Me.Invoke(varDelegate, New ProgressChangedEventArgs(tekst, varPrijs, tekst, New Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, tekst)))
+                                Me.Invoke(varDelegate, New ProgressChangedEventArgs(tekst, varPrijs, tekst, New Sync.Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, tekst)))
                             End If
                         End If
                     Next
@@ -96,7 +96,7 @@ Public Class PrijzenControleren
             ' The form can be closed during DoEvents, and invoking on a disposed form would throw
             ' again.
             If Not Me.Disposing AndAlso Not Me.IsDisposed Then
-                Me.Invoke(varDelegate, New ProgressChangedEventArgs(ex.Message, 100, ex.Message, New Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, ex.Message)))
+                Me.Invoke(varDelegate, New ProgressChangedEventArgs(ex.Message, 100, ex.Message, New Sync.Status(Garrofen.ReserveringsProgramma.Koppeling.ImportStatus.Fout, ex.Message)))
             End If
         Finally 'Enable the cancel button.
             MarqueeProgressBarControl1.Text = "Klaar met controleren."

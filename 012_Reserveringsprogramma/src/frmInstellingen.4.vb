@@ -341,7 +341,7 @@ Partial Public Class frmInstellingen
         If varInViewUpdate Then Exit Sub
         ' Checked means Jet, unchecked means SQL Server. The SQL authentication fields are updated
         ' to match.
-        varController.WijzigKoppelingDbType(If(chkJetOfSQL.Checked, DbType.Jet, DbType.SqlServer))
+        varController.WijzigKoppelingDbType(If(chkJetOfSQL.Checked, DbType.Jet, DbType.MsSQL))
         EnableDisableSqlAuthentication()
     End Sub
 
@@ -489,9 +489,9 @@ Partial Public Class frmInstellingen
     Private Sub CheckEdit1_CheckedChanged_1(sender As Object, e As EventArgs) Handles CheckEdit1.CheckedChanged
         If varInViewUpdate Then Exit Sub
         If CheckEdit1.Checked Then
-            varController.WijzigKoppelingSoort(InstellingenBeheerController.KoppelingSoort.SnelStart)
+            varController.WijzigKoppelingSoort(InstellingenBeheerController.KoppelingSoort.AlleenNieuweFacturen)
         Else
-            varController.WijzigKoppelingSoort(InstellingenBeheerController.KoppelingSoort.KnSXMLFile)
+            varController.WijzigKoppelingSoort(InstellingenBeheerController.KoppelingSoort.OokFacturenWijzigen)
         End If
     End Sub
 

@@ -140,7 +140,7 @@ Partial Public Class frmOnlineInstellingen
         Next
 
 
-        Dim featureFlagValidator As IFeatureFlagValidator = Container.RootContainer.Resolve(Of IFeatureFlagValidator)()
+        Dim featureFlagValidator As IFeatureFlagValidator = Garrofen.Shared.Container.RootContainer.Resolve(Of IFeatureFlagValidator)()
 
         ' The flag name must match the configured feature flag exactly. Only visibility depends on
         ' it.
@@ -152,7 +152,7 @@ Partial Public Class frmOnlineInstellingen
 
         ' The instance resolved here is disposed by casting it to IDisposable, so the registered
         ' implementation must implement that interface.
-        _MandrillController = Container.RootContainer.Resolve(Of IMandrillController)
+        _MandrillController = Garrofen.Shared.Container.RootContainer.Resolve(Of IMandrillController)
         ' This first fill shows the loaded settings in the controls.
         UpdateView(varController.GetObservableObject, Nothing)
     End Sub
@@ -281,7 +281,7 @@ Partial Public Class frmOnlineInstellingen
 
         Me.ComboBoxEdit2.Properties.Items.Clear()
 
-        For Each lRateplan As Rateplan In RateplanLijstController.InstanceGet.FetchAll
+        For Each lRateplan As Garrofen.Data.Models.Rateplan In RateplanLijstController.InstanceGet.FetchAll
             ComboBoxEdit2.Properties.Items.Add(lRateplan)
 
             ' A null DefaultRateplan compares as 0, so a rate plan with ID 0 would be preselected.

@@ -85,11 +85,11 @@ Partial Public Class frmOnlineInstellingen
         If Not varInViewUpdate Then
             Select Case ComboBoxEdit1.SelectedIndex
                 Case 0
-                    varInstellingenController.WijzigOnlineProvider(PaymentProvider.Sisow)
+                    varInstellingenController.WijzigOnlineProvider(PaymentProvider.Mollie)
                 Case 1
-                    varInstellingenController.WijzigOnlineProvider(PaymentProvider.Targetpay)
+                    varInstellingenController.WijzigOnlineProvider(PaymentProvider.Buckaroo)
                 Case 2
-                    varInstellingenController.WijzigOnlineProvider(PaymentProvider.PayPal)
+                    varInstellingenController.WijzigOnlineProvider(PaymentProvider.Ccv)
             End Select
             ' The screen is redrawn from the stored settings after the provider changes, then the
             ' online payment options are refreshed. These two calls run only when the user makes

@@ -335,19 +335,19 @@ Partial Public Class usrPrijsEditor
         If rowvalue Is Nothing Then
             Select Case fieldname
                 Case "Ma."
-                    varController.WijzigAccommodatiePrijs(AccommodatieId, Nothing, DayOfWeek.Monday)
+                    varController.WijzigAccommodatiePrijs(AccommodatieId, CType(Nothing, Decimal?), DayOfWeek.Monday)
                 Case "Di."
-                    varController.WijzigAccommodatiePrijs(AccommodatieId, Nothing, DayOfWeek.Tuesday)
+                    varController.WijzigAccommodatiePrijs(AccommodatieId, CType(Nothing, Decimal?), DayOfWeek.Tuesday)
                 Case "Wo."
-                    varController.WijzigAccommodatiePrijs(AccommodatieId, Nothing, DayOfWeek.Wednesday)
+                    varController.WijzigAccommodatiePrijs(AccommodatieId, CType(Nothing, Decimal?), DayOfWeek.Wednesday)
                 Case "Do."
-                    varController.WijzigAccommodatiePrijs(AccommodatieId, Nothing, DayOfWeek.Thursday)
+                    varController.WijzigAccommodatiePrijs(AccommodatieId, CType(Nothing, Decimal?), DayOfWeek.Thursday)
                 Case "Vr."
-                    varController.WijzigAccommodatiePrijs(AccommodatieId, Nothing, DayOfWeek.Friday)
+                    varController.WijzigAccommodatiePrijs(AccommodatieId, CType(Nothing, Decimal?), DayOfWeek.Friday)
                 Case "Za."
-                    varController.WijzigAccommodatiePrijs(AccommodatieId, Nothing, DayOfWeek.Saturday)
+                    varController.WijzigAccommodatiePrijs(AccommodatieId, CType(Nothing, Decimal?), DayOfWeek.Saturday)
                 Case "Zo."
-                    varController.WijzigAccommodatiePrijs(AccommodatieId, Nothing, DayOfWeek.Sunday)
+                    varController.WijzigAccommodatiePrijs(AccommodatieId, CType(Nothing, Decimal?), DayOfWeek.Sunday)
             End Select
         Else
             ' Amounts typed with a separator are read as whole cents. Both "," and "." are

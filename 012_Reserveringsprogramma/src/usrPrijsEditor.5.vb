@@ -61,21 +61,21 @@ Partial Public Class usrPrijsEditor
         If Prijs IsNot Nothing Then
             ' A price type not listed here leaves the cell empty.
             Select Case varController.PrijsType
-                Case PrijsType.Prijs1PersoonPerNachtSingle
+                Case PrijsType.SingeStay
                     e.Value = Prijs.SingeStay
-                Case PrijsType.Prijs1PersoonPerNacht
+                Case PrijsType.Standaard
                     e.Value = Prijs.Standaard
-                Case PrijsType.Prijs1PersoonPerNachtTriple
+                Case PrijsType.TripleStay
                     e.Value = Prijs.TripleStay
-                Case PrijsType.Prijs1PersoonPerNachtQuad
+                Case PrijsType.QuadStay
                     e.Value = Prijs.QuadStay
-                Case PrijsType.Prijs1PersoonPerNachtExtra
+                Case PrijsType.ExtraPerson
                     e.Value = Prijs.ExtraPerson
-                Case PrijsType.PrijsToeslagBaby
+                Case PrijsType.Baby
                     e.Value = Prijs.Baby
-                Case PrijsType.PrijsToeslagKind
+                Case PrijsType.Child
                     e.Value = Prijs.Child
-                Case PrijsType.PrijsToeslagSenior
+                Case PrijsType.Senior
                     e.Value = Prijs.Senior
             End Select
         End If
@@ -120,7 +120,7 @@ Partial Public Class usrPrijsEditor
             tabAccObj.Text = My.Resources.UIStrings.Arrangementen
             ' Only packages priced per person per night, either as a package price or per package,
             ' can take this price.
-            GridControlAccommodaties.DataSource = ArrangementLijstController.InstanceGet.FetchAll.Where(Function(a) a.PriceType = PriceType.PersoonPerNachtArrangementsPrijs OrElse a.PriceType = PriceType.PersoonPerNachtPerArrangement)
+            GridControlAccommodaties.DataSource = ArrangementLijstController.InstanceGet.FetchAll.Where(Function(a) a.PriceType = PriceType.FixedPrice OrElse a.PriceType = PriceType.FixedTotalPrice)
         Else
             'Voor accommodatie
             lblAantalNachten.Text = My.Resources.UIStrings.AantalNachten1

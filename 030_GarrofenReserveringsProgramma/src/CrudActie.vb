@@ -12,6 +12,7 @@ Public Enum CrudActie
 	Insert = Create
 	Toevoegen = Create
 	Bewerken = Update
+	Verwijderen = Delete
 	Add = Create
 	Edit = Update
 	' A rate plan copied from another (usrRateplanEditor) and all rights of a user set to their

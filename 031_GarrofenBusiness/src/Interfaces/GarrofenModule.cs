@@ -74,6 +74,20 @@ namespace Garrofen.Business.Interfaces
         ChannelManagerOnline = BookingCom,
         TorBoekingsModule = Tor,
         BookingChannelManager = BookingCom,
+        Eigenarenmodule = Eigenaren,
+        EigenaarPercentages = Eigenaren,
+        KeyplanFacility = Facility2,
+        KeyplanSchoonmaak = StEnD,
+        ExportNaarThomasDorman = Keyplan,
+        SmartHOTELDamagedItemsNewView = SmartHotel,
+        Webhoteliers = Webhotelier,
+        MySnelStart = SnelStart,
+        ExactBoekhouding = Exact,
+        OnlineBetalen = IDeal,
+        /// <summary>
+        /// Ledger accounts go with either bookkeeping link.
+        /// </summary>
+        Grootboekrekeningen = Exact | SnelStart,
         /// <summary>
         /// Modules 012 asks for that no licence knows: Geen, so they are never active. All is
         /// every bit (any module active).
@@ -94,6 +108,10 @@ namespace Garrofen.Business.Interfaces
         SvrSelfservice = Geen,
         AvantioSelfservice = Geen,
         CheckinCheckOutSelfservice = Geen,
+        booq = Geen,
+        Yob = Geen,
+        OptieBoekingenPerGroep = Geen,
+        OptieSluitenVoorOnline = Geen,
         All = -1L
     }
 }

@@ -14,6 +14,7 @@ namespace DevExpress.XtraEditors
     {
         public virtual void BeginInit() { }
         public virtual void EndInit() { }
+        public IStyleController StyleController { get; set; }
         AppearanceObject appearance;
         LabelAutoSizeMode autoSizeMode;
 

@@ -1056,6 +1056,12 @@ Namespace My.Resources
             End Get
         End Property
 
+        Friend Shared ReadOnly Property BtwTariefProvisieEindafrekening() As String
+            Get
+                Return ResourceManager.GetString("BtwTariefProvisieEindafrekening", resourceCulture)
+            End Get
+        End Property
+
         Friend Shared ReadOnly Property Cash() As String
             Get
                 Return ResourceManager.GetString("Cash", resourceCulture)
