@@ -43,7 +43,7 @@ Public Class usrChannelRoom
         lblPromotion.Text = room.Promotion?.Name
         Dim rateText As New StringBuilder
         ' Rates must not be Nothing; Services may be.
-        For Each rate In room.Rates
+        For Each rate As ChannelRate In room.Rates
             Dim rateplan As Rateplan
             For Each rp In RateplanLijstController.InstanceGet.FetchAll
                 ' Option Compare Text makes string codes match regardless of case. A plan matches
