@@ -97,8 +97,8 @@ Partial Public Class ursAccommodatieMining
         If Not String.IsNullOrWhiteSpace(DatabaseController.ConnectionString) Then
 
             controller = New AnalyseBeheerController
-            controller.FillAnalyses(AnalyseType.ReportDesigner)
-            Dim analyses = controller.GetAnalyses(AnalyseType.ReportDesigner)
+            controller.FillAnalyses(AnalyseType.Accommodaties)
+            Dim analyses = controller.GetAnalyses(AnalyseType.Accommodaties)
 
 
             Dim itemslookup As RepositoryItemComboBox = cmbLayout.Edit
@@ -208,7 +208,7 @@ Partial Public Class ursAccommodatieMining
         ' The saved name comes from the text box, not the combo, so renaming and saving updates
         ' the selected record.
         analyse.Naam = CStr(txtNaam.EditValue)
-        analyse.Type = AnalyseType.ReportDesigner
+        analyse.Type = AnalyseType.Accommodaties
 
         Using stream As New MemoryStream
             PivotGridControl1.SaveLayoutToStream(stream, OptionsLayoutBase.FullLayout)
@@ -227,7 +227,7 @@ Partial Public Class ursAccommodatieMining
 
             Dim analyse = New Analyse
             analyse.Naam = CStr(naam)
-            analyse.Type = AnalyseType.ReportDesigner
+            analyse.Type = AnalyseType.Accommodaties
 
             Using stream As New MemoryStream
                 PivotGridControl1.SaveLayoutToStream(stream, OptionsLayoutBase.FullLayout)

@@ -290,7 +290,7 @@ Partial Class ursAccommodatieMining
         '
         'ReserveringLijstItemBindingSource
         '
-        Me.ReserveringLijstItemBindingSource.DataSource = GetType(Reserveringsprogramma.ReserveringAccommodatieRegelLijstItem)
+        Me.ReserveringLijstItemBindingSource.DataSource = GetType(Garrofen.ReserveringsProgramma.Controllers.ReserveringAccommodatieRegelLijstItem)
         '
         'fieldAccommodatienaam
         '

@@ -102,9 +102,9 @@ Partial Public Class ursKostenDagRapportageMining
 
         controller = New AnalyseBeheerController
 
-        controller.FillAnalyses(AnalyseType.MinningAndManagiment)
+        controller.FillAnalyses(AnalyseType.KostenDagrapportage)
 
-        Dim items As List(Of AnalyseItem) = controller.GetAnalyses(AnalyseType.MinningAndManagiment)
+        Dim items As List(Of AnalyseItem) = controller.GetAnalyses(AnalyseType.KostenDagrapportage)
 
         Dim layoutComboBox = DirectCast(cmbLayout.Edit, RepositoryItemComboBox)
         layoutComboBox.Items.Clear()
@@ -227,7 +227,7 @@ Partial Public Class ursKostenDagRapportageMining
         ' The name comes from the name box, not from the combo selection, so saving can rename an
         ' existing layout.
         analyse.Naam = CStr(txtNaam.EditValue)
-        analyse.Type = AnalyseType.MinningAndManagiment
+        analyse.Type = AnalyseType.KostenDagrapportage
 
         Using e1 As MemoryStream = New MemoryStream()
 
@@ -253,7 +253,7 @@ Partial Public Class ursKostenDagRapportageMining
         If frmInputbox.ShowInputBox(ResourceStrings.EnterName, ResourceStrings.EnterNameForReport, "", x) = DialogResult.OK Then
             analyse = New Analyse
             analyse.Naam = CStr(x)
-            analyse.Type = AnalyseType.MinningAndManagiment
+            analyse.Type = AnalyseType.KostenDagrapportage
 
             Using e1 As MemoryStream = New MemoryStream()
 

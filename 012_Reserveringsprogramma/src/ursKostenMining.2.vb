@@ -96,8 +96,8 @@ Partial Public Class ursKostenMining
         End If
         If String.IsNullOrWhiteSpace(DatabaseController.ConnectionString) = False Then
             controller = New AnalyseBeheerController
-            controller.FillAnalyses(AnalyseType.KostenAnalyse)
-            Dim list As List(Of AnalyseItem) = controller.GetAnalyses(AnalyseType.KostenAnalyse)
+            controller.FillAnalyses(AnalyseType.Kosten)
+            Dim list As List(Of AnalyseItem) = controller.GetAnalyses(AnalyseType.Kosten)
             With CType(cmbLayout.Edit, RepositoryItemComboBox)
                 .Items.Clear()
                 ' Stored layouts are shown by their Naam. Anything else, such as the NewLayout
@@ -178,7 +178,7 @@ Partial Public Class ursKostenMining
         ' The name comes from txtNaam, not from the combo box, so renaming a selected layout and
         ' saving keeps its ID but changes its name.
         analyse.Naam = CType(txtNaam.EditValue, String)
-        analyse.Type = AnalyseType.KostenAnalyse
+        analyse.Type = AnalyseType.Kosten
         Using str As New MemoryStream
             ' The full layout is stored as bytes in analyse.Layout. cmbLayout_EditValueChanged
             ' reads these bytes back through RestoreLayout.
@@ -199,7 +199,7 @@ Partial Public Class ursKostenMining
         If frmInputbox.ShowInputBox(Dto.Resources.ResourceStrings.EnterName, Dto.Resources.ResourceStrings.EnterNameForReport, "", naam) = DialogResult.OK Then
             Dim analyse As New Analyse
             analyse.Naam = CType(naam, String)
-            analyse.Type = AnalyseType.KostenAnalyse
+            analyse.Type = AnalyseType.Kosten
             Using str As New MemoryStream
                 PivotGridControl1.SaveLayoutToStream(str, OptionsLayoutBase.FullLayout)
                 analyse.Layout = str.GetBuffer

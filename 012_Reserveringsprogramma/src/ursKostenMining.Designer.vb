@@ -289,7 +289,7 @@ Partial Class ursKostenMining
         '
         'ReserveringLijstItemBindingSource
         '
-        Me.ReserveringLijstItemBindingSource.DataSource = GetType(Global.Reserveringsprogramma.ReserveringKostenRegelLijstItem)
+        Me.ReserveringLijstItemBindingSource.DataSource = GetType(Global.Garrofen.ReserveringsProgramma.Controllers.ReserveringKostenRegelLijstItem)
         '
         'fieldArrangement
         '

@@ -93,9 +93,9 @@ Partial Public Class ursReserveringenDagRapportageMining
         End If
         If Not String.IsNullOrWhiteSpace(Controllers.DatabaseController.ConnectionString) Then
             Me.controller = New Controllers.AnalyseBeheerController
-            Me.controller.FillAnalyses(Garrofen.Business.Interfaces.AnalyseType.KamerCapaciteitDetail)
+            Me.controller.FillAnalyses(Garrofen.Business.Interfaces.AnalyseType.DagRapportage)
 
-            Dim layouts = Me.controller.GetAnalyses(Garrofen.Business.Interfaces.AnalyseType.KamerCapaciteitDetail)
+            Dim layouts = Me.controller.GetAnalyses(Garrofen.Business.Interfaces.AnalyseType.DagRapportage)
 
             Dim cmb = Me.cmbLayout.Edit
             DirectCast(cmb, DevExpress.XtraEditors.Repository.RepositoryItemComboBox).Items.Clear()
@@ -108,7 +108,7 @@ Partial Public Class ursReserveringenDagRapportageMining
                                                       e.DisplayText = DirectCast(e.Value, Controllers.AnalyseItem).Naam
                                                   End If
                                               End Sub
-            For Each layout In layouts
+            For Each layout As Controllers.AnalyseItem In layouts
                 DirectCast(cmb, DevExpress.XtraEditors.Repository.RepositoryItemComboBox).Items.Add(layout)
             Next
             ' The new-layout text is appended after the saved layouts. The handlers treat a
@@ -198,7 +198,7 @@ Partial Public Class ursReserveringenDagRapportageMining
         layout.Naam = CStr(Me.txtNaam.EditValue)
         ' The type must match the one FillAnalyses lists, or the saved layout would not appear in
         ' this screen's combo.
-        layout.Type = Garrofen.Business.Interfaces.AnalyseType.KamerCapaciteitDetail
+        layout.Type = Garrofen.Business.Interfaces.AnalyseType.DagRapportage
 
         Using st As New MemoryStream
             Me.PivotGridControl1.SaveLayoutToStream(st, OptionsLayoutBase.FullLayout)
@@ -219,7 +219,7 @@ Partial Public Class ursReserveringenDagRapportageMining
             ' Cancelling the input box saves nothing.
             layout = New Garrofen.Data.Models.Analyse
             layout.Naam = CStr(nieuweLayoutNaam)
-            layout.Type = Garrofen.Business.Interfaces.AnalyseType.KamerCapaciteitDetail
+            layout.Type = Garrofen.Business.Interfaces.AnalyseType.DagRapportage
 
             Using st As New MemoryStream
                 Me.PivotGridControl1.SaveLayoutToStream(st, OptionsLayoutBase.FullLayout)

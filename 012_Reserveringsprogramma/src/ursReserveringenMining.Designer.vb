@@ -336,7 +336,7 @@ Partial Class ursReserveringenMining
         '
         'ReserveringLijstItemBindingSource
         '
-        Me.ReserveringLijstItemBindingSource.DataSource = GetType(Reserveringsprogramma.ReserveringLijstItem)
+        Me.ReserveringLijstItemBindingSource.DataSource = GetType(Garrofen.ReserveringsProgramma.ReserveringLijstItem)
         '
         'fieldArrangement
         '

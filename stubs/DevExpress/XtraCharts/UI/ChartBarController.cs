@@ -8,6 +8,8 @@ namespace DevExpress.XtraCharts.UI
     public class ChartBarController : Component, ISupportInitialize
     {
         ChartControl control;
+        public ChartBarController() { }
+        public ChartBarController(IContainer container) { if (container != null) container.Add(this); }
         public Collection<BarItem> BarItems { get; } = new Collection<BarItem>();
         public ChartControl Control
         {
