@@ -18,6 +18,12 @@ namespace DevExpress.XtraBars.Docking
         public IEnumerable<DockPanel> Panels { get { return Form == null ? Enumerable.Empty<DockPanel>() : All(Form); } }
         public IEnumerable<DockPanel> RootPanels { get { return Panels; } }
         public DockPanel ActivePanel { get; set; }
+        /// Auto-hide strips the designer registers (they sit in the form's controls).
+        public List<AutoHideContainer> AutoHideContainers { get; } = new List<AutoHideContainer>();
+        public object MenuManager { get; set; }
+        public string LayoutVersion { get; set; }
+        public int DockModeVS2005FadeSpeed { get; set; }
+        public int DockModeVS2005FadeFramesCount { get; set; }
         public DockPanel this[string text] { get { return Panels.FirstOrDefault(p => p.Text == text || p.Name == text); } }
 
         static IEnumerable<DockPanel> All(Control c)

@@ -29,6 +29,7 @@ namespace DevExpress.XtraBars.Docking
         public Size FloatSize { get; set; }
         public Point FloatLocation { get; set; }
         public DockingStyle SavedDock { get; set; }
+        public int SavedIndex { get; set; }
         public string TabText { get; set; }
         public string Hint { get; set; }
         public DockManager DockManager { get; internal set; }
