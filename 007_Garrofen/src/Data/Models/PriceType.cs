@@ -18,11 +18,14 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		FixedTotalPrice,
 		/// <summary>
-		/// Other names, as 030's ArrangementBeheerController writes them: a new arrangement starts as
-		/// Onderverhuur (the default 0), and PackageDeal is the fixed total price that includes the
-		/// accommodation.
+		/// Arrangement price kinds 030's reservation controller tests (no stored number).
 		/// </summary>
-		Onderverhuur = Discount,
-		PackageDeal = FixedTotalPrice,
+		Normal,
+		Arrangement,
+		ArrangementAccom,
+		AllInclusiveArrangement,
+		Dynamic,
+		inclusief,
+		optie
 	}
 }

@@ -98,9 +98,34 @@ namespace Garrofen.Data.Models
 		PerAccommodatiePerXDagen,
 		HandmatigPerDag,
 		/// <summary>
-		/// Names of the pet prices, as 030's KostenLijstController writes them.
+		/// Price kinds 030's reservation controller counts, numbered after the stored ones.
 		/// </summary>
-		HuisdierenToeslag = PerHuisdier,
-		HuisDierenOnkostenVergoeding = PerHuisdierPerdag,
+		GeenExtraKosten,
+		PerArrangement,
+		PerBabyPerWeek,
+		PerEenheid,
+		PerHuisdierVakantiePark,
+		PerHuishouden,
+		PerInwonerOfKind,
+		PerInwonerOfSenior,
+		PerKamer,
+		PerKindPerWeek,
+		PerNachtVakantiePark,
+		PerPersoonAanvullendBed,
+		PerPersoonBabyStoel,
+		PerPersoonBabybed,
+		PerPersoonKampvuur,
+		PerPersoonKampvuurVoet,
+		PerPersoonKind,
+		PerPersoonNachtAanvullendBed,
+		PerPersoonNachtKampvuur,
+		PerPersoonNachtKampvuurVoet,
+		PerPersoonNachtKind,
+		PerPersoonPerWeek,
+		PerPersoonSenior,
+		PerSeniorPerWeek,
+		PerVolwassenePerWeek,
+		Per_Stuk,
+		PercentageVanPrijsVanAccommodatieEnSpecifiekeArrangementen
 	}
 }
