@@ -292,9 +292,9 @@ Namespace Controllers
                     ' PriceType.Arrangement, that arrangement's KortingHuur is added to the
                     ' entered discount. For example, 5 entered plus KortingHuur 10 stores 15. A
                     ' null entry counts as 0.
-                    If varReservering.ReserveringRegel(regelIndex).Accommodatie IsNot Nothing AndAlso varReservering.ReserveringRegel.Any(Function(r) r.Parent IsNot Nothing AndAlso r.Parent.Accommodatie = varReservering.ReserveringRegel(regelIndex).Accommodatie AndAlso r.RegelSoort = RegelSoort.Object) Then
+                    If varReservering.ReserveringRegel(regelIndex).Accommodatie IsNot Nothing AndAlso varReservering.ReserveringRegel.Any(Function(r) r.Parent IsNot Nothing AndAlso r.Parent.Accommodatie.Equals(varReservering.ReserveringRegel(regelIndex).Accommodatie) AndAlso r.RegelSoort = RegelSoort.Object) Then
                         Dim ArrangementID = (From r In varReservering.ReserveringRegel
-                                             Where r.Parent IsNot Nothing AndAlso r.Parent.Accommodatie = varReservering.ReserveringRegel(regelIndex).Accommodatie AndAlso r.RegelSoort = RegelSoort.Object AndAlso r.ArrangementID IsNot Nothing
+                                             Where r.Parent IsNot Nothing AndAlso r.Parent.Accommodatie.Equals(varReservering.ReserveringRegel(regelIndex).Accommodatie) AndAlso r.RegelSoort = RegelSoort.Object AndAlso r.ArrangementID IsNot Nothing
                                              Select arrId = r.ArrangementID).FirstOrDefault()
 
 
@@ -524,15 +524,15 @@ Namespace Controllers
             ' to Bevestig only when there is no BronReserveringID; otherwise the status stays, and
             ' Notify still fires. Default, Factuur and Contracten are left unchanged.
             Select Case varReservering.Status
-                Case ReserveringStatus.Bevestig
-                    varReservering.Status = ReserveringStatus.Default
+                Case ReserveringStatus.Bevestiging
+                    varReservering.Status = ReserveringStatus.Reservering
                     varReservering.Bevestigingdatum = Nothing
                 Case ReserveringStatus.Annulering
                     If Not varReservering.BronReserveringID.HasValue Then
-                        varReservering.Status = ReserveringStatus.Bevestig
+                        varReservering.Status = ReserveringStatus.Bevestiging
                         varReservering.Annuleringdatum = Nothing
                     End If
-                Case ReserveringStatus.Default, ReserveringStatus.Factuur, ReserveringStatus.Contracten
+                Case ReserveringStatus.Reservering, ReserveringStatus.Factuur, ReserveringStatus.Contracten
                 Case Else
                     ' Any other status throws before Notify is reached.
                     Throw New NotImplementedException(My.Resources.ControllerStrings.GeenImplementatieVoorHetVerwijderenVanDeze)

@@ -77,8 +77,8 @@ Partial Public Class ReserveringBeheerController
 #End Region
 
 #Region "Publieke functies"
-    Public Function GetReportPlaceholder() As Garrofen.WebApi.ServiceModel.ReportPlaceholder
-        Dim placeholder = New Garrofen.WebApi.ServiceModel.ReportPlaceholder
+    Public Function GetReportPlaceholder() As ReportPlaceholder
+        Dim placeholder = New ReportPlaceholder
         placeholder.LoadPlaceholder(Me.Reservering, _settingsController, _customerController, _bookkeepingConroller, _UnitOfWork)
         Return placeholder
     End Function
@@ -93,28 +93,28 @@ Partial Public Class ReserveringBeheerController
         Dim report As DevExpress.XtraReports.UI.XtraReport
         Dim reportLayoutType As LayoutType
         Select Case status
-            Case Garrofen.Data.Models.ReserveringStatus.BasisReservering
-                report = New Garrofen.Reserveringsprogramma.Controllers.BevestigingReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+            Case Garrofen.Data.Models.ReserveringStatus.Bevestiging
+                report = New BevestigingReport() : CType(report, BevestigingReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Bevestiging
-            Case Garrofen.Data.Models.ReserveringStatus.Eindfactuur
+            Case Garrofen.Data.Models.ReserveringStatus.EindAfrekening
                 ' The final settlement report is bound to a settlement built from this booking,
                 ' not to the placeholder.
-                report = New Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport() With {.BindingSource1 = {.DataSource = EindafrekeningController.GetEindafrekeningFromReservering(Me.Reservering, _UnitOfWork, _UpdateChannels, _settingsController, _customerController, _bookkeepingConroller)}}
+                report = New Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport() : CType(report, Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport).BindingSource1.DataSource = EindafrekeningController.GetEindafrekeningFromReservering(Me.Reservering, _UnitOfWork, _UpdateChannels, _settingsController, _customerController, _bookkeepingConroller)
                 reportLayoutType = LayoutType.Eindafrekening
             Case Garrofen.Data.Models.ReserveringStatus.Geannuleerd
-                report = New Garrofen.Reserveringsprogramma.Controllers.AnnuleringReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New AnnuleringReport() : CType(report, AnnuleringReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Annulering
             Case Garrofen.Data.Models.ReserveringStatus.Factuur
-                report = New Garrofen.Reserveringsprogramma.Controllers.FactuurReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New FactuurReport() : CType(report, FactuurReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Factuur
-            Case Garrofen.Data.Models.ReserveringStatus.Order
-                report = New Garrofen.Reserveringsprogramma.Controllers.OrderReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+            Case Garrofen.Data.Models.ReserveringStatus.AanvullendeOrder
+                report = New OrderReport() : CType(report, OrderReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Order
             Case Garrofen.Data.Models.ReserveringStatus.Verzamelfactuur, Garrofen.Data.Models.ReserveringStatus.Definitief
-                report = New Garrofen.Reserveringsprogramma.Controllers.FactuurOrderReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New FactuurOrderReport() : CType(report, FactuurOrderReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.FactuurOrder
             Case Else
-                report = New Garrofen.Reserveringsprogramma.Controllers.ReserveringReport() With {.BindingSource1 = {.DataSource = myReportPlaceholder}}
+                report = New ReserveringReport() : CType(report, ReserveringReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Reservering
         End Select
 
@@ -180,7 +180,7 @@ Partial Public Class ReserveringBeheerController
     Public Function GetFirstEigenaarInReservering() As Integer? Implements IReserveringBeheerController.GetFirstEigenaarInReservering
         For Each regel In Me.Reservering.ReserveringRegel
             If regel.Accommodatie.HasValue Then
-                Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur)
+                Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie)
                 If acc.Eigenaar.HasValue Then
                     Return acc.Eigenaar
                 End If
@@ -198,7 +198,7 @@ Partial Public Class ReserveringBeheerController
         Dim resultList As New List(Of Accommodatie)
         For Each regel In Me.Reservering.ReserveringRegel
             If regel.Accommodatie.HasValue AndAlso regel.HideOnPrint = False AndAlso regel.RegelSoort <> RegelSoort.Accommodatie.Attractie Then
-                resultList.Add(Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur))
+                resultList.Add(Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie))
             End If
         Next
 
@@ -214,7 +214,7 @@ Partial Public Class ReserveringBeheerController
         Dim resultList As New List(Of Accommodatie)
         For Each regel In Me.Reservering.ReserveringRegel
             If regel.Accommodatie.HasValue AndAlso regel.HideOnPrint = False AndAlso regel.RegelSoort <> RegelSoort.Accommodatie.Attractie Then
-                Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur)
+                Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie)
                 If acc IsNot Nothing Then
                     resultList.Add(acc)
                 End If
@@ -225,7 +225,7 @@ Partial Public Class ReserveringBeheerController
                 Dim bronReservering = ReserveringLijstController.FetchByID(Reservering.BronReserveringID.Value, "ReserveringRegel", _UnitOfWork)
                 For Each regel In bronReservering.ReserveringRegel
                     If regel.Accommodatie.HasValue AndAlso regel.HideOnPrint = False AndAlso regel.RegelSoort <> RegelSoort.Accommodatie.Attractie Then
-                        Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur)
+                        Dim acc = Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie)
                         If acc IsNot Nothing Then
                             resultList.Add(acc)
                         End If
@@ -244,7 +244,7 @@ Partial Public Class ReserveringBeheerController
         Dim resultList As New List(Of Accommodatie)
         For Each regel In Me.Reservering.ReserveringRegel
             If regel.Accommodatie.HasValue AndAlso regel.RegelSoort <> RegelSoort.Accommodatie.Attractie Then
-                resultList.Add(Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie.AccommodatieHuur))
+                resultList.Add(Me.GetAccommodationById(regel.Accommodatie, regel.RegelSoort = RegelSoort.Accommodatie))
             End If
         Next
         Return resultList
@@ -258,7 +258,7 @@ Partial Public Class ReserveringBeheerController
         Dim result = kostenLijst.FirstOrDefault(Function(x) x.Omschrijving = omschrijving)
 
         If result Is Nothing Then
-            result = kostenLijst.FirstOrDefault(Function(x) x.OnlineCode = omschrijving)
+            result = kostenLijst.FirstOrDefault(Function(x) x.Code = omschrijving)
         End If
 
         Return result

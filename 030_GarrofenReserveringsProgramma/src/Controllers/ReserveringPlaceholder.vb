@@ -635,7 +635,7 @@ Namespace Controllers
             Datum = .Datum
           Case ReserveringStatus.Bevestigd
             Datum = .Bevestigingdatum
-          Case ReserveringStatus.VerwerktInFactuur
+          Case ReserveringStatus.Gefactureerd
             Datum = .Factuurdatum
           Case ReserveringStatus.Geannuleerd
             Datum = .Annuleringdatum
@@ -862,7 +862,7 @@ Namespace Controllers
             ' GetValueOrDefault turns that into False, so the traveller is not counted.
             regelKey.AantalPersonen = reservering.ReserveringReiziger.Where(Function(rr2) rr2.Accommodatie.HasValue AndAlso (rr2.Accommodatie = rr.Accommodatie OrElse rr2.Accommodatie = rr.ArrangementAccommodatieID).GetValueOrDefault()).Count()
 
-            If rr.RegelSoort = RegelSoort.Dagarrangement Then
+            If rr.RegelSoort = RegelSoort.Arrangement Then
               ' Haal alle accommodatieproducten op bij dagarrangementen, anders scheelt het de aantalpersonen.
               If Not rr.SubRegels.Where(Function(a) a.Accommodatie IsNot Nothing).Any Then
                 regelKey.AantalPersonen = Nothing
@@ -1091,7 +1091,7 @@ Namespace Controllers
               If unitOfWork Is Nothing Then
                 Bronreservering = New ReserveringPlaceholder(Controllers.ReserveringLijstController.FetchByID(.BronReserveringID), False)
               Else
-                Dim bronreserv = Controllers.ReserveringLijstController.FetchByID(.BronReserveringID, unitOfWork)
+                Dim bronreserv = Controllers.ReserveringLijstController.FetchByID(.BronReserveringID.Value, unitOfWork)
                 Bronreservering = New ReserveringPlaceholder
                 Bronreservering.LoadReservering(bronreserv, True, instellingenController, customerController, paymentmethodsController, unitOfWork)
               End If
@@ -1099,21 +1099,21 @@ Namespace Controllers
               Dim subreserveringen As List(Of Reservering)
               If unitOfWork Is Nothing Then
                 Bronreservering = New ReserveringPlaceholder(Controllers.ReserveringLijstController.FetchByID(reservering.ID), False)
-                SubReserveringen = New List(Of ReserveringPlaceholder)
+                Me.SubReserveringen = New List(Of ReserveringPlaceholder)
                 subreserveringen = Controllers.ReserveringLijstController.GetHistorieLijstReserveringen(reservering.ID)
                 For Each nreservering In subreserveringen
-                  SubReserveringen.Add(New ReserveringPlaceholder(nreservering, False))
+                  Me.SubReserveringen.Add(New ReserveringPlaceholder(nreservering, False))
                 Next
               Else
                 Dim bronreserv = Controllers.ReserveringLijstController.FetchByID(reservering.ID, unitOfWork)
                 Bronreservering = New ReserveringPlaceholder
                 Bronreservering.LoadReservering(bronreserv, False, instellingenController, customerController, paymentmethodsController, unitOfWork)
-                SubReserveringen = New List(Of ReserveringPlaceholder)
+                Me.SubReserveringen = New List(Of ReserveringPlaceholder)
                 subreserveringen = Controllers.ReserveringLijstController.GetHistorieLijstReserveringen(reservering.ID, unitOfWork)
                 For Each nreservering In subreserveringen
                   Dim rpb = New ReserveringPlaceholder
                   rpb.LoadReservering(nreservering, False, instellingenController, customerController, paymentmethodsController, unitOfWork)
-                  SubReserveringen.Add(rpb)
+                  Me.SubReserveringen.Add(rpb)
                 Next
               End If
             End If

@@ -9,8 +9,9 @@ namespace Garrofen.Data.Models
 		OptellenBijHuur,
 		UitHuurHalen,
 		/// <summary>
-		/// Other name of NietInbegrepen, as 030 writes it.
+		/// Included without saying how, as 030 tests it (no stored number).
 		/// </summary>
-		Niet_Inbegrepen = NietInbegrepen,
+		Ja,
+		inbegrepen
 	}
 }
