@@ -70,7 +70,7 @@ namespace Garrofen.Business.Handlers
             // The delegate receives the stored stamp (s) and the cached list (c). The two latest
             // change dates passed at the end decide whether the cache is reused or refreshed, so
             // edits to accommodations and to extra costs both count.
-            var result = _cacheClient.GetOrAddWithDateChanged(fp, (s, c) =>
+            var result = _cacheClient.GetOrAddWithDateChanged<Accommodatie>(fp, (s, c) =>
             {
                 var changedKosten = DateTime.MinValue;
                 var changedAcc = DateTime.MinValue;
