@@ -278,19 +278,5 @@ Partial Public NotInheritable Class ReserveringLijstController
                 OrderBy(Function(r) r.Aankomstdatum).ToList()
         End Using
     End Function
-
-    ''' <summary>
-    ''' The owner's extra lines (AccommodatieEigenaarRegel of his accommodations) dated in [vanaf,
-    ''' totEnMet] by whole days; outside a year overview only those not yet in a settlement.
-    ''' </summary>
-    Public Shared Function AlleExtraRegelsVoorEindAfrekening(eigenaar As Integer, vanaf As Date, totEnMet As Date, isJaarOverzicht As Boolean) As List(Of AccommodatieEigenaarRegel)
-        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-            Dim accommodaties = uow.Accommodatie.FindAll().Where(Function(a) If(a.Eigenaar = eigenaar, False)).Select(Function(a) a.ID)
-            Return uow.AccommodatieEigenaarRegel.FindAll().
-                Where(Function(r) accommodaties.Contains(r.Accommodatie) AndAlso (isJaarOverzicht OrElse r.VerwerktInEindafrekening Is Nothing) AndAlso
-                          DbFunctions.TruncateTime(r.Datum) >= vanaf.Date AndAlso DbFunctions.TruncateTime(r.Datum) <= totEnMet.Date).
-                OrderBy(Function(r) r.Datum).ToList()
-        End Using
-    End Function
 End Class
 End Namespace
