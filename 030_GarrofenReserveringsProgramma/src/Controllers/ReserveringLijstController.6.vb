@@ -18,11 +18,11 @@ Namespace Controllers
 
             Dim reserveringen = FetchAllReserveringenVoorTouristenbelasting(New Date(jaar, 1, 1), New Date(jaar, 12, 31)).
             Where(Function(r) r.WarnTouristBelast)
-            ' Codes are split on commas without trimming, so they must match CodeCorrecties
+            ' Codes are split on commas without trimming, so they must match a cost's Code
             ' exactly.
             Dim correctieCodesLijst = correctiecodes.Split(","c)
 
-            Dim extraKosten = KostenLijstController.InstanceGet().FetchAll().Where(Function(k) correctieCodesLijst.Contains(k.CodeCorrecties)).Select(Function(k) k.ID)
+            Dim extraKosten = KostenLijstController.InstanceGet().FetchAll().Where(Function(k) correctieCodesLijst.Contains(k.Code)).Select(Function(k) k.ID)
             Dim totaal As New ToeristenBelastingAangifte() With {.Object = "Totaal alle accommodaties", .ObjectSlaapplaatsen = 0}
 
             Dim fouten As Integer = 0
@@ -40,7 +40,7 @@ Namespace Controllers
 
                 ' This sums the quantity of every line whose article is not a correction cost,
                 ' accommodation lines included. A line without an article counts as article 0.
-                Dim aantalArtikelen = CInt(res.ReserveringRegel.Where(Function(r) Not extraKosten.Contains(r.ArtikelID.GetValueOrDefault())).Sum(Function(r) r.Aantal))
+                Dim aantalArtikelen = CInt(res.ReserveringRegel.Where(Function(r) Not extraKosten.Contains(r.Extrakosten.GetValueOrDefault())).Sum(Function(r) r.Aantal))
 
                 ' A reservation without accommodation lines adds nothing. This check comes after
                 ' the article count, so that count is simply discarded.
@@ -209,30 +209,5 @@ Namespace Controllers
         End Function
 
 
-        ''' <summary>
-        ''' Adds every block for the given accommodations to the passed list in place. It ignores
-        ''' dates and does not filter on a period.
-        ''' </summary>
-        Private Shared Sub AddBlokkeringen(unitOfWork As IUnitOfWork, reserveringen As List(Of BeschikbaarheidReservering), accommodatie As List(Of Integer))
-
-            For Each blokkering In (From a In unitOfWork.AccommodatieBlokkering.FindWhere(Function(a) accommodatie.Contains(a.Accommodatie))
-                                    Select a.Vanaf, a.MetTijd, a.TotEnMet, AccommodatieId = a.Accommodatie)
-                ' A block with a time keeps its exact start and end.
-                If blokkering.MetTijd Then
-                    Dim res As New BeschikbaarheidReservering With {.Aankomst = blokkering.Vanaf, .Vertrek = blokkering.TotEnMet}
-
-                    res.Accommodatie = blokkering.AccommodatieId
-                    reserveringen.Add(res)
-
-                Else
-                    ' A block without a time has an inclusive end date, so departure is the
-                    ' following day. For example, a block from 1 to 3 May gives a departure of 4
-                    ' May.
-                    Dim res As New BeschikbaarheidReservering With {.Aankomst = blokkering.Vanaf, .Vertrek = blokkering.TotEnMet.AddDays(1)}
-                    res.Accommodatie = blokkering.AccommodatieId
-                    reserveringen.Add(res)
-                End If
-            Next
-        End Sub
     End Class
 End Namespace

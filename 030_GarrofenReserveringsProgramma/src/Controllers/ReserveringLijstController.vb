@@ -278,5 +278,31 @@ Partial Public NotInheritable Class ReserveringLijstController
                 OrderBy(Function(r) r.Aankomstdatum).ToList()
         End Using
     End Function
+
+    ''' <summary>
+    ''' Adds every block for the given accommodations to the passed list in place. It ignores
+    ''' dates and does not filter on a period.
+    ''' </summary>
+    Private Shared Sub AddBlokkeringen(unitOfWork As Data.Interfaces.IUnitOfWork, reserveringen As List(Of BeschikbaarheidReservering), accommodatie As List(Of Integer))
+
+        For Each blokkering In (From a In unitOfWork.AccommodatieBlokkering.FindWhere(Function(a) accommodatie.Contains(a.Accommodatie))
+                                Select a.Vanaf, a.MetTijd, a.TotEnMet, AccommodatieId = a.Accommodatie)
+            ' A block with a time keeps its exact start and end.
+            If blokkering.MetTijd Then
+                Dim res As New BeschikbaarheidReservering With {.Aankomst = blokkering.Vanaf, .Vertrek = blokkering.TotEnMet}
+
+                res.Accommodatie = blokkering.AccommodatieId
+                reserveringen.Add(res)
+
+            Else
+                ' A block without a time has an inclusive end date, so departure is the
+                ' following day. For example, a block from 1 to 3 May gives a departure of 4
+                ' May.
+                Dim res As New BeschikbaarheidReservering With {.Aankomst = blokkering.Vanaf, .Vertrek = blokkering.TotEnMet.AddDays(1)}
+                res.Accommodatie = blokkering.AccommodatieId
+                reserveringen.Add(res)
+            End If
+        Next
+    End Sub
 End Class
 End Namespace

@@ -30,6 +30,14 @@ namespace Garrofen.Data.Models
 
         public bool MetTijd { get; set; }
 
+        /// <summary>
+        /// A block that closes the accommodation altogether, as 030's availability of one
+        /// accommodation reads it. No stored column holds it, so blocks read from the database
+        /// have it false.
+        /// </summary>
+        [System.ComponentModel.DataAnnotations.Schema.NotMapped]
+        public bool Sluit { get; set; }
+
         [IgnoreDataMember]
         public virtual Accommodatie Accommodatie1 { get; set; }
 
