@@ -84,6 +84,7 @@ namespace Garrofen.Data.Models
 		Wachtlijst = 69,
 		WachtlijstUitzondering = 70,
 		WijzigingGeweigerd = 71,
+		Online = 72,
 		/// <summary>
 		/// Statuses 030's reservation list controller tests that no stored number stands for.
 		/// </summary>
