@@ -34,6 +34,65 @@ namespace Garrofen.Business.Handlers
         }
 
         /// <summary>
+        /// With online sync on, gives each booking still to come or under way that changed since
+        /// its last send and has number plates a card with the settings' card type, as the CAT
+        /// screen does: the first card of CatCodes is updated when CAT knows it, else a new card is
+        /// made and its number added to CatCodes. A booking that fails is logged and sent again next
+        /// time.
+        /// </summary>
+        public void Handle(SyncCatRequest message)
+        {
+            var instelling = _settingsController.GetSettings();
+            if (!instelling.CatSyncOnline || string.IsNullOrWhiteSpace(instelling.CatUrl) || string.IsNullOrWhiteSpace(instelling.CatRelationApiKey))
+            {
+                return;
+            }
+            var catController = new CatControlSystemsController();
+            var cardtype = new Cardtype { Id = instelling.CatCardTypeId };
+            var today = DateTime.Today;
+            var reserveringen = _unitOfWork.Reservering.IncludeOptimized(r => r.Klant).IncludeOptimized(r => r.ReserveringReiziger)
+                .FindWhere(r => r.IsDeleted == null && !GetBookedPeriodsHander.Released.Contains(r.Status) && r.Vertrekdatum >= today
+                                && (r.CatLastSend == null || r.DatumtijdLaatstGewijzigd > r.CatLastSend))
+                .ToList();
+            foreach (var reservering in reserveringen)
+            {
+                var plates = reservering.ReserveringReiziger.Where(p => !string.IsNullOrWhiteSpace(p.Kenteken))
+                    .Select(p => new Kenteken { Id = p.ID, KentekenNr = p.Kenteken }).ToList();
+                if (!plates.Any())
+                {
+                    continue;
+                }
+                try
+                {
+                    var codes = reservering.CatCodes ?? string.Empty;
+                    var cardnr = codes.Split(',').FirstOrDefault(c => !string.IsNullOrWhiteSpace(c));
+                    var existing = cardnr == null ? null : catController.SelectCard(instelling.CatUrl, instelling.CatRelationApiKey, cardnr);
+                    if (existing == null || existing.Commandresult.Any(x => x.Error != null))
+                    {
+                        cardnr = InsertCard(plates, instelling, catController, reservering, cardtype);
+                    }
+                    else
+                    {
+                        var card = existing.Commandresult.First().Card;
+                        card.Cardtypeid = cardtype.Id;
+                        UpdateCard(plates, instelling, catController, card, reservering);
+                    }
+                    if (!codes.Split(',').Contains(cardnr))
+                    {
+                        reservering.CatCodes = codes + "," + cardnr;
+                    }
+                    reservering.CatLastSend = DateTime.Now;
+                    _unitOfWork.Reservering.UpdateWithoutDateTime(reservering);
+                    _unitOfWork.Commit();
+                }
+                catch (Exception e)
+                {
+                    _logger.Error("CAT sync of reservation " + reservering.Reserveringnummer + " failed", e);
+                }
+            }
+        }
+
+        /// <summary>
         /// Updates an existing card with the booking's dates, guest name, reference and plates. Any
         /// error reported by the barrier system is raised as an exception.
         /// </summary>
@@ -43,9 +102,9 @@ namespace Garrofen.Business.Handlers
             // replaces it with the booking or invoice number. A missing number falls back to the
             // PIN.
             int action = int.Parse(reservering.HcontrolPin);
-            if (instelling.CatPinNumberType == CatPinNumberType.Reservering_als_pin)
+            if (instelling.CatPinNumberType == CatPinNumberType.ReservationNumber)
                 action = reservering.Reserveringnummer ?? action;
-            else if (instelling.CatPinNumberType == CatPinNumberType.Factuur_als_pin)
+            else if (instelling.CatPinNumberType == CatPinNumberType.InvoiceNumber)
                 action = reservering.Factuurnummer ?? action;
             // The card reference is the invoice number, else the booking number, else "0".
             Result r = catController.UpdateCard(instelling.CatUrl, instelling.CatRelationApiKey, cardtoUpdate, reservering.Aankomstdatum, reservering.Vertrekdatum, reservering.Klant.Aanhef,
@@ -65,9 +124,9 @@ namespace Garrofen.Business.Handlers
         private string InsertCard(List<Kenteken> plates, InstellingBase instelling, CatControlSystemsController catController, Reservering reservering, Cardtype cardtype)
         {
             int action = int.Parse(reservering.HcontrolPin);
-            if (instelling.CatPinNumberType == CatPinNumberType.Reservering_als_pin)
+            if (instelling.CatPinNumberType == CatPinNumberType.ReservationNumber)
                 action = reservering.Reserveringnummer ?? action;
-            else if (instelling.CatPinNumberType == CatPinNumberType.Factuur_als_pin)
+            else if (instelling.CatPinNumberType == CatPinNumberType.InvoiceNumber)
                 action = reservering.Factuurnummer ?? action;
 
             Result r = catController.InsertCard(instelling.CatUrl, instelling.CatRelationApiKey, cardtype.Id, reservering.Aankomstdatum, reservering.Vertrekdatum, reservering.Klant.Aanhef,
