@@ -6,6 +6,7 @@ using Garrofen.Business;
 using Garrofen.Business.Alerts.Parsers;
 using Garrofen.Business.Handlers;
 using Garrofen.Business.Handlers.Reports;
+using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Business.Interfaces.Requests;
@@ -127,6 +128,49 @@ namespace Garrofen.Tests
             Assert.Equal(new[] { "1-8", "8-10", "20-25 owner", "25-28 blocked" },
                 periods.Select(p => p.Arrival.Day + "-" + p.Departure.Day + (p.IsOwner ? " owner" : "") + (p.IsBlocked ? " blocked" : "")));
             Assert.Equal(new[] { "1-10", "20-25", "25-28" }, joined.Select(p => p.Arrival.Day + "-" + p.Departure.Day));
+        }
+
+        [Fact]
+        public void AShortStayIsNoArrivalWhenTheNightsUpToItsMinimumAreBooked()
+        {
+            int acc;
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
+                var accommodatie = new Accommodatie { Naam = "Chalet " + Guid.NewGuid().ToString("N").Substring(0, 8), ReserveringGroepID = 1 };
+                var prijs = new Prijs { Naam = "Zomer", Vanaf = new DateTime(2032, 8, 1), Tot = new DateTime(2032, 9, 1) };
+                uow.Klant.Add(klant);
+                uow.Accommodatie.Add(accommodatie);
+                uow.Prijs.Add(prijs);
+                uow.Commit();
+                acc = accommodatie.ID;
+                void Price(int day, int nights) => uow.Boekingstabel.Add(new Boekingstabel
+                {
+                    PrijsID = prijs.ID, AccommodatieID = acc, Datum = new DateTime(2032, 8, day), EindDatum = new DateTime(2032, 8, day + nights), AantalNachten = nights,
+                    MinimumAantalNachten = 7, Beschikbaar = true
+                });
+                Price(1, 3);
+                Price(10, 7);
+                Price(20, 3);
+                var r = new Reservering { Klant = klant, Aankomstdatum = new DateTime(2032, 8, 5), Vertrekdatum = new DateTime(2032, 8, 9) };
+                uow.Reservering.Add(r);
+                uow.ReserveringRegel.Add(new ReserveringRegel { Reservering1 = r, Accommodatie = acc, Percentage = uow.BtwPercentage.FindAll().First().ID });
+                uow.Commit();
+            }
+            var dispatcher = Dispatcher(c =>
+            {
+                c.RegisterType<IHandleAsync<GetBookedPeriodsRequest, List<BookedPeriod>>, GetBookedPeriodsHander>();
+                c.RegisterType<IHandleAsync<GetPossibleArrivalsRequest, List<DateTime>>, GetPossibleArrivalsRequestHandler>();
+                c.RegisterType<ISettingsController, SettingsController>();
+                c.RegisterType<Garrofen.Shared.Interfaces.IProvideCurrentTime, Garrofen.Shared.TimeProvider>();
+            });
+
+            var arrivals = dispatcher.DispatchWithResultAsync(new GetPossibleArrivalsRequest
+            {
+                ObjectId = acc, From = new DateTime(2032, 8, 1), Until = new DateTime(2032, 8, 31)
+            }).Result;
+
+            Assert.Equal(new[] { new DateTime(2032, 8, 10), new DateTime(2032, 8, 20) }, arrivals);
         }
 
         [Fact]

@@ -101,6 +101,20 @@ namespace Garrofen.Business.Handlers
             return result.Select(s => s.Arrival).ToList();
         }
 
+        /// <summary>
+        /// The arrival days of one accommodation: the days its available price rows from From up
+        /// to and including Until start on, less those whose missing nights to the minimum stay
+        /// are booked (FilterPeriods), in date order.
+        /// </summary>
+        private async Task<List<DateTime>> HandleSingle(GetPossibleArrivalsRequest message)
+        {
+            var boekingen = await _unitOfWork.Boekingstabel.AsNoTracking()
+                .Where(b => b.AccommodatieID == message.ObjectId && b.Beschikbaar && b.IsDeleted == null && !b.Uitgeschakeld
+                            && b.Datum >= message.From && b.Datum <= message.Until)
+                .OrderBy(b => b.Datum).ThenBy(b => b.AantalNachten).ToListAsync();
+            return (await FilterPeriods(boekingen, message)).Select(b => b.Datum).OrderBy(d => d).ToList();
+        }
+
         private async Task<List<Boekingstabel>> FilterPeriods(List<Boekingstabel> boekingen, GetPossibleArrivalsRequest message)
         {
             Dictionary<DateTime, Boekingstabel> result = new Dictionary<DateTime, Boekingstabel>();
