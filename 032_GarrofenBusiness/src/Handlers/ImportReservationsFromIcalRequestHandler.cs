@@ -53,7 +53,7 @@ namespace Garrofen.Business.Handlers
             {
                 // Loaded once per accommodation before any feed is read, so blocks created during
                 // this run are not in this list and are not used for the overlap test.
-                var bookedPeriodsAndService = await _bookingperiods.GetBookedPeriods(item.ID, System.DateTime.Now.Date, System.DateTime.Now.AddYears(2), true);
+                var bookedPeriodsAndService = await _bookingperiods.GetBookedPeriods(item.ID, System.DateTime.Now.Date, System.DateTime.Now.AddYears(2), true, false, false, false, false);
                 var bookedPeriods = bookedPeriodsAndService;
                 // Each comma-separated entry is treated as a separate feed. An entry that is empty
                 // or not absolute fails in the Uri check and is logged like any other import
@@ -169,7 +169,7 @@ namespace Garrofen.Business.Handlers
                 // block from 10 to 12 March updates the range 10 to 13 March.
                 _priceController.UpdateAvailability(item.Accommodatie, item.Vanaf, item.TotEnMet.AddDays(1));
 
-                await _updateChannels.UpdateAvailabilityAsync(item.Vanaf, item.TotEnMet.AddDays(1), item.Accommodatie, item.Accommodatie);
+                await _updateChannels.UpdateAvailabilityAsync(item.Vanaf, item.TotEnMet.AddDays(1), item.Accommodatie, item.Accommodatie, UpdateType.Block);
 
             }
 

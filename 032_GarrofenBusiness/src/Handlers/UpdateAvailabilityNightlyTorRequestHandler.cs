@@ -71,7 +71,7 @@ namespace Garrofen.Business.Handlers
                 number++;
                 // Only the first accommodation of each TorCode group is sent, passed as both ids
                 // of the update range.
-                await _updateChannelsHelper.UpdateAvailabilityAsync(DateTime.Now, totEnMet, item.Value.First().ID, item.Value.First().ID, UpdateType.Accommodation);
+                await _updateChannelsHelper.UpdateAvailabilityAsync(DateTime.Now, totEnMet, item.Value.First().ID, item.Value.First().ID, UpdateType.AllotmentFull);
                 // Pauses after every tenth code to throttle calls to the channel.
                 if (number % 10 == 0)
                 {
