@@ -1,3 +1,5 @@
+using System.Threading.Tasks;
+using System.Linq;
 using System;
 using System.Collections.Generic;
 using System.Data.Entity;
@@ -22,6 +24,55 @@ namespace Garrofen.Business.Handlers.Dashboard
         {
             _unitOfWork = unitOfWork;
 
+        }
+
+        /// <summary>
+        /// The revenue per day: each line of a booking that takes place spread evenly over the
+        /// nights of its period (its cost period, else the stay; a line without nights counts on
+        /// its first day), the days from Start up to and including End. With OnlyOnline only
+        /// bookings of accommodations bookable online, with ChangedSince only bookings changed
+        /// since. No owner discount is kept per line, so the revenue before it is the revenue.
+        /// </summary>
+        public async Task<List<Garrofen.Business.Interfaces.RevenuePerDay>> Handle(GetRevenuePerDayRequest message)
+        {
+            var excluded = GetBookedPeriodsHander.Released.Concat(new[] { (int)ReserveringStatus.Blokkering, (int)ReserveringStatus.BlockingReservation }).ToList();
+            var start = message.Start.Date;
+            var end = message.End.Date.AddDays(1);
+            var lines = await _unitOfWork.ReserveringRegel.AsNoTracking()
+                .Where(r => r.Reservering1.IsDeleted == null && !excluded.Contains(r.Reservering1.Status)
+                            && (r.KostenVanaf ?? r.Reservering1.Aankomstdatum) < end && start <= (r.KostenTotEnMet ?? r.Reservering1.Vertrekdatum)
+                            && (!message.OnlyOnline || r.Reservering1.ReserveringRegel.Any(a => a.Accommodatie1.OnlineBeschikbaar))
+                            && (message.ChangedSince == null || r.Reservering1.DatumtijdLaatstGewijzigd >= message.ChangedSince))
+                .Select(r => new TempOccupancy
+                {
+                    ID = r.Reservering1.ID, Aankomstdatum = r.Reservering1.Aankomstdatum, Vertrekdatum = r.Reservering1.Vertrekdatum, Status = r.Reservering1.Status,
+                    KostenVanaf = r.KostenVanaf, KostenTotEnMet = r.KostenTotEnMet, Datum = r.Reservering1.Datum, Reserveringnummer = r.Reservering1.Reserveringnummer,
+                    PrijsInclusief = r.PrijsInclusief, PrijsExclusief = r.PrijsExclusief, RegelSoort = r.RegelSoort, ObjectId = r.Accommodatie, CostId = r.Extrakosten,
+                    IsEigenaar = r.Accommodatie != null && r.Reservering1.KlantID == r.Accommodatie1.Eigenaar, TouroperatorID = r.Reservering1.TouroperatorID
+                })
+                .ToListAsync();
+
+            var result = new List<Garrofen.Business.Interfaces.RevenuePerDay>();
+            foreach (var line in lines)
+            {
+                var from = (line.KostenVanaf ?? line.Aankomstdatum).Date;
+                var nights = Math.Max(1, ((line.KostenTotEnMet ?? line.Vertrekdatum).Date - from).Days);
+                for (var day = from; day < from.AddDays(nights); day = day.AddDays(1))
+                {
+                    if (day < start || day >= end)
+                    {
+                        continue;
+                    }
+                    var revenue = line.PrijsInclusief / nights;
+                    result.Add(new Garrofen.Business.Interfaces.RevenuePerDay
+                    {
+                        Resnr = line.Reserveringnummer, BookDate = line.Datum, Date = day, IsArrival = day == line.Aankomstdatum.Date, CostId = line.CostId,
+                        ObjectId = line.ObjectId, IsOwner = line.IsEigenaar, Status = (ReservationStatus)line.Status, RevenueInclVat = revenue,
+                        RevenueBeforeOwnerDiscount = revenue, Vat = (line.PrijsInclusief - line.PrijsExclusief) / nights, TouroperatorId = line.TouroperatorID
+                    });
+                }
+            }
+            return result;
         }
     }
     /// <summary>
