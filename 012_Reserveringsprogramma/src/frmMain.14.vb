@@ -156,8 +156,8 @@ Partial Public Class frmMain
 
                     ' The container's IHaveConnectionString gets the same string and database
                     ' name, both set before OpenNewDatabase runs.
-                    Container.RootContainer.Resolve(Of IHaveConnectionString).ConnectionString = DatabaseController.ConnectionString
-                    Container.RootContainer.Resolve(Of IHaveConnectionString).Database = DatabaseController.DatabaseName
+                    Garrofen.Shared.Container.RootContainer.Resolve(Of IHaveConnectionString).ConnectionString = DatabaseController.ConnectionString
+                    Garrofen.Shared.Container.RootContainer.Resolve(Of IHaveConnectionString).Database = DatabaseController.DatabaseName
                     OpenNewDatabase()
                     Exit Do
                 Catch ex As Exception
@@ -293,14 +293,14 @@ Partial Public Class frmMain
         Dim oldcursor = Cursor.Current
         Try
             Cursor.Current = Cursors.WaitCursor
-            Using controller As IPriceController = Container.RootContainer.Resolve(Of IPriceController)
+            Using controller As IPriceController = Garrofen.Shared.Container.RootContainer.Resolve(Of IPriceController)
                 controller.OptimizePrices(False, Nothing, Nothing)
             End Using
 
             ' Booking price tables are rebuilt from today up to the same date two years later.
             Dim vanafDatum = DateTime.Now.Date
             Dim totDatum = vanafDatum.AddYears(2)
-            Using unit = Container.RootContainer.Resolve(Of UnitOfWork)
+            Using unit = Garrofen.Shared.Container.RootContainer.Resolve(Of UnitOfWork)
                 Dim accommodatieIDs As List(Of Integer)
 
                 ' With booking per group, one accommodation per group is updated: IsMaster True
@@ -314,7 +314,7 @@ Partial Public Class frmMain
 
                 For Each accommodatieID In accommodatieIDs
                     '' De Container changed tijdens de Resolve() van de pricecontroller => Nieuwe DBcontext => Oude dbcontext wordt niet opgeruimd => Memoryleak. Hierdoor draait onze updater vast
-                    Using childContainer = Container.RootContainer.CreateChildContainer()
+                    Using childContainer = Garrofen.Shared.Container.RootContainer.CreateChildContainer()
                         Using pc = childContainer.Resolve(Of IPriceController)
                             pc.UpdateBookingPriceTable(vanafDatum, totDatum, accommodatieID)
                         End Using

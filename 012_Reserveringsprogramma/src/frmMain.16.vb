@@ -100,7 +100,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnGarrofenWeb_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnGarrofenWeb.ItemClick
-        OpenWebpage($"https://web.example/{GarrofenServices.DatabaseId}/")
+        OpenWebpage($"https://web.example/{Garrofen.ReserveringsProgramma.GarrofenServices.DatabaseId}/")
     End Sub
 
     Private Sub OpenWebpage(webpage As String)

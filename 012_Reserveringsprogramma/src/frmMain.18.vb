@@ -167,20 +167,20 @@ Partial Public Class frmMain
             If (_channelmanager = "booking.com") And LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerBooking) Then
 
                 Using updatechannelreservationhelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
-                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync(Channel.Booking)
+                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync({Channel.Booking})
 
                 End Using
 
             ElseIf (_channelmanager = "tor") And LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerTor) Then
 
                 Using updatechannelreservationhelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
-                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync(Channel.Tor)
+                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync({Channel.Tor})
 
                 End Using
             ElseIf (_channelmanager = "airbnb") Then
 
                 Using updatechannelreservationhelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
-                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync(Channel.Airbnb)
+                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync({Channel.Airbnb})
 
                 End Using
 

@@ -50,17 +50,17 @@ Partial Public Class frmMain
             ' Option Compare Text makes these channel-name comparisons case-insensitive. If the
             ' matching module is not active, the click falls through to the Else branch.
             If _channelmanager = "booking.com" And LicentiecodeController.IsModuleActive(GarrofenModule.bookingcom) Then
-                Using bookingcom = Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
+                Using bookingcom = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     ' Direct channels get a fixed window from now to two years ahead, with no date
                     ' dialog.
                     Await bookingcom.UpdatePricesFull(DateTime.Now, DateTime.Now.AddYears(2), {Garrofen.Data.Models.Channel.Bookingdotcom})
                 End Using
             ElseIf _channelmanager = "tor" And LicentiecodeController.IsModuleActive(GarrofenModule.tor) Then
-                Using tor = Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
+                Using tor = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     Await tor.UpdatePricesFull(DateTime.Now, DateTime.Now.AddYears(2), {Garrofen.Data.Models.Channel.Tor})
                 End Using
             ElseIf _channelmanager = "airbnb" And LicentiecodeController.IsModuleActive(GarrofenModule.airbnb) Then
-                Using airbnb = Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
+                Using airbnb = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     Await airbnb.UpdatePricesFull(DateTime.Now, DateTime.Now.AddYears(2), {Garrofen.Data.Models.Channel.Airbnb})
                 End Using
             Else
@@ -74,7 +74,7 @@ Partial Public Class frmMain
                         ' The channel manager is resolved by the configured channel name. A name
                         ' with no named registration makes Resolve throw, which the outer Catch
                         ' reports.
-                        Using processManager = Container.RootContainer.Resolve(Of IProcessChannelManager)(_channelmanager)
+                        Using processManager = Garrofen.Shared.Container.RootContainer.Resolve(Of IProcessChannelManager)(_channelmanager)
                             ' Only the date parts are passed, so the time of day picked in the
                             ' dialog is dropped.
                             Await processManager.UpdatePricesNightly(Me, frm.Vanaf.DateTime.Date, frm.TotEnMet.DateTime.Date)
@@ -110,7 +110,7 @@ Partial Public Class frmMain
             If xml Is Nothing Then xml = "Nog niet geimplementeerd!"
 
             If frmInputMemo.ShowInputBox("Geef xml in", xml, invoer) = System.Windows.Forms.DialogResult.OK Then
-                Using processManager = Container.RootContainer.Resolve(Of IProcessChannelManager)(_channelmanager)
+                Using processManager = Garrofen.Shared.Container.RootContainer.Resolve(Of IProcessChannelManager)(_channelmanager)
                     Await processManager.ImportReservations(invoer)
                 End Using
             End If
@@ -123,7 +123,7 @@ Partial Public Class frmMain
         Try
             ' The test booking buttons always use the smarthotel manager, whatever channel is
             ' configured.
-            Dim processManager As IProcessChannelManager = Container.RootContainer.Resolve(Of IProcessChannelManager)("smarthotel")
+            Dim processManager As IProcessChannelManager = Garrofen.Shared.Container.RootContainer.Resolve(Of IProcessChannelManager)("smarthotel")
             Me.ProgressBarEditItem1.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
             Await processManager.TestNewBooking()
         Catch ex As Exception
@@ -133,7 +133,7 @@ Partial Public Class frmMain
 
     Private Async Sub BarButtonItem31_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem31.ItemClick
         Try
-            Dim processManager As IProcessChannelManager = Container.RootContainer.Resolve(Of IProcessChannelManager)("smarthotel")
+            Dim processManager As IProcessChannelManager = Garrofen.Shared.Container.RootContainer.Resolve(Of IProcessChannelManager)("smarthotel")
             Me.ProgressBarEditItem1.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
             Await processManager.TestModifyBooking()
         Catch ex As Exception
@@ -143,7 +143,7 @@ Partial Public Class frmMain
 
     Private Async Sub BarButtonItem32_ItemClick(sender As Object, e As ItemClickEventArgs) Handles BarButtonItem32.ItemClick
         Try
-            Dim processManager As IProcessChannelManager = Container.RootContainer.Resolve(Of IProcessChannelManager)("smarthotel")
+            Dim processManager As IProcessChannelManager = Garrofen.Shared.Container.RootContainer.Resolve(Of IProcessChannelManager)("smarthotel")
             Me.ProgressBarEditItem1.Visibility = DevExpress.XtraBars.BarItemVisibility.Always
             Await processManager.TestCancelBooking()
         Catch ex As Exception

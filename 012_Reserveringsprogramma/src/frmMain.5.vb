@@ -223,7 +223,7 @@ Partial Public Class frmMain
         btnSyncSnelStart.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.Boekhouden))
         btnSyncExact.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.ExactOnline))
 
-        Dim featureFlagValidator = Container.RootContainer.Resolve(Of IFeatureFlagValidator)()
+        Dim featureFlagValidator = Garrofen.Shared.Container.RootContainer.Resolve(Of IFeatureFlagValidator)()
         ' An enabled "Sync - Exact" flag hides the Exact button regardless of permission and
         ' module.
         If featureFlagValidator.IsFeatureFlagEnabled("Sync - Exact") Then
@@ -389,7 +389,7 @@ Partial Public Class frmMain
 
         ' With the flag disabled, the channel buttons are hidden for every account except one
         ' specific account name. That name is compared case-insensitively.
-        If Not Container.RootContainer.Resolve(Of IFeatureFlagValidator)().IsFeatureFlagEnabled("Sync Channels") Then
+        If Not Garrofen.Shared.Container.RootContainer.Resolve(Of IFeatureFlagValidator)().IsFeatureFlagEnabled("Sync Channels") Then
             If GebruikerBeheerController.CurrentUser.GarrofenAccountName <> "support@garrofen.nl" Then
                 btnSmartHotel.Visibility = BarItemVisibility.Never
                 btnWebhotelier.Visibility = BarItemVisibility.Never

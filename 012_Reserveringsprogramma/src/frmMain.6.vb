@@ -68,7 +68,7 @@ Partial Public Class frmMain
         varInitialising = True
 
         Dim ch = Microsoft.Extensions.Primitives.StringSegmentComparer.OrdinalIgnoreCase
-        Dim ex = DirectCast(Nothing, Microsoft.Extensions.Configuration.IConfigurationSection).Exists()
+        Dim ex = Microsoft.Extensions.Configuration.ConfigurationExtensions.Exists(DirectCast(Nothing, Microsoft.Extensions.Configuration.IConfigurationSection))
 
 
         Dim s = System.IdentityModel.Tokens.Jwt.JsonExtensions.Serializer
@@ -328,25 +328,25 @@ Partial Public Class frmMain
             InstellingenBeheerController.Reset()
             KostenLijstController.InstanceGet.ClearCache()
 
-            KlantLijstController.InstanceGet.Notify(Nothing, Nothing)
-            AccommodatieLijstController.InstanceGet.Notify(Nothing, Nothing)
-            ActieLijstController.InstanceGet.Notify(Nothing, Nothing)
+            KlantLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            AccommodatieLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            ActieLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
             KostenLijstController.InstanceGet.Notify()
-            ReserveringLijstController.InstanceGet.Notify(Nothing, Nothing)
+            ReserveringLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
 
-            PrijsLijstController.InstanceGet.Notify(Nothing, Nothing)
+            PrijsLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
             DatabaseController.DatabaseOpen = True
 
-            VakantieLijstController.InstanceGet.Notify(Nothing, Nothing)
-            TouroperatorLijstController.InstanceGet.Notify(Nothing, Nothing)
-            BetaalwijzeLijstController.InstanceGet.Notify(Nothing, Nothing)
-            GebruikerLijstController.InstanceGet.Notify(Nothing, Nothing)
-            ReserveringLayoutLijstController.InstanceGet.Notify(Nothing, Nothing)
-            LayoutBriefLijstController.InstanceGet.Notify(Nothing, Nothing)
-            ArrangementLijstController.InstanceGet.Notify(Nothing, Nothing)
-            ReviewLijstController.InstanceGet.Notify(Nothing, Nothing)
-            RateplanLijstController.InstanceGet.Notify(Nothing, Nothing)
-            TaakDefinitieLijstController.InstanceGet.Notify(Nothing, Nothing)
+            VakantieLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            TouroperatorLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            BetaalwijzeLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            GebruikerLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            ReserveringLayoutLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            LayoutBriefLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            ArrangementLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            ReviewLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            RateplanLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            TaakDefinitieLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
 
             ' Holding Ctrl always forces the login dialog. Otherwise, when a login is required,
             ' the current user (or "Beheerder" with an empty stored password) is tried silently

@@ -73,7 +73,7 @@ Partial Public Class frmMain
                 rootG.Tag = groep
                 Dim aaccommodaties = From a In groep.Accommodatie Order By a.Naam
                 ' Accommodaties in groep
-                For Each accommodatieItem In aaccommodaties
+                For Each accommodatieItem As Accommodatie In aaccommodaties
                     ' Deleted entries, disabled entries and entries with Code -9999 are not shown.
                     ' The same filter appears in all four loops, so keep them in step.
                     If Not accommodatieItem.IsDeleted.HasValue AndAlso accommodatieItem.Code.GetValueOrDefault() <> -9999 AndAlso Not accommodatieItem.Disabled Then
@@ -95,7 +95,7 @@ Partial Public Class frmMain
             Next groep
 
             ' Accommodaties zonder groep
-            For Each accommodatieItem In AccommodatieLijstController.InstanceGet.GetAccommodatiesWithoutReservationGroup()
+            For Each accommodatieItem As Accommodatie In AccommodatieLijstController.InstanceGet.GetAccommodatiesWithoutReservationGroup()
                 If Not accommodatieItem.IsDeleted.HasValue AndAlso accommodatieItem.Code.GetValueOrDefault() <> -9999 AndAlso Not accommodatieItem.Disabled Then
                     rootA1 = treeReserveringen.AppendNode(accommodatieItem, treeReserveringen.Nodes(0).Nodes(0).Id, 1, 1, 1)
                     rootA1.SetValue("Naam", accommodatieItem.Naam)

@@ -9,4 +9,8 @@ Public Enum CrudActie
 	Delete
 	Wijzigen = Update
 	Aanmaken = Create
+	Bijwerken = Update
+	Verwijderen = Delete
+	' The whole list changed: observers reload it.
+	Alle = Delete + 1
 End Enum

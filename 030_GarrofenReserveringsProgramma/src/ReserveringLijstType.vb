@@ -13,4 +13,9 @@ Public Enum ReserveringLijstType
     ReserveringenVervallen
     ReserveringenVervallenAanbetaling
     ReserveringenVervallenRestbetaling
+    Openstaand = ReserveringenOpenstaand
+    OpenstaandMetAanbetaling = OpenstaandMetBetaling
+    OpenstaandZonderAanbetaling = ReserveringenZonderBetaling
+    VervallenAanbetaling = ReserveringenVervallenAanbetaling
+    VervallenRestbetaling = ReserveringenVervallenRestbetaling
 End Enum

@@ -19,6 +19,8 @@ namespace Garrofen.Data.Models
 		GarrofenPlatform,
 		Ical,
 		Local,
-        Airbnb
+        Airbnb,
+        Booking = BookingCom,
+        Bookingdotcom = BookingCom
 	}
 }
