@@ -128,7 +128,7 @@ Partial Public Class frmMain : Inherits DevExpress.XtraBars.Ribbon.RibbonForm
             End If
             If TypeOf ActiveControl Is usrAccommodatie Then
                 ' Channel corrections appear if any one of these four modules is licensed.
-                If LicentiecodeController.IsModuleActive(GarrofenModule.Cubilis) OrElse LicentiecodeController.IsModuleActive(GarrofenModule.BookingDotCom) OrElse LicentiecodeController.IsModuleActive(GarrofenModule.AtLeisure) OrElse LicentiecodeController.IsModuleActive(GarrofenModule.TourOperator) Then
+                If LicentiecodeController.IsModuleActive(GarrofenModule.Cubilis) OrElse LicentiecodeController.IsModuleActive(GarrofenModule.BookingCom) OrElse LicentiecodeController.IsModuleActive(GarrofenModule.AtLeisure) OrElse LicentiecodeController.IsModuleActive(GarrofenModule.Tor) Then
                     btnChannelCorrections.Visibility = BarItemVisibility.Always
                 End If
             End If

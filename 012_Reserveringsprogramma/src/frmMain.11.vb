@@ -39,7 +39,7 @@ Partial Class frmMain
         ElseIf value = UIStrings.AankomstlijstKlanten Then
             Return New ReserveringenLijstMetMemo(ReserveringLijstType.AankomstLijstKlanten, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
         ElseIf value = UIStrings.Uitgiftelijst Then
-            Return New KostenAantallenReport(Garrofen.Business.Interfaces.AnalyseType.KostenUitgiftelijst, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController))
+            Return New KostenAantallenReport(Garrofen.Business.Interfaces.AnalyseType.AankomstKostenLijst, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController))
         ElseIf value = UIStrings.UitstaandeVoorraad Then
             Return New KostenVoorraadReport(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.ICostsController))
         ElseIf value = UIStrings.UitstaandeKosten Then
@@ -47,7 +47,7 @@ Partial Class frmMain
         ElseIf value = UIStrings.UitstaandeKostenV2 Then
             Return New KostenUitstaandReportV2(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.ICostsController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController))
         ElseIf value = UIStrings.Ophaallijst Then
-            Return New KostenAantallenReport(Garrofen.Business.Interfaces.AnalyseType.Ophaallijst, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController))
+            Return New KostenAantallenReport(Garrofen.Business.Interfaces.AnalyseType.VertrekKostenLijst, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController))
         ElseIf value = UIStrings.VertreklijstKlanten Then
             Return New ReserveringenLijstMetMemo(ReserveringLijstType.VertrekLijstKlanten, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
         ElseIf value = UIStrings.Aanwezigheidslijst Then

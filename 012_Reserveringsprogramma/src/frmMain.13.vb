@@ -66,11 +66,11 @@ Partial Public Class frmMain
         For Each wijziging In wijzigingen
             ' Keys are tested as flag combinations. Every flag set in a key is handled, and each
             ' branch sets the status caption, so only the last matching one stays visible.
-            If ((wijziging.Key And BusinessType.Klant) = BusinessType.Klant) Then
+            If ((wijziging.Key And BusinessType.Klanten) = BusinessType.Klanten) Then
                 StatusTekst.Caption = My.Resources.UIStrings.KlantenBijwerken
                 notifyKlanten = True
             End If
-            If ((wijziging.Key And BusinessType.Accommodatie) = BusinessType.Accommodatie) Then
+            If ((wijziging.Key And BusinessType.Accommodaties) = BusinessType.Accommodaties) Then
                 notifyAccommodaties = True
                 StatusTekst.Caption = My.Resources.UIStrings.AccommodatiesBijwerken
                 For Each record In CType(wijziging.Value, List(Of Accommodatie))
@@ -83,7 +83,7 @@ Partial Public Class frmMain
                     End If
                 Next
             End If
-            If ((wijziging.Key And BusinessType.Actie) = BusinessType.Actie) Then
+            If ((wijziging.Key And BusinessType.Acties) = BusinessType.Acties) Then
                 notifyActies = True
                 StatusTekst.Caption = My.Resources.UIStrings.ActiesBijwerken
                 For Each record In CType(wijziging.Value, List(Of Actie))
@@ -94,19 +94,19 @@ Partial Public Class frmMain
                     End If
                 Next
             End If
-            If ((wijziging.Key And BusinessType.Kosten) = BusinessType.Kosten) Then
+            If ((wijziging.Key And BusinessType.ExtraKosten) = BusinessType.ExtraKosten) Then
                 StatusTekst.Caption = My.Resources.UIStrings.ExtraKostenBijwerken
                 ' The Kosten cache is cleared as a whole. The records passed in are not read.
                 KostenLijstController.InstanceGet().ClearCache()
                 notifyKosten = True
             End If
-            If (wijziging.Key And BusinessType.Instelling) = BusinessType.Instelling Then
+            If (wijziging.Key And BusinessType.Instellingen) = BusinessType.Instellingen Then
                 StatusTekst.Caption = My.Resources.UIStrings.InstellingenBijwerken
                 ' Settings are reset as a whole. The records passed in are not read.
                 InstellingenBeheerController.Reset()
                 notifyInstellingen = True
             End If
-            If (wijziging.Key And BusinessType.ReserveringVerwijderd) = BusinessType.ReserveringVerwijderd Then
+            If (wijziging.Key And BusinessType.ReserveringenDeleted) = BusinessType.ReserveringenDeleted Then
                 ' An empty list does not count as a reservation change and triggers no refresh.
                 If wijziging.Value.Count > 0 Then
                     notifyReserveringen = True

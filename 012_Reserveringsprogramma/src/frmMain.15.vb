@@ -336,15 +336,15 @@ Partial Public Class frmMain
             ' The analysis views apply the favourite's layout on top of the last-used layout that
             ' Set* already loaded. Exit Sub keeps them out of the print-preview path below.
             Select Case varItem.Type
-                Case AnalyseType.Kostenlijst
+                Case AnalyseType.Kosten
                     SetKostenMining()
                     UrsKostenMining1.SetCurrentLayout(varAnalyse.Layout)
                     Exit Sub
-                Case AnalyseType.Accommodatielijst
+                Case AnalyseType.Accommodaties
                     SetAccommodatieMining()
                     UrsAccommodatieMining1.SetCurrentLayout(varAnalyse.Layout)
                     Exit Sub
-                Case AnalyseType.DagrapportageKosten
+                Case AnalyseType.KostenDagrapportage
                     SetKostenDagrapportage()
                     varKostenDagRapportage.SetCurrentLayout(varAnalyse.Layout)
                     Exit Sub
@@ -447,7 +447,7 @@ Partial Public Class frmMain
             Select Case varAListFav.Type
                 ' The analysis-view types need the "Planbord.Analyse" right. Report types are
                 ' listed only when a visible report node with the same type exists in TreeReports.
-                Case AnalyseType.Accommodatielijst, AnalyseType.Kostenlijst, AnalyseType.Dagrapportage, AnalyseType.DagrapportageKosten, AnalyseType.Reserveringen
+                Case AnalyseType.Accommodaties, AnalyseType.Kosten, AnalyseType.Dagrapportage, AnalyseType.KostenDagrapportage, AnalyseType.Reserveringen
                     If GebruikerBeheerController.ActieToegestaan("Planbord.Analyse") Then
                         varAddToFavs = True
                     End If

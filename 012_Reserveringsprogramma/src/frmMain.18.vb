@@ -164,14 +164,14 @@ Partial Public Class frmMain
 
             ' Option Compare Text makes these "=" checks case-insensitive. "And" doesn't
             ' short-circuit, so IsModuleActive always runs.
-            If (_channelmanager = "booking.com") And LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerBooking) Then
+            If (_channelmanager = "booking.com") And LicentiecodeController.IsModuleActive(GarrofenModule.BookingCom) Then
 
                 Using updatechannelreservationhelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
-                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync({Channel.Booking})
+                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync({Channel.BookingCom})
 
                 End Using
 
-            ElseIf (_channelmanager = "tor") And LicentiecodeController.IsModuleActive(GarrofenModule.ChannelManagerTor) Then
+            ElseIf (_channelmanager = "tor") And LicentiecodeController.IsModuleActive(GarrofenModule.Tor) Then
 
                 Using updatechannelreservationhelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     Await updatechannelreservationhelper.UpdateAvailabilityFullAsync({Channel.Tor})

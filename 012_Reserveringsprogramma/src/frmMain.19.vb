@@ -53,7 +53,7 @@ Partial Public Class frmMain
                 Using bookingcom = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     ' Direct channels get a fixed window from now to two years ahead, with no date
                     ' dialog.
-                    Await bookingcom.UpdatePricesFull(DateTime.Now, DateTime.Now.AddYears(2), {Garrofen.Data.Models.Channel.Bookingdotcom})
+                    Await bookingcom.UpdatePricesFull(DateTime.Now, DateTime.Now.AddYears(2), {Garrofen.Data.Models.Channel.BookingCom})
                 End Using
             ElseIf _channelmanager = "tor" And LicentiecodeController.IsModuleActive(GarrofenModule.tor) Then
                 Using tor = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()

@@ -45,114 +45,114 @@ Partial Public Class frmMain
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Adressenlijst}, rapportKlantenNode.Id, 1, 1, -1)
         ' Each leaf is paired with its AnalyseType through FillNodeAndSetTag straight after it is
         ' appended.
-        FillNodeAndSetTag(klantenAdressenlijstNode, AnalyseType.Adresgegevens)
+        FillNodeAndSetTag(klantenAdressenlijstNode, AnalyseType.KlantenAdressenlijst)
         klantenAankomstlijstNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.AankomstlijstKlanten}, rapportKlantenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(klantenAankomstlijstNode, AnalyseType.Aankomstlijst)
+        FillNodeAndSetTag(klantenAankomstlijstNode, AnalyseType.KlantenAankomstlijst)
         klantenVertreklijstNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.VertreklijstKlanten}, rapportKlantenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(klantenVertreklijstNode, AnalyseType.Vertreklijst)
+        FillNodeAndSetTag(klantenVertreklijstNode, AnalyseType.KlantenVertreklijst)
         klantenAanwezigheidslijstNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Aanwezigheidslijst}, rapportKlantenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(klantenAanwezigheidslijstNode, AnalyseType.AanwezigheidsLijst)
+        FillNodeAndSetTag(klantenAanwezigheidslijstNode, AnalyseType.KlantenAanwezigdheidslijst)
         reserveringenNode = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Reserveringen}, -1)
 
         reserveringenAlleNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.AlleReserveringen}, reserveringenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenAlleNode, AnalyseType.AlleReserveringen)
+        FillNodeAndSetTag(reserveringenAlleNode, AnalyseType.ReserveringenAlle)
 
         reserveringenOpenstaandNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Openstaand}, reserveringenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenOpenstaandNode, AnalyseType.OpenstaandeReserveringen)
+        FillNodeAndSetTag(reserveringenOpenstaandNode, AnalyseType.ReserveringenOpenstaand)
 
         reserveringenOpenstaandMetAanbetalingNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.OpenstaandMetAanbetaling}, reserveringenNode.Id, 1, 1, -1)
         FillNodeAndSetTag(
             reserveringenOpenstaandMetAanbetalingNode,
-            AnalyseType.OpenstaandeReserveringenMetBetalingEnAanbetaling)
+            AnalyseType.ReserveringenOpenstaandMetAanbetaling)
 
         reserveringenZonderAanbetalingenNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.OpenstaandZonderAanbetaling}, reserveringenNode.Id, 1, 1, -1)
         FillNodeAndSetTag(
             reserveringenZonderAanbetalingenNode,
-            AnalyseType.OpenstaandeReserveringenZonderAanbetaling)
+            AnalyseType.ReserveringenZonderAanbetalingen)
 
         reserveringenVervallenAanbetalingenNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.VervallenAanbetalingen}, reserveringenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenVervallenAanbetalingenNode, AnalyseType.VervallenAanbetalingen)
+        FillNodeAndSetTag(reserveringenVervallenAanbetalingenNode, AnalyseType.ReserveringenVervallenAanbetalingen)
 
         reserveringenVervallenRestbetalingenNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.VervallenRestbetalingen}, reserveringenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenVervallenRestbetalingenNode, AnalyseType.VervallenRestbetalingen)
+        FillNodeAndSetTag(reserveringenVervallenRestbetalingenNode, AnalyseType.ReserveringenVervallenRestbetalingen)
 
 
         reserveringennietGefactureerdNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.NietGefactureerd}, reserveringenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringennietGefactureerdNode, AnalyseType.NietGefactureerdeReserveringen)
+        FillNodeAndSetTag(reserveringennietGefactureerdNode, AnalyseType.ReserveringenNietGefactureerd)
 
         reserveringenFacturenNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Facturen}, -1)
 
         reserveringenFacturenAlleNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.AlleFacturen}, reserveringenFacturenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenFacturenAlleNode, AnalyseType.Facturenlijst)
+        FillNodeAndSetTag(reserveringenFacturenAlleNode, AnalyseType.ReserveringenFacturenAlle)
 
         reserveringenFacturenOpenstaandNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Openstaand}, reserveringenFacturenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenFacturenOpenstaandNode, AnalyseType.OpenstaandeFacturenlijst)
+        FillNodeAndSetTag(reserveringenFacturenOpenstaandNode, AnalyseType.ReserveringenFacturenOpenstaand)
 
 
         reserveringenFacturenVervallenNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Vervallen}, reserveringenFacturenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenFacturenVervallenNode, AnalyseType.VervallenFacturenlijst)
+        FillNodeAndSetTag(reserveringenFacturenVervallenNode, AnalyseType.ReserveringenFacturenVervallen)
 
         reserveringenFacturenGefactureerdeKostenNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.GefactureerdeKosten}, reserveringenFacturenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenFacturenGefactureerdeKostenNode, AnalyseType.GefactureerdeKosten)
+        FillNodeAndSetTag(reserveringenFacturenGefactureerdeKostenNode, AnalyseType.ReserveringenFacturenGefactureerdeKosten)
 
         reserveringenFacturenGefactureerdeKostenPerGroupNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.GefactureerdeKosten & " per " & My.Resources.UIStrings.Groep}, reserveringenFacturenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenFacturenGefactureerdeKostenPerGroupNode, AnalyseType.GefactureerdeKostenPerGroup)
+        FillNodeAndSetTag(reserveringenFacturenGefactureerdeKostenPerGroupNode, AnalyseType.ReserveringenFacturenGefactureerdeKostenPerGroup)
 
         reserveringenGeboektUitKassaNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.GeboektVanuitDeKassa}, reserveringenFacturenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(reserveringenGeboektUitKassaNode, AnalyseType.GeboektUitKassaLijst)
+        FillNodeAndSetTag(reserveringenGeboektUitKassaNode, AnalyseType.GeboektVanuitKassa)
 
         rapportaAccommodatieNode = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Accommodaties}, -1)
 
         accommodatieWissellijstNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Wissellijst}, rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(accommodatieWissellijstNode, AnalyseType.WisselLijst)
+        FillNodeAndSetTag(accommodatieWissellijstNode, AnalyseType.AccommodatieWissellijst)
 
         accommodatieWissellijstVanTotNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.WissellijstVanTot}, rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(accommodatieWissellijstVanTotNode, AnalyseType.WisselLijstVanTot)
+        FillNodeAndSetTag(accommodatieWissellijstVanTotNode, AnalyseType.AccommodatieWissellijstVanTot)
 
 
         accommodatieSchoonmaaklijstVertrekNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Schoonmaaklijst}, rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(accommodatieSchoonmaaklijstVertrekNode, AnalyseType.SchoonmaakLijstOpVertrekDatum)
+        FillNodeAndSetTag(accommodatieSchoonmaaklijstVertrekNode, AnalyseType.AccommodatieSchoonmaaklijstVertrek)
 
         accommodatieSchoonmaaklijstAankomstNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.SchoonmaaklijstOpAankomstdatum}, rapportaAccommodatieNode.Id, 1, 1, -1)
         FillNodeAndSetTag(
-            accommodatieSchoonmaaklijstAankomstNode, AnalyseType.SchoonmaakLijstAanwezig)
+            accommodatieSchoonmaaklijstAankomstNode, AnalyseType.AccommodatieSchoonmaaklijstAankomst)
 
         accommodatieSchoonmaaklijstNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.SchoonmaaklijstAcommodaties}, rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(accommodatieSchoonmaaklijstNode, AnalyseType.SchoonmaaklijstAccommodaties)
+        FillNodeAndSetTag(accommodatieSchoonmaaklijstNode, AnalyseType.AccommodatieSchoonmaaklijst)
 
         accommodatieBezettinggraadNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Bezettingsgraad}, rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(accommodatieBezettinggraadNode, AnalyseType.Planningsplank)
+        FillNodeAndSetTag(accommodatieBezettinggraadNode, AnalyseType.AccommodatieBezettinggraad)
 
         accommodatieToeristenbelastingnode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.AangifteToeristenbelasting}, rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(accommodatieToeristenbelastingnode, AnalyseType.ToeristenbelastingLijst)
+        FillNodeAndSetTag(accommodatieToeristenbelastingnode, AnalyseType.AccommodatieToeristenbelasting)
 
         accommodatieToeristenbelastingUitgebreidnode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.AangifteToeristenbelasting & " uitgebreid"}, rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(accommodatieToeristenbelastingUitgebreidnode, AnalyseType.ToeristenbelastingLijstUitgebreid)
+        FillNodeAndSetTag(accommodatieToeristenbelastingUitgebreidnode, AnalyseType.AccommodatieToeristenbelastingV2)
 
         schoonmaakLijstHotelnode = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.SchoonmaaklijstHotel},
             rapportaAccommodatieNode.Id, 1, 1, -1)
@@ -162,36 +162,36 @@ Partial Public Class frmMain
 
         aankomstKostenLijst = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Uitgiftelijst},
             kostenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(aankomstKostenLijst, AnalyseType.KostenAankomstlijst)
+        FillNodeAndSetTag(aankomstKostenLijst, AnalyseType.AankomstKostenLijst)
 
         vertrekKostenLijst = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Ophaallijst},
             kostenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(vertrekKostenLijst, AnalyseType.KostenVertreklijst)
+        FillNodeAndSetTag(vertrekKostenLijst, AnalyseType.VertrekKostenLijst)
 
         voorraadKostenLijst = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.UitstaandeVoorraad},
             kostenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(voorraadKostenLijst, AnalyseType.VoorraadLijst)
+        FillNodeAndSetTag(voorraadKostenLijst, AnalyseType.KostenVoorraad)
 
         uitstaandeKostenLijst = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.UitstaandeKosten},
             kostenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(uitstaandeKostenLijst, AnalyseType.UitstaandeKostenLijst)
+        FillNodeAndSetTag(uitstaandeKostenLijst, AnalyseType.KostenUitstaand)
 
         uitstaandeKostenLijstV2 = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.UitstaandeKostenV2},
             kostenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(uitstaandeKostenLijstV2, AnalyseType.UitstaandeKostenLijstV2)
+        FillNodeAndSetTag(uitstaandeKostenLijstV2, AnalyseType.KostenUitstaandV2)
 
         takenNode = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Taken}, -1)
 
         taaklijstNode = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Takenlijst},
             takenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(taaklijstNode, AnalyseType.Taaklijst)
+        FillNodeAndSetTag(taaklijstNode, AnalyseType.Takenlijst)
 
         ' This node is appended after the Taken group but parented to the accommodation group.
         ' Sibling order follows append order, so within that group it comes after the hotel
         ' cleaning list.
         accommodatieAangifteCBSNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.AangifteCBS}, rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(accommodatieAangifteCBSNode, AnalyseType.AangifteCbs)
+        FillNodeAndSetTag(accommodatieAangifteCBSNode, AnalyseType.AccommodatieAangifteCBS)
 
         ' Appended without a field or a FillNodeAndSetTag call. Its visibility follows whether the
         ' Aantalverhuringen licence module is active, and it stays in the tree while hidden.
@@ -205,7 +205,7 @@ Partial Public Class frmMain
 
         boekingstandNode = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Boekingstand},
             rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(boekingstandNode, AnalyseType.BoekingsStandOverzicht)
+        FillNodeAndSetTag(boekingstandNode, AnalyseType.Boekingstand)
 
         huurstandNode = TreeReports.AppendNode(New Object() {"Huurstand"},
             rapportaAccommodatieNode.Id, 1, 1, -1)
@@ -216,7 +216,7 @@ Partial Public Class frmMain
         FillNodeAndSetTag(pickupNode, AnalyseType.Pickup)
         targetspertypeNode = TreeReports.AppendNode(New Object() {"Targets per type"},
             rapportaAccommodatieNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(targetspertypeNode, AnalyseType.TargetOverzichtPerType)
+        FillNodeAndSetTag(targetspertypeNode, AnalyseType.TargetsPerType)
         omzetVerloopNode = TreeReports.AppendNode(New Object() {"Huurverloop"},
             rapportaAccommodatieNode.Id, 1, 1, -1)
         FillNodeAndSetTag(omzetVerloopNode, AnalyseType.OmzetVerloop)
@@ -236,28 +236,28 @@ Partial Public Class frmMain
 
         eigenarenEindafrekeningenNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Eindafrekeningen}, rapportEigenarenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(eigenarenEindafrekeningenNode, AnalyseType.EigenarenEindAfrekening)
+        FillNodeAndSetTag(eigenarenEindafrekeningenNode, AnalyseType.EigenarenEindafrekeningen)
 
         eigenarenOmzetNode = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.OmzetEigenaren},
             rapportEigenarenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(eigenarenOmzetNode, AnalyseType.EigenarenOmzetOverzicht)
+        FillNodeAndSetTag(eigenarenOmzetNode, AnalyseType.EigenarenOmzet)
 
         eigenarenEigenGebruikNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.EigenarenEigenGebruik}, rapportEigenarenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(eigenarenEigenGebruikNode, AnalyseType.EigenarenEigenGebruikOverzicht)
+        FillNodeAndSetTag(eigenarenEigenGebruikNode, AnalyseType.EigenarenEigengebruik)
 
         betalingenNode = TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Betalingen}, -1)
 
         betalingenAlleNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.AlleBetalingen}, betalingenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(betalingenAlleNode, AnalyseType.AllePayments)
+        FillNodeAndSetTag(betalingenAlleNode, AnalyseType.BetalingenAlle)
         betalingenPerdagNode = TreeReports.AppendNode(New Object() {ResourceStrings.PaymentsPerDay},
             betalingenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(betalingenPerdagNode, AnalyseType.PaymentPerDay)
+        FillNodeAndSetTag(betalingenPerdagNode, AnalyseType.BetalingenPerDag)
 
         betalingenExportNode =
             TreeReports.AppendNode(New Object() {My.Resources.UIStrings.Teexporterenbetalingen}, betalingenNode.Id, 1, 1, -1)
-        FillNodeAndSetTag(betalingenExportNode, AnalyseType.TeExporterenBetalingen)
+        FillNodeAndSetTag(betalingenExportNode, AnalyseType.BetalingenExport)
         ' Closes the batch opened before the appends. ExpandAll runs after it, so every group,
         ' including favorites, opens fully.
         TreeReports.EndUnboundLoad()

@@ -84,7 +84,7 @@ Partial Public Class frmMain
         treeReserveringen.AppendNode(New Object() {My.Resources.UIStrings.Accommodaties}, planbordNode, 1, 1, -1)
         ' The Objecten node exists only while that licence module is active, so anything that
         ' looks it up must allow for it being absent.
-        If LicentiecodeController.IsModuleActive(GarrofenModule.Objects) Then
+        If LicentiecodeController.IsModuleActive(GarrofenModule.Objecten) Then
             treeReserveringen.AppendNode(New Object() {My.Resources.UIStrings.Objecten}, planbordNode, 4, 4, -1)
         End If
 

@@ -206,7 +206,7 @@ Partial Public Class frmMain
 
         ' The same button serves the POS module as a cash sync, so only its caption and images
         ' differ.
-        If LicentiecodeController.IsModuleActive(GarrofenModule.POS) Then
+        If LicentiecodeController.IsModuleActive(GarrofenModule.Cash) Then
             btnSyncSnelStart.Caption = "Cash"
             btnSyncSnelStart.ImageOptions.Image = My.Resources.CashLogo
             btnSyncSnelStart.ImageOptions.LargeImage = My.Resources.CashLogo
@@ -220,8 +220,8 @@ Partial Public Class frmMain
         ' This value is later replaced by the Boekhouden/POS module check further down. The final
         ' visibility of btnSyncSnelStart therefore depends on that check, not on the permission
         ' used here.
-        btnSyncSnelStart.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.Boekhouden))
-        btnSyncExact.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.ExactOnline))
+        btnSyncSnelStart.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.SnelStart))
+        btnSyncExact.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.Exact))
 
         Dim featureFlagValidator = Garrofen.Shared.Container.RootContainer.Resolve(Of IFeatureFlagValidator)()
         ' An enabled "Sync - Exact" flag hides the Exact button regardless of permission and
@@ -241,7 +241,7 @@ Partial Public Class frmMain
         End If
 
 
-        If Not LicentiecodeController.IsModuleActive(GarrofenModule.Boekhouden) AndAlso Not LicentiecodeController.IsModuleActive(GarrofenModule.POS) Then
+        If Not LicentiecodeController.IsModuleActive(GarrofenModule.SnelStart) AndAlso Not LicentiecodeController.IsModuleActive(GarrofenModule.Cash) Then
             btnSyncSnelStart.Visibility = BarItemVisibility.Never
         Else
             btnSyncSnelStart.Visibility = BarItemVisibility.Always
@@ -253,7 +253,7 @@ Partial Public Class frmMain
 
         btnICY.Caption = String.Format(My.Resources.UIStrings.LaatsteExportX0X1, Environment.NewLine, My.MySettings.Default.ICYLaatsteExport)
         ' The caption is set even when the button ends up hidden.
-        If Not LicentiecodeController.IsModuleActive(GarrofenModule.ICY) Then
+        If Not LicentiecodeController.IsModuleActive(GarrofenModule.ICYthermostaten) Then
             btnICY.Visibility = BarItemVisibility.Never
         End If
 
@@ -267,7 +267,7 @@ Partial Public Class frmMain
             btnNieuweBetaalwijze.Visibility = BarItemVisibility.Never
         End If
 
-        If Not LicentiecodeController.IsModuleActive(GarrofenModule.ICY) Then
+        If Not LicentiecodeController.IsModuleActive(GarrofenModule.ICYthermostaten) Then
             btnNieuwTouroperator.Visibility = BarItemVisibility.Never
         End If
 

@@ -296,7 +296,7 @@ Partial Public Class frmMain
             Text = String.Format(My.Resources.UIStrings.GarrofenReserveringenVersieX0X1, String.Format("{0}.{1:00}.{2}", My.Application.Info.Version.Major, My.Application.Info.Version.Minor, My.Application.Info.Version.Build), DatabaseController.DatabaseName)
 
             ' This only hides the button; nothing here shows it again.
-            If Not LicentiecodeController.IsModuleActive(GarrofenModule.ExactOnline) Then
+            If Not LicentiecodeController.IsModuleActive(GarrofenModule.Exact) Then
                 btnMailing.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
             End If
 
@@ -452,7 +452,7 @@ Partial Public Class frmMain
             End If
 
             ' Without the ExactOnline module these report nodes stay hidden.
-            If Not LicentiecodeController.IsModuleActive(GarrofenModule.ExactOnline) Then
+            If Not LicentiecodeController.IsModuleActive(GarrofenModule.Exact) Then
                 accommodatieAangifteCBSNode.Visible = False
                 accommodatieBezettinggraadNode.Visible = False
                 gebruikerNode.Visible = False

@@ -21,7 +21,7 @@ Partial Public Class frmMain
 
         ' eigenarenNode must already be assigned when the module is active, since OrElse then
         ' reads its Visible.
-        If LicentiecodeController.IsModuleActive(GarrofenModule.Eigenaar) = False OrElse eigenarenNode.Visible = False Then
+        If LicentiecodeController.IsModuleActive(GarrofenModule.Eigenaren) = False OrElse eigenarenNode.Visible = False Then
             btnNieuweEigenaar.Visibility = DevExpress.XtraBars.BarItemVisibility.Never
         Else
             btnNieuweEigenaar.Visibility = DevExpress.XtraBars.BarItemVisibility.Always

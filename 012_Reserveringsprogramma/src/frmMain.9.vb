@@ -54,7 +54,7 @@ Partial Public Class frmMain
                 ' second root is only touched when the objects module is licensed. Any error here
                 ' is ignored and the rebuild goes on.
                 treeReserveringen.Nodes(0).Nodes(0).Nodes.Clear()
-                If LicentiecodeController.IsModuleActive(GarrofenModule.ReserveringObjecten) Then treeReserveringen.Nodes(0).Nodes(1).Nodes.Clear()
+                If LicentiecodeController.IsModuleActive(GarrofenModule.Objecten) Then treeReserveringen.Nodes(0).Nodes(1).Nodes.Clear()
             Catch ex As Exception
             End Try
             Dim rootG As TreeListNode
@@ -108,7 +108,7 @@ Partial Public Class frmMain
 
             Try
                 ' Objectgroepen met accommodaties
-                If LicentiecodeController.IsModuleActive(GarrofenModule.ReserveringObjecten) Then
+                If LicentiecodeController.IsModuleActive(GarrofenModule.Objecten) Then
 
                     If AccommodatieLijstController.InstanceGet.FetchAllOjects().Any() Then
                         ' Only the objects controller reloads its data here. The accommodation

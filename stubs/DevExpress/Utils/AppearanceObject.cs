@@ -22,6 +22,7 @@ namespace DevExpress.Utils
         public Color BorderColor { get { return borderColor; } set { borderColor = value; Options.UseBorderColor = !value.IsEmpty; OnChanged(); } }
         public Image Image { get { return image; } set { image = value; Options.UseImage = value != null; OnChanged(); } }
         public LinearGradientMode GradientMode { get; set; }
+        public void SetFont(Font value) { Font = value; }
         public int FontSizeDelta { get; set; }
         public FontStyle FontStyleDelta { get; set; }
 

@@ -45,6 +45,8 @@ namespace DevExpress.XtraBars
         public bool AllowRightClickInMenu { get; set; } = true;
         public bool CausesValidation { get; set; }
         public AppearanceObject ItemAppearance { get; } = new AppearanceObject();
+        /// The font the item's caption is drawn in.
+        public System.Drawing.Font Font { get { return ItemAppearance.Font; } }
         public BarItemAppearances ItemInMenuAppearance { get; } = new BarItemAppearances();
         public BarItemAppearances ItemInMenuAppearances { get { return ItemInMenuAppearance; } }
         public BarItemAppearances Appearance { get; } = new BarItemAppearances();

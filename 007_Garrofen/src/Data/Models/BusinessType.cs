@@ -30,11 +30,5 @@ namespace Garrofen.Data.Models
 		/// Other name of Reserveringen, as 012 and 030 write it.
 		/// </summary>
 		Reservering = Reserveringen,
-		Accommodatie = Accommodaties,
-		Klant = Klanten,
-		Kosten = ExtraKosten,
-		Instelling = Instellingen,
-		Actie = Acties,
-		ReserveringVerwijderd = ReserveringenDeleted,
 	}
 }

@@ -19,8 +19,6 @@ namespace Garrofen.Data.Models
 		GarrofenPlatform,
 		Ical,
 		Local,
-        Airbnb,
-        Booking = BookingCom,
-        Bookingdotcom = BookingCom
+        Airbnb
 	}
 }
