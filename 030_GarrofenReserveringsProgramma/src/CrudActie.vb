@@ -9,6 +9,9 @@ Public Enum CrudActie
 	Delete
 	Wijzigen = Update
 	Aanmaken = Create
+	Insert = Create
+	Toevoegen = Create
+	Bewerken = Update
 	Bijwerken = Update
 	Verwijderen = Delete
 	' The whole list changed: observers reload it.
