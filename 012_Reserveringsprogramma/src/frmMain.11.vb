@@ -61,7 +61,7 @@ Partial Class frmMain
             If node.ParentNode.GetDisplayText("Naam") = UIStrings.Reserveringen Then
                 Return New ReserveringenLijstOpenstaand(ReserveringLijstType.Openstaand, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
             Else
-                Return New FactuurLijst(FactuurLijstType.Openstaand, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
+                Return New FactuurLijst(FactuurLijstType.OpenstaandeFacturen, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
             End If
         ElseIf value = UIStrings.OpenstaandMetAanbetaling Then
             Return New ReserveringenLijstOpenstaand(ReserveringLijstType.OpenstaandMetAanbetaling, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
@@ -76,7 +76,7 @@ Partial Class frmMain
         ElseIf value = UIStrings.AlleFacturen Then
             Return New FactuurLijst(FactuurLijstType.AlleFacturen, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
         ElseIf value = UIStrings.Vervallen Then
-            Return New FactuurLijst(FactuurLijstType.Vervallen, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
+            Return New FactuurLijst(FactuurLijstType.VervallenFacturen, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
 
         ElseIf value = UIStrings.GefactureerdeKosten1 Then
             ' This branch is KostenReportType.Factuur. The next branch shares the KostenReport
@@ -105,7 +105,7 @@ Partial Class frmMain
             Return New Bezettingsgraad(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController))
 
         ElseIf value = UIStrings.Eindafrekeningen Then
-            Return New FactuurLijst(FactuurLijstType.Eindafrekening, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
+            Return New FactuurLijst(FactuurLijstType.Eindafrekeningen, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
         ElseIf value = UIStrings.OmzetEigenaren Then
             Return New EigenarenOmzetReport(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IAccommodationController))
         ElseIf value = UIStrings.EigenarenEigenGebruik1 Then

@@ -40,7 +40,7 @@ Partial Public Class frmMain
                 ' empty.
                 Dim toeTeVoegenStatussen = New List(Of Garrofen.Data.Models.ReserveringStatus)
                 If frmProvisies.chkReservering.Checked Then
-                    toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.Ingevoerd)
+                    toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.Reservering)
                 End If
                 If frmProvisies.chkBevestiging.Checked Then
                     toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.Bevestiging)

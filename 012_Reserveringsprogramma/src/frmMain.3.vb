@@ -194,9 +194,9 @@ Partial Public Class frmMain
         FillNodeAndSetTag(accommodatieAangifteCBSNode, AnalyseType.AccommodatieAangifteCBS)
 
         ' Appended without a field or a FillNodeAndSetTag call. Its visibility follows whether the
-        ' Aantalverhuringen licence module is active, and it stays in the tree while hidden.
+        ' Talrora licence module (the plug-in that brings repAantalVerhuringen) is active, and it stays in the tree while hidden.
         TreeReports.AppendNode(New Object() {My.Resources.UIStrings.AantalVerhuringen1}, rapportaAccommodatieNode.Id, 1, 1, -1).Visible =
-            LicentiecodeController.IsModuleActive(GarrofenModule.Aantalverhuringen)
+            LicentiecodeController.IsModuleActive(GarrofenModule.Talrora)
 
 
         bezettingsOverzichtNode =

@@ -341,7 +341,7 @@ Partial Public Class frmMain
             TouroperatorLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
             BetaalwijzeLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
             GebruikerLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
-            ReserveringLayoutLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
+            ReserveringLayoutLijstController.InstanceGet.Notify(CType(Nothing, ReserveringLayoutLijstItem), CrudActie.None)
             LayoutBriefLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
             ArrangementLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
             ReviewLijstController.InstanceGet.Notify(Nothing, CrudActie.None)
