@@ -1,5 +1,4 @@
 Imports System.Configuration
-Imports Garrofen.Shared.Interfaces
 Imports Microsoft.VisualBasic.ApplicationServices
 
 Namespace My
@@ -12,23 +11,8 @@ Namespace My
         ''' </summary>
         Private Sub MyApplication_Startup(sender As Object, e As StartupEventArgs) Handles Me.Startup
             ChangeUICulture(My.Settings.Taal)
-            ConfigureContainer()
+            StartContainer.Configure()
             If ConfigurationManager.AppSettings("GarrofenServices.SetToLocal") = "true" Then GarrofenServices.SetToLocal()
-        End Sub
-
-        ''' <summary>
-        ''' The program's Unity container; a later Configure that registers an interface again
-        ''' overrides the earlier one. The reports read it through AppDependencyResolver.
-        ''' </summary>
-        Friend Shared Sub ConfigureContainer()
-            Dim container As New Unity.UnityContainer()
-            container.AddExtension(New Unity.Diagnostic)
-            Garrofen.Shared.Container.RootContainer = container
-            Dim configurations As IConfigureUnity() = {New Garrofen.Data.DIContainerConfiguration, New Garrofen.Messaging.DIContainerConfiguration}
-            For Each configuration In configurations
-                configuration.Configure(container)
-            Next
-            Garrofen.Shared.AppDependencyResolver.Init(New UnityServiceProvider(container))
         End Sub
     End Class
 End Namespace
