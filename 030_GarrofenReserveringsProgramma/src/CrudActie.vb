@@ -12,8 +12,14 @@ Public Enum CrudActie
 	Insert = Create
 	Toevoegen = Create
 	Bewerken = Update
+	Add = Create
+	Edit = Update
+	' A rate plan copied from another (usrRateplanEditor) and all rights of a user set to their
+	' default (usrGebruikerEditor).
+	Copy = 5
+	AlleRechtenStandaardAan = 6
 	Bijwerken = Update
 	Verwijderen = Delete
 	' The whole list changed: observers reload it.
-	Alle = Delete + 1
+	Alle = 7
 End Enum

@@ -433,7 +433,7 @@ Partial Public Class ReserveringBeheerController
         varReservering.KlantID = templateReservering.KlantID
         varReservering.FactuurNaar = templateReservering.FactuurNaar
         varReservering.FactuurKlantID = templateReservering.FactuurKlantID
-        varReservering.Status = Enums.ReserveringStatus.nieuw
+        varReservering.Status = ReserveringStatus.Reservering
 
         ' A past arrival moves to today, or to the day before departure if departure has also
         ' passed, keeping the template's time of day with seconds set to 0. For example, arrival
@@ -464,13 +464,13 @@ Partial Public Class ReserveringBeheerController
             For Each templateRegel In templateReservering.ReserveringRegel
                 ' Only visible accommodation lines are copied, as fresh entities with price 0.
                 ' Hidden cost lines and all other line kinds are dropped.
-                If templateRegel.RegelSoort = RegelSoort.Accommodatieregel AndAlso templateRegel.HideOnPrint = False Then
+                If templateRegel.RegelSoort = RegelSoort.Accommodatie AndAlso templateRegel.HideOnPrint = False Then
                     Dim newRegel As ReserveringRegel = New ReserveringRegel
                     varReservering.ReserveringRegel.Add(newRegel)
                     newRegel.Accommodatie = templateRegel.Accommodatie
                     newRegel.Omschrijving = templateRegel.Omschrijving
                     newRegel.Autoregel = True
-                    newRegel.RegelSoort = RegelSoort.Accommodatieregel
+                    newRegel.RegelSoort = RegelSoort.Accommodatie
                     newRegel.Btw = templateRegel.Btw
                     newRegel.Percentage = templateRegel.Percentage
                     newRegel.EenheidPrijs = 0
@@ -498,7 +498,7 @@ Partial Public Class ReserveringBeheerController
         ' This replaces the current booking outright. It takes a new number from the settings, one
         ' adult, and a stay running from today for seven days.
         varReservering = New Reservering
-        varReservering.Status = Enums.ReserveringStatus.nieuw
+        varReservering.Status = ReserveringStatus.Reservering
 
 
         '// nieuwe teller (volgendeResrNr génereren
@@ -538,7 +538,7 @@ Partial Public Class ReserveringBeheerController
 
         varReservering.BronAccommodatieID = accommodatieId
         varReservering.KlantID = templateFromAccommodation.Eigenaar.Value
-        varReservering.Status = Enums.ReserveringStatus.nieuw
+        varReservering.Status = ReserveringStatus.Reservering
         varReservering.Datum = Date.Now
 
         Notify(varReservering, New ViewUpdateArgs(True, CrudActie.Create, "SetOrderAccommodatie()", accommodatieId))

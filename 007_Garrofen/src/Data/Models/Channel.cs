@@ -19,6 +19,23 @@ namespace Garrofen.Data.Models
 		GarrofenPlatform,
 		Ical,
 		Local,
-        Airbnb
+        Airbnb,
+		Tor,
+        /// <summary>
+        /// Channels 012 names that have no value above.
+        /// </summary>
+        Hotels,
+        Vakantieveiling,
+        VRBO,
+        Google,
+        Expedia,
+        Aircop,
+        VrboCom,
+        Autoped,
+        Garrofen,
+        Marova,
+        ShortStayVacationRentals,
+        Avantio,
+        CheckInCheckOut
 	}
 }

@@ -41,11 +41,37 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		Toeristenbelasting,
 		/// <summary>
+		/// Base-price line of an accommodation: 002 ConvertExtensions lists it beside Accommodatie
+		/// in one switch (so it is its own number) and hands it out as an accommodation line.
+		/// </summary>
+		AccommodatieBasisPrijs,
+		/// <summary>
 		/// Other names for the values above, as 016, 020, 030 and 032 write them.
 		/// </summary>
 		Huur = Accommodatie,
 		Extra = Kosten,
 		ExtraKosten = Kosten,
+		/// <summary>
+		/// Line kinds 030's reservation controller adds or tests, numbered on after 030's other kinds (8-14).
+		/// </summary>
+		AccommodatieInclExtraNacht = 15,
+		Accommodatieproduct = 16,
+		Attractie = 17,
+		Battement = 18,
+		BattementInclusief = 19,
+		Blokkering = 20,
+		Hoeveelheid = 21,
+		Korting = 22,
+		Kortingsproduct = 23,
+		OneroWinst = 24,
+		Ontheffing = 25,
+		OptieAchteraf = 26,
+		PakketSom = 27,
+		SchoonmaakKosten = 28,
+		SubRegel = 29,
+		Uitchecken = 30,
+		Verkoop = 31,
+		genexLein = 32,
 		/// <summary>
 		/// As 012's split screen writes them: manual lines are cost lines, articles the rented
 		/// accommodation lines.
