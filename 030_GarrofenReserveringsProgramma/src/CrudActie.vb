@@ -12,6 +12,7 @@ Public Enum CrudActie
 	Insert = Create
 	Toevoegen = Create
 	Bewerken = Update
+	Verwijderen = Delete
 	Add = Create
 	Edit = Update
 	' A rate plan copied from another (usrRateplanEditor) and all rights of a user set to their
@@ -19,7 +20,6 @@ Public Enum CrudActie
 	Copy = 5
 	AlleRechtenStandaardAan = 6
 	Bijwerken = Update
-	Verwijderen = Delete
 	' The whole list changed: observers reload it.
 	Alle = 7
 End Enum
