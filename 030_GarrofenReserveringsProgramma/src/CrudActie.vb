@@ -19,4 +19,7 @@ Public Enum CrudActie
 	' default (usrGebruikerEditor).
 	Copy = 5
 	AlleRechtenStandaardAan = 6
+	Bijwerken = Update
+	' The whole list changed: observers reload it.
+	Alle = 7
 End Enum
