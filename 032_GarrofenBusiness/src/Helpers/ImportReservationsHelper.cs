@@ -4,6 +4,7 @@ using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Gateways.Interfaces.ChannelManagers;
+using ChannelType = Garrofen.Gateways.Interfaces.ChannelManagers.ChannelType;
 using Garrofen.ReserveringsProgramma.Controllers;
 using Garrofen.Shared;
 using ServiceStack;
@@ -300,7 +301,7 @@ namespace Garrofen.Business.Helpers
             // Calculation is switched on only while the accommodation is added, then switched off,
             // so the channel's own figures set below are not overwritten.
             _reserveringController.DisableBereken = false;
-            int accId = _reserveringController.AddAccommodatie(bookableAccommodation.ID, from: null, till: null);
+            int accId = _reserveringController.AddAccommodatie(bookableAccommodation.ID, false, null, null);
             _reserveringController.DisableBereken = true;
             _reserveringController.WijzigAantal(accId, 1);
             // The term counts calendar nights. For example, a stay from the 3rd to the 10th gives
@@ -434,11 +435,11 @@ namespace Garrofen.Business.Helpers
                     int roomId;
                     if ((roomId = _unitOfWork.Accommodatie.FindWhere(a => a.AccommodatieChannelSettings.Where(x => x.ChannelAccommodatieIdentifier == room && x.ChannelType == (int)reservation.ChannelType).Any()).Select(a => a.ID).FirstOrDefault()) != 0)
                     {
-                        AsyncHelpers.RunSync(async () => await _updateChannels.UpdateAvailabilityAsync(start, end, roomId, roomId));
+                        AsyncHelpers.RunSync(async () => await _updateChannels.UpdateAvailabilityAsync(start, end, roomId, roomId, UpdateType.Reservation));
                     }
                     if ((roomId = _unitOfWork.Accommodatie.FindWhere(a => a.CubilisId == room).Select(a => a.ID).FirstOrDefault()) != 0)
                     {
-                        AsyncHelpers.RunSync(async () => await _updateChannels.UpdateAvailabilityAsync(start, end, roomId, roomId));
+                        AsyncHelpers.RunSync(async () => await _updateChannels.UpdateAvailabilityAsync(start, end, roomId, roomId, UpdateType.Reservation));
                     }
                 }
             }
@@ -449,7 +450,7 @@ namespace Garrofen.Business.Helpers
                 {
                     // Each accommodation line uses its own cost dates, falling back to the booking
                     // dates. Every such line needs a non-null Accommodatie.
-                    AsyncHelpers.RunSync(async () => await _updateChannels.UpdateAvailabilityAsync(accommodatieRegel.KostenVanaf.GetValueOrDefault(reservering.Aankomstdatum), accommodatieRegel.KostenTotEnMet.GetValueOrDefault(reservering.Vertrekdatum), accommodatieRegel.Accommodatie.Value, accommodatieRegel.Accommodatie.Value));
+                    AsyncHelpers.RunSync(async () => await _updateChannels.UpdateAvailabilityAsync(accommodatieRegel.KostenVanaf.GetValueOrDefault(reservering.Aankomstdatum), accommodatieRegel.KostenTotEnMet.GetValueOrDefault(reservering.Vertrekdatum), accommodatieRegel.Accommodatie.Value, accommodatieRegel.Accommodatie.Value, UpdateType.Reservation));
                 }
             }
         }
@@ -490,8 +491,8 @@ namespace Garrofen.Business.Helpers
         {
             if (children == null)
             {
-                _reserveringController.WijzigAantalBaby(null, noCalc: false);
-                _reserveringController.WijzigAantalKind(null, noCalc: false);
+                _reserveringController.WijzigAantalBaby(null);
+                _reserveringController.WijzigAantalKind(null);
                 return;
             }
 
@@ -499,8 +500,8 @@ namespace Garrofen.Business.Helpers
 
             if (settings.Baby == null)
             {
-                _reserveringController.WijzigAantalBaby(null, noCalc: false);
-                _reserveringController.WijzigAantalKind(children.Select(x => x.Count).Sum(), noCalc: false);
+                _reserveringController.WijzigAantalBaby(null);
+                _reserveringController.WijzigAantalKind(children.Select(x => x.Count).Sum());
                 return;
             }
 
@@ -521,13 +522,13 @@ namespace Garrofen.Business.Helpers
             }
 
             if (countChild > 0)
-                _reserveringController.WijzigAantalKind(countChild, noCalc: false);
+                _reserveringController.WijzigAantalKind(countChild);
             else
-                _reserveringController.WijzigAantalKind(null, noCalc: false);
+                _reserveringController.WijzigAantalKind(null);
             if (countBaby > 0)
-                _reserveringController.WijzigAantalBaby(countBaby, noCalc: false);
+                _reserveringController.WijzigAantalBaby(countBaby);
             else
-                _reserveringController.WijzigAantalBaby(null, noCalc: false);
+                _reserveringController.WijzigAantalBaby(null);
         }
 
         public async Task ApplyTouroperatorWithCosts(ChannelReservation channelReservation)

@@ -12,6 +12,14 @@ namespace Garrofen.Data.Models
 		Available,
 		NotAvailable,
 		NotAvailableForSronline,
-		OnRequest
+		OnRequest,
+		/// <summary>
+		/// Other names, as 032's placeholder and cleaning-list helpers write them where 030's
+		/// AccommodatiePlaceholder reads NotAvailableForSronline (the blocking calendar, read by
+		/// header colour) and OnRequest.
+		/// </summary>
+		BoekingOnmogelijkBlokkeerkalender = NotAvailableForSronline,
+		ToondatumEnVolgendeDatumAlsBlok = OnRequest,
+		ForRentYearly = OnRequest
 	}
 }

@@ -126,6 +126,20 @@ namespace Garrofen.Data.Models
 		PerSeniorPerWeek,
 		PerVolwassenePerWeek,
 		Per_Stuk,
-		PercentageVanPrijsVanAccommodatieEnSpecifiekeArrangementen
+		PercentageVanPrijsVanAccommodatieEnSpecifiekeArrangementen,
+		/// <summary>
+		/// Price kinds 032's ImportReservationsHelper tells apart: per week, and the per-booking and
+		/// per-day kinds that are not shown to the guest.
+		/// </summary>
+		PerWeek,
+		PerBoekingOnzichtbaar,
+		PerDagOnzichtbaar,
+		/// <summary>
+		/// Other names, as 032's ImportReservationsHelper writes them.
+		/// </summary>
+		PerBoeking = PerReservering,
+		PerPersoonPerDag = PerPesoonPerDag,
+		PerHuisdierPerDag = PerHuisdierPerdag,
+		PerStuk = Per_Stuk,
 	}
 }

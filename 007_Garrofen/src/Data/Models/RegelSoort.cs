@@ -100,5 +100,14 @@ namespace Garrofen.Data.Models
 		Commissie = 30,
 		ToeTeSlaan = 31,
 		Keuze = 32,
+		/// <summary>
+		/// As 032's helpers write them: a channel's service becomes a cost line, a booking line is
+		/// the accommodation line, a closed period a block; credit lines are a kind of their own.
+		/// </summary>
+		Service = Kosten,
+		Acco = Accommodatie,
+		Boeking = Accommodatie,
+		Sluitperiode = Blokkering,
+		Credit = 33,
 	}
 }

@@ -31,6 +31,10 @@ namespace Garrofen.Gateways.Interfaces.ChannelManagers
         Atraveo = 8,
         [Description("Etraveli"), Display(Name = "Etraveli")]
         Etraveli = 9,
+        [Description("Cloudbeds"), Display(Name = "Cloudbeds")]
+        CloudbedsServer = 10,
+        [Description("Thomas"), Display(Name = "Thomas")]
+        Thomas = 11,
         /// <summary>
         /// Other name of Tor, as ReadTorV3Reservations writes it (Tor displays as Travelbase).
         /// </summary>

@@ -17,6 +17,17 @@ namespace Garrofen.Business.Interfaces.Models.Reports
         /// <summary>
         /// Schoonmaak met spons
         /// </summary>
-        Groen = 2
+        Groen = 2,
+        /// <summary>
+        /// Other names, as 032's placeholder and cleaning-list helpers give them for the same
+        /// header colours 030's AccommodatiePlaceholder reads (IndianRed, SandyBrown,
+        /// MediumSeaGreen).
+        /// </summary>
+        Onderhoud = Rood,
+        Vertrek = Oranje,
+        Schoon = Groen,
+        WasBezet = Rood,
+        IsBezet = Oranje,
+        BlijftBezet = Groen
     }
 }
