@@ -37,12 +37,12 @@ namespace Garrofen.Business.ChannelmanagerCommand
         {
             switch (channel)
             {
-                case Channel.Tornado:
+                case Channel.TopHotelsOnline:
                     return _unityContainer.Resolve<IProcessChannelManager>("tor");
                 case Channel.Cubilis:
                     return _unityContainer.Resolve<IProcessChannelManager>("cubilis");
 
-                case Channel.Smarthotel:
+                case Channel.SmartHOTEL:
                     return _unityContainer.Resolve<IProcessChannelManager>("smarthotel");
 
                 case Channel.Webhotelier:
@@ -57,7 +57,7 @@ namespace Garrofen.Business.ChannelmanagerCommand
                 case Channel.Airbnb:
                     return _unityContainer.Resolve<IProcessChannelManager>("airbnb");
 
-                case Channel.HoorayPlatform:
+                case Channel.Garrofen:
                     return _unityContainer.Resolve<IProcessChannelManager>("bookzoplatform");
 
                 case Channel.Ical:
@@ -78,7 +78,7 @@ namespace Garrofen.Business.ChannelmanagerCommand
 
             // Batches are only supported for the platform channel. Any other channel in the set
             // rejects the whole batch before anything is sent.
-            if (!updateChannels.All(u => u.Channel == Channel.HoorayPlatform))
+            if (!updateChannels.All(u => u.Channel == Channel.Garrofen))
             {
                 throw new NotSupportedException();
             }

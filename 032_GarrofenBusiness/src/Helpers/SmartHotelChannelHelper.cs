@@ -38,7 +38,7 @@ public class SmartHotelChannelHelper : ChannelHelperBase
 
         // Init must run before NewAvailability below, since the correction helper is scoped to
         // this channel, room and date range.
-        _channelCorrectionHelper.Init(Channel.SmartHotel, accommodation.CubilisId, from, until);
+        _channelCorrectionHelper.Init(Channel.SmartHOTEL, accommodation.CubilisId, from, until);
 
         var allotment = SmartHotelBeheerController.GetAllotment(accommodation, beschikbaarheid, from, until, settings, _accommodationController, _unitOfWork);
         // Availability travels as a string, so it is parsed to int, corrected and written back; a

@@ -101,7 +101,7 @@ namespace Garrofen.Business.Helpers
 			// Reading Value here runs the whole batch of Future queries; the reads after it use
 			// results that are already loaded.
 			if (smartHotelByGeneralSettings.Value)
-				channels.Add(Channel.SmartHotel);
+				channels.Add(Channel.SmartHOTEL);
 			if (cubilisSettingsExists.Value)
 				channels.Add(Channel.Cubilis);
 			if (top.Value)
@@ -113,7 +113,7 @@ namespace Garrofen.Business.Helpers
 			if (exactSettings.Value)
 				channels.Add(Channel.Exact);
 			if (iCal.Value)
-				channels.Add(Channel.ICal);
+				channels.Add(Channel.Ical);
 			if (catCotrolLock.Value)
 				channels.Add(Channel.CatControlLock);
 			if (legionella.Value)

@@ -200,7 +200,7 @@ namespace Garrofen.Business.Helpers
                     UpdateID = id,
                     UpdateType = updateType,
                     RetryCount = 1,
-                    Channel = Channel.GarrofenForClient
+                    Channel = Channel.Garrofen
                 });
             }
 

@@ -20,6 +20,27 @@ namespace Garrofen.Data.Models
 		Ical,
 		Local,
         Airbnb,
-		Tor
+		Tor,
+		/// <summary>
+		/// Channels 032's UpdateChannelsHelper queues and HandleChannelManagerCommand hands out:
+		/// the company's booking platform ("bookzoplatform"), the own website, the TOR, bookkeeping,
+		/// lock and Legionella links, the OTA and REST API clients, and the channels whose
+		/// availability is corrected per channel (Nr...). One name each: Enum.GetValues(Channel)
+		/// makes one update record per member.
+		/// </summary>
+		Garrofen = 12,
+		Website = 13,
+		TopHotelsOnline = 15,
+		Exact = 16,
+		CatControlLock = 17,
+		Legionella = 18,
+		Booking = 19,
+		OTA = 20,
+		RestAPI = 21,
+		Digital911 = 22,
+		NrHotelierIo = 23,
+		NrAtraveo = 24,
+		NrAirbnb = 25,
+		NrEtraveli = 26
 	}
 }

@@ -11,5 +11,9 @@ namespace Garrofen.Data.Models
 		None,
 		PerNight,
 		PerPeriod,
+		/// <summary>
+		/// Other name of None, as 032's SendPricesHelper writes it: no price is sent.
+		/// </summary>
+		NotAvailable = None,
 	}
 }

@@ -12,6 +12,19 @@ namespace Garrofen.Data.Models
       VerstuurRapport,
       VerstuurExcel,
       VerstuurCsv,
-      VerwijderOptie
+      VerwijderOptie,
+      /// <summary>
+      /// Names 032's ProvideTaskexecutor runs tasks by: the contract letter, the option-expiry
+      /// confirmation and the alteration invoice are the letter, confirmation and invoice tasks;
+      /// the option, cancellation, incomplete-options and downgrade mails are kinds of their own.
+      /// </summary>
+      EmailContract = VerstuurBrief,
+      EmailOptionExpire = VerstuurBevestiging,
+      EmailAlterationForCustomer = VerstuurFactuur,
+      RemoveOption = VerwijderOptie,
+      EmailOption = 8,
+      EmailCancel = 9,
+      EmailIncompleteOptions = 10,
+      EmailDowngrade = 11
    }
 }

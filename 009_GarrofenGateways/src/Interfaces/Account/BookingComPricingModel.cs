@@ -7,6 +7,10 @@ namespace Garrofen.Gateways.Interfaces.Account
         /// </summary>
         Standard,
         OBP,
-        LOS
+        LOS,
+        /// <summary>
+        /// Prices from the free-period request instead of the stored one-night rows (SendPricesHelper).
+        /// </summary>
+        ModelB
     }
 }

@@ -4,5 +4,11 @@ public enum SendType
 {
     Pdf,
     Excel,
-    Csv
+    Csv,
+    /// <summary>
+    /// The option, cancellation and incomplete-options reports ProvideTaskexecutor sends.
+    /// </summary>
+    Option,
+    CancelReservation,
+    IncompleteOptions
 }
