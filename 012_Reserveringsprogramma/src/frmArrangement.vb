@@ -113,13 +113,13 @@ Public Class frmArrangement
                 ' Pushing prices to the sales channels is best effort: any failure, including
                 ' resolving the helper, is swallowed and the save still returns True.
                 Using PriceUpdater As IUpdateChannelsHelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
-                    Dim channels As New List(Of Channel) From {Channel.Zelf}
+                    Dim channels As New List(Of Channel) From {Channel.Local}
                     Dim vanaf = varController.Arrangement.AankomstVanaf
                     Dim tot = varController.Arrangement.AankomstTotEnMet
                     ' With a price type other than Geen, the range spans all price periods, e.g.
                     ' periods 10–20 and 15–40 give 10–40; otherwise the arrival window of the
                     ' arrangement is used.
-                    If (varController.Arrangement.PriceType <> PriceType.Geen) Then
+                    If (varController.Arrangement.PriceType <> PriceType.Discount) Then
                         vanaf = varController.Prijzen.Min(Function(p) p.Vanaf)
                         tot = varController.Prijzen.Max(Function(p) p.Tot)
                     End If
@@ -317,7 +317,7 @@ Public Class frmArrangement
         Me.Text = String.Format(ResourceStrings.Arrangement + "{0} - {1}", observable.Naam, If(varController.NeedsSave, " * ", ""))
         ' New prices can only be entered for a stored arrangement with a price type other than
         ' Geen.
-        If observable.ID > 0 AndAlso observable.PriceType <> PriceType.Geen Then
+        If observable.ID > 0 AndAlso observable.PriceType <> PriceType.Discount Then
             btnNieuwePrijs.Visibility = BarItemVisibility.Always
         Else
             btnNieuwePrijs.Visibility = BarItemVisibility.Never

@@ -206,7 +206,7 @@ Partial Public Class frmMain
 
         ' The same button serves the POS module as a cash sync, so only its caption and images
         ' differ.
-        If LicentiecodeController.IsModuleActive(GarrofenModule.POS) Then
+        If LicentiecodeController.IsModuleActive(GarrofenModule.Cash) Then
             btnSyncSnelStart.Caption = "Cash"
             btnSyncSnelStart.ImageOptions.Image = My.Resources.CashLogo
             btnSyncSnelStart.ImageOptions.LargeImage = My.Resources.CashLogo
@@ -220,10 +220,10 @@ Partial Public Class frmMain
         ' This value is later replaced by the Boekhouden/POS module check further down. The final
         ' visibility of btnSyncSnelStart therefore depends on that check, not on the permission
         ' used here.
-        btnSyncSnelStart.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.Boekhouden))
-        btnSyncExact.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.ExactOnline))
+        btnSyncSnelStart.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.SnelStart))
+        btnSyncExact.Visibility = GetVisibility(GebruikerBeheerController.ActieToegestaan("Home.Synchroniseren Boekhouding") AndAlso LicentiecodeController.IsModuleActive(GarrofenModule.Exact))
 
-        Dim featureFlagValidator = Container.RootContainer.Resolve(Of IFeatureFlagValidator)()
+        Dim featureFlagValidator = Garrofen.Shared.Container.RootContainer.Resolve(Of IFeatureFlagValidator)()
         ' An enabled "Sync - Exact" flag hides the Exact button regardless of permission and
         ' module.
         If featureFlagValidator.IsFeatureFlagEnabled("Sync - Exact") Then
@@ -241,7 +241,7 @@ Partial Public Class frmMain
         End If
 
 
-        If Not LicentiecodeController.IsModuleActive(GarrofenModule.Boekhouden) AndAlso Not LicentiecodeController.IsModuleActive(GarrofenModule.POS) Then
+        If Not LicentiecodeController.IsModuleActive(GarrofenModule.SnelStart) AndAlso Not LicentiecodeController.IsModuleActive(GarrofenModule.Cash) Then
             btnSyncSnelStart.Visibility = BarItemVisibility.Never
         Else
             btnSyncSnelStart.Visibility = BarItemVisibility.Always
@@ -253,7 +253,7 @@ Partial Public Class frmMain
 
         btnICY.Caption = String.Format(My.Resources.UIStrings.LaatsteExportX0X1, Environment.NewLine, My.MySettings.Default.ICYLaatsteExport)
         ' The caption is set even when the button ends up hidden.
-        If Not LicentiecodeController.IsModuleActive(GarrofenModule.ICY) Then
+        If Not LicentiecodeController.IsModuleActive(GarrofenModule.ICYthermostaten) Then
             btnICY.Visibility = BarItemVisibility.Never
         End If
 
@@ -267,7 +267,7 @@ Partial Public Class frmMain
             btnNieuweBetaalwijze.Visibility = BarItemVisibility.Never
         End If
 
-        If Not LicentiecodeController.IsModuleActive(GarrofenModule.ICY) Then
+        If Not LicentiecodeController.IsModuleActive(GarrofenModule.ICYthermostaten) Then
             btnNieuwTouroperator.Visibility = BarItemVisibility.Never
         End If
 
@@ -389,7 +389,7 @@ Partial Public Class frmMain
 
         ' With the flag disabled, the channel buttons are hidden for every account except one
         ' specific account name. That name is compared case-insensitively.
-        If Not Container.RootContainer.Resolve(Of IFeatureFlagValidator)().IsFeatureFlagEnabled("Sync Channels") Then
+        If Not Garrofen.Shared.Container.RootContainer.Resolve(Of IFeatureFlagValidator)().IsFeatureFlagEnabled("Sync Channels") Then
             If GebruikerBeheerController.CurrentUser.GarrofenAccountName <> "support@garrofen.nl" Then
                 btnSmartHotel.Visibility = BarItemVisibility.Never
                 btnWebhotelier.Visibility = BarItemVisibility.Never

@@ -188,7 +188,7 @@ Namespace Controllers
             If Me.varReservering?.Klant?.Taal Is Nothing Then
                 Return _UnitOfWork.Taal.AsNoTracking.FirstOrDefault()
             Else
-                Return _UnitOfWork.Taal.AsNoTracking.Where(Function(x) x.ID = Me.varReservering.Klant.Taal.ID).FirstOrDefault()
+                Return _UnitOfWork.Taal.AsNoTracking.Where(Function(x) x.ID = Me.varReservering.Klant.Taal).FirstOrDefault()
             End If
         End Function
 
@@ -295,8 +295,8 @@ Namespace Controllers
                     ReserveringLijstController.RemoveReserveringFromCache(varReservering.ID)
                     If Me.DisableNotify = False Then
                         Me.Notify(varReservering, New ViewUpdateArgs(True, CrudActie.None, "Delete()", varReservering.ID))
-                        For Each reserveringLijstItem In ReserveringLijstItem.ConvertToLijstItems(Me.GetByID(varReservering.ID))
-                            ReserveringLijstController.InstanceGet.Notify(reserveringLijstItem, CrudActie.Delete)
+                        For Each lijstItem In ReserveringLijstItem.ConvertToLijstItems(Me.GetByID(varReservering.ID))
+                            ReserveringLijstController.InstanceGet.Notify(lijstItem, CrudActie.Delete)
                         Next
 
                     End If

@@ -70,6 +70,54 @@ namespace Garrofen.Business.Interfaces
         IdealAvans = CCV,
         SynchroniseerMailchimpLijsten = MailChimp,
         ChannelManagerAirbnb = Airbnb,
-        ChannelManagerBookingCom = BookingCom
+        ChannelManagerBookingCom = BookingCom,
+        ChannelManagerOnline = BookingCom,
+        TorBoekingsModule = Tor,
+        BookingChannelManager = BookingCom,
+        Eigenarenmodule = Eigenaren,
+        EigenaarPercentages = Eigenaren,
+        KeyplanFacility = Facility2,
+        KeyplanSchoonmaak = StEnD,
+        ExportNaarThomasDorman = Keyplan,
+        SmartHOTELDamagedItemsNewView = SmartHotel,
+        Webhoteliers = Webhotelier,
+        MySnelStart = SnelStart,
+        ExactBoekhouding = Exact,
+        OnlineBetalen = IDeal,
+        /// <summary>
+        /// Ledger accounts go with either bookkeeping link.
+        /// </summary>
+        Grootboekrekeningen = Exact | SnelStart,
+        /// <summary>
+        /// Modules 012 asks for that no licence knows: Geen, so they are never active. All is
+        /// every bit (any module active).
+        /// </summary>
+        ChannelManagerHotels = Geen,
+        ChannelManagerVakantieVeilingNl = Geen,
+        ChannelManagerVRBO = Geen,
+        ChannelManagerGoogleHotels = Geen,
+        ChannelManagerExpedia = Geen,
+        ChannelManagerAircop = Geen,
+        ChannelManagerVrboCom = Geen,
+        PreferredPromotion = Geen,
+        KortingOpMeerAvonden = Geen,
+        BellBoekingsModule = Geen,
+        AutoChannel = Geen,
+        KampioenSelfservice = Geen,
+        MarovaSelfservice = Geen,
+        SvrSelfservice = Geen,
+        AvantioSelfservice = Geen,
+        CheckinCheckOutSelfservice = Geen,
+        booq = Geen,
+        Yob = Geen,
+        OptieBoekingenPerGroep = Geen,
+        OptieSluitenVoorOnline = Geen,
+        Gebruikers = Geen,
+        Rapportages = Geen,
+        Internetfuncties = Geen,
+        ReservatieDagProgramma = Geen,
+        ChangemaailEnPrintproducten = Geen,
+        Online = Geen,
+        All = -1L
     }
 }

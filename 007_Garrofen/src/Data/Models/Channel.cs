@@ -21,26 +21,41 @@ namespace Garrofen.Data.Models
 		Local,
         Airbnb,
 		Tor,
+        /// <summary>
+        /// Channels 012 names that have no value above.
+        /// </summary>
+        Hotels,
+        Vakantieveiling,
+        VRBO,
+        Google,
+        Expedia,
+        Aircop,
+        VrboCom,
+        Autoped,
+        Garrofen,
+        Marova,
+        ShortStayVacationRentals,
+        Avantio,
+        CheckInCheckOut,
 		/// <summary>
-		/// Channels 032's UpdateChannelsHelper queues and HandleChannelManagerCommand hands out:
-		/// the company's booking platform ("bookzoplatform"), the own website, the TOR, bookkeeping,
-		/// lock and Legionella links, the OTA and REST API clients, and the channels whose
-		/// availability is corrected per channel (Nr...). One name each: Enum.GetValues(Channel)
-		/// makes one update record per member.
+		/// Channels 032's UpdateChannelsHelper queues and HandleChannelManagerCommand hands out
+		/// (Garrofen, above, is the company's booking platform, "bookzoplatform"): the own website,
+		/// the TOR, bookkeeping, lock and Legionella links, the OTA and REST API clients, and the
+		/// channels whose availability is corrected per channel (Nr...). One name each:
+		/// Enum.GetValues(Channel) makes one update record per member.
 		/// </summary>
-		Garrofen = 12,
-		Website = 13,
-		TopHotelsOnline = 15,
-		Exact = 16,
-		CatControlLock = 17,
-		Legionella = 18,
-		Booking = 19,
-		OTA = 20,
-		RestAPI = 21,
-		Digital911 = 22,
-		NrHotelierIo = 23,
-		NrAtraveo = 24,
-		NrAirbnb = 25,
-		NrEtraveli = 26
+		Website = 25,
+		TopHotelsOnline = 26,
+		Exact = 27,
+		CatControlLock = 28,
+		Legionella = 29,
+		Booking = 30,
+		OTA = 31,
+		RestAPI = 32,
+		Digital911 = 33,
+		NrHotelierIo = 34,
+		NrAtraveo = 35,
+		NrAirbnb = 36,
+		NrEtraveli = 37
 	}
 }

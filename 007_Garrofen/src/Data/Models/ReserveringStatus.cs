@@ -72,7 +72,6 @@ namespace Garrofen.Data.Models
 		InUitvoering = 56,
 		InVoorbereiding = 57,
 		LuxeReizen = 58,
-		NIEUW = 59,
 		OptieBactief = 60,
 		OptieLijst = 61,
 		Oud = 62,
@@ -85,6 +84,19 @@ namespace Garrofen.Data.Models
 		Wachtlijst = 69,
 		WachtlijstUitzondering = 70,
 		WijzigingGeweigerd = 71,
+		Online = 72,
+		/// <summary>
+		/// Statuses 030's reservation list controller tests that no stored number stands for.
+		/// </summary>
+		Anbo = 72,
+		GoedKeuringAanvraag = 73,
+		InJournaalGeboekt = 74,
+		Afgemeld = 75,
+		Betaald = 76,
+		GedeeltelijkBetaald = 77,
+		DefinitiefAnnulering = 78,
+		VoorVertrekAnnulering = 79,
+		Vastgelegd = 80,
 		/// <summary>
 		/// 012's e-mail templates call the additional order Order.
 		/// </summary>
