@@ -36,6 +36,26 @@ namespace Garrofen.Data.Models
         Marova,
         ShortStayVacationRentals,
         Avantio,
-        CheckInCheckOut
+        CheckInCheckOut,
+		/// <summary>
+		/// Channels 032's UpdateChannelsHelper queues and HandleChannelManagerCommand hands out
+		/// (Garrofen, above, is the company's booking platform, "bookzoplatform"): the own website,
+		/// the TOR, bookkeeping, lock and Legionella links, the OTA and REST API clients, and the
+		/// channels whose availability is corrected per channel (Nr...). One name each:
+		/// Enum.GetValues(Channel) makes one update record per member.
+		/// </summary>
+		Website = 25,
+		TopHotelsOnline = 26,
+		Exact = 27,
+		CatControlLock = 28,
+		Legionella = 29,
+		Booking = 30,
+		OTA = 31,
+		RestAPI = 32,
+		Digital911 = 33,
+		NrHotelierIo = 34,
+		NrAtraveo = 35,
+		NrAirbnb = 36,
+		NrEtraveli = 37
 	}
 }
