@@ -10,7 +10,7 @@ namespace ExactOnline.Client.Models.Financial
     {
         public long HID { get; set; }
         public Guid? AccountId { get; set; }
-        public double? Amount { get; set; }
+        public double Amount { get; set; }
         public int? InvoiceNumber { get; set; }
         public string Description { get; set; }
     }
