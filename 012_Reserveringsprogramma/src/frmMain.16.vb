@@ -40,7 +40,7 @@ Partial Public Class frmMain
                 ' empty.
                 Dim toeTeVoegenStatussen = New List(Of Garrofen.Data.Models.ReserveringStatus)
                 If frmProvisies.chkReservering.Checked Then
-                    toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.Ingevoerd)
+                    toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.Reservering)
                 End If
                 If frmProvisies.chkBevestiging.Checked Then
                     toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.Bevestiging)
@@ -100,7 +100,7 @@ Partial Public Class frmMain
     End Sub
 
     Private Sub btnGarrofenWeb_ItemClick(sender As Object, e As ItemClickEventArgs) Handles btnGarrofenWeb.ItemClick
-        OpenWebpage($"https://web.example/{GarrofenServices.DatabaseId}/")
+        OpenWebpage($"https://web.example/{Garrofen.ReserveringsProgramma.GarrofenServices.DatabaseId}/")
     End Sub
 
     Private Sub OpenWebpage(webpage As String)

@@ -54,7 +54,7 @@ Partial Public Class frmMain
                 ' second root is only touched when the objects module is licensed. Any error here
                 ' is ignored and the rebuild goes on.
                 treeReserveringen.Nodes(0).Nodes(0).Nodes.Clear()
-                If LicentiecodeController.IsModuleActive(GarrofenModule.ReserveringObjecten) Then treeReserveringen.Nodes(0).Nodes(1).Nodes.Clear()
+                If LicentiecodeController.IsModuleActive(GarrofenModule.Objecten) Then treeReserveringen.Nodes(0).Nodes(1).Nodes.Clear()
             Catch ex As Exception
             End Try
             Dim rootG As TreeListNode
@@ -73,7 +73,7 @@ Partial Public Class frmMain
                 rootG.Tag = groep
                 Dim aaccommodaties = From a In groep.Accommodatie Order By a.Naam
                 ' Accommodaties in groep
-                For Each accommodatieItem In aaccommodaties
+                For Each accommodatieItem As Accommodatie In aaccommodaties
                     ' Deleted entries, disabled entries and entries with Code -9999 are not shown.
                     ' The same filter appears in all four loops, so keep them in step.
                     If Not accommodatieItem.IsDeleted.HasValue AndAlso accommodatieItem.Code.GetValueOrDefault() <> -9999 AndAlso Not accommodatieItem.Disabled Then
@@ -95,7 +95,7 @@ Partial Public Class frmMain
             Next groep
 
             ' Accommodaties zonder groep
-            For Each accommodatieItem In AccommodatieLijstController.InstanceGet.GetAccommodatiesWithoutReservationGroup()
+            For Each accommodatieItem As Accommodatie In AccommodatieLijstController.InstanceGet.GetAccommodatiesWithoutReservationGroup()
                 If Not accommodatieItem.IsDeleted.HasValue AndAlso accommodatieItem.Code.GetValueOrDefault() <> -9999 AndAlso Not accommodatieItem.Disabled Then
                     rootA1 = treeReserveringen.AppendNode(accommodatieItem, treeReserveringen.Nodes(0).Nodes(0).Id, 1, 1, 1)
                     rootA1.SetValue("Naam", accommodatieItem.Naam)
@@ -108,7 +108,7 @@ Partial Public Class frmMain
 
             Try
                 ' Objectgroepen met accommodaties
-                If LicentiecodeController.IsModuleActive(GarrofenModule.ReserveringObjecten) Then
+                If LicentiecodeController.IsModuleActive(GarrofenModule.Objecten) Then
 
                     If AccommodatieLijstController.InstanceGet.FetchAllOjects().Any() Then
                         ' Only the objects controller reloads its data here. The accommodation

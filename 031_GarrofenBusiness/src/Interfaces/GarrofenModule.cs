@@ -112,6 +112,12 @@ namespace Garrofen.Business.Interfaces
         Yob = Geen,
         OptieBoekingenPerGroep = Geen,
         OptieSluitenVoorOnline = Geen,
+        Gebruikers = Geen,
+        Rapportages = Geen,
+        Internetfuncties = Geen,
+        ReservatieDagProgramma = Geen,
+        ChangemaailEnPrintproducten = Geen,
+        Online = Geen,
         All = -1L
     }
 }
