@@ -102,6 +102,26 @@ namespace Garrofen.Business.Handlers
 			}
 		}
 
+		/// <summary>
+		/// Checks the guest in (or, undoing, out again) and, on a check-in, returns the other
+		/// bookings of the same accommodations whose guests are still checked in.
+		/// </summary>
+		private async Task<IEnumerable<Reservering>> CheckIn(CheckInCheckOutReservationRequest message, Reservering reservering)
+		{
+			if (message.UndoCheckIn.Value)
+			{
+				reservering.CheckinTijd = null;
+				reservering.Ingechecked = false;
+				return new List<Reservering>();
+			}
+			reservering.CheckinTijd = DateTime.UtcNow;
+			reservering.Ingechecked = true;
+			var accommodationIds = reservering.ReserveringRegel.Where(x => x.Accommodatie.HasValue).Select(x => x.Accommodatie).ToList();
+			return await _unitOfWork.Reservering.AsNoTracking()
+				.Where(r => r.ID != reservering.ID && r.IsDeleted == null && r.Ingechecked && r.ReserveringRegel.Any(x => accommodationIds.Contains(x.Accommodatie)))
+				.ToListAsync();
+		}
+
 		private void CheckOut(CheckInCheckOutReservationRequest message, Reservering reservering)
 		{
 			bool undoCheckOut = message.UndoCheckOut.Value;
