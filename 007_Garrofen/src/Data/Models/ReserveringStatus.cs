@@ -98,6 +98,14 @@ namespace Garrofen.Data.Models
 		VoorVertrekAnnulering = 79,
 		Vastgelegd = 80,
 		/// <summary>
+		/// Statuses 032's handlers test or set that no stored number stands for.
+		/// </summary>
+		Verkocht = 201,
+		Ontvangstbevestiging = 202,
+		WachtOpBetaling = 203,
+		NiewBeschikbaarAccommodatie = 204,
+		VerzondenVanHandmatigNaarOptie_Refund = 205,
+		/// <summary>
 		/// 012's e-mail templates call the additional order Order.
 		/// </summary>
 		Order = AanvullendeOrder,
