@@ -36,7 +36,7 @@ namespace Garrofen.Business.Handlers
             sqlConString.InitialCatalog = "master";
 
             // check if we have a db still being copied
-            var dbInProgress = _UnitOfWork.Database.FindWhere(d => d.Status == DbStatus.InProgress).FirstOrDefault();
+            var dbInProgress = _UnitOfWork.Database.FindWhere(d => d.Status == DbStatus.Creating).FirstOrDefault();
             if (dbInProgress != null)
             {
                 using (var con = new SqlConnection(sqlConString.ToString()))
@@ -53,19 +53,19 @@ namespace Garrofen.Business.Handlers
                     }
                 }
 
-                dbInProgress.Status = DbStatus.Available;
+                dbInProgress.Status = DbStatus.Ready;
                 _UnitOfWork.Database.Update(dbInProgress);
                 _UnitOfWork.Commit();
                 return;
             }
 
             // get next copy database
-            var db = _UnitOfWork.Database.FindWhere(d => d.Status == DbStatus.Queued).FirstOrDefault();
+            var db = _UnitOfWork.Database.FindWhere(d => d.Status == DbStatus.Waiting).FirstOrDefault();
             if (db != null)
             {
                 // Marked InProgress and committed before the copy starts, so a later call sees it
                 // and waits instead of copying a second database in parallel.
-                db.Status = DbStatus.InProgress;
+                db.Status = DbStatus.Creating;
                 _UnitOfWork.Database.Update(db);
                 _UnitOfWork.Commit();
             }
@@ -127,7 +127,7 @@ namespace Garrofen.Business.Handlers
 
             // If any earlier step throws, the row stays InProgress and later calls go through the
             // in-progress branch instead.
-            db.Status = DbStatus.Available;
+            db.Status = DbStatus.Ready;
             _UnitOfWork.Database.Update(db);
             _UnitOfWork.Commit();
         }

@@ -62,21 +62,21 @@ namespace Garrofen.Business.Handlers.Reservation
         {
             switch (type)
             {
-                case MetaFieldType.GevondenVia:
+                case MetaFieldType.FoundThrough:
                     return reservations.Select(x => x.GevondenVia);
-                case MetaFieldType.EigenKenmerk:
+                case MetaFieldType.OwnTag:
                     return reservations.Select(x => x.EigenKenmerk);
-                case MetaFieldType.Bron:
+                case MetaFieldType.Source:
                     return reservations.Select(x => x.Bron);
-                case MetaFieldType.Vrijveld1:
+                case MetaFieldType.FreeField1:
                     return reservations.Select(x => x.Vrijveld1);
-                case MetaFieldType.Vrijveld2:
+                case MetaFieldType.FreeField2:
                     return reservations.Select(x => x.Vrijveld2);
-                case MetaFieldType.Vrijveld3:
+                case MetaFieldType.FreeField3:
                     return reservations.Select(x => x.Vrijveld3);
-                case MetaFieldType.Vrijveld4:
+                case MetaFieldType.FreeField4:
                     return reservations.Select(x => x.Vrijveld4);
-                case MetaFieldType.Vrijveld5:
+                case MetaFieldType.FreeField5:
                     return reservations.Select(x => x.Vrijveld5);
                 default:
                     throw new InvalidOperationException("Unknown metafield type");

@@ -122,11 +122,11 @@ namespace Garrofen.Business.Handlers.Reservation
             }
             foreach (var reservation in reservations)
             {
-                var bookingState = OwnerBookingState.NonApplicable;
+                var bookingState = OwnerBookingState.None;
 
                 if (reservation.KlantID == message.OwnerID || reservation.FactuurKlantID == message.OwnerID)
                 {
-                    bookingState = OwnerBookingState.NonApplicable;
+                    bookingState = OwnerBookingState.None;
                 }
                 else if (reservation.Status == (int) Global.Enums.ReservationState.Provisoir ||
                          reservation.Status == (int) Global.Enums.ReservationState.Fixed)
@@ -136,11 +136,11 @@ namespace Garrofen.Business.Handlers.Reservation
                     else if (reservation.DeclinedByOwnerAt != null)
                         bookingState = OwnerBookingState.Declined;
                     else
-                        bookingState = OwnerBookingState.Pending;
+                        bookingState = OwnerBookingState.ToConfirm;
                 }
                 else
                 {
-                    bookingState = OwnerBookingState.NonApplicable;
+                    bookingState = OwnerBookingState.None;
                 }
 
                 foreach (var reservationRule in reservation.ReserveringRegel)
