@@ -176,7 +176,7 @@ namespace Garrofen.Business.Handlers
                 _logger.Debug("update channels");
                 // Blocks this thread until the channel update finishes. A failure here throws
                 // after the customer is already saved.
-                AsyncHelpers.RunSync(async () => await _updateChannels.UpdateGuest(new[] { Channel.Direct }, message.Customer.ID));
+                AsyncHelpers.RunSync(async () => await _updateChannels.UpdateGuest(new[] { Channel.GarrofenPlatform }, message.Customer.ID));
                 _logger.Debug("channels updated");
             }
 
@@ -215,7 +215,7 @@ namespace Garrofen.Business.Handlers
                     {
                         // Each linked account is pushed to the direct channel before the batch is
                         // saved by UpdateAll below.
-                        AsyncHelpers.RunSync(async () => await _updateChannels.UpdateGuest(new[] { Channel.Direct }, customer.ID));
+                        AsyncHelpers.RunSync(async () => await _updateChannels.UpdateGuest(new[] { Channel.GarrofenPlatform }, customer.ID));
                     }
                 }
 
@@ -349,7 +349,7 @@ namespace Garrofen.Business.Handlers
             if (_settingsController.GarrofenPlatformClient())
             {
                 _logger.Debug("update channels");
-                await _updateChannels.UpdateGuest(new[] { Channel.Direct }, message.Customer.ID);
+                await _updateChannels.UpdateGuest(new[] { Channel.GarrofenPlatform }, message.Customer.ID);
                 _logger.Debug("channels updated");
             }
 
@@ -385,7 +385,7 @@ namespace Garrofen.Business.Handlers
 
                     if (_settingsController.GarrofenPlatformClient())
                     {
-                        await _updateChannels.UpdateGuest(new[] { Channel.Direct }, customer.ID);
+                        await _updateChannels.UpdateGuest(new[] { Channel.GarrofenPlatform }, customer.ID);
                     }
                 }
 
