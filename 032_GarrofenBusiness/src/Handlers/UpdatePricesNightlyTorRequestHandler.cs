@@ -268,7 +268,7 @@ namespace Garrofen.Business.Handlers
                 {
                     await _updateChannelsHelper.UpdatePrices(DateTime.Now, message.Until,
                         new[] { accommodatie.ID },
-                        new[] { Channel.TOR });
+                        new[] { Channel.Travelbase });
                 }
                 return;
             }
@@ -318,7 +318,7 @@ namespace Garrofen.Business.Handlers
                 
                 // Prices are recomputed here instead of read from the table, with only the allowed
                 // discounts passed in.
-                if (acc.TorPriceSyncType == TorPriceSyncType.NieuwMelrevan || (acc.TorPriceSyncType != TorPriceSyncType.None && acc.TorType > 3))
+                if (acc.TorPriceSyncType == TorPriceSyncType.PerConfigCalculated || (acc.TorPriceSyncType != TorPriceSyncType.None && acc.TorType > 3))
                 {
                     // Two adults is the default. When minimum persons equals sleeping places, that
                     // number is used, then kept between the minimum and Slaapplaatsen.
@@ -426,13 +426,13 @@ namespace Garrofen.Business.Handlers
                     case TorPriceSyncType.PerConfig:
                         SyncPerConfigPrices(acc, pricesToCompute);
                         break;
-                    case TorPriceSyncType.PerNacht:
+                    case TorPriceSyncType.PerNight:
                         SyncPerNightPrices(acc, pricesToCompute);
                         break;
                     case TorPriceSyncType.PerSpot:
                         SyncPerSpotPrices(acc, pricesToCompute);
                         break;
-                    case TorPriceSyncType.NieuwMelrevan:
+                    case TorPriceSyncType.PerConfigCalculated:
                         SyncPerConfigPrices(acc, pricesToCompute);
                         break;
                 }
