@@ -122,11 +122,16 @@ namespace Garrofen.Data
                 Delete(entity);
         }
 
-        /// <summary>Removes the row for good (an entity not yet tracked is attached first).</summary>
+        /// <summary>Removes the row for good (an entity not yet tracked is attached first; a detached
+        /// one with ID 0 was never stored, so there is no row to remove).</summary>
         public void Remove(T entity)
         {
             if (_context.Entry(entity).State == EntityState.Detached)
+            {
+                if (entity is IBusinessEntity business && business.ID == 0)
+                    return;
                 _set.Attach(entity);
+            }
             _set.Remove(entity);
         }
 

@@ -98,12 +98,12 @@ Namespace Controllers
 
                                                     If ek.AccommodatieKosten.Any(Function(ak) ak.Accommodatie = rr.Accommodatie) Then
                                                         'Voeg CombiRegel toe
-                                                        Dim indexCombiRegel = Me.varReservering.ReserveringRegel.IndexOf(Me.varReservering.ReserveringRegel.FirstOrDefault(Function(sr) sr.RegelSoort = RegelSoort.Kosten AndAlso sr.Accommodatie = rr.Accommodatie))
+                                                        Dim indexCombiRegel = Me.varReservering.ReserveringRegel.IndexOf(Me.varReservering.ReserveringRegel.FirstOrDefault(Function(sr) sr.RegelSoort = RegelSoort.AccommodatieSamengesteld AndAlso sr.Accommodatie = rr.Accommodatie))
 
                                                         If indexCombiRegel < 0 Then
                                                             ' The new combined row takes this accommodation and
                                                             ' the rent row becomes its first sub row.
-                                                            indexCombiRegel = AddReserveringRegel(RegelSoort.Kosten)
+                                                            indexCombiRegel = AddReserveringRegel(RegelSoort.AccommodatieSamengesteld)
                                                             rr.Parent = Reservering.ReserveringRegel(indexCombiRegel)
                                                             Reservering.ReserveringRegel(indexCombiRegel).Accommodatie = rr.Accommodatie
                                                             Reservering.ReserveringRegel(indexCombiRegel).SubRegels.Add(rr)
@@ -188,9 +188,9 @@ Namespace Controllers
                                                         End If
 
                                                         'Voeg CombiRegel toe
-                                                        Dim indexCombiRegel = Me.varReservering.ReserveringRegel.IndexOf(Me.varReservering.ReserveringRegel.FirstOrDefault(Function(sr) sr.RegelSoort = RegelSoort.Kosten AndAlso sr.Accommodatie = rr.Accommodatie))
+                                                        Dim indexCombiRegel = Me.varReservering.ReserveringRegel.IndexOf(Me.varReservering.ReserveringRegel.FirstOrDefault(Function(sr) sr.RegelSoort = RegelSoort.AccommodatieSamengesteld AndAlso sr.Accommodatie = rr.Accommodatie))
                                                         If indexCombiRegel < 0 Then
-                                                            indexCombiRegel = AddReserveringRegel(RegelSoort.Kosten)
+                                                            indexCombiRegel = AddReserveringRegel(RegelSoort.AccommodatieSamengesteld)
 
                                                             rr.Parent = Reservering.ReserveringRegel(indexCombiRegel)
                                                             Reservering.ReserveringRegel(indexCombiRegel).Accommodatie = rr.Accommodatie
@@ -307,7 +307,7 @@ Namespace Controllers
             For Each rr In reservering.ReserveringRegel
 
                 ' Remark and combined rows add nothing to the totals or the VAT split.
-                If rr.RegelSoort <> RegelSoort.Tekst AndAlso rr.RegelSoort <> RegelSoort.Kosten Then
+                If rr.RegelSoort <> RegelSoort.Tekst AndAlso rr.RegelSoort <> RegelSoort.AccommodatieSamengesteld Then
 
                     reservering.TotaalInclusiefBtw += rr.PrijsInclusief
                     reservering.TotaalExclusiefBtw += rr.PrijsExclusief

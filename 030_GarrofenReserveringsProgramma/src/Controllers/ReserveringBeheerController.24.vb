@@ -35,7 +35,7 @@ Partial Public Class ReserveringBeheerController
             tijdZone = TimeZoneInfo.FindSystemTimeZoneById("W. Europe Standard Time")
         End If
         varReservering.Datum = TimeZoneInfo.ConvertTimeFromUtc(Date.UtcNow, tijdZone).Date
-        varReservering.Status = ReserveringStatus.Wachtlijst
+        varReservering.Status = ReserveringStatus.Reservering
         varReserveringNummerGewijzigd = False
 
         WijzigAankomstDatum(Date.Now.Date)
@@ -256,8 +256,8 @@ Partial Public Class ReserveringBeheerController
             Throw New AnnuleringException(My.Resources.ControllerStrings.UKuntEenAnnuleringNietFactureren)
         End If
 
-        ' Only Wachtlijst moves to Bevestigd. Other allowed statuses are kept.
-        If varReservering.Status = ReserveringStatus.Wachtlijst Then
+        ' Only Reservering moves to Bevestigd. Other allowed statuses are kept.
+        If varReservering.Status = ReserveringStatus.Reservering Then
             varReservering.Status = ReserveringStatus.Bevestigd
         End If
         ' The confirmation date and payment dates are set only on the first confirmation. Later

@@ -191,6 +191,7 @@ Namespace Controllers
         Public Function Update(checkAction As UpdateCheckAction, strict As Boolean, ignoreHistory As Boolean, Optional ignoreFacturatie As Boolean = False) As (Reservering, Reservering) Implements IReserveringBeheerController.Update
             Dim oud As Reservering = Nothing
             If Not MagOpslaan(checkAction, strict, oud) Then Return (varReservering, Nothing)
+            ControleerReservering()
             ControleerReserveringnummer()
             If Not ignoreFacturatie Then ControleerFactuurnummer()
             Dim isNieuw = BeginOpslaan()
@@ -211,6 +212,7 @@ Namespace Controllers
         Public Async Function UpdateAsync(checkAction As UpdateCheckAction, strict As Boolean, ignoreHistory As Boolean, Optional ignoreFacturatie As Boolean = False) As Task(Of (Reservering, Reservering)) Implements IReserveringBeheerController.UpdateAsync
             Dim oud As Reservering = Nothing
             If Not MagOpslaan(checkAction, strict, oud) Then Return (varReservering, Nothing)
+            ControleerReservering()
             Await ControleerReserveringnummerAsync()
             If Not ignoreFacturatie Then Await ControleerFactuurnummerAsync()
             Dim isNieuw = BeginOpslaan()

@@ -81,7 +81,6 @@ namespace Garrofen.Data.Models
 		Vertrokken = 66,
 		Verzonden = 67,
 		VraagLijst = 68,
-		Wachtlijst = 69,
 		WachtlijstUitzondering = 70,
 		WijzigingGeweigerd = 71,
 		Online = 72,
