@@ -239,9 +239,9 @@ Public Class frmPrijs
             If LicentiecodeController.IsModuleActive(GarrofenModule.CheckinCheckOutSelfservice) Then channels.Add(Channel.CheckInCheckOut)
 
             ' Minrausch and GoogleVacation are always added, whatever the licence says.
-            channels.Add(Channel.Minrausch)
+            channels.Add(Channel.GarrofenPlatform)
 
-            channels.Add(Channel.GoogleVacation)
+            channels.Add(Channel.Local)
 
             Dim priceFrom = (From b In boekingsTabel
                              Select b.Datum).Min()
@@ -252,7 +252,7 @@ Public Class frmPrijs
                            Select b.Datum.AddDays(b.AantalNachten)).Max()
 
             Try
-                Using updateChannelsHelper = Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
+                Using updateChannelsHelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     ' Blocks the UI thread until the channel update has finished. Any error from
                     ' it is ignored by the empty catch.
                     AsyncHelpers.RunSync(Async Function()

@@ -109,8 +109,8 @@ Public Class frmRateplan
 
             ' These two channels are always included; the channels above are added only when their
             ' licence module is active.
-            channels.Add(Channel.KamperenNl)
-            channels.Add(Channel.ChannelGateway)
+            channels.Add(Channel.GarrofenPlatform)
+            channels.Add(Channel.Local)
 
 
             ' The prices are pushed for the plan's whole date range, from Vanaf through TotenMet.
