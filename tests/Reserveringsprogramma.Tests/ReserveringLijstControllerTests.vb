@@ -1,0 +1,59 @@
+Imports Garrofen.Data
+Imports Garrofen.Data.Models
+Imports Garrofen.ReserveringsProgramma.Controllers
+Imports SqlServerStandIn
+Imports Xunit
+
+' Against the garrofen_test database that test.sh starts and seeds (README "SQL Server stand-in").
+Public Class ReserveringLijstControllerTests
+    Private Shared ReadOnly Dag As New Date(2031, 3, 10)
+
+    Private Shared Function NieuweReservering(klant As Klant, nummer As Integer, aankomst As Date, vertrek As Date, accommodatie As Integer?) As Reservering
+        Dim r As New Reservering With {.Klant = klant, .Reserveringnummer = nummer, .Status = ReserveringStatus.Bevestiging, .Aankomstdatum = aankomst, .Vertrekdatum = vertrek, .Volwassen = 2}
+        If accommodatie.HasValue Then r.ReserveringRegel.Add(New ReserveringRegel With {.Regelnummer = 1, .RegelSoort = RegelSoort.Accommodatie, .Accommodatie = accommodatie, .Aantal = 1, .Percentage = 1})
+        Return r
+    End Function
+
+    <Fact>
+    Public Sub OutstandingReservationsAreThoseArrivingInTheRangeWithAnOpenAmount()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim nummer = New Random().Next(100000000, 900000000)
+        Dim klant As New Klant With {.Contactpersoon = "Openstaand " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim open = NieuweReservering(klant, nummer, Dag, Dag.AddDays(7), Nothing)
+        open.TotaalInclusiefBtw = 500D : open.Betaald = 200D
+        Dim betaald = NieuweReservering(klant, nummer + 1, Dag, Dag.AddDays(7), Nothing)
+        betaald.TotaalInclusiefBtw = 500D : betaald.Betaald = 500D
+        Dim later = NieuweReservering(klant, nummer + 2, Dag.AddDays(1), Dag.AddDays(8), Nothing)
+        later.TotaalInclusiefBtw = 500D
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Reservering.Add(open) : uow.Reservering.Add(betaald) : uow.Reservering.Add(later)
+            uow.Commit()
+        End Using
+
+        Dim lijst = ReserveringLijstController.ReserveringenOpenstaand(nummer, nummer + 2, Dag, Dag)
+
+        Assert.Equal({nummer}, lijst.Select(Function(r) r.Reserveringnummer.Value).ToArray())
+    End Sub
+
+    ' Day by day from the day before the first arrival: free, arrival, occupied, the changeover day
+    ' (one leaves, the next arrives) fully taken, occupied, departure, free.
+    <Fact>
+    Public Async Function AvailabilityBlocksTheChangeoverDayAndFreesTheLastDeparture() As Task
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim nummer = New Random().Next(100000000, 900000000)
+        Dim klant As New Klant With {.Contactpersoon = "Beschikbaarheid " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim acc As New Accommodatie With {.Naam = "Beschikbaarheid " & nummer, .OnlineBeschikbaar = True}
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Accommodatie.Add(acc)
+            uow.Commit()
+            uow.Reservering.Add(NieuweReservering(klant, nummer, Dag, Dag.AddDays(3), acc.ID))
+            uow.Reservering.Add(NieuweReservering(klant, nummer + 1, Dag.AddDays(3), Dag.AddDays(5), acc.ID))
+            uow.Commit()
+        End Using
+
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim dagen = Await ReserveringLijstController.GetBeschikbaarheidAsync(New List(Of Accommodatie) From {acc}, Dag.AddDays(-1), Dag.AddDays(6), uow)
+            Assert.Equal({0, 2, 3, 3, 3, 3, 1, 0}, dagen.Select(Function(d) d.Beschikbaar).ToArray())
+        End Using
+    End Function
+End Class
