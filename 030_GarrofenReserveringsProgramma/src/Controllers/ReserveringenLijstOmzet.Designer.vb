@@ -387,7 +387,7 @@ Partial Class ReserveringenLijstOmzet
         '
         'BindingSource1
         '
-        Me.BindingSource1.DataSource = GetType(Garrofen.ReserveringsProgramma.Controllers.ReserveringlijstPlaceholder)
+        Me.BindingSource1.DataSource = GetType(Garrofen.ReserveringsProgramma.ReserveringlijstPlaceholder)
         '
         'XrControlStyle2
         '
