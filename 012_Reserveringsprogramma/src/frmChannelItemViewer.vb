@@ -129,13 +129,13 @@ Public Class frmChannelItemViewer
         End If
 
         '! Item mark als gezien
-        If item.Status = ChannelReservationLog.EnumStatus.Nieuw Then
+        If item.Status = Garrofen.Gateways.Interfaces.ChannelReservationStatus.FailedProcessCheck Then
             ' Marking as seen happens in the constructor, so just opening the form counts, even
             ' from the earlier-version button. The row is reloaded by ID and saved in its own unit
             ' of work.
             Using unit As New UnitOfWork(DatabaseController.ConnectionStringEF)
                 Dim t = unit.ChannelReservationLog.FindById(item.ID)
-                t.Status = ChannelReservationLog.EnumStatus.Gezien
+                t.Status = Garrofen.Gateways.Interfaces.ChannelReservationStatus.FailedProcessSeen
                 unit.ChannelReservationLog.Update(t)
                 unit.Commit()
             End Using

@@ -136,7 +136,7 @@ Public Class frmKosten
 
             ' A failed audit write is swallowed, so a completed save still returns True.
             Try
-                AuditBeheerController.AddAuditRecord(If(waskosten, CrudActie.Created, CrudActie.Updated), BusinessType.Kosten, "", StringUtils.ToJsonString(varController.GetObservableObject()), varController.Kosten.ID, "Opgeslagen door gebruiker", 0, Nothing)
+                AuditBeheerController.AddAuditRecord(If(waskosten, CrudActie.Created, CrudActie.Updated), BusinessType.ExtraKosten, "", StringUtils.ToJsonString(varController.GetObservableObject()), varController.Kosten.ID, "Opgeslagen door gebruiker", 0, Nothing)
             Catch ex As Exception
             End Try
 
@@ -261,7 +261,7 @@ Public Class frmKosten
                 Try
                     ' The record ID is read from the controller after Delete, for the audit entry.
                     ' Audit failures are swallowed so the form still closes.
-                    AuditBeheerController.AddAuditRecord(CrudActie.Deleted, BusinessType.Kosten, "", "", varController.GetObservableObject().ID, "Verwijderd door gebruiker", 0, Nothing)
+                    AuditBeheerController.AddAuditRecord(CrudActie.Deleted, BusinessType.ExtraKosten, "", "", varController.GetObservableObject().ID, "Verwijderd door gebruiker", 0, Nothing)
                 Catch ex As Exception
                 End Try
                 ' The form closes only when Delete did not throw. KostenUsedException keeps it
@@ -335,7 +335,7 @@ Public Class frmKosten
                             lijstStatussen.Add(ReserveringStatus.Factuur)
                         End If
                         If frm.chkAnnulering.Checked Then
-                            lijstStatussen.Add(ReserveringStatus.Annuleringsfactuur)
+                            lijstStatussen.Add(ReserveringStatus.Annulering)
                         End If
                         If frm.chkGeannuleerdeFactuur.Checked Then
                             lijstStatussen.Add(ReserveringStatus.Geannuleerd)
@@ -392,7 +392,7 @@ Public Class frmKosten
                             lijstStatussen.Add(ReserveringStatus.Factuur)
                         End If
                         If frm.chkAnnulering.Checked Then
-                            lijstStatussen.Add(ReserveringStatus.Annuleringsfactuur)
+                            lijstStatussen.Add(ReserveringStatus.Annulering)
                         End If
                         If frm.chkGeannuleerdeFactuur.Checked Then
                             lijstStatussen.Add(ReserveringStatus.Geannuleerd)

@@ -104,7 +104,7 @@ Partial Public Class usrAccommodatieEditor
             Next
 
             cmbRateCodes.Properties.Items.Clear()
-            For Each rate In rateCodes
+            For Each rate As Object In rateCodes
                 cmbRateCodes.Properties.Items.Add(rate)
             Next
         Else

@@ -840,11 +840,11 @@ Public Class usrSearchReserveringen
             If e.Clicks > 1 Then
                 RaiseEvent BeforeReserveringOpened(Me, args)
                 If Not args.Cancel Then
-                    If repo.Status = ReserveringStatus.Concept Then
+                    If repo.Status = ReserveringStatus.EindAfrekening Then
                         Using frmAfrekening = New frmEindafrekening(repo.KlantID, repo.ID)
                             frmAfrekening.ShowDialog(Me)
                         End Using
-                    ElseIf repo.Status = ReserveringStatus.VerzamelFactuurReservering Then
+                    ElseIf repo.Status = ReserveringStatus.VerzamelFactuur Then
                         Using frmVerzamel = New frmVerzamelfactuur()
                             frmVerzamel.Read(repo.ID)
                             frmVerzamel.ShowDialog(Me)

@@ -13,10 +13,16 @@ Public Enum CrudActie
 	Toevoegen = Create
 	Bewerken = Update
 	Verwijderen = Delete
+	Created = Create
+	Updated = Update
+	Deleted = Delete
+	Opslaan = Update
 	Add = Create
 	Edit = Update
 	' A rate plan copied from another (usrRateplanEditor) and all rights of a user set to their
 	' default (usrGebruikerEditor).
 	Copy = 5
 	AlleRechtenStandaardAan = 6
+	' Unsaved changes of an accommodation (usrAccommodatieEditor).
+	Conceptwijzigingen = 7
 End Enum

@@ -89,6 +89,21 @@ namespace Garrofen.Business.Interfaces
         /// </summary>
         Grootboekrekeningen = Exact | SnelStart,
         /// <summary>
+        /// Any channel manager link.
+        /// </summary>
+        ChannelManager = Cubilis | SmartHotel | Webhotelier | AtLeisure | BookingCom | Airbnb,
+        Accommodatie_Eigenaren = Eigenaren,
+        Cubilis_KoppelingMetErkenners = Cubilis,
+        Cubilis_KoppelingMetGroepen = Cubilis,
+        CAT = CATControl,
+        ATL = AtLeisure,
+        Webhotelier_Export = Webhotelier,
+        ModuleWebhotelier = Webhotelier,
+        BookingCom_Koppeling = BookingCom,
+        Basis_Legionella = Legionella,
+        Basis_IcalExport = ICal,
+        TapkeySmartLocks = Tapkey,
+        /// <summary>
         /// Modules 012 asks for that no licence knows: Geen, so they are never active. All is
         /// every bit (any module active).
         /// </summary>
@@ -112,6 +127,21 @@ namespace Garrofen.Business.Interfaces
         Yob = Geen,
         OptieBoekingenPerGroep = Geen,
         OptieSluitenVoorOnline = Geen,
+        CheckInOut = Geen,
+        SynX = Geen,
+        ReservationPush = Geen,
+        Logies = Geen,
+        ChannelSync = Geen,
+        ChannelConnect = Geen,
+        Unispace = Geen,
+        Novinco = Geen,
+        Megatix = Geen,
+        TCItreasurer = Geen,
+        italiaansereiswebsite = Geen,
+        ExternOrgalime = Geen,
+        EnNL = Geen,
+        EnNL2 = Geen,
+        Bol_com_xml = Geen,
         All = -1L
     }
 }
