@@ -23,6 +23,9 @@ Public Enum CrudActie
 	' default (usrGebruikerEditor).
 	Copy = 5
 	AlleRechtenStandaardAan = 6
+	Bijwerken = Update
+	' The whole list changed: observers reload it.
+	Alle = 7
 	' Unsaved changes of an accommodation (usrAccommodatieEditor).
-	Conceptwijzigingen = 7
+	Conceptwijzigingen = 8
 End Enum

@@ -142,6 +142,12 @@ namespace Garrofen.Business.Interfaces
         EnNL = Geen,
         EnNL2 = Geen,
         Bol_com_xml = Geen,
+        Gebruikers = Geen,
+        Rapportages = Geen,
+        Internetfuncties = Geen,
+        ReservatieDagProgramma = Geen,
+        ChangemaailEnPrintproducten = Geen,
+        Online = Geen,
         All = -1L
     }
 }
