@@ -125,8 +125,8 @@ namespace Garrofen.Business.Handlers
                     // A row is unavailable if any fully blocked day falls within its dates
                     // inclusive, or a day blocked from arrival falls on or after the start but
                     // before the end.
-                    beschikbaar = !beschikbaarheidList.Where(b => (b.Datum >= boektabel.Datum && b.Datum <= boektabel.EindDatum && b.BeschikbaarEnum == BeschikbaarHeidEnum.NietBeschikbaarAllebeidenInklusief) ||
-                                                            (b.Datum >= boektabel.Datum && b.Datum < boektabel.EindDatum && b.BeschikbaarEnum == BeschikbaarHeidEnum.NietBeschikbaarVanafAankomstdatum)).Select(b => b.Beschikbaar).Any();
+                    beschikbaar = !beschikbaarheidList.Where(b => (b.Datum >= boektabel.Datum && b.Datum <= boektabel.EindDatum && b.BeschikbaarEnum == BeschikbaarHeidEnum.Gereserveerd) ||
+                                                            (b.Datum >= boektabel.Datum && b.Datum < boektabel.EindDatum && b.BeschikbaarEnum == BeschikbaarHeidEnum.Aankomst)).Select(b => b.Beschikbaar).Any();
                     // Free hours come from the start day's entry; without one this is 0.
                     beschikbareUren = beschikbaarheidList.Where(b => b.Datum.Date == boektabel.Datum).Select(b => b.VrijeUren).FirstOrDefault();
 
