@@ -16,6 +16,21 @@ namespace Garrofen.Shared
         }
 
         /// <summary>
+        /// An e-mail address fit to show in logs and events: the first letter of the name, then
+        /// "***", then the domain ("jan@example.nl" gives "j***@example.nl"); text without "@"
+        /// keeps only its first letter.
+        /// </summary>
+        public static string MaskEmail(this string text)
+        {
+            if (string.IsNullOrEmpty(text))
+            {
+                return text;
+            }
+            var at = text.IndexOf('@');
+            return text.Substring(0, 1) + "***" + (at < 0 ? string.Empty : text.Substring(at));
+        }
+
+        /// <summary>
         /// The next code after this one: its trailing number plus one, keeping leading zeros
         /// ("K0099" gives "K0100", "99" gives "100"); a code without a trailing number gets "1"
         /// appended.
