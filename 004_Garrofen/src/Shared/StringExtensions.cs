@@ -31,6 +31,15 @@ namespace Garrofen.Shared
         }
 
         /// <summary>
+        /// The MIME type of a file name or extension ("bijlage.pdf" gives "application/pdf");
+        /// application/octet-stream when unknown.
+        /// </summary>
+        public static string GetMimeType(this string fileName)
+        {
+            return System.Web.MimeMapping.GetMimeMapping(fileName);
+        }
+
+        /// <summary>
         /// The next code after this one: its trailing number plus one, keeping leading zeros
         /// ("K0099" gives "K0100", "99" gives "100"); a code without a trailing number gets "1"
         /// appended.

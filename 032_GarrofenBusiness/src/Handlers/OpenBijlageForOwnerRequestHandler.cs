@@ -26,7 +26,7 @@ namespace Garrofen.Business.Handlers
             _UnitOfWork = unitOfWork;
             _log = LogManager.GetLogger(GetType());
             _settingsController = settingsController;
-            _storageBlobGateway = storageBlobGatewayProvider.GetBlobGateway(StorageBlobGatewayType.Invoices);
+            _storageBlobGateway = storageBlobGatewayProvider.GetBlobGateway(StorageBlobGatewayType.Documents);
         }
 
         public async Task<string> Handle(OpenBijlageForOwnerRequest message)
@@ -35,7 +35,7 @@ namespace Garrofen.Business.Handlers
 
             // An unknown access code yields 0 here, so the lookups below then match only rows
             // whose BusinessId is 0.
-            var ownerId = await _UnitOfWork.Klant.FindWhere(k => k.KlantType == KlantType.Eigenaar && k.Openid == message.OpenId).Select(k => k.ID).FirstOrDefaultAsync();
+            var ownerId = await _UnitOfWork.Klant.FindWhere(k => k.KlantType == (int)KlantType.Eigenaar && k.Openid == message.OpenId).Select(k => k.ID).FirstOrDefaultAsync();
 
             string result = null;
 
