@@ -28,7 +28,7 @@ namespace Garrofen.Business.Handlers
         private readonly HttpClient _httpClient;
         public SyncLegionellaRequestHandler(IUnitOfWork unitOfWork, ISettingsController settings, IProvideHttpClient httpClient)
         {
-            _httpClient = httpClient.GetClient(HttpClientType.GarrofenWebsite);
+            _httpClient = httpClient.GetClient(HttpClientType.Legionella);
             _unitOfWork = unitOfWork;
             _logger = LogManager.GetLogger(GetType());
             _settingsController = settings;
@@ -46,7 +46,7 @@ namespace Garrofen.Business.Handlers
             {
                 // Must run before the loop, which reads LaatsteOvernachting.Value and so needs it
                 // filled for every accommodation.
-                FillLastStay(accommodaties);
+                Garrofen.ReserveringsProgramma.Controllers.AccommodatieLijstController.FillLaatsteOvernachting(accommodaties, _unitOfWork);
                 foreach (var acc in accommodaties)
                 {
                     try
@@ -58,7 +58,7 @@ namespace Garrofen.Business.Handlers
                             continue;
                         }
 
-                        ServiceStack.JsonHttpClient client = acc.GetLegionellaClient(_httpClient);
+                        ServiceStack.JsonHttpClient client = Legionella.LegionellaHelper.GetLegionellaClient(acc, _httpClient);
                         // Whole days, truncated: 7 days and 23 hours counts as 7.
                         int daysSinceLastOvernachting = (int)(DateTime.UtcNow - acc.LaatsteOvernachting.Value.ToUniversalTime()).TotalDays;
                         // More than a week empty: create or refresh the vacancy when none is
@@ -106,7 +106,7 @@ namespace Garrofen.Business.Handlers
                     catch (Exception ex)
                     {
                         // One accommodation failing is logged and the loop moves on to the next.
-                        _logger.Fatal(ex, $"SyncLegionellaRequestHandler Failed for {acc.Naam} in {_settingsController.GetSettings().Naam}");
+                        _logger.Fatal($"SyncLegionellaRequestHandler Failed for {acc.Naam} in {_settingsController.GetSettings().Naam}", ex);
                     }
 
                     // Commits after each accommodation, whether it succeeded or failed, so changes
