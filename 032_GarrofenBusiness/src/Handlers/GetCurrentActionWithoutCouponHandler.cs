@@ -50,7 +50,7 @@ namespace Garrofen.Business.Handlers
             // Without a resolved channel this yields no rows, so no include or exclude rule
             // applies.
             var allTouroperatorActions = _UnitOfWork.TouroperatorActions.FindWhere(t => touroperatorId != null && t.TouroperatorId == touroperatorId).ToList();
-            var alsoSelect = allTouroperatorActions.Where(t => t.TourOperatorActionType == TourOperatorActionType.AlsoSelect || t.TourOperatorActionType == TourOperatorActionType.AcceptIfAlsoSelected).Select(t => t.ActionID).ToList();
+            var alsoSelect = allTouroperatorActions.Where(t => t.TourOperatorActionType == TourOperatorActionType.AddToReservation || t.TourOperatorActionType == TourOperatorActionType.AddToReservationAndRemoveAllOther).Select(t => t.ActionID).ToList();
 
             // A null or zero minimum, maximum or booking-window value means that limit is not
             // checked; a period-only promotion skips the weekday check.
@@ -99,13 +99,13 @@ namespace Garrofen.Business.Handlers
             foreach (var ta in allTouroperatorActions)
             {
                 // If this channel has an 'Exclude' associated
-                if (ta.TourOperatorActionType == TourOperatorActionType.Exclude)
+                if (ta.TourOperatorActionType == TourOperatorActionType.RemoveFromReservation)
                 {
                     items.RemoveAll(a => a.ID == ta.ActionID);
                 }
 
                 // If this channel has an 'Also Select' associated
-                if (ta.TourOperatorActionType == TourOperatorActionType.AcceptIfAlsoSelected)
+                if (ta.TourOperatorActionType == TourOperatorActionType.AddToReservationAndRemoveAllOther)
                 {
                     items.RemoveAll(a => !alsoSelect.Contains(a.ID));
                 }

@@ -53,7 +53,7 @@ namespace Garrofen.Business.Handlers
 			// runs on the cached list and must not be moved into the cache factory without adding
 			// its inputs to the key.
 			var cacheKey = $"GetCurrentActions_{_UnitOfWork.Hash}_{message.Platformkey}_{date:d}";
-			var services = await _cacheClient.GetOrAddWithDateChangedAsync(cacheKey,
+			var services = await _cacheClient.GetOrAddWithDateChangedAsync<Actie>(cacheKey,
 				async (s, c) =>
 				{
 					var acties = _UnitOfWork.Actie
@@ -81,7 +81,7 @@ namespace Garrofen.Business.Handlers
 
 			var beschikbaarheden = services;
 
-			var isKorting = message.ActionType == ActionType.KORTING;
+			var isKorting = message.ActionType == ActionType.Discount;
 
 			beschikbaarheden = beschikbaarheden.Where(a => a.IsKorting == isKorting).ToList();
 
@@ -161,7 +161,7 @@ namespace Garrofen.Business.Handlers
 				.FirstOrDefault().GetValueOrDefault();
 
 			var cacheKey = $"GetCurrentActions_{_UnitOfWork.Hash}_{message.Platformkey}_{date:d}";
-			List<Actie> services = _cacheClient.GetOrAddWithDateChanged(cacheKey,
+			List<Actie> services = _cacheClient.GetOrAddWithDateChanged<Actie>(cacheKey,
 				(s, c) =>
 				{
 					var acties =
@@ -187,7 +187,7 @@ namespace Garrofen.Business.Handlers
 
 			var beschikbaarheden = services;
 
-			var isKorting = message.ActionType == ActionType.KORTING;
+			var isKorting = message.ActionType == ActionType.Discount;
 
 			beschikbaarheden = beschikbaarheden.Where(a => a.IsKorting == isKorting).ToList();
 
