@@ -1,3 +1,4 @@
+using System.Collections.Generic;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;
@@ -53,12 +54,37 @@ public partial class FetchCostByCodeOrDescriptionHandler : IHandle<FetchCostByCo
         return extras;
     }
 
-    private ExtraKosten GetExtraKosten(string description, bool useChannelId)
+    /// <summary>
+    /// The search among the costs of the rate plan.
+    /// </summary>
+    private ExtraKosten GetExtraKostenForRateplan(FetchCostByCodeOrDescription message, bool useChannelId)
     {
+        return GetExtraKosten(message.Description, useChannelId,
+            _unitOfWork.RateplanCosts.AsNoTracking().Where(c => c.RatePlanID == message.RateplanId).Select(c => c.CostID).ToList());
+    }
+
+    /// <summary>
+    /// The search among the costs of the accommodation.
+    /// </summary>
+    private ExtraKosten GetExtraKostenForAccommodation(FetchCostByCodeOrDescription message, bool useChannelId)
+    {
+        return GetExtraKosten(message.Description, useChannelId,
+            _unitOfWork.AccommodatieKosten.AsNoTracking().Where(c => c.Accommodatie == message.AccommodationId).Select(c => c.ExtraKosten).ToList());
+    }
+
+    private ExtraKosten GetExtraKosten(string description, bool useChannelId, List<int> ids = null)
+    {
+        // With ids the search stays among those costs.
+        var kosten = _unitOfWork.ExtraKosten.AsNoTracking();
+        if (ids != null)
+        {
+            kosten = kosten.Where(k => ids.Contains(k.ID));
+        }
+
         // Exact match only, case-insensitive, skipping deleted, disabled and "-9999" items.
         // Ordering puts a channel-id hit first (only when useChannelId is set), then a code hit,
         // then description or channel-manager-code hits.
-        var ek = (from k in _unitOfWork.ExtraKosten.AsNoTracking()
+        var ek = (from k in kosten
             join o in _unitOfWork.ExtraKostenLand.AsNoTracking() on k.ID equals o.ExtraKosten
             where k.IsDeleted == null
                   && k.Code != "-9999"
@@ -79,7 +105,7 @@ public partial class FetchCostByCodeOrDescriptionHandler : IHandle<FetchCostByCo
         // items.
         if (ek == null && description.Length > 3)
         {
-            ek = (from k in _unitOfWork.ExtraKosten.AsNoTracking()
+            ek = (from k in kosten
                 join o in _unitOfWork.ExtraKostenLand.AsNoTracking() on k.ID equals o.ExtraKosten
                 where k.IsDeleted == null
                       && k.Code != "-9999"
