@@ -57,9 +57,9 @@ namespace Garrofen.Business.Handlers.Reservation
                 .IncludeOptimizedByPath("Klant.Land1")
                 .IncludeOptimizedByPath("FactuurKlant.Land1").Where(r => r.ID == request.ReservationId).FirstOrDefault();
 
-            // Only the Brief document type uses letter layouts; every other type goes to document
+            // Only the Letter document type uses letter layouts; every other type goes to document
             // layouts.
-            if (request.DocumentType == DocumentType.Brief)
+            if (request.DocumentType == DocumentType.Letter)
             {
                 return await GetEmailPrefillForBrief(reservation, request.LayoutId);
             }
@@ -117,7 +117,7 @@ namespace Garrofen.Business.Handlers.Reservation
 
             // The interpreter is disposed after RtfText is read, so the text must be copied out
             // inside this block.
-            using (var interpreter = _documentHelper.MailMerge(layout.Brief, reservation, onlineSettings, settings))
+            using (var interpreter = _documentHelper.MailMerge(layout.Brief, reservation, onlineSettings, settings, null))
             {
                 return new MailDto()
                 {
@@ -155,7 +155,7 @@ namespace Garrofen.Business.Handlers.Reservation
             // MeesturenBijLayoutIDs is a comma-separated list, so it is split in memory after
             // loading. For example, "3, 7" matches layout 7 because each entry is trimmed.
             var briefLayoutIds = (await _unitOfWork.LayoutBrief.AsNoTracking()
-                .Where(x => x.MeesturenBijLayoutIDs != null && (LetterLayoutType)x.Type == LetterLayoutType.Brief)
+                .Where(x => x.MeesturenBijLayoutIDs != null && (LetterLayoutType)x.Type == LetterLayoutType.WithReservation)
                 .ToListAsync())
                     .Where(x => x.MeesturenBijLayoutIDs.Split(',').Any(id => id.Trim() == layoutId.ToString()))
                     .Select(x => x.ID)
