@@ -20,7 +20,7 @@ namespace Garrofen.Data.Interfaces
         Task<T> Find(Expression<Func<T, bool>> predicate);
         Task<List<T>> GetAsync(Expression<Func<T, bool>> predicate);
         Task<List<TResult>> GetAsync<TResult>(Expression<Func<T, bool>> predicate, Expression<Func<T, TResult>> selector);
-        IRepository<T> IncludeOptimized(Expression<Func<T, object>> path);
+        IRepository<T> IncludeOptimized(params Expression<Func<T, object>>[] paths);
         IRepository<T> IncludeOptimizedByPath(string path);
         IQueryable<T> IncludeAsNoTracking(string path);
         void Add(T entity);

@@ -1,6 +1,7 @@
 Namespace Controllers
 Public Module DayOfWeekExtension
 
+    <System.Runtime.CompilerServices.Extension>
     Public Function ToDagenVanDeWeek(dayOfWeek As System.DayOfWeek) As DagenVanDeWeek
         ' Matches each day by name, so DagenVanDeWeek's numeric values need not match
         ' System.DayOfWeek.

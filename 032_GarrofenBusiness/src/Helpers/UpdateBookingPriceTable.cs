@@ -15,6 +15,7 @@ using Garrofen.Shared.Interfaces;
 using ServiceStack;
 using ServiceStack.Logging;
 using ActionType = Garrofen.Shared.ActionType;
+using Rateplan = Garrofen.Shared.Rateplan;
 
 namespace Garrofen.Business.Helpers
 {
@@ -667,8 +668,8 @@ namespace Garrofen.Business.Helpers
                         {
                             Amount = b.Aantal,
                             Discount = b.AantalKorting,
-                            DiscountAmountType = b.ActieStaffelSoort,
-                            DiscountType = b.KortingSoort
+                            DiscountAmountType = (DiscountAmountType)b.ActieStaffelSoort,
+                            DiscountType = (DiscountType)b.KortingSoort
                         })
                     });
 
@@ -708,8 +709,8 @@ namespace Garrofen.Business.Helpers
                         {
                             Amount = b.Aantal,
                             Discount = b.AantalKorting,
-                            DiscountAmountType = b.ActieStaffelSoort,
-                            DiscountType = b.KortingSoort
+                            DiscountAmountType = (DiscountAmountType)b.ActieStaffelSoort,
+                            DiscountType = (DiscountType)b.KortingSoort
                         })
                     });
                 }

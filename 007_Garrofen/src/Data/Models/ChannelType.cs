@@ -13,6 +13,13 @@ namespace Garrofen.Data.Models
         SmartHotel,
         Cubilis,
         Travelbase,
-        Airbnb
+        Airbnb,
+        /// <summary>
+        /// The hotelier.io channels UpdateAvailabilityHelper sends to, numbered as in the gateways'
+        /// ChannelType (6 is Belvilla there).
+        /// </summary>
+        HotelierIo = 7,
+        Atraveo = 8,
+        Etraveli = 9
     }
 }

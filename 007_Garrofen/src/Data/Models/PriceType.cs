@@ -26,6 +26,11 @@ namespace Garrofen.Data.Models
 		AllInclusiveArrangement,
 		Dynamic,
 		inclusief,
-		optie
+		optie,
+		/// <summary>
+		/// As 032's UpdateBookingPriceTable names the arrangements priced as a discount on the room
+		/// stay (the rent line), which need no booking-table prices of their own.
+		/// </summary>
+		RoomStay = Discount
 	}
 }
