@@ -8,6 +8,7 @@ using Garrofen.Data.Interfaces;
 using Garrofen.Models;
 using Garrofen.ReserveringsProgramma.Controllers;
 using ServiceStack.Text;
+using Z.EntityFramework.Plus;
 using System;
 using System.Collections.Generic;
 using System.Data.Entity;
@@ -158,7 +159,7 @@ namespace Garrofen.Business.Helpers
 
             // Main images must be set on the accommodations before FillAccommodaties hands them to
             // the lines.
-            await AccommodatieLijstController.FillHoofdafbeeldingAync(accommodaties, _unitOfWork);
+            AccommodatieLijstController.FillHoofdafbeelding(accommodaties, _unitOfWork);
 
             // Order matters: FillKlant must run before FillFactuurKlant, which falls back to the
             // already set Klant. FillReserveringRegels must run before FillAccommodaties, so the
@@ -413,7 +414,7 @@ namespace Garrofen.Business.Helpers
             foreach (var reservering in reserveringen)
             {
                 reservering.ReserveringNummerRecord =
-                    reserveringNummers.SingleOrDefault(r => r.ReservationNumber == reservering.ReserveringNummerId);
+                    reserveringNummers.SingleOrDefault(r => r.ID == reservering.ReserveringNummerId);
             }
         }
 
@@ -861,11 +862,11 @@ namespace Garrofen.Business.Helpers
 
                 switch (via)
                 {
-                    case OnlineBetaalMogelijkheden.iDeal:
+                    case OnlineBetaalMogelijkheden.iDEAL:
                         return "iDEAL";
-                    case OnlineBetaalMogelijkheden.CreditCardMisterCash:
+                    case OnlineBetaalMogelijkheden.BanContact:
                         return "Bancontact/Mister Cash";
-                    case OnlineBetaalMogelijkheden.DirectEbanking:
+                    case OnlineBetaalMogelijkheden.DIRECTebanking:
                         return "DIRECTebanking";
                     default:
                         return "Overboeking";
@@ -1005,7 +1006,7 @@ namespace Garrofen.Business.Helpers
 
             // The description in the customer's country wins. When that country has no text, the
             // Dutch (land 1) text is used, and the Dutch text is always stored separately as well.
-            var landen = kosten.ExtraKostenLand.Select(ek => ek.Land).ToList();
+            var landen = kosten.ExtraKostenLand.Select(ek => (long)ek.Land).ToList();
             foreach (var kostenLand in kosten.ExtraKostenLand)
             {
                 // 1 is Nederland
