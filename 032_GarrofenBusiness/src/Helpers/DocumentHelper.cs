@@ -7,6 +7,7 @@ using Garrofen.Data.Models;
 using Garrofen.Dto.Resources;
 using Garrofen.Gateways.Interfaces.StorageBlob;
 using Garrofen.ReserveringsProgramma.Controllers;
+using Garrofen.ReserveringsProgramma;
 using DevExpress.XtraPrinting;
 using DevExpress.XtraPrinting.Drawing;
 using DevExpress.XtraRichEdit;
@@ -63,7 +64,7 @@ namespace Garrofen.Business.Helpers
                     status = ReserveringStatus.FactuurMetCredit2;
                     break;
                 case ReserveringLayoutType.InvoiceWithFinalAccountDocument:
-                    status = ReserveringStatus.Eindafrekening;
+                    status = ReserveringStatus.EindAfrekening;
                     break;
                 case ReserveringLayoutType.Invoice:
                     status = ReserveringStatus.Factuur;
@@ -289,7 +290,7 @@ namespace Garrofen.Business.Helpers
                 case ReserveringStatus.FactuurMetCredit:
                     documentName += Dto.Resources.ResourceStrings.LayoutType_Factuur + " " + factuurnummer;
                     break;
-                case ReserveringStatus.Eindafrekening:
+                case ReserveringStatus.EindAfrekening:
                     documentName += Dto.Resources.ResourceStrings.LayoutType_Eindafrekening + " " + factuurnummer;
                     break;
                 case ReserveringStatus.FactuurMetIDeal:

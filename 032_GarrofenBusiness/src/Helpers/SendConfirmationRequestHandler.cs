@@ -68,7 +68,7 @@ namespace Garrofen.Business.Helpers
                 var reservationjsonold = reservation.ToJsonString();
                 // Only reservations with no status or a cancelled option are turned into a
                 // confirmation. Others are mailed as they are.
-                if ( reservation.Status == Data.Models.ReserveringStatus.None || reservation.Status == Data.Models.ReserveringStatus.OptionGeannuleerd )
+                if ( reservation.Status == (int)Data.Models.ReserveringStatus.None || reservation.Status == (int)Data.Models.ReserveringStatus.OptionGeannuleerd )
                 {
                     var oldDateTime = DateTime.UtcNow;
 

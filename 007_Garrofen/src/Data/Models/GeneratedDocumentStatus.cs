@@ -7,6 +7,10 @@ namespace Garrofen.Data.Models
 	{
 		Pending = 0,
 		Success = 1,
-		Failed = 2
+		Failed = 2,
+		/// <summary>
+		/// Other name of Pending, as 032's DocumentHelper gives a document it has just made.
+		/// </summary>
+		New = Pending
 	}
 }

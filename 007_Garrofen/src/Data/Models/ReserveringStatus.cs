@@ -100,5 +100,21 @@ namespace Garrofen.Data.Models
 		/// 012's e-mail templates call the additional order Order.
 		/// </summary>
 		Order = AanvullendeOrder,
+		/// <summary>
+		/// 032's document and mail helpers: the invoice document variants (with final account,
+		/// credit, iDEAL, outstanding balance, cash, pin or deposit), and the statuses its
+		/// confirmation and invoice mails test.
+		/// </summary>
+		FactuurMetEindafrekening = 81,
+		FactuurMetCredit = 82,
+		FactuurMetIDeal = 83,
+		FactuurMetOpenstaandSaldo = 84,
+		FactuurMetCash = 85,
+		FactuurMetCredit2 = 86,
+		FactuurMetPin = 87,
+		FactuurMetVoorschot = 88,
+		None = 89,
+		OptionGeannuleerd = 90,
+		AanvraagInDefinitief = 91,
 	}
 }

@@ -15,6 +15,10 @@ namespace Garrofen.Gateways.Interfaces.StorageBlob
         Emails = 4,
         Angular = 5,
         Bookkeeping = 6,
-        Content = 7
+        Content = 7,
+        /// <summary>
+        /// Other name of Documents, as 032's DocumentHelper writes it for the previews it stores.
+        /// </summary>
+        DocumentsPreview = Documents
     }
 }
