@@ -56,4 +56,26 @@ Public Class ReserveringLijstControllerTests
             Assert.Equal({0, 2, 3, 3, 3, 3, 1, 0}, dagen.Select(Function(d) d.Beschikbaar).ToArray())
         End Using
     End Function
+
+    ' A method's total counts that reservation's payments by that method only; a negative method
+    ' counts all of its payments.
+    <Fact>
+    Public Sub PaidByMethodSumsTheReservationsPaymentsOfThatMethod()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim nummer = New Random().Next(100000000, 900000000)
+        Dim klant As New Klant With {.Contactpersoon = "Betaald " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim deze = NieuweReservering(klant, nummer, Dag, Dag.AddDays(7), Nothing)
+        Dim andere = NieuweReservering(klant, nummer + 1, Dag, Dag.AddDays(7), Nothing)
+        deze.Betaling.Add(New Betaling With {.Datum = Dag, .Bedrag = 100D, .Via = 1})
+        deze.Betaling.Add(New Betaling With {.Datum = Dag, .Bedrag = 30D, .Via = 2})
+        andere.Betaling.Add(New Betaling With {.Datum = Dag, .Bedrag = 500D, .Via = 1})
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Reservering.Add(deze) : uow.Reservering.Add(andere)
+            uow.Commit()
+        End Using
+        ReserveringLijstController.AlleBetalingen = Nothing
+
+        Assert.Equal(100D, ReserveringLijstController.BedragBetaaldViaBetaalwijze(1, deze.ID))
+        Assert.Equal(130D, ReserveringLijstController.BedragBetaaldViaBetaalwijze(-1, deze.ID))
+    End Sub
 End Class
