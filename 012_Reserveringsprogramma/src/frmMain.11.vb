@@ -30,11 +30,11 @@ Partial Class frmMain
         If value = UIStrings.Adressenlijst Then
             ' The same "Adressenlijst" label appears in more than one place in the tree. Under the
             ' customers group it lists KlantType.Klant, and anywhere else, including a root node,
-            ' it lists KlantType.Reserveringsnaam.
+            ' it lists KlantType.Eigenaar (the owners' list).
             If node.ParentNode IsNot Nothing AndAlso node.ParentNode.GetDisplayText("Naam") = UIStrings.Klanten Then
                 Return New AdressenlijstKlanten(KlantType.Klant, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController))
             Else
-                Return New AdressenlijstKlanten(KlantType.Reserveringsnaam, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController))
+                Return New AdressenlijstKlanten(KlantType.Eigenaar, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController))
             End If
         ElseIf value = UIStrings.AankomstlijstKlanten Then
             Return New ReserveringenLijstMetMemo(ReserveringLijstType.AankomstLijstKlanten, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
@@ -79,13 +79,13 @@ Partial Class frmMain
             Return New FactuurLijst(FactuurLijstType.VervallenFacturen, Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper))
 
         ElseIf value = UIStrings.GefactureerdeKosten1 Then
-            ' This branch is KostenReportType.Factuur. The next branch shares the KostenReport
+            ' This branch is KostenReportType.PerCost. The next branch shares the KostenReport
             ' class but uses a different report type.
-            Return New KostenReport(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController), KostenReportType.Factuur)
+            Return New KostenReport(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController), KostenReportType.PerCost)
         ElseIf value = UIStrings.GefactureerdeKosten & " per " & UIStrings.Groep Then
-            Return New KostenReport(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController), KostenReportType.GeboektPerGroep)
+            Return New KostenReport(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController), KostenReportType.PerGroup)
         ElseIf value = UIStrings.GeboektVanuitDeKassa Then
-            Return New KostenReportKassa(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController), KostenReportType.GeboektVanuitKassa)
+            Return New KostenReportKassa(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.Helpers.IReserveringlijstPlaceholderHelper), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IExtraKostenController), KostenReportType.CashRegister)
 
         ElseIf value = UIStrings.Wissellijst1 Then
             Return New WisselReportAccommodaties(Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.IReportController), Garrofen.Shared.Container.RootContainer.Resolve(Of Garrofen.Business.Interfaces.ISettingsController))

@@ -426,6 +426,7 @@ Partial Class frmMain
         Me.treeReserveringen.OptionsView.ShowColumns = False
         Me.NavBarGroupControlContainer1.Controls.Add(Me.treeReserveringen)
         Me.grpReserveringen.GroupStyle = DevExpress.XtraNavBar.NavBarGroupStyle.ControlContainer
+        Me.grpReserveringen.Name = "grpReserveringen"
         Me.grpReserveringen.ControlContainer = Me.NavBarGroupControlContainer1
         Me.NavBarControl1.Controls.Add(Me.NavBarGroupControlContainer1)
         Me.treeStamgegevens.Columns.Add(Me.TreeListColumn2)
@@ -437,6 +438,7 @@ Partial Class frmMain
         Me.treeStamgegevens.OptionsView.ShowColumns = False
         Me.NavBarGroupControlContainer2.Controls.Add(Me.treeStamgegevens)
         Me.grpStamgegevens.GroupStyle = DevExpress.XtraNavBar.NavBarGroupStyle.ControlContainer
+        Me.grpStamgegevens.Name = "grpStamgegevens"
         Me.grpStamgegevens.ControlContainer = Me.NavBarGroupControlContainer2
         Me.NavBarControl1.Controls.Add(Me.NavBarGroupControlContainer2)
         Me.TreeReports.Columns.Add(Me.TreeListColumn3)
@@ -448,6 +450,7 @@ Partial Class frmMain
         Me.TreeReports.OptionsView.ShowColumns = False
         Me.NavBarGroupControlContainer3.Controls.Add(Me.TreeReports)
         Me.grpRapportage.GroupStyle = DevExpress.XtraNavBar.NavBarGroupStyle.ControlContainer
+        Me.grpRapportage.Name = "grpRapportage"
         Me.grpRapportage.ControlContainer = Me.NavBarGroupControlContainer3
         Me.NavBarControl1.Controls.Add(Me.NavBarGroupControlContainer3)
         Me.TreeOnderhoud.Columns.Add(Me.TreeListColumn4)
@@ -459,10 +462,12 @@ Partial Class frmMain
         Me.TreeOnderhoud.OptionsView.ShowColumns = False
         Me.NavBarGroupControlContainer4.Controls.Add(Me.TreeOnderhoud)
         Me.grpOnderhoud.GroupStyle = DevExpress.XtraNavBar.NavBarGroupStyle.ControlContainer
+        Me.grpOnderhoud.Name = "grpOnderhoud"
         Me.grpOnderhoud.ControlContainer = Me.NavBarGroupControlContainer4
         Me.NavBarControl1.Controls.Add(Me.NavBarGroupControlContainer4)
         Me.NavBarControl1.Groups.AddRange(New DevExpress.XtraNavBar.NavBarGroup() {Me.grpReserveringen, Me.grpStamgegevens, Me.grpRapportage, Me.grpOnderhoud, Me.grpAnalyse})
         Me.NavBarControl1.Items.AddRange(New DevExpress.XtraNavBar.NavBarItem() {Me.reserveringenItem, Me.accommodatieItem, Me.extrakostenItem, Me.dagrapportageItem})
+        Me.grpAnalyse.Name = "grpAnalyse"
         Me.grpAnalyse.ItemLinks.Add(Me.reserveringenItem)
         Me.grpAnalyse.ItemLinks.Add(Me.accommodatieItem)
         Me.grpAnalyse.ItemLinks.Add(Me.extrakostenItem)

@@ -480,6 +480,7 @@ Partial Public Class frmMain
         Me.PopupMenuFavorites.ItemLinks.Add(Me.btnFavDown)
         Me.PopupMenuFavorites.Ribbon = Me.RibbonControl1
         Me.PopupMenu2.Ribbon = Me.RibbonControl1
+        Me.grpFavorieten.Name = "grpFavorieten"
         Me.NavBarControl1.Groups.Add(Me.grpFavorieten)
         Me.NavBarControl1.Items.Add(Me.kostendagrapportageItem)
         Me.grpAnalyse.ItemLinks.Add(Me.kostendagrapportageItem)
