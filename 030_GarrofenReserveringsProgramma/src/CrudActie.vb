@@ -13,6 +13,10 @@ Public Enum CrudActie
 	Toevoegen = Create
 	Bewerken = Update
 	Verwijderen = Delete
+	Created = Create
+	Updated = Update
+	Deleted = Delete
+	Opslaan = Update
 	Add = Create
 	Edit = Update
 	' A rate plan copied from another (usrRateplanEditor) and all rights of a user set to their
@@ -22,4 +26,6 @@ Public Enum CrudActie
 	Bijwerken = Update
 	' The whole list changed: observers reload it.
 	Alle = 7
+	' Unsaved changes of an accommodation (usrAccommodatieEditor).
+	Conceptwijzigingen = 8
 End Enum
