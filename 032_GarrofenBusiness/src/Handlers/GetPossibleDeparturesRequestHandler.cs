@@ -110,6 +110,20 @@ namespace Garrofen.Business.Handlers
 
         }
         /// <summary>
+        /// The departures of the one accommodation asked for: the stays query of Handle for just
+        /// that accommodation, without the group, pet and guest filters.
+        /// </summary>
+        private Task<List<DateTime>> HandleSingle(GetPossibleDeparturesRequest message)
+        {
+            message.ObjectIds = new List<int> { message.Accommodation.Value };
+            message.GroupId = new List<int>();
+            message.Accommodation = null;
+            message.NumberOfPets = null;
+            message.Persons = null;
+            return Handle(message);
+        }
+
+        /// <summary>
         /// True when any of the given ids has the date in its list; a null id is looked up as 0.
         /// </summary>
         private bool IsVertrekDag(DateTime datum, List<int?> objectIds, Dictionary<int, List<DateTime>> items)
