@@ -57,6 +57,11 @@ using Garrofen.Airbnb.Models;
 using Alert = Garrofen.Business.Interfaces.Models.Alert;
 using Garrofen.Models;
 using Garrofen.Api.Responses;
+using Arrangement = Garrofen.Data.Models.Arrangement;
+using Boekingstabel = Garrofen.Data.Models.Boekingstabel;
+using Payment = Garrofen.Dto.Payment;
+using Rateplan = Garrofen.Data.Models.Rateplan;
+using Reservation = Garrofen.OTA.Classes.Definitions.Reservation;
 
 namespace Garrofen.Business
 {
