@@ -469,11 +469,11 @@ Partial Public Class usrTouroperatorEditor : Inherits XtraUserControl
     ''' </summary>
     Private Shared Function ConditieTypeToString(v As TourOperatorCostType) As String
         Select Case v
-            Case TourOperatorCostType.Verwijderen
+            Case TourOperatorCostType.RemoveFromReservation
                 Return "Verwijder uit reservering"
-            Case TourOperatorCostType.Vermenigvuldigen_aftrekken
+            Case TourOperatorCostType.AddAndSubstractFromRent
                 Return "Toevoegen en bedrag van huur aftrekken"
-            Case TourOperatorCostType.Toevoegen
+            Case TourOperatorCostType.AddOnTopOfRent
                 Return "Toevoegen aan reservering"
             Case Else
                 Return ""
@@ -482,11 +482,11 @@ Partial Public Class usrTouroperatorEditor : Inherits XtraUserControl
 
     Private Shared Function ActionConditieTypeToString(v As TourOperatorActionType) As String
         Select Case v
-            Case TourOperatorActionType.Verwijderen
+            Case TourOperatorActionType.RemoveFromReservation
                 Return "Verwijder uit reservering"
-            Case TourOperatorActionType.Toevoegen
+            Case TourOperatorActionType.AddToReservation
                 Return "Toevoegen aan reservering"
-            Case TourOperatorActionType.Toevoegen_verwijder_alle_andere
+            Case TourOperatorActionType.AddToReservationAndRemoveAllOther
                 Return "Toevoegen aan reservering en alle andere verwijderen"
             Case Else
                 Return ""

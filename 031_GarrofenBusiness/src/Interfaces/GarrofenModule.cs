@@ -142,6 +142,7 @@ namespace Garrofen.Business.Interfaces
         EnNL = Geen,
         EnNL2 = Geen,
         Bol_com_xml = Geen,
+        WordDocuments = Geen,
         Gebruikers = Geen,
         Rapportages = Geen,
         Internetfuncties = Geen,

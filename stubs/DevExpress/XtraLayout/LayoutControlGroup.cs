@@ -8,6 +8,8 @@ namespace DevExpress.XtraLayout
         public LayoutControlGroup() { Items = new LayoutGroupItemCollection(this); }
         public LayoutGroupItemCollection Items { get; private set; }
         public bool GroupBordersVisible { get; set; } = true;
+        /// Appearance of the group when it is shown as a tab page.
+        public DevExpress.XtraTab.PageAppearance AppearanceTabPage { get; } = new DevExpress.XtraTab.PageAppearance();
         public GroupElementLocation HeaderButtonsLocation { get; set; }
         public OptionsItemText OptionsItemText { get; } = new OptionsItemText();
         public DefaultBoolean EnableIndentsWithoutBorders { get; set; }
