@@ -153,21 +153,21 @@ Public Class usrReserveringLayoutEditor
         ' list.
         Select Case observable.LayoutType
             Case LayoutType.Reservering
-                report = New ReserveringReport With {.BindingSource1 = {.DataSource = _Ds}}
+                report = New ReserveringReport : CType(report, ReserveringReport).BindingSource1.DataSource = _Ds
             Case LayoutType.Bevestiging
-                report = New BevestigingReport With {.BindingSource1 = {.DataSource = _Ds}}
+                report = New BevestigingReport : CType(report, BevestigingReport).BindingSource1.DataSource = _Ds
             Case LayoutType.Factuur
-                report = New FactuurReport With {.BindingSource1 = {.DataSource = _Ds}}
+                report = New FactuurReport : CType(report, FactuurReport).BindingSource1.DataSource = _Ds
             Case LayoutType.Annulering
-                report = New AnnuleringReport With {.BindingSource1 = {.DataSource = _Ds}}
+                report = New AnnuleringReport : CType(report, AnnuleringReport).BindingSource1.DataSource = _Ds
             Case LayoutType.Order
-                report = New OrderReport With {.BindingSource1 = {.DataSource = _Ds}}
+                report = New OrderReport : CType(report, OrderReport).BindingSource1.DataSource = _Ds
             Case LayoutType.FactuurOrder
-                report = New FactuurOrderReport With {.BindingSource1 = {.DataSource = _Ds}}
+                report = New FactuurOrderReport : CType(report, FactuurOrderReport).BindingSource1.DataSource = _Ds
             Case LayoutType.Eindafrekening
                 report = New EindafrekeningReport
             Case LayoutType.Verzamelfactuur
-                report = New VerzamelFactuurReport With {.BindingSource1 = {.DataSource = New VerzamelfactuurPlaceholder(New VoorbeeldReservering(), New List(Of Reservering)())}}
+                report = New VerzamelFactuurReport : CType(report, VerzamelFactuurReport).BindingSource1.DataSource = New VerzamelfactuurPlaceholder(New VoorbeeldReservering(), New List(Of Reservering)())
         End Select
 
         ' If loading fails, the report is still returned with its built-in layout. The user is
