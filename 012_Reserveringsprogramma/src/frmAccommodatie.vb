@@ -172,7 +172,7 @@ Public Class frmAccommodatie
     Public Sub Create(groep As Integer?)
         Try
             varController.Create(groep, _isObject)
-        Catch ex As MaxAantalAccommodatiesOverschreden
+        Catch ex As Controllers.MaxAantalAccommodatiesOverschreden
             Me.Close()
             Throw
         End Try
@@ -181,7 +181,7 @@ Public Class frmAccommodatie
     Public Sub Create()
         Try
             varController.Create(_isObject)
-        Catch ex As MaxAantalAccommodatiesOverschreden
+        Catch ex As Controllers.MaxAantalAccommodatiesOverschreden
             Me.Close()
             Throw
         End Try
@@ -208,7 +208,7 @@ Public Class frmAccommodatie
                 varControl.tabIcal.SelectedTabPageIndex = 0
             End If
 
-        Catch ex As MaxAantalAccommodatiesOverschreden
+        Catch ex As Controllers.MaxAantalAccommodatiesOverschreden
             DevExpress.XtraEditors.XtraMessageBox.Show(Me, String.Format(UIStrings.MaxAccommodatiesOverschreven), UIStrings.MakenMislukt, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
         Catch ex As Exception
@@ -224,7 +224,7 @@ Public Class frmAccommodatie
                 varControl.tabIcal.SelectedTabPageIndex = 0
             End If
 
-        Catch ex As MaxAantalAccommodatiesOverschreden
+        Catch ex As Controllers.MaxAantalAccommodatiesOverschreden
             DevExpress.XtraEditors.XtraMessageBox.Show(Me, String.Format(UIStrings.MaxAccommodatiesOverschreven), UIStrings.MakenMislukt, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
         Catch ex As Exception
@@ -240,7 +240,7 @@ Public Class frmAccommodatie
                 varControl.tabIcal.SelectedTabPageIndex = 0
             End If
 
-        Catch ex As MaxAantalAccommodatiesOverschreden
+        Catch ex As Controllers.MaxAantalAccommodatiesOverschreden
             DevExpress.XtraEditors.XtraMessageBox.Show(Me, String.Format(UIStrings.MaxAccommodatiesOverschreven), UIStrings.MakenMislukt, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
         Catch ex As Exception
@@ -256,7 +256,7 @@ Public Class frmAccommodatie
                 varControl.tabIcal.SelectedTabPageIndex = 0
             End If
 
-        Catch ex As MaxAantalAccommodatiesOverschreden
+        Catch ex As Controllers.MaxAantalAccommodatiesOverschreden
             DevExpress.XtraEditors.XtraMessageBox.Show(Me, String.Format(UIStrings.MaxAccommodatiesOverschreven), UIStrings.MakenMislukt, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
         Catch ex As Exception
@@ -276,7 +276,7 @@ Public Class frmAccommodatie
                 varControl.tabIcal.SelectedTabPageIndex = 0
             End If
 
-        Catch ex As MaxAantalAccommodatiesOverschreden
+        Catch ex As Controllers.MaxAantalAccommodatiesOverschreden
             DevExpress.XtraEditors.XtraMessageBox.Show(Me, String.Format(UIStrings.MaxAccommodatiesOverschreven), UIStrings.MakenMislukt, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
         Catch ex As Exception
@@ -317,7 +317,7 @@ Public Class frmAccommodatie
                 Create()
             End If
 
-        Catch ex As MaxAantalAccommodatiesOverschreden
+        Catch ex As Controllers.MaxAantalAccommodatiesOverschreden
             DevExpress.XtraEditors.XtraMessageBox.Show(Me, String.Format(UIStrings.MaxAccommodatiesOverschreven), UIStrings.MakenMislukt, MessageBoxButtons.OK, MessageBoxIcon.Information)
             Me.Close()
         Catch ex As Exception

@@ -143,6 +143,7 @@ namespace Garrofen.Business.Interfaces
         EnNL2 = Geen,
         Bol_com_xml = Geen,
         WordDocuments = Geen,
+        Reserveren = Geen,
         Gebruikers = Geen,
         Rapportages = Geen,
         Internetfuncties = Geen,
