@@ -205,7 +205,7 @@ Partial Public Class usrKostenEditor
     Private Sub GridView1_CustomUnboundColumnData(sender As Object, e As CustomColumnDataEventArgs) Handles GridView1.CustomUnboundColumnData
         If varController?.GetObservableObject IsNot Nothing Then
             Dim accommodatie As Accommodatie = DirectCast(e.Row, Accommodatie)
-            If varController.GetObservableObject.AccommodatieKosten.Any(Function(x) x.Accommodatie Is accommodatie) Then
+            If varController.GetObservableObject.AccommodatieKosten.Any(Function(x) x.Accommodatie1 Is accommodatie) Then
                 e.Value = True
                 Return
             End If

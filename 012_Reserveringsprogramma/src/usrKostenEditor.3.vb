@@ -38,7 +38,7 @@ Partial Public Class usrKostenEditor
                 cmbBtwPercentage.SelectedItem = Nothing
                 ' A blank screen shows OneSupplement rather than an empty price type. This matches
                 ' the fallback in cmbPrijsSoort_CustomDisplayText.
-                Me.cmbPrijsSoort.EditValue = PrijsSoort.OneSupplement
+                Me.cmbPrijsSoort.EditValue = PrijsSoort.PerReservering
                 cmbPrijsMax.EditValue = Nothing
                 chkMax.Checked = False
                 txtPrijsMin.EditValue = 0
@@ -78,13 +78,13 @@ Partial Public Class usrKostenEditor
 
             ' These price types count days, nights or periods. Only for them are the X-nights and
             ' first/second-day fields shown.
-            isAantalCorrectieEnabled = observable.PrijsSoort = PrijsSoort.XNachten OrElse
+            isAantalCorrectieEnabled = observable.PrijsSoort = PrijsSoort.PerXDagen OrElse
                 observable.PrijsSoort = PrijsSoort.PerWeek OrElse
                 observable.PrijsSoort = PrijsSoort.PerZondag OrElse
                 observable.PrijsSoort = PrijsSoort.PerZaterdag OrElse
                 observable.PrijsSoort = PrijsSoort.PerXDagenPerLeeftijdsGroep OrElse
                 observable.PrijsSoort = PrijsSoort.PerWeekend OrElse
-                observable.PrijsSoort = PrijsSoort.PerXDays OrElse
+                observable.PrijsSoort = PrijsSoort.PerXDagen OrElse
                 observable.PrijsSoort = PrijsSoort.PerAfgeronde24Uren
 
             Me.lblXNachten.Visible = isAantalCorrectieEnabled
@@ -110,7 +110,7 @@ Partial Public Class usrKostenEditor
             cmbInbegrepenBijHuur.SelectedIndex = observable.IngebrepenBijHuur
             ' Taking the discount over only applies when the charge is included in the rent in
             ' some form.
-            chkKortingMeenemen.Visible = observable.IngebrepenBijHuur <> InbegrepenBijHuur.Nee
+            chkKortingMeenemen.Visible = observable.IngebrepenBijHuur <> InbegrepenBijHuur.NietInbegrepen
             Me.txtLeeftijdgroepen.Visible = observable.PrijsSoort = PrijsSoort.ActualPricePerAgeCategory OrElse observable.PrijsSoort = PrijsSoort.CostOfUseExcludedAccommodation OrElse observable.PrijsSoort = PrijsSoort.PerXDagenPerLeeftijdsGroep
             Me.txtLeeftijdgroepen.EditValue = observable.Leeftijdgroepen
             chkIsOptionalForOwner.Checked = observable.IsOptionalForOwner
@@ -132,7 +132,7 @@ Partial Public Class usrKostenEditor
 
             ' A per-property charge offers "calculate over inclusive" in place of counting toward
             ' the rent percentage. The two boxes never show together.
-            If observable.PrijsSoort = PrijsSoort.PerPand Then
+            If observable.PrijsSoort = PrijsSoort.PerAccommodatie Then
                 chkInclusief.Visible = True
                 chkBijHuurTellen.Visible = False
             Else
@@ -374,7 +374,7 @@ Partial Public Class usrKostenEditor
     Private Sub cmbPrijsSoort_CustomDisplayText(sender As Object, e As DevExpress.XtraEditors.Controls.CustomDisplayTextEventArgs) Handles cmbPrijsSoort.CustomDisplayText
         ' A null value falls back to OneSupplement, so the combo never shows an empty text for the
         ' price type.
-        e.DisplayText = CType(CInt(If(e.Value, PrijsSoort.OneSupplement)), PrijsSoort).GetPrijsSoortText
+        e.DisplayText = CType(CInt(If(e.Value, PrijsSoort.PerReservering)), PrijsSoort).GetPrijsSoortText
     End Sub
 
     Private Sub cmbBtwPercentage_CustomDisplayText(sender As Object, e As DevExpress.XtraEditors.Controls.CustomDisplayTextEventArgs) Handles cmbBtwPercentage.CustomDisplayText

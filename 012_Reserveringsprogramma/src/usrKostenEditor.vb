@@ -68,5 +68,22 @@ Partial Public Class usrKostenEditor
 
     Private _DisableNotifyInstelling As Boolean
 
+    ''' <summary>
+    ''' Fills the choice lists: the VAT rates, and the price kinds for the price and its minimum
+    ''' and maximum, each shown by its display text.
+    ''' </summary>
+    Private Sub FillCombos()
+        cmbBtwPercentage.Properties.Items.Clear()
+        For Each perc As BtwPercentage In BtwPercentageBeheerController.InstanceGet().FetchAll.Values
+            cmbBtwPercentage.Properties.Items.Add(perc)
+        Next
+        Dim soorten = [Enum].GetValues(GetType(PrijsSoort)).Cast(Of PrijsSoort).Distinct().Select(Function(s) New With {.Value = s, .Text = s.GetPrijsSoortText()}).ToList()
+        For Each cmb In {cmbPrijsSoort, cmbPrijsMin, cmbPrijsMax}
+            cmb.Properties.DataSource = soorten
+            cmb.Properties.ValueMember = "Value"
+            cmb.Properties.DisplayMember = "Text"
+        Next
+    End Sub
+
 
 End Class

@@ -135,6 +135,18 @@ namespace Garrofen.Data.Models
 		PerBoekingOnzichtbaar,
 		PerDagOnzichtbaar,
 		/// <summary>
+		/// Price kinds 012's cost editor offers that have no value above: per Sunday, per Saturday,
+		/// per weekend, per started 24 hours, the actual price per age group, the cost of use outside
+		/// the accommodation, and per X days per age group.
+		/// </summary>
+		PerZondag,
+		PerZaterdag,
+		PerWeekend,
+		PerAfgeronde24Uren,
+		ActualPricePerAgeCategory,
+		CostOfUseExcludedAccommodation,
+		PerXDagenPerLeeftijdsGroep,
+		/// <summary>
 		/// Other names, as 032's ImportReservationsHelper writes them.
 		/// </summary>
 		PerBoeking = PerReservering,
