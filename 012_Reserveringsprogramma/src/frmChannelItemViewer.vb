@@ -53,7 +53,7 @@ Public Class frmChannelItemViewer
         End If
         ' A channel total of 0 falls back to the sum of the room totals.
         If cr.Rooms IsNot Nothing Then _
-            lblPriceValue.Text = If(cr.Total <> 0, cr.Total, cr.Rooms.Sum(Function(r) r.Total)).ToString("c")
+            lblPriceValue.Text = CDec(If(cr.Total <> 0, cr.Total, cr.Rooms.Sum(Function(r) r.Total))).ToString("c")
 
         lblCommissionValue.Text = cr.CommissionTotal.ToString("c")
 

@@ -6,7 +6,7 @@ Imports Garrofen.Data.Models
 Imports Garrofen.ReserveringsProgramma.Controllers
 
 Public Class frmCreditCardPayments
-    Private reservationsList As BindingList(Of CreditCardPaymentRow)
+    Private reservationsList As System.ComponentModel.BindingList(Of CreditCardPaymentRow)
 
     Public Sub New(reservations As List(Of ReserveringLijstItem))
         InitializeComponent()
@@ -14,7 +14,7 @@ Public Class frmCreditCardPayments
         ' Only bookings with a business-to-business card and a positive card balance are listed.
         ' The charge starts at the lower of card balance and outstanding amount, e.g. balance 300
         ' and outstanding 450 give 300.
-        reservationsList = New BindingList(Of CreditCardPaymentRow)(reservations.Where(Function(r) r.CreditCardIsBusinessToBusiness.GetValueOrDefault AndAlso r.CreditCardBalance.GetValueOrDefault > 0).ToList.ConvertAll(Function(a) New CreditCardPaymentRow With {.AankomstdatumDate = a.AankomstdatumDate,
+        reservationsList = New System.ComponentModel.BindingList(Of CreditCardPaymentRow)(reservations.Where(Function(r) r.CreditCardIsBusinessToBusiness.GetValueOrDefault AndAlso r.CreditCardBalance.GetValueOrDefault > 0).ToList.ConvertAll(Function(a) New CreditCardPaymentRow With {.AankomstdatumDate = a.AankomstdatumDate,
                 .Reserveringnummer = a.Reserveringnummer,
                 .ExternReserveringnummer = a.ExternReserveringnummer,
                 .BetaaldAlleAccommodaties = a.BetaaldAlleAccommodaties,
@@ -70,17 +70,17 @@ Public Class frmCreditCardPayments
         Me.DialogResult = DialogResult.Cancel
     End Sub
 
-    Private Function GetCcvLanguage(taal As Models.Taal) As Business.Controllers.CcvLanguage
+    Private Function GetCcvLanguage(taal As Models.Taal) As Garrofen.Business.Controllers.CcvLanguage
         Select Case taal.Code
             Case "nl"
-                Return Business.Controllers.CcvLanguage.Dutch
+                Return Garrofen.Business.Controllers.CcvLanguage.Dutch
             Case "de"
-                Return Business.Controllers.CcvLanguage.German
+                Return Garrofen.Business.Controllers.CcvLanguage.German
             Case "fr"
-                Return Business.Controllers.CcvLanguage.French
+                Return Garrofen.Business.Controllers.CcvLanguage.French
         End Select
 
-        Return Business.Controllers.CcvLanguage.English
+        Return Garrofen.Business.Controllers.CcvLanguage.English
     End Function
 
     Private Function GetTaalCode(taal As Models.Taal) As String

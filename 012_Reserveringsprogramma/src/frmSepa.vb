@@ -287,7 +287,7 @@ Public Class frmSepa
 
     Private Sub FillReserveringen()
         Try
-            Dim _filter As Linq.Expressions.Expression(Of Func(Of ReserveringenGroupedView, Boolean))
+            Dim _filter As System.Linq.Expressions.Expression(Of Func(Of ReserveringenGroupedView, Boolean))
             If datumSoort.SelectedIndex = 0 Then
                 ' The filters are expression trees so EF turns them into SQL, and
                 ' DbFunctions.TruncateTime only works there. Only negative balances are loaded.

@@ -301,7 +301,7 @@ Public Class frmTouroperator
                             varStatussen.Add(ReserveringStatus.Annulering)
                         End If
                         If form.chkGeannuleerdeFactuur.Checked = True Then
-                            varStatussen.Add(ReserveringStatus.GeannuleerdFactuur)
+                            varStatussen.Add(ReserveringStatus.GeannuleerdeFactuur)
                         End If
                         If form.chkAanvullendeOrder.Checked = True Then
                             varStatussen.Add(ReserveringStatus.AanvullendeOrder)
