@@ -152,6 +152,8 @@ namespace Garrofen.Business.Helpers
 			updateChannelRecords = updateChannelRecords.Where(c => channels.Contains(c.Channel)).ToList();
 
 			_unitOfWork.UpdateChannels.InsertAll(updateChannelRecords);
+			// Saved here: the queue command below carries the ids the insert assigns.
+			_unitOfWork.Commit();
 #pragma warning restore format
 			try
 			{
