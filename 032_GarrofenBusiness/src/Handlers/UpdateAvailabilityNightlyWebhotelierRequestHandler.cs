@@ -36,7 +36,7 @@ namespace Garrofen.Business.Handlers
             ISettingsController settings,
             IProvideHttpClient httpClient)
         {
-            _httpClient = httpClient.GetClient(HttpClientType.messaging);
+            _httpClient = httpClient.GetClient(HttpClientType.Webhotelier);
             _settings = settings;
             _accommodationController = accommodationController;
             _unitOfWork = unitOfWork;

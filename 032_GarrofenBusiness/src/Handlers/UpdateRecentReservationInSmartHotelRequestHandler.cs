@@ -39,7 +39,7 @@ namespace Garrofen.Business.Handlers
             // stays unsent.
             if (!string.IsNullOrWhiteSpace(setting.SmartHotelPassword) && !string.IsNullOrWhiteSpace(setting.SmartHotelHotelCode))
             {
-                var accommodatie = _accommodationController.GetById(updateChannel.AccommodationId, false);
+                var accommodatie = _accommodationController.GetById(updateChannel.AccommodationId, false, true);
                 if (accommodatie == null) { return; }
                 // Until is inclusive, so one day is added to cover the last night.
                 var beschikbaarheid = ReserveringsProgramma.Controllers.ReserveringLijstController.GetBeschikbaarheid(accommodatie, updateChannel.From, updateChannel.Until.AddDays(1), _unitOfWork, null);

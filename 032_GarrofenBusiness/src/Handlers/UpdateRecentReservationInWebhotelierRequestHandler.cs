@@ -28,7 +28,7 @@ public class UpdateRecentReservationInWebhotelierRequestHandler : IHandleAsync<U
 
     public UpdateRecentReservationInWebhotelierRequestHandler(IUnitOfWork unitOfWork, ISettingsController settings, IAccommodationController controller, IProvideHttpClient httpClient)
     {
-        _httpClient = httpClient.GetClient(HttpClientType.Cubilis);
+        _httpClient = httpClient.GetClient(HttpClientType.Webhotelier);
         _logger = LogManager.GetLogger(GetType());
         _unitOfWork = unitOfWork;
         _settings = settings;

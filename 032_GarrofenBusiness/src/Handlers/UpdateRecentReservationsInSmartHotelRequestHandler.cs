@@ -42,12 +42,12 @@ namespace Garrofen.Business.Handlers
 		{
             InstellingBase setting = _settings.GetSettings();
             // A row at its third failure is logged as fatal; it then gets one final try.
-            if (await _unitOfWork.UpdateChannels.AsNoTracking().AnyAsync(r => r.RetryCount == 3 && r.Channel == Channel.SmartHotel && r.Success == false))
+            if (await _unitOfWork.UpdateChannels.AsNoTracking().AnyAsync(r => r.RetryCount == 3 && r.Channel == Channel.SmartHOTEL && r.Success == false))
             {				
 				_logger.Fatal($"Allotments not updated to channelmanagers for SmartHotel for {setting.CubilisEmail} in {setting.Naam}");
 			}
 			// Rows with RetryCount above 3 are left out for good.
-			List<UpdateChannels> updatechannels = await _unitOfWork.UpdateChannels.FindWhere(r => r.Channel == Channel.SmartHotel && r.Success == false && r.RetryCount <= 3).ToListAsync();			
+			List<UpdateChannels> updatechannels = await _unitOfWork.UpdateChannels.FindWhere(r => r.Channel == Channel.SmartHOTEL && r.Success == false && r.RetryCount <= 3).ToListAsync();			
 			foreach (UpdateChannels updateChannel in updatechannels)
 			{
 				if (updateChannel.RetryCount == 3)

@@ -29,7 +29,7 @@ public class UpdateRecentReservationsInWebhotelierRequestHandler : IHandleAsync<
     private readonly HttpClient _httpClient;
     public UpdateRecentReservationsInWebhotelierRequestHandler(IUnitOfWork unitOfWork, ISettingsController settings, IAccommodationController controller, IProvideHttpClient httpClient)
     {
-        _httpClient = httpClient.GetClient(HttpClientType.Cubilis);
+        _httpClient = httpClient.GetClient(HttpClientType.Webhotelier);
         _logger = LogManager.GetLogger(this.GetType());
         _unitOfWork = unitOfWork;
         _settings = settings;
