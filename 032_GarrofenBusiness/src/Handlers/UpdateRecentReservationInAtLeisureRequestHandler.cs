@@ -47,7 +47,7 @@ namespace Garrofen.Business.Handlers
             // any other period returns with the record untouched.
             if (r.Until < DateTime.Now.AddYears(2).AddDays(-2) && r.Until > DateTime.Now)
             {
-                var a = _accommodationController.GetById(r.AccommodationId, getMain: true);
+                var a = _accommodationController.GetById(r.AccommodationId, false, true);
                 if (a == null)
                 {
                     // A missing accommodation counts as success so the record is not picked up
@@ -60,7 +60,7 @@ namespace Garrofen.Business.Handlers
                 }
                 _logger.Info(string.Format("Sent allotment to AtLeisure for {0} - {1} for {2}",r.UpdateType, r.UpdateID, setting.Naam));
 
-                if (Garrofen.ReserveringsProgramma.Controllers.AtLeisureBeheerController.SetAvailabilityForReservation(a,r.From, r.Until,isMinimum:false))
+                if (Garrofen.ReserveringsProgramma.Controllers.AtLeisureBeheerController.SetAvailabilityForReservation(a,r.From, r.Until, false))
                 {
                     r.Success = true;
                     r.SendOn = DateTime.UtcNow;

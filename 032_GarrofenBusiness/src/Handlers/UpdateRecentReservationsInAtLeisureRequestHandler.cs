@@ -57,7 +57,7 @@ namespace Garrofen.Business.Handlers
 
                 if (r.Until < DateTime.Now.AddYears(2).AddDays(-2) && r.Until > DateTime.Now)
                 {
-                    var a = _accommodationController.GetById(r.AccommodationId, getMain: true);
+                    var a = _accommodationController.GetById(r.AccommodationId, false, true);
                     if (a == null)
                     {
                         // Skipping also skips Update, so a deleted accommodation stays pending and
@@ -69,7 +69,7 @@ namespace Garrofen.Business.Handlers
                     try
                     {
 
-                        if (Garrofen.ReserveringsProgramma.Controllers.AtLeisureBeheerController.SetAvailabilityForReservation(a,r.From, r.Until,isMinimum:false))
+                        if (Garrofen.ReserveringsProgramma.Controllers.AtLeisureBeheerController.SetAvailabilityForReservation(a,r.From, r.Until, false))
                         {
                             r.Success = true;
                             r.SendOn = DateTime.UtcNow;
