@@ -33,7 +33,7 @@ namespace Garrofen.Business.Handlers
             var payment = _reservationController.Reservering.Betaling.Where(b => b.Journaalpost == message.ExternalId).SingleOrDefault();
 
             _reservationController.WijzigBetaling(_reservationController.Reservering.Betaling.IndexOf(payment), message.PayDate, message.PaymentMethod, payment.Journaalpost, message.Amount, message.Description);
-            _reservationController.Update();
+            _reservationController.Update(UpdateCheckAction.None, false, true);
 
             return true;
         }

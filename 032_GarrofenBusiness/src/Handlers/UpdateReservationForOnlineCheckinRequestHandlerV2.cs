@@ -242,7 +242,7 @@ namespace Garrofen.Business.Handlers
                         // No notification goes out for a change the guest made.
                         _reserveringbeheercontroller.DisableNotify = true;
 
-                        await _reserveringbeheercontroller.UpdateAsync();
+                        await _reserveringbeheercontroller.UpdateAsync(UpdateCheckAction.None, false, true);
 
                         // An audit failure is only logged, because the reservation is already
                         // saved.

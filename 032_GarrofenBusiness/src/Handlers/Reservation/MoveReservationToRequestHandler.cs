@@ -38,7 +38,7 @@ namespace Garrofen.Business.Handlers.Reservation
             // The "before" snapshot is serialized after the move but before Update, so it holds
             // the moved, unsaved state.
             var oldReservationMapped = oldReservation.ToJsonString();
-            _controller.Update(UpdateCheckAction.Opslaan);
+            _controller.Update(UpdateCheckAction.Opslaan, false, true);
             var newReservation = _controller.Reservering;
 
             // audit
