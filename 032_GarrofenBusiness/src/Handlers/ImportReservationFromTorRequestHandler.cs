@@ -267,7 +267,7 @@ namespace Garrofen.Business.Handlers
                                     // switched off again at once so the fixed feed price written
                                     // below is not recalculated.
                                     _reserveringController.DisableBereken = false;
-                                    int n1 = _reserveringController.AddAccommodatie(ac.ID);
+                                    int n1 = _reserveringController.AddAccommodatie(ac.ID, false, null, null, false);
                                     _reserveringController.DisableBereken = true;
 
                                     if (!string.IsNullOrWhiteSpace(price.pricePer))

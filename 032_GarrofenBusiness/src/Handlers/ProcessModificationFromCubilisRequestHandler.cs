@@ -422,7 +422,7 @@ namespace Garrofen.Business.Handlers
                     _reserveringController.WijzigTouroperator(touroperator);
                 }
 
-                _reserveringController.Update(UpdateCheckAction.OverrideReservation);
+                _reserveringController.Update(UpdateCheckAction.OverrideReservation, false, true);
                 // Receipt is acknowledged only after the update has been saved.
                 CubilisBeheerController.NotifyRecieved(reservationCubilis.resnr, _settingsController.GetSettings()); ;
 

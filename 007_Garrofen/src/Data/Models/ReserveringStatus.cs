@@ -104,6 +104,8 @@ namespace Garrofen.Data.Models
 		WachtOpBetaling = 203,
 		NiewBeschikbaarAccommodatie = 204,
 		VerzondenVanHandmatigNaarOptie_Refund = 205,
+		AanvraagOverschrijvingTermijn = 206,
+		NietGeaccepteerdGeschrapt = 207,
 		/// <summary>
 		/// 012's e-mail templates call the additional order Order.
 		/// </summary>
