@@ -323,6 +323,39 @@ namespace Garrofen.Tests
         }
 
         [Fact]
+        public void ThePaymentsReportListsTheChosenMethodsAndImportsOnlyWhenAsked()
+        {
+            var nr = new Random().Next(1000000, 9000000);
+            var day = new DateTime(2033, 2, 1);
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var klant = new Klant { Contactpersoon = "Betaler", Land = 1, Taal = 1 };
+                var r = new Reservering { Klant = klant, Reserveringnummer = nr, Aankomstdatum = new DateTime(2033, 3, 1), Vertrekdatum = new DateTime(2033, 3, 8) };
+                uow.Klant.Add(klant);
+                uow.Reservering.Add(r);
+                uow.Commit();
+                uow.Betaling.Add(new Betaling { Datum = day, Bedrag = 10m, Via = 1, BetalingVanReservering = r.ID });
+                uow.Betaling.Add(new Betaling { Datum = day, Bedrag = 20m, Via = 2, BetalingVanReservering = r.ID });
+                uow.Betaling.Add(new Betaling { Datum = day, Bedrag = 30m, Via = -1, Journaalpost = 7, BetalingVanReservering = r.ID });
+                uow.Commit();
+            }
+            var dispatcher = Dispatcher(c =>
+            {
+                c.RegisterType<ICreateReserveringPlaceholders, Placeholders>();
+                c.RegisterType<ISettingsController, SettingsController>();
+                c.RegisterType<IHandle<BetalingenReportPlaceholderRequest, List<BetalingenReportPlaceholder>>, BetalingenReportPlaceholderRequestHandler>();
+            });
+            IEnumerable<decimal> Paid(bool ookImports) => dispatcher.DispatchWithResult(new BetalingenReportPlaceholderRequest
+            {
+                From = day, Until = day, ArrivalFrom = new DateTime(2000, 1, 1), ArrivalUntil = new DateTime(2100, 12, 31), DepartureFrom = new DateTime(2000, 1, 1),
+                DepartureUntil = new DateTime(2100, 12, 31), FromReservationId = nr, UntilReservationId = nr, wijze = new[] { 1 }, OokImports = ookImports
+            }).Select(p => p.Bedrag).OrderBy(b => b);
+
+            Assert.Equal(new[] { 10m }, Paid(false));
+            Assert.Equal(new[] { 10m, 30m }, Paid(true));
+        }
+
+        [Fact]
         public void AnOwnerSeesItsOwnAttachmentsAndThoseOfItsInvoicesOnly()
         {
             Bijlage own, ofInvoice, ofOtherReservation, ofOtherOwner;
