@@ -4,7 +4,7 @@
 Public Class SplashScreen1
     Public Sub New()
         InitializeComponent()
-        lblTitel.Text = My.Application.Info.Title
+        lblTitel.Text = If(My.Application.Info.Title <> "", My.Application.Info.Title, My.Application.Info.AssemblyName)
         lblVersie.Text = My.Application.Info.Version.ToString()
     End Sub
 End Class
