@@ -33,7 +33,7 @@ Public Class usrRateplan
             ' loaded once here and is not reloaded when the list refreshes.
             _bookingcomIds = unit.RateplanChannelSetting _
                     .FindAll _
-                    .Where(Function(c) c.ChannelType = Garrofen.Business.Interfaces.Enums.ChannelType.booking_com) _
+                    .Where(Function(c) c.ChannelType = Garrofen.Data.Models.ChannelType.BookingCom) _
                     .ToDictionary(Function(a) a.RateplanID, Function(a) a.ChannelRateCode)
         End Using
 

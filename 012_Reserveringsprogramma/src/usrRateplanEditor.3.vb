@@ -62,9 +62,8 @@ Partial Public Class usrRateplanEditor
             End If
 
             If viewUpdateArgs.IsCrudActie Then
-                ' Keeps only the price lists whose aanbiedingID equals this rate plan's
-                ' AanbiedingID.
-                GridControlPrijzen.DataSource = PrijsLijstController.InstanceGet().FetchAll().Where(Function(p) p.aanbiedingID = rateplan.AanbiedingID).Select(Function(p) p).ToList
+                ' Keeps only the price lists of this rate plan.
+                GridControlPrijzen.DataSource = PrijsLijstController.InstanceGet().FetchAll().Where(Function(p) p.RatePlanID = rateplan.ID).Select(Function(p) p).ToList
             Else
                 GridControlPrijzen.RefreshDataSource()
             End If

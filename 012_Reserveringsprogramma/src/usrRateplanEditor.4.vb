@@ -419,7 +419,7 @@ Partial Public Class usrRateplanEditor
 
         Dim groupAccommodations As List(Of PrijsAccommodationNode) = New List(Of PrijsAccommodationNode)()
 
-        Dim ctrl As New ReserveringGroepBeheerController()
+        Dim ctrl As New ReserveringGroepBeheerController(False)
         ctrl.Refresh()
         Dim groepen = ctrl.GetObservableObject()
         ctrl.Refresh()
