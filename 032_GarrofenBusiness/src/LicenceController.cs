@@ -21,10 +21,10 @@ namespace Garrofen.Business
         {
             var licenceCodeString = $"V2;{name};{numberOfObjects};{validUntil ?? DateTime.Now.AddDays(30):dd-MM-yyyy};{modules}";
             var tripleDes = new Symmetric(Symmetric.Provider.DES, true);
-            var text = new Data(licenceCodeString);  // plaintext
+            var text = new Encryption.Data(licenceCodeString);  // plaintext
 
             // key is used for both encryption and decryption (symmetric)
-            var key = new Data("LICENCE_KEY_PLACEHOLDER");
+            var key = new Encryption.Data("LICENCE_KEY_PLACEHOLDER");
 
             var encrypted = tripleDes.Encrypt(text, key);
             return ToBase32String(encrypted.Bytes);

@@ -1,5 +1,5 @@
-// Stand-in for the Encryption library (not served here). Only decryption: nothing in this build makes
-// licence codes, so the licence check of LicentiecodeController stays in force.
+// Stand-in for the Encryption library (not served here). Only decryption: Encrypt always refuses, so
+// nothing in this build makes licence codes and the licence check of LicentiecodeController stays in force.
 using System;
 using System.Security.Cryptography;
 
@@ -7,7 +7,7 @@ namespace Encryption
 {
     public class Symmetric
     {
-        public enum Provider { Rijndael, TripleDES, RC2 }
+        public enum Provider { Rijndael, TripleDES, RC2, DES }
 
         private readonly SymmetricAlgorithm _algorithm;
 
@@ -15,7 +15,7 @@ namespace Encryption
         public Symmetric(Provider provider, bool useDefaultInitializationVector)
         {
             _algorithm = provider == Provider.TripleDES ? (SymmetricAlgorithm)TripleDES.Create()
-                : provider == Provider.RC2 ? RC2.Create() : Rijndael.Create();
+                : provider == Provider.RC2 ? RC2.Create() : provider == Provider.DES ? DES.Create() : Rijndael.Create();
             if (useDefaultInitializationVector) _algorithm.IV = new byte[_algorithm.BlockSize / 8];
         }
 
@@ -28,6 +28,12 @@ namespace Encryption
             _algorithm.Key = keyBytes;
             using (var decryptor = _algorithm.CreateDecryptor())
                 return new Data(decryptor.TransformFinalBlock(encrypted.Bytes, 0, encrypted.Bytes.Length));
+        }
+
+        /// This stand-in makes no cipher text (it would make licence codes): always refuses.
+        public Data Encrypt(Data plain, Data key)
+        {
+            throw new NotSupportedException("This stand-in of the Encryption library makes no licence codes.");
         }
     }
 }
