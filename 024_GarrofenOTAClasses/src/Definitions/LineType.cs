@@ -15,6 +15,13 @@ namespace Garrofen.OTA.Classes.Definitions
         Object = 2,
         Cost = 3,
         Arrangement = 4,
-        AccommodationWithSublines = 5
+        AccommodationWithSublines = 5,
+        /// <summary>
+        /// Other names, as 032's GetExtraDataForReservationRequestHandler writes them: the rented
+        /// accommodation, the composite accommodation holding others, and a cost line.
+        /// </summary>
+        Room = Accommodation,
+        IncludedAccommodation = AccommodationWithSublines,
+        Addition = Cost
     }
 }

@@ -31,6 +31,14 @@ namespace Garrofen.Data.Models
 		/// As 032's UpdateBookingPriceTable names the arrangements priced as a discount on the room
 		/// stay (the rent line), which need no booking-table prices of their own.
 		/// </summary>
-		RoomStay = Discount
+		RoomStay = Discount,
+		/// <summary>
+		/// As 032's ArrangementsHandler names the same overnight (room-stay) arrangements, which keep their own booking window.
+		/// </summary>
+		OverNacht = Discount,
+		/// <summary>
+		/// Dutch name of FixedPrice, as 032's UpdateArrangementToGarrofenPlatformHandler writes it.
+		/// </summary>
+		Vaste_prijs = FixedPrice
 	}
 }

@@ -19,6 +19,10 @@ namespace Garrofen.Gateways.Interfaces.StorageBlob
         /// <summary>
         /// Other name of Documents, as 032's DocumentHelper writes it for the previews it stores.
         /// </summary>
-        DocumentsPreview = Documents
+        DocumentsPreview = Documents,
+        /// <summary>
+        /// Other name of Documents, as 032's GenerateAndSendEmailRequestHandler writes it for the documents it attaches.
+        /// </summary>
+        GeneratedDocuments = Documents
     }
 }

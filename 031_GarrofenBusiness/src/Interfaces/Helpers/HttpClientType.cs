@@ -23,5 +23,6 @@ public enum HttpClientType
     Bookingcom = 14,
     BookingcomSecure = 15,
     Reportserver = 16,
-    Smtp2WebApi = 17
+    Smtp2WebApi = 17,
+    WebAPIClient = 18
 }

@@ -3,6 +3,8 @@ namespace Garrofen.Business.Interfaces.Models
     public enum DocumentType
     {
         Document,
-        Letter
+        Letter,
+        /// <summary>Dutch name of Letter, as 032's GenerateDocumentRequestHandler writes it.</summary>
+        Brief = Letter
     }
 }

@@ -39,7 +39,7 @@ namespace Garrofen.Business.Handlers.OTA_Client
 
             garrofenPlatformHelper.Init(park.GarrofenPlatformLoginName, park.GarrofenPlatformLoginAPIKey);
 
-            var arrangementsRequest = new ArrangementsRequest();
+            var arrangementsRequest = new Garrofen.OTA.Classes.ArrangementsRequest();
 
             foreach (var arrangement in arrangements)
             {
@@ -58,7 +58,7 @@ namespace Garrofen.Business.Handlers.OTA_Client
                     Discount = arrangement.KortingHuur,
                     EnabledDays = arrangement.Actiefdagen,
                     IsDeleted = arrangement.IsDeleted,
-                    IsFixedPrice = arrangement.PriceType == PriceType.Vaste_prijs,
+                    IsFixedPrice = arrangement.PriceType == Data.Models.PriceType.Vaste_prijs,
                     MaxNights = arrangement.MaxAantalNachten,
                     MinNights = arrangement.MinAantalNachten,
                     NumberOfPersons = arrangement.AantalPersonen,
