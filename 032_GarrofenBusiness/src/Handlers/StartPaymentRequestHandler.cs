@@ -18,6 +18,9 @@ using Microsoft.Extensions.Configuration;
 using ServiceStack.Logging;
 using Z.EntityFramework.Plus;
 using static System.String;
+using GetAttachments = Garrofen.Business.Requests.GetAttachments;
+using GetSasTokenForUpload = Garrofen.Business.Requests.GetSasTokenForUpload;
+using AddAttachment = Garrofen.Business.Requests.AddAttachment;
 
 namespace Garrofen.Business.Handlers
 {
