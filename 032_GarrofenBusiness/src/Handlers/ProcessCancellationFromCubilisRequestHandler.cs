@@ -11,7 +11,7 @@ namespace Garrofen.Business.Handlers
     /// <summary>
     /// Cancels the local booking of a Cubilis reservation: hands it, as a cancelled channel
     /// reservation matched on its reservation number, to the cancellation import that the
-    /// queued Cubilis cancellations also go through.
+    /// queued channel cancellations also go through.
     /// </summary>
     public class ProcessCancellationFromCubilisRequestHandler : IHandleAsync<ProcessCancelationFromCubilisRequest>
     {
@@ -26,19 +26,27 @@ namespace Garrofen.Business.Handlers
 
         public async Task Handle(ProcessCancelationFromCubilisRequest message)
         {
+            await DispatchCancelled(_dispatcher, ChannelType.Cubilis, message.Source, message.Reservation.resnr);
+            // Acknowledged to Cubilis as the modification handler does, so it is not sent again.
+            ReserveringsProgramma.Controllers.CubilisBeheerController.NotifyRecieved(message.Reservation.resnr, _settingsController.GetSettings());
+        }
+
+        /// <summary>
+        /// The cancellation import of one channel reservation, known by its reservation number.
+        /// </summary>
+        public static Task DispatchCancelled(IDispatcher dispatcher, ChannelType channel, string source, string reservationNumber)
+        {
             var cancelled = new ChannelReservation
             {
-                ChannelType = ChannelType.Cubilis,
-                Source = message.Source,
-                Id = message.Reservation.resnr,
-                UniqueID = message.Reservation.resnr,
+                ChannelType = channel,
+                Source = source,
+                Id = reservationNumber,
+                UniqueID = reservationNumber,
                 Status = ChannelReservationStatus.Cancelled,
                 ReceivedAt = DateTime.UtcNow,
                 Services = new ChannelService[0]
             };
-            await _dispatcher.DispatchAsync(new ImportCancelledReservationsRequest { Reservations = new[] { cancelled } });
-            // Acknowledged to Cubilis as the modification handler does, so it is not sent again.
-            ReserveringsProgramma.Controllers.CubilisBeheerController.NotifyRecieved(message.Reservation.resnr, _settingsController.GetSettings());
+            return dispatcher.DispatchAsync(new ImportCancelledReservationsRequest { Reservations = new[] { cancelled } });
         }
     }
 }
