@@ -24,17 +24,22 @@ namespace MailChimp.Net
             const int pageSize = 100;
             while (true)
             {
-                var request = new HttpRequestMessage(HttpMethod.Get, _baseUrl + "lists?fields=lists.id,lists.name,total_items&count=" + pageSize + "&offset=" + result.Count);
-                request.Headers.Authorization = new AuthenticationHeaderValue("Basic", Convert.ToBase64String(Encoding.UTF8.GetBytes("apikey:" + _apiKey)));
-                using (var response = await Http.SendAsync(request).ConfigureAwait(false))
-                {
-                    var text = await response.Content.ReadAsStringAsync().ConfigureAwait(false);
-                    if (!response.IsSuccessStatusCode) throw new HttpRequestException((int)response.StatusCode + " " + response.ReasonPhrase + ": " + text);
-                    var page = JObject.Parse(text);
-                    var lists = page["lists"]?.ToObject<List<List>>() ?? new List<List>();
-                    result.AddRange(lists);
-                    if (lists.Count < pageSize || result.Count >= (int?)page["total_items"]) return result;
-                }
+                var page = await SendAsync(_apiKey, new HttpRequestMessage(HttpMethod.Get, _baseUrl + "lists?fields=lists.id,lists.name,total_items&count=" + pageSize + "&offset=" + result.Count)).ConfigureAwait(false);
+                var lists = page["lists"]?.ToObject<List<List>>() ?? new List<List>();
+                result.AddRange(lists);
+                if (lists.Count < pageSize || result.Count >= (int?)page["total_items"]) return result;
+            }
+        }
+
+        /// <summary>Sends with basic auth by the key; a failing status throws with the answer's text.</summary>
+        internal static async Task<JObject> SendAsync(string apiKey, HttpRequestMessage request)
+        {
+            request.Headers.Authorization = new AuthenticationHeaderValue("Basic", Convert.ToBase64String(Encoding.UTF8.GetBytes("apikey:" + apiKey)));
+            using (var response = await Http.SendAsync(request).ConfigureAwait(false))
+            {
+                var text = await response.Content.ReadAsStringAsync().ConfigureAwait(false);
+                if (!response.IsSuccessStatusCode) throw new HttpRequestException((int)response.StatusCode + " " + response.ReasonPhrase + ": " + text);
+                return JObject.Parse(text);
             }
         }
     }

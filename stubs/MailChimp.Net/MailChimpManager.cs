@@ -8,7 +8,9 @@ namespace MailChimp.Net
         {
             var dc = apiKey.Contains("-") ? apiKey.Substring(apiKey.LastIndexOf('-') + 1) : "us1";
             Lists = new ListLogic(apiKey, "https://" + dc + ".api.mailchimp.com/3.0/");
+            Members = new MemberLogic(apiKey, "https://" + dc + ".api.mailchimp.com/3.0/");
         }
         public ListLogic Lists { get; }
+        public MemberLogic Members { get; }
     }
 }
