@@ -194,5 +194,7 @@ Namespace Controllers
         Sub WijzigVrijveld3(ByVal vrijveldwaarde As String)
         Sub WijzigVrijveld4(ByVal vrijveldwaarde As String)
         Sub WijzigVrijveld5(ByVal vrijveldwaarde As String)
+        Function GetReportPlaceholder() As ReportPlaceholder
+        Function GetReport(status As Garrofen.Data.Models.ReserveringStatus, layoutId As Integer, locale As String) As DevExpress.XtraReports.UI.XtraReport
     End Interface
 End Namespace

@@ -77,7 +77,7 @@ Partial Public Class ReserveringBeheerController
 #End Region
 
 #Region "Publieke functies"
-    Public Function GetReportPlaceholder() As ReportPlaceholder
+    Public Function GetReportPlaceholder() As ReportPlaceholder Implements IReserveringBeheerController.GetReportPlaceholder
         Dim placeholder = New ReportPlaceholder
         placeholder.LoadPlaceholder(Me.Reservering, _settingsController, _customerController, _bookkeepingConroller, _UnitOfWork)
         Return placeholder
@@ -87,7 +87,7 @@ Partial Public Class ReserveringBeheerController
     ''' The booking status picks both the report class and the default layout type. Verzamelfactuur
     ''' and Definitief share FactuurOrder, and unlisted statuses fall back to Reservering.
     ''' </summary>
-    Public Function GetReport(status As Garrofen.Data.Models.ReserveringStatus, layoutId As Integer, locale As String) As DevExpress.XtraReports.UI.XtraReport
+    Public Function GetReport(status As Garrofen.Data.Models.ReserveringStatus, layoutId As Integer, locale As String) As DevExpress.XtraReports.UI.XtraReport Implements IReserveringBeheerController.GetReport
         Dim myReportPlaceholder = GetReportPlaceholder()
 
         Dim report As DevExpress.XtraReports.UI.XtraReport

@@ -7,6 +7,7 @@ using Garrofen.Events;
 using Garrofen.Events.Reservations;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.ReserveringsProgramma.Controllers;
+using Garrofen.ReserveringsProgramma;
 using DevExpress.XtraPrinting;
 using DevExpress.XtraReports.UI;
 using DevExpress.XtraRichEdit.API.Native;

@@ -6,6 +6,7 @@ using Garrofen.Data.Models;
 using Garrofen.Events;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.ReserveringsProgramma.Controllers;
+using Garrofen.ReserveringsProgramma;
 using DevExpress.XtraPrinting;
 using DevExpress.XtraRichEdit.API.Native;
 using DevExpress.XtraRichEdit;

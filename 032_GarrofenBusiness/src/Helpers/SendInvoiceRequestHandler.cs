@@ -10,6 +10,7 @@ using System.Collections.Generic;
 using System.IO;
 using DevExpress.XtraRichEdit;
 using Garrofen.ReserveringsProgramma.Controllers;
+using Garrofen.ReserveringsProgramma;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Requests;
 using ServiceStack.Text;
