@@ -1,4 +1,5 @@
 Imports Garrofen.Data.Models
+Imports Garrofen.ReserveringsProgramma
 Imports Garrofen.ReserveringsProgramma.Controllers
 Imports Xunit
 
@@ -48,5 +49,24 @@ Public Class BeheerControllerTests
 
         Dim ex = Assert.Throws(Of Exception)(Sub() c.Update())
         Assert.Contains("staffel", ex.Message)
+    End Sub
+
+    <Fact>
+    Public Sub ARateplanAddsItsSurchargeForThePriceTypeOrElseItsGeneralOne()
+        UseTestDatabase()
+        Dim prijsId = New Random().Next(100000, 900000)
+        Dim dag = #7/1/2030#
+        Using uow As New Garrofen.Data.UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim plan As New Rateplan With {.Naam = "Toeslag " & prijsId, .Vanaf = dag.AddDays(-1), .TotenMet = dag.AddDays(2), .Toeslag = 5D, .ToeslagTriple = 12D}
+            plan.Prices.Add(New RateplanPrice With {.PriceID = prijsId})
+            uow.Rateplan.Add(plan)
+            uow.Commit()
+        End Using
+        RateplanLijstController.InstanceGet().Notify(Nothing, CrudActie.None)
+        Dim prijzen = {New Boekingstabel With {.Datum = dag, .PrijsWaarde = 80D, .AccommodatieID = 1}}
+        Dim prijs = Function(soort As PrijsType) RateplanLijstController.InstanceGet().GetRateplansForPrice(prijsId, prijzen, dag, dag, soort).Single().Price
+
+        Assert.Equal(92D, prijs(PrijsType.AccommodatieTriple))
+        Assert.Equal(85D, prijs(PrijsType.ExtraKind))
     End Sub
 End Class

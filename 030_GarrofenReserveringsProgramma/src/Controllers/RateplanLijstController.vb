@@ -85,7 +85,7 @@ Namespace Controllers
                         ' A closure counts only for an accommodation present in prices; with no
                         ' matching row, Closed becomes False.
                         Dim closed = rpClosed.Where(Function(c) prices.Any(Function(p) p.AccommodatieID.Value = c.AccommodationId)).ToList
-                        rateplanAvailabilities.Add(New RateplanAvailability With {.Rateplan = rateplan, .Closed = closed.FirstOrDefault?.Closed, .Datum = day, .Price = priceForDay})
+                        rateplanAvailabilities.Add(New RateplanAvailability With {.Rateplan = rateplan, .Closed = If(closed.FirstOrDefault?.Closed, False), .Datum = day, .Price = priceForDay})
                     End If
                 Next
                 day = day.AddDays(1)
