@@ -1,0 +1,139 @@
+Imports Garrofen.Business.Interfaces
+Imports Garrofen.Business.Interfaces.Accommodations.Services
+Imports Garrofen.Business.Interfaces.Helpers
+Imports Garrofen.Data
+Imports Garrofen.Data.Models
+Imports Garrofen.ReserveringsProgramma.Controllers
+Imports Moq
+Imports Xunit
+
+' Jobs and rules of 030's reservation controller on garrofen_test (seed: Chalet 1), with the
+' business controllers it asks for settings, costs, customers and units stood in by mocks.
+Public Class ReserveringBeheerControllerTests
+    Implements IDisposable
+    ' The mocked controllers answer with empty lists where the controller asks for lists.
+    Private Class LegeLijstenProvider
+        Inherits LookupOrFallbackDefaultValueProvider
+        Public Sub New()
+            For Each soort In {GetType(List(Of )), GetType(IList(Of )), GetType(IEnumerable(Of ))}
+                Register(soort, Function(t, m) Activator.CreateInstance(GetType(List(Of )).MakeGenericType(t.GetGenericArguments())))
+            Next
+        End Sub
+    End Class
+    Private Shared ReadOnly LegeLijsten As New LegeLijstenProvider()
+
+    Private ReadOnly _kosten As New List(Of ExtraKosten)
+    Private ReadOnly _klanten As New List(Of Klant)
+
+    Private Function NieuweController() As ReserveringBeheerController
+        UseTestDatabase()
+        Dim volgendNummer As Integer
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            volgendNummer = uow.Instelling.FindAll().First().VolgendReserveringnummer
+            While uow.Reservering.FindWhere(Function(r) r.Reserveringnummer = volgendNummer).Any()
+                volgendNummer += 1
+            End While
+        End Using
+        Dim settings As New Mock(Of ISettingsController)()
+        settings.Setup(Function(s) s.GetSettings()).Returns(New Instelling With {.PrijzenInclusiefBtw = True, .BtwPercentageAccommodaties = 1, .VolgendReserveringnummer = volgendNummer, .BtwPlichtig = True})
+        settings.Setup(Function(s) s.GetSettingsOnline()).Returns(New InstellingenOnline With {.TijdZone = "Europe/Amsterdam"})
+        Dim costs As New Mock(Of ICostsController)() With {.DefaultValueProvider = LegeLijsten}
+        costs.Setup(Function(c) c.FetchAll()).Returns(_kosten)
+        Dim customers As New Mock(Of ICustomerController)() With {.DefaultValueProvider = LegeLijsten}
+        customers.Setup(Function(c) c.FetchByID(It.IsAny(Of Integer)())).Returns(Function(id As Integer) _klanten.FirstOrDefault(Function(k) k.ID = id))
+        Dim accommodaties As New Mock(Of IAccommodationController)() With {.DefaultValueProvider = LegeLijsten}
+        accommodaties.Setup(Function(a) a.GetByIds(It.IsAny(Of Integer())(), It.IsAny(Of Boolean?)(), It.IsAny(Of Boolean)())).Returns(
+            Function(ids As Integer(), o As Boolean?, p As Boolean)
+                Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                    Return uow.Accommodatie.FindWhere(Function(a) ids.Contains(a.ID)).ToList()
+                End Using
+            End Function)
+        Return New ReserveringBeheerController(New UnitOfWork(DatabaseController.ConnectionStringEF), accommodaties.Object,
+            New Mock(Of IActionController)() With {.DefaultValueProvider = LegeLijsten}.Object,
+            New Mock(Of IVatController)() With {.DefaultValueProvider = LegeLijsten}.Object, costs.Object, customers.Object,
+            New Mock(Of IPriceController)() With {.DefaultValueProvider = LegeLijsten}.Object,
+            New Mock(Of IBookkeepingController)() With {.DefaultValueProvider = LegeLijsten}.Object, settings.Object,
+            New Mock(Of IRateplanController)() With {.DefaultValueProvider = LegeLijsten}.Object,
+            New Mock(Of IUpdateChannelsHelper)() With {.DefaultValueProvider = LegeLijsten}.Object,
+            New Mock(Of IArrangementController)() With {.DefaultValueProvider = LegeLijsten}.Object,
+            New Mock(Of ISleepPlaceService)() With {.DefaultValueProvider = LegeLijsten}.Object,
+            New Mock(Of IReservationController)() With {.DefaultValueProvider = LegeLijsten}.Object,
+            New Mock(Of ICalculatePrice)() With {.DefaultValueProvider = LegeLijsten}.Object)
+    End Function
+
+    ''' <summary>
+    ''' A new reservation for Chalet 1 and a stored customer, as 012's reservation screen makes it.
+    ''' </summary>
+    Private Sub MaakReservering(rbc As ReserveringBeheerController, aankomst As Date, nachten As Integer)
+        rbc.Create()
+        rbc.WijzigAankomstDatum(aankomst)
+        rbc.WijzigVertrekDatum(aankomst.AddDays(nachten))
+        rbc.AddAccommodatie(1, True, Nothing, Nothing, False)
+        rbc.WijzigAantalVolwassen(2)
+        Dim klant As New Klant With {.Contactpersoon = "Test RBC", .Land = 1, .Taal = 1}
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Klant.Add(klant)
+            uow.Commit()
+        End Using
+        _klanten.Add(klant)
+        rbc.WijzigKlant(klant, False)
+    End Sub
+
+    ' Every run books weeks of its own, two weeks after the last departure stored so far.
+    Private Function VrijeWeek() As Date
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim laatste = uow.Reservering.FindAll().Select(Function(r) CType(r.Vertrekdatum, Date?)).Max()
+            Return If(laatste > #1/5/2030#, laatste.Value.Date, #1/5/2030#).AddDays(14)
+        End Using
+    End Function
+
+    ' The controller fills AccommodatieLijstController's shared unit lists; they are emptied
+    ' again so later tests read the units they store themselves.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each veld In {"varCache", "varCacheObjects"}
+            GetType(AccommodatieLijstController).GetField(veld, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ACostPerPersonPerNightIsCountedOverTheStayTotalledAndSaved()
+        Dim kosten As New ExtraKosten With {.Code = "T" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerPesoonPerDag, .PrijsInclusiefBtw = 2.5D, .BtwPercentage = 3}
+        Using rbc = NieuweController()
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                uow.ExtraKosten.Add(kosten)
+                uow.Commit()
+            End Using
+            _kosten.Add(kosten)
+            MaakReservering(rbc, VrijeWeek(), 3)
+            Dim regel = rbc.AddReserveringRegel(RegelSoort.Kosten)
+            rbc.WijzigCode(regel, kosten)
+
+            ' Two persons for three nights: quantity 2, term 3, 15.00 on top of the unit's rent.
+            Assert.Equal(2D, rbc.Reservering.ReserveringRegel(regel).Aantal)
+            Assert.Equal(3D, rbc.Reservering.ReserveringRegel(regel).AantalNachten)
+            Dim huur = rbc.Reservering.ReserveringRegel.Where(Function(r) r.RegelSoort = RegelSoort.Accommodatie).Sum(Function(r) r.PrijsInclusief)
+            Assert.Equal(huur + 15D, rbc.Reservering.TotaalInclusiefBtw.Value)
+
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Dim opgeslagen = uow.Reservering.FindById(rbc.Reservering.ID)
+                Assert.Equal(huur + 15D, opgeslagen.TotaalInclusiefBtw.Value)
+                Assert.Equal(rbc.Reservering.KlantID, opgeslagen.KlantID)
+            End Using
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ASecondStayInTheSameUnitOverlappingTheFirstIsRefused()
+        Dim week As Date
+        Using eerste = NieuweController()
+            week = VrijeWeek()
+            MaakReservering(eerste, week, 7)
+            eerste.Update(UpdateCheckAction.None, False, True, False)
+        End Using
+        Using tweede = NieuweController()
+            MaakReservering(tweede, week.AddDays(3), 7)
+            Assert.Throws(Of ReserveringDatumRangeException)(Sub() tweede.Update(UpdateCheckAction.None, False, True, False))
+        End Using
+    End Sub
+End Class
