@@ -11,6 +11,10 @@ namespace Garrofen.Services.DbModel
         None = 0,
         Admin = 1,
         Owner = 2,
-        User = 3
+        User = 3,
+        /// <summary>
+        /// The users of the reservation program (not owners), as 032's EditAccountHandler names them.
+        /// </summary>
+        ReserveringUsers = User
     }
 }

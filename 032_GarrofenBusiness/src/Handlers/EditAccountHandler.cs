@@ -16,6 +16,8 @@ using System.Linq;
 using System.Text;
 using System.Threading.Tasks;
 using Z.EntityFramework.Plus;
+using Product = Garrofen.Services.DbModel.Product;
+using UserType = Garrofen.Services.DbModel.UserType;
 
 namespace Garrofen.Business.Handlers
 {
@@ -178,7 +180,7 @@ namespace Garrofen.Business.Handlers
                     AutoTasks = false,
                     Database = product.Database.DatabaseName,
                     ImportTor = false,
-                    Password = Security.Password.Generate(passwordLength: 16, numberOfNonAlphanumericChars: 16),
+                    Password = Password.Generate(16, 16),
                     Server = product.Database.Server,
                     RowKey = message.Account.AccountName
                 };

@@ -13,6 +13,10 @@ namespace Garrofen.Gateways.Interfaces.StorageTable
         /// <summary>
         /// Other name of Account, as AirbnbHelper writes it: it reads the account rows.
         /// </summary>
-        AccountDetailsGateway = Account
+        AccountDetailsGateway = Account,
+        /// <summary>
+        /// The account table, as 032's EditAccountHandler names it.
+        /// </summary>
+        StorageTable = Account
     }
 }
