@@ -32,6 +32,15 @@ namespace Garrofen.Business
         }
 
         /// <summary>
+        /// The requests sent until the scope is disposed are handled in a child container of the
+        /// dispatcher, so the entities they load are released with it.
+        /// </summary>
+        public IDisposable BeginReserveringScope()
+        {
+            return _dispatcher.BeginScope();
+        }
+
+        /// <summary>
         /// This is the only awaited lookup in the class. The remaining methods block on
         /// DispatchWithResult.
         /// </summary>

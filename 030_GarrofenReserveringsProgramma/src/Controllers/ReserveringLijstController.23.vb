@@ -139,7 +139,7 @@ Namespace Controllers
                     ' The month queries use inclusive bounds, so a stay that arrives or departs on
                     ' the first of a month is fetched for both months. This check keeps one item
                     ' per reservation, effective date range and accommodation.
-                    If Not lijst.Any(Function(i) i.ReserveringID = item.ID AndAlso i.Aankomstdatum = If(item.KostenVanaf, item.Aankomstdatum) AndAlso i.Vertrekdatum = If(item.KostenTotEnMet, item.Vertrekdatum) AndAlso i.AccommodatieID.Contains(CInt(item.Accommodatie))) Then
+                    If Not lijst.Any(Function(i) i.ID = item.ID AndAlso i.Aankomstdatum = If(item.KostenVanaf, item.Aankomstdatum) AndAlso i.Vertrekdatum = If(item.KostenTotEnMet, item.Vertrekdatum) AndAlso i.AccommodatieID.Contains(CInt(item.Accommodatie))) Then
                         ' When KostenVanaf and KostenTotEnMet are set, they replace arrival and
                         ' departure, so the item spans the charged period. The duplicate check
                         ' above compares the same substituted dates.
@@ -195,6 +195,15 @@ Namespace Controllers
 
             End Using
 
+        End Function
+
+        ''' <summary>
+        ''' Keeps a planboard row only when the reservation departs on or after LastDate, the rule
+        ''' the month query applies. A cached month keeps the rows of the LastDate it was loaded
+        ''' with, so rows of an earlier LastDate are dropped here.
+        ''' </summary>
+        Private Shared Function filterreservering(item As PlanboardViewModel) As Boolean
+            Return item.Vertrekdatum >= LastDate
         End Function
 
 #End Region

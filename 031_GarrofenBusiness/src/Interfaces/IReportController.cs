@@ -16,6 +16,12 @@ namespace Garrofen.Business.Interfaces
     {
         Task<IEnumerable<AnalyseGroup>> GetAnalyseGroups();
 
+        /// <summary>
+        /// The report calls made until the returned scope is disposed fetch their data short-term,
+        /// through a unit of work that is disposed with the scope.
+        /// </summary>
+        IDisposable BeginReserveringScope();
+
         List<Analyse> GetAnalyses(AnalyseType[] analyseType);
 
         Analyse GetAnalyseById(int AnalyseId);

@@ -58,6 +58,20 @@ namespace Garrofen.Data.Models
                 return this.Volwassen + this.Baby.GetValueOrDefault() + this.Kind.GetValueOrDefault() + this.Senior.GetValueOrDefault() + this.Jongeren.GetValueOrDefault();
             }
         }
+        /// <summary>
+        /// Whether the stay counts for the tourist-tax declaration: a confirmed, invoiced or
+        /// part-invoiced booking (statuses 1, 2 and 16, the set the CBS guest-night survey
+        /// counts).
+        /// </summary>
+        [NotMapped]
+        public bool WarnTouristBelast
+        {
+            get
+            {
+                var status = (ReserveringStatus)Status;
+                return status == ReserveringStatus.Bevestiging || status == ReserveringStatus.Factuur || status == ReserveringStatus.DeelFactuur;
+            }
+        }
         [NotMapped]
         public object CustomTag { get; set; }
         [NotMapped]

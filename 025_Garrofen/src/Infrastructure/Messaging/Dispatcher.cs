@@ -113,6 +113,18 @@ namespace Garrofen.Infrastructure.Messaging
 			await DispatchAsync(request);
 		}
 
+		/// <summary>
+		/// Disposing the scope disposes its child container, with the handlers' unit of work, and
+		/// puts the previous container back.
+		/// </summary>
+		public IDisposable BeginScope()
+		{
+			var outer = _container;
+			var scope = outer.CreateChildContainer();
+			_container = scope;
+			return new DispatcherScope(() => { _container = outer; scope.Dispose(); });
+		}
+
 		public void Dispose()
 		{
 			_messageDeliverer?.Dispose();

@@ -16,5 +16,11 @@ namespace Garrofen.Messaging.Interfaces
 		void Dispatch<T>(T request) where T : IRequest;
 
 		T DispatchWithResult<T>(IRespondWith<T> message);
+
+		/// <summary>
+		/// Until the returned scope is disposed, handlers resolve from a new child container, so
+		/// what a container holds once (the unit of work and its context) lives only that long.
+		/// </summary>
+		IDisposable BeginScope();
 	}
 }
