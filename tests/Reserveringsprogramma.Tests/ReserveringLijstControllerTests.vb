@@ -56,4 +56,30 @@ Public Class ReserveringLijstControllerTests
             Assert.Equal({0, 2, 3, 3, 3, 3, 1, 0}, dagen.Select(Function(d) d.Beschikbaar).ToArray())
         End Using
     End Function
+
+    ' Only confirmed, invoiced and part-invoiced stays go into the tourist-tax declaration; an
+    ' unconfirmed reservation and a cancellation on other accommodations give no rows.
+    <Fact>
+    Public Sub TouristTaxDeclarationCountsOnlyConfirmedAndInvoicedStays()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim nummer = New Random().Next(100000000, 900000000)
+        Dim aankomst As New Date(2046, 3, 10)
+        Dim klant As New Klant With {.Contactpersoon = "Toeristenbelasting " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim statussen = {ReserveringStatus.Factuur, ReserveringStatus.Reservering, ReserveringStatus.Annulering}
+        Dim accs = statussen.Select(Function(s) New Accommodatie With {.Naam = $"Toeristenbelasting {s} {nummer}", .Slaapplaatsen = 4}).ToList()
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            accs.ForEach(Sub(a) uow.Accommodatie.Add(a))
+            uow.Commit()
+            For i = 0 To statussen.Length - 1
+                Dim r = NieuweReservering(klant, nummer + i, aankomst, aankomst.AddDays(7), accs(i).ID)
+                r.Status = statussen(i)
+                uow.Reservering.Add(r)
+            Next
+            uow.Commit()
+        End Using
+
+        Dim rijen = ReserveringLijstController.AangifteToeristenbelasting(2046, 365, "")
+
+        Assert.Equal({accs(0).ID}, rijen.Where(Function(o) accs.Any(Function(a) a.ID = o.Acc)).Select(Function(o) o.Acc).ToArray())
+    End Sub
 End Class
