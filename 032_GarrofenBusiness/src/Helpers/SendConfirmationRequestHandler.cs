@@ -6,6 +6,7 @@ using Garrofen.Data.Models;
 using Garrofen.Events;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.ReserveringsProgramma.Controllers;
+using Garrofen.ReserveringsProgramma;
 using DevExpress.XtraPrinting;
 using DevExpress.XtraRichEdit.API.Native;
 using DevExpress.XtraRichEdit;
@@ -68,7 +69,7 @@ namespace Garrofen.Business.Helpers
                 var reservationjsonold = reservation.ToJsonString();
                 // Only reservations with no status or a cancelled option are turned into a
                 // confirmation. Others are mailed as they are.
-                if ( reservation.Status == Data.Models.ReserveringStatus.None || reservation.Status == Data.Models.ReserveringStatus.OptionGeannuleerd )
+                if ( reservation.Status == (int)Data.Models.ReserveringStatus.None || reservation.Status == (int)Data.Models.ReserveringStatus.OptionGeannuleerd )
                 {
                     var oldDateTime = DateTime.UtcNow;
 
