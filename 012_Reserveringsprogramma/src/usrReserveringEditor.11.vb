@@ -24,7 +24,7 @@ Partial Public Class usrReserveringEditor
     Inherits DevExpress.XtraEditors.XtraUserControl
     Implements IObserver(Of Reservering, ViewUpdateArgs), IObserver(Of List(Of Klant), ViewUpdateArgs), IObserver(Of BtwPercentage, ViewUpdateArgs), IObserver(Of List(Of ReserveringLijstItem), ViewUpdateArgs)
 
-    Private Sub GridControlReserveringRegels_EmbeddedNavigator_ButtonClick(sender As Object, e As NavigatorButtonClickEventArgs) Handles GridControlReserveringRegels.ButtonClick
+    Private Sub GridControlReserveringRegels_EmbeddedNavigator_ButtonClick(sender As Object, e As NavigatorButtonClickEventArgs) Handles GridControlReserveringRegels.EmbeddedNavigator.ButtonClick
         If CStr(e.Button.Tag) = "RegelOmlaag" Then
             Dim view = CType(GridControlReserveringRegels.FocusedView, GridView)
             Dim c = TryCast(view.GetFocusedRow(), ReserveringRegel)

@@ -107,6 +107,7 @@ namespace DevExpress.XtraGrid
         public ViewRepositoryCollection ViewCollection { get; private set; }
         public ViewRepositoryCollection Views { get { return ViewCollection; } }
         public GridLevelNode LevelTree { get; private set; }
+        [DesignerSerializationVisibility(DesignerSerializationVisibility.Content)] // lets VB write Handles grid.EmbeddedNavigator.ButtonClick
         public DevExpress.XtraEditors.ControlNavigator EmbeddedNavigator { get; } = new DevExpress.XtraEditors.ControlNavigator { Dock = DockStyle.Bottom, Visible = false };
 
         /// <summary>Shows the navigator under the rows; its buttons act on the main view unless a ButtonClick handler takes them.</summary>
