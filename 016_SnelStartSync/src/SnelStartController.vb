@@ -198,7 +198,7 @@ Public Class SnelStartController
                                             End If
                                             index = updateController.AddBetaling()
                                         Else
-                                            index = updateController.Reservering.FindBetalingIndexByJournaalpostID(journaalPostId:=journaalPost.prpGWayJournaalPostIDGet)
+                                            index = updateController.Reservering.FindBetalingIndexByJournaalpostID(journaalpost:=journaalPost.prpGWayJournaalPostIDGet)
                                         End If
                                         ' -1 means the reservation holds no payment with this
                                         ' journal post ID.
