@@ -1,0 +1,85 @@
+Imports Garrofen.Data
+Imports Garrofen.Data.Models
+Imports Garrofen.ReserveringsProgramma.Controllers
+Imports SnelStartSync
+Imports SqlServerStandIn
+Imports Xunit
+
+' Export rules of 016's SnelStartController, against the garrofen_test database (README "SQL Server stand-in").
+Public Class SnelStartControllerTests
+    <Fact>
+    Public Sub OnlyNewOrChangedPaymentsOfInvoicedBookingsByABookedMethodAreExported()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim klant As New Klant With {.Contactpersoon = "SnelStart " & Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim metGrootboek As New Betaalwijze With {.Naam = "Pin", .Grootboekrekening = 1100}
+        Dim zonderGrootboek As New Betaalwijze With {.Naam = "Kas"}
+        Dim gefactureerd, nietGefactureerd As Reservering
+        Dim nieuw, geboekt, viaKas, ongefactureerd As Betaling
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Klant.Add(klant)
+            uow.Betaalwijze.Add(metGrootboek)
+            uow.Betaalwijze.Add(zonderGrootboek)
+            gefactureerd = New Reservering With {.Klant = klant, .Aankomstdatum = #7/1/2027#, .Vertrekdatum = #7/8/2027#, .Status = 2, .Factuurnummer = 99001, .Factuurdatum = #6/1/2027#}
+            nietGefactureerd = New Reservering With {.Klant = klant, .Aankomstdatum = #7/1/2027#, .Vertrekdatum = #7/8/2027#, .Status = 2, .Factuurdatum = #6/1/2027#}
+            uow.Reservering.Add(gefactureerd)
+            uow.Reservering.Add(nietGefactureerd)
+            uow.Commit()
+            nieuw = New Betaling With {.Datum = #6/2/2027#, .Bedrag = 100D, .Via = metGrootboek.ID, .BetalingVanReservering = gefactureerd.ID}
+            geboekt = New Betaling With {.Datum = #6/2/2027#, .Bedrag = 50D, .Via = metGrootboek.ID, .BetalingVanReservering = gefactureerd.ID, .Journaalpost = 7}
+            viaKas = New Betaling With {.Datum = #6/2/2027#, .Bedrag = 20D, .Via = zonderGrootboek.ID, .BetalingVanReservering = gefactureerd.ID}
+            ongefactureerd = New Betaling With {.Datum = #6/2/2027#, .Bedrag = 10D, .Via = metGrootboek.ID, .BetalingVanReservering = nietGefactureerd.ID}
+            For Each b In {nieuw, geboekt, viaKas, ongefactureerd}
+                uow.Betaling.Add(b)
+            Next
+            uow.Commit()
+        End Using
+
+        ' The last export was after every save here, so the booked payment has not changed since.
+        Dim ids = SnelStartController.BetalingenVoorExportSnelStart(Date.Now.AddHours(1), #1/1/2027#).Select(Function(b) b.ID).ToList()
+
+        Assert.Contains(nieuw.ID, ids)
+        Assert.DoesNotContain(geboekt.ID, ids)
+        Assert.DoesNotContain(viaKas.ID, ids)
+        Assert.DoesNotContain(ongefactureerd.ID, ids)
+        Assert.Empty(SnelStartController.BetalingenVoorExportSnelStart(Date.Now.AddHours(1), #6/1/2027#).Where(Function(b) b.ID = nieuw.ID))
+    End Sub
+
+    <Fact>
+    Public Sub AnInvoiceIsBookedDebitOnSalesAndCreditOnTheAccommodationAndVatLedgersWithoutTouristTax()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim map = IO.Path.Combine(IO.Path.GetTempPath(), "snelstart-" & Guid.NewGuid().ToString("N"))
+        IO.Directory.CreateDirectory(map)
+        IO.File.WriteAllText(IO.Path.Combine(map, "adm.json"), "{""Grootboeken"":[{""Nummer"":8000,""Omschrijving"":""Verkoop"",""Groep"":""VerkoopFacturen""},{""Nummer"":8010,""Omschrijving"":""Huur""},{""Nummer"":1600,""Omschrijving"":""Btw""}]}")
+        Dim instelling = InstellingenBeheerController.InstanceGet().GetObservableObject()
+        instelling.KoppelingServer = map
+        instelling.KoppelingAdministratie = "adm"
+        instelling.KoppelingDBType = 0
+        instelling.KoppelingLoginName = "snelstart"
+        instelling.KoppelingLoginPassword = Garrofen.Shared.Cryptography.Encrypt("snelstart", Nothing)
+        instelling.BtwPlichtig = True
+        Try
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Dim klant As New Klant With {.Contactpersoon = "SnelStart " & Guid.NewGuid().ToString(), .Code = "D" & Guid.NewGuid().ToString("N").Substring(0, 8), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+                Dim huis As New Accommodatie With {.Naam = "Huis SnelStart", .Grootboekrekening = 8010}
+                Dim btw As New BtwPercentage With {.Omschrijving = "Hoog", .PercentageHuidig = 21D, .Grootboekrekening = 1600}
+                Dim factuur As New Reservering With {.Klant = klant, .Aankomstdatum = #7/1/2027#, .Vertrekdatum = #7/8/2027#, .Status = 2, .Factuurnummer = 99002, .Factuurdatum = #6/1/2027#, .TotaalInclusiefBtw = 126D}
+                uow.Klant.Add(klant)
+                uow.Accommodatie.Add(huis)
+                uow.Reservering.Add(factuur)
+                uow.Commit()
+                factuur.ReserveringRegel.Add(New ReserveringRegel With {.Reservering1 = factuur, .RegelSoort = RegelSoort.Accommodatie, .Accommodatie1 = huis, .Omschrijving = "Huur", .PrijsInclusief = 121D, .PrijsExclusief = 100D, .BtwPercentage = btw})
+                factuur.ReserveringRegel.Add(New ReserveringRegel With {.Reservering1 = factuur, .RegelSoort = RegelSoort.Toeristenbelasting, .Omschrijving = "Toeristenbelasting", .PrijsInclusief = 5D, .PrijsExclusief = 5D, .BtwPercentage = btw})
+                uow.Commit()
+
+                Using controller As New SnelStartController()
+                    Assert.True(controller.SyncFacturenNaarSnelStart(#1/1/2000#, New List(Of Reservering) From {factuur}))
+                End Using
+            End Using
+
+            Dim post = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SnelStartGatewayNET.Administratie)(IO.File.ReadAllText(IO.Path.Combine(map, "adm.json"))).Posten.Single()
+            Assert.Equal({"8000 D126", "8010 C100", "1600 C21"}, post.Regels.Select(Function(r) $"{r.prpGWayGrootboekNummerSet} {If(r.prpGWayDebetSet <> 0, "D" & r.prpGWayDebetSet.ToString("0"), "C" & r.prpGWayCreditSet.ToString("0"))}").ToArray())
+        Finally
+            InstellingenBeheerController.Reset()
+        End Try
+    End Sub
+End Class
