@@ -72,7 +72,7 @@ Public Class frmBetalingEindafrekening
     Private Sub FillBetaalwijzeCombo()
         Dim betaalwijzen = BetaalwijzeLijstController.InstanceGet().FetchAll()
 
-        For Each betaalwijze In betaalwijzen
+        For Each betaalwijze As Garrofen.Data.Models.Betaalwijze In betaalwijzen
             ' The right is named after the method's Naam, so renaming a method changes which right
             ' is needed.
             If GebruikerBeheerController.ActieToegestaan(String.Format("Planbord.Reserveringen.Betalingen.{0}", betaalwijze.Naam)) Then
