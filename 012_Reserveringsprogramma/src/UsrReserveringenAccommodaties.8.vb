@@ -67,11 +67,11 @@ Partial Public Class usrReserveringenAccommodaties
             ' Only options, requests, reservations, realised and invoiced bookings, including
             ' invoiced cancellations, are drawn. The listed others are hidden.
             Select Case item.Status
-                Case ReserveringStatus.Opties
+                Case ReserveringStatus.Optie
                     e.Cancel = False
-                Case ReserveringStatus.Aangevraagd
+                Case ReserveringStatus.Aanvraag
                     e.Cancel = False
-                Case ReserveringStatus.Gereserveerd, ReserveringStatus.GeannuleerdGefactureerd
+                Case ReserveringStatus.Gereserveerd, ReserveringStatus.GeannuleerdeFactuur
                     e.Cancel = False
                 Case ReserveringStatus.Onbekend
                     e.Cancel = True
@@ -217,7 +217,7 @@ Partial Public Class usrReserveringenAccommodaties
 
         ' Bookings with these five statuses are left out of the set that the date and check-in
         ' rules look at.
-        Dim starttijden = New Integer() {ReserveringStatus.Gefactureerd, ReserveringStatus.Opties, ReserveringStatus.Aangevraagd, ReserveringStatus.Gereserveerd, ReserveringStatus.GeannuleerdGefactureerd}
+        Dim starttijden = New Integer() {ReserveringStatus.Gefactureerd, ReserveringStatus.Optie, ReserveringStatus.Aanvraag, ReserveringStatus.Gereserveerd, ReserveringStatus.GeannuleerdeFactuur}
 
         Dim result As Boolean = False ' Default result
 

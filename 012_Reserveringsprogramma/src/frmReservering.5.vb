@@ -27,7 +27,7 @@ Partial Public Class frmReservering
             Try
                 Using _unit As New UnitOfWork(DatabaseController.ConnectionStringEF)
                     Dim today As Date = Date.Now.Date
-                    Dim reserveringsnummer = _unit.Reservering.FindWhere(Function(r) r.Status = ReserveringStatus.Download AndAlso r.IsDeleted = Nothing AndAlso r.Aankomstdatum > today).Select(Function(r) r.Reserveringnummer).FirstOrDefault
+                    Dim reserveringsnummer = _unit.Reservering.FindWhere(Function(r) r.Status = ReserveringStatus.Gedownload AndAlso r.IsDeleted = Nothing AndAlso r.Aankomstdatum > today).Select(Function(r) r.Reserveringnummer).FirstOrDefault
                     ' FirstOrDefault gives Nothing when there is no matching download, so no
                     ' question is asked.
                     If reserveringsnummer IsNot Nothing AndAlso reserveringsnummer > 0 Then
@@ -114,7 +114,7 @@ Partial Public Class frmReservering
             ' collected for other statuses except Options and CheckinWaitingList, and is shown
             ' further down.
             If _itemToCreate = ReserveringStatus.Reservering OrElse _itemToCreate = ReserveringStatus.Optie OrElse _itemToCreate = ReserveringStatus.Offerte Then
-                If Me.varController.Reservering.Status <> ReserveringStatus.Options Then
+                If Me.varController.Reservering.Status <> ReserveringStatus.Optie Then
                     If Not Me.varController.Reservering.Status = ReserveringStatus.CheckinWaitingList Then
                         meldingen = Me.varController.MeldingenVooropslaan()
                         If Me.varController.Reservering.Status = ReserveringStatus.Reservering _
@@ -134,7 +134,7 @@ Partial Public Class frmReservering
             ' Controle bij een 'Annulering' van een reservering
             If Me.varController.Reservering.Status <> ReserveringStatus.Annulering AndAlso
                 Me.varController.Reservering.Status <> ReserveringStatus.CheckoutNoFoundNoCheckin AndAlso
-                (_itemToCreate = ReserveringStatus.Annulering OrElse _itemToCreate = ReserveringStatus.Crediteren) Then
+                (_itemToCreate = ReserveringStatus.Annulering OrElse _itemToCreate = ReserveringStatus.Creditering) Then
                 If XtraMessageBox.Show(Me, If(_itemToCreate = ReserveringStatus.Annulering, "Weet u zeker dat u deze factuur wilt annuleren?", "Weet u zeker dat u deze factuur wilt crediteren?"), My.Resources.UIStrings.ReserveringVerwijderen, MessageBoxButtons.YesNo, MessageBoxIcon.Question, MessageBoxDefaultButton.Button2) = DialogResult.No Then
                     ' Declining drops the pending cancel or credit request, so the next save is a
                     ' plain save again.

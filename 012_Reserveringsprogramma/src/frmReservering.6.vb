@@ -139,7 +139,7 @@ Partial Public Class frmReservering
             FillAfdrukButtons()
 
 
-            If status = ReserveringStatus.DefinitieveFactuur OrElse status = ReserveringStatus.DefinitieveReservering OrElse status = ReserveringStatus.Crediteringsfactuur OrElse status = ReserveringStatus.Vertrek Then
+            If status = ReserveringStatus.DefinitieveFactuur OrElse status = ReserveringStatus.Definitief OrElse status = ReserveringStatus.Creditering OrElse status = ReserveringStatus.Vertrokken Then
                 btnBevestiging.Visibility = BarItemVisibility.Never
                 btnAnnulering.Caption = My.Resources.UIStrings.Creditering
                 btnReservering.Caption = My.Resources.UIStrings.Order
@@ -364,7 +364,7 @@ Partial Public Class frmReservering
                                 klantController.Delete(True)
                             End Using
 
-                            KlantLijstController.InstanceGet.Notify(Nothing, CrudActie.Notify)
+                            KlantLijstController.InstanceGet.Notify(Nothing, CrudActie.Alle)
                         Catch ex As Exception
                             XtraMessageBox.Show(Me, ex.Message, "Fout opgetreden", MessageBoxButtons.OK, MessageBoxIcon.Error)
                             ' On failure the reservation is reloaded, discarding the partly
@@ -428,15 +428,15 @@ Partial Public Class frmReservering
     ''' </summary>
     Private Sub DetermineItemToCreate(sender As BarButtonItem)
         If sender Is btnReservering Then
-            If varController.Reservering.Status = ReserveringStatus.DefinitieveReservering OrElse varController.Reservering.Status = ReserveringStatus.DefinitieveFactuur Then
-                _itemToCreate = ReserveringStatus.DefinitieveReservering
+            If varController.Reservering.Status = ReserveringStatus.Definitief OrElse varController.Reservering.Status = ReserveringStatus.DefinitieveFactuur Then
+                _itemToCreate = ReserveringStatus.Definitief
             Else
                 _itemToCreate = ReserveringStatus.Reservering
             End If
         End If
         If sender Is btnFactuur Then
 
-            If varController.Reservering.Status = ReserveringStatus.DefinitieveReservering OrElse varController.Reservering.Status = ReserveringStatus.DefinitieveFactuur Then
+            If varController.Reservering.Status = ReserveringStatus.Definitief OrElse varController.Reservering.Status = ReserveringStatus.DefinitieveFactuur Then
                 _itemToCreate = ReserveringStatus.DefinitieveFactuur
             Else
                 _itemToCreate = ReserveringStatus.Factuur
@@ -444,8 +444,8 @@ Partial Public Class frmReservering
 
         End If
         If sender Is btnAnnulering Then
-            If varController.Reservering.Status = ReserveringStatus.DefinitieveReservering OrElse varController.Reservering.Status = ReserveringStatus.DefinitieveFactuur Then
-                _itemToCreate = ReserveringStatus.Crediteringsfactuur
+            If varController.Reservering.Status = ReserveringStatus.Definitief OrElse varController.Reservering.Status = ReserveringStatus.DefinitieveFactuur Then
+                _itemToCreate = ReserveringStatus.Creditering
             Else
                 _itemToCreate = ReserveringStatus.Annulering
             End If

@@ -70,7 +70,7 @@ Partial Public Class frmVerzamelfactuur
 
             ' Resolved from the root Unity container rather than passed in, as the form is built
             ' with a parameterless constructor.
-            _mandrillController = Container.RootContainer.Resolve(Of IMandrillController)()
+            _mandrillController = Garrofen.Shared.Container.RootContainer.Resolve(Of IMandrillController)()
             AddHandler GridControl1.EmbeddedNavigator.ButtonClick, AddressOf GridControl1_EmbeddedNavigator_ButtonClick
         Finally
             ' Cleared even if construction throws, so later user edits are not ignored for the

@@ -146,7 +146,7 @@ Partial Public Class frmVerzamelfactuur
     ''' </summary>
     Private Sub GridControl1_KeyDown(sender As Object, e As KeyEventArgs) Handles GridControl1.KeyDown
         Dim reservations As New List(Of Reservering)
-        If e.KeyCode = Keys.Delete Then
+        If e.KeyCode = System.Windows.Forms.Keys.Delete Then
             For Each rowHandle In GridView1.GetSelectedRows
                 reservations.Add(CType(GridView1.GetRow(rowHandle), Reservering))
             Next

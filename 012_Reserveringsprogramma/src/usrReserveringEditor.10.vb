@@ -32,7 +32,7 @@ Partial Public Class usrReserveringEditor
         Try
             Dim i As Integer
 
-            Dim accomRegels As IEnumerable(Of ReserveringRegel) = Controller.Reservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso r.RegelSoort = RegelSoort.AccommodatieReserveren AndAlso Not r.HideOnPrint)
+            Dim accomRegels As IEnumerable(Of ReserveringRegel) = Controller.Reservering.ReserveringRegel.Where(Function(r) r.Accommodatie.HasValue AndAlso r.RegelSoort = RegelSoort.Accommodatie AndAlso Not r.HideOnPrint)
             Dim accom As New List(Of AccommodatieMetAankomstVertrek)
 
             For Each regel In accomRegels
@@ -128,7 +128,7 @@ Partial Public Class usrReserveringEditor
                             Using KlantController As New KlantBeheerController
                                 k = KlantBeheerController.FetchByID(id)
                             End Using
-                            KlantLijstController.InstanceGet.Notify(k, CrudActie.Wijziging)
+                            KlantLijstController.InstanceGet.Notify(k, CrudActie.Update)
 
                             ' Only a saved edit changes DatumtijdLaatstGewijzigd, so the booking
                             ' is updated only then. If either timestamp is Nothing the nullable
@@ -172,9 +172,9 @@ Partial Public Class usrReserveringEditor
             Select Case CType(e.Value, CrudActie)
                 Case CrudActie.None
                     e.DisplayText = ""
-                Case CrudActie.Lezen
+                Case CrudActie.Read
                     e.DisplayText = My.Resources.UIStrings.Lezen
-                Case CrudActie.Wijziging
+                Case CrudActie.Update
                     e.DisplayText = My.Resources.UIStrings.GewijzigdZonderSterretjes
                 Case CrudActie.Verwijderen
                     e.DisplayText = My.Resources.UIStrings.Verwijderd
@@ -308,7 +308,7 @@ Partial Public Class usrReserveringEditor
                         If item.Id <> 0 AndAlso item.Id = id AndAlso item.Soort = regel.RegelSoort Then
                             e.Value = item
                             Exit For
-                        ElseIf item.Id <> 0 AndAlso item.Id = id AndAlso item.Soort = RegelSoort.AccommodatieReserveren Then
+                        ElseIf item.Id <> 0 AndAlso item.Id = id AndAlso item.Soort = RegelSoort.Accommodatie Then
                             If regel.RegelSoort = RegelSoort.AccommodatieReserverenVerzekering OrElse regel.RegelSoort = RegelSoort.AccommodatieBeschikbaarheidsverzekering Then
                                 e.Value = item
                                 Exit For

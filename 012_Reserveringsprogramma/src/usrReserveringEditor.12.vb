@@ -71,7 +71,7 @@ Partial Public Class usrReserveringEditor
                         End If
                     End If
 
-                    riiRegelSoort.Items.Add(My.Resources.UIStrings.Kosten, RegelSoort.Kostenpost, 0)
+                    riiRegelSoort.Items.Add(My.Resources.UIStrings.Kosten, RegelSoort.Kosten, 0)
 
                     ' Each call creates a new editor with its own handlers.
                     AddHandler riiRegelSoort.KeyDown, AddressOf ComboKeyDown
@@ -84,7 +84,7 @@ Partial Public Class usrReserveringEditor
                     col.Caption = My.Resources.UIStrings.Datum
                     ' Datum is shown for exactly the four statuses where the Acties and Rateplan
                     ' columns are hidden.
-                    col.Visible = Controller.Reservering.Status = ReserveringStatus.Verplaatst OrElse Controller.Reservering.Status = ReserveringStatus.Geschrapt OrElse Controller.Reservering.Status = ReserveringStatus.Bevestiging OrElse Controller.Reservering.Status = ReserveringStatus.Opgehaald
+                    col.Visible = Controller.Reservering.Status = ReserveringStatus.Verplaatst OrElse Controller.Reservering.Status = ReserveringStatus.Geschrapt OrElse Controller.Reservering.Status = ReserveringStatus.Bevestiging OrElse Controller.Reservering.Status = ReserveringStatus.Gedownload
                 Case CustomCodeColumn
                     col.Caption = My.Resources.UIStrings.Code
                     col.VisibleIndex = 2
@@ -96,14 +96,14 @@ Partial Public Class usrReserveringEditor
                     col.Caption = My.Resources.UIStrings.Acties
                     col.VisibleIndex = 3
                     col.Width = PixelsToScreen(70)
-                    col.Visible = Controller.Reservering.Status <> ReserveringStatus.Verplaatst AndAlso Controller.Reservering.Status <> ReserveringStatus.Geschrapt AndAlso Controller.Reservering.Status <> ReserveringStatus.Bevestiging AndAlso Controller.Reservering.Status <> ReserveringStatus.Opgehaald
+                    col.Visible = Controller.Reservering.Status <> ReserveringStatus.Verplaatst AndAlso Controller.Reservering.Status <> ReserveringStatus.Geschrapt AndAlso Controller.Reservering.Status <> ReserveringStatus.Bevestiging AndAlso Controller.Reservering.Status <> ReserveringStatus.Gedownload
                     FillActies(view)
 
                 Case "ToegepasteRateplan"
                     col.Caption = "Rateplan"
                     col.VisibleIndex = 4
                     col.Width = PixelsToScreen(70)
-                    col.Visible = Controller.Reservering.Status <> ReserveringStatus.Verplaatst AndAlso Controller.Reservering.Status <> ReserveringStatus.Geschrapt AndAlso Controller.Reservering.Status <> ReserveringStatus.Bevestiging AndAlso Controller.Reservering.Status <> ReserveringStatus.Opgehaald
+                    col.Visible = Controller.Reservering.Status <> ReserveringStatus.Verplaatst AndAlso Controller.Reservering.Status <> ReserveringStatus.Geschrapt AndAlso Controller.Reservering.Status <> ReserveringStatus.Bevestiging AndAlso Controller.Reservering.Status <> ReserveringStatus.Gedownload
                     FillRateplans(view)
 
                 Case "Omschrijving"

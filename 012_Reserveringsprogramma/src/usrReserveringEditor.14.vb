@@ -68,7 +68,7 @@ Partial Public Class usrReserveringEditor
 
 
             ' The client is created once and reused on later refreshes of this editor.
-            If _keyplanHttpClient Is Nothing Then _keyplanHttpClient = Garrofen.Shared.Container.RootContainer.Resolve(Of IProvideHttpClient).GetClient(HttpClientType.JsonHttp)
+            If _keyplanHttpClient Is Nothing Then _keyplanHttpClient = Garrofen.Shared.Container.RootContainer.Resolve(Of IProvideHttpClient).GetClient(HttpClientType.Keyplan)
 
 
             ' This blocks the UI thread until the Keyplan login and task request both finish.

@@ -250,14 +250,14 @@ Partial Public Class usrReserveringEditor
             ' In the option-to-definitive statuses, including their sync-error variants, a
             ' facility is offered only if a reservation line already uses it. In other statuses
             ' every facility is listed.
-            If (Controller.Reservering.Status = StatusReservering.OptieNaarDefinitief OrElse Controller.Reservering.Status = StatusReservering.OptieNaarDefinitiefExactSyncError OrElse Controller.Reservering.Status = StatusReservering.OptieNaarDefinitiefHotekSyncError OrElse Controller.Reservering.Status = StatusReservering.OptieNaarDefinitiefUitIbizaSyncError) AndAlso Not Controller.Reservering.ReserveringRegel.Any(Function(r) r.AccommodatieID = acc.ID) Then Continue For
+            If (Controller.Reservering.Status = ReserveringStatus.OptieNaarDefinitief OrElse Controller.Reservering.Status = ReserveringStatus.OptieNaarDefinitiefExactSyncError OrElse Controller.Reservering.Status = ReserveringStatus.OptieNaarDefinitiefHotekSyncError OrElse Controller.Reservering.Status = ReserveringStatus.OptieNaarDefinitiefUitIbizaSyncError) AndAlso Not Controller.Reservering.ReserveringRegel.Any(Function(r) r.Accommodatie = acc.ID) Then Continue For
             comboItems.Add(New ReserveringComboItem() With {.Code = acc.Code.ToString(), .Naam = acc.Naam, .Id = acc.ID, .Soort = RegelSoort.Voorziening})
         Next
 
 
         Dim extraKostenGrayedOut = False
         For Each extraKost In _Extrakosten
-            comboItems.Add(New ReserveringComboItem() With {.Code = extraKost.Code.ToString(), .Naam = extraKost.GetOmschrijving(1), .Id = extraKost.ID, .Soort = RegelSoort.ExtraKost, .GrayedOut = extraKostenGrayedOut})
+            comboItems.Add(New ReserveringComboItem() With {.Code = extraKost.Code.ToString(), .Naam = extraKost.GetOmschrijving(1), .Id = extraKost.ID, .Soort = RegelSoort.Kosten, .GrayedOut = extraKostenGrayedOut})
             ' The flag is set only after the current item is added, so the "--Overig--" entry
             ' itself stays normal and only the entries after it are grayed. For example, with
             ' costs A, --Overig--, B and C, A and --Overig-- show normally while B and C are

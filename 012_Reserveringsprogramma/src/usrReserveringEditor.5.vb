@@ -442,7 +442,7 @@ Partial Public Class usrReserveringEditor
                 Case ReserveringStatus.Gereserveerd
                     gpStatus.Text = My.Resources.UIStrings.HuidigeStatusGereserveerd
 
-                Case ReserveringStatus.Bevestigt
+                Case ReserveringStatus.Bevestigd
                     gpStatus.Text = My.Resources.UIStrings.HuidigeStatusBevestigd
 
                 Case ReserveringStatus.Gefactureerd, ReserveringStatus.BetaalLink

@@ -192,7 +192,7 @@ Partial Public Class usrReserveringEditor
                     e.DisplayText = My.Resources.UIStrings.Factuur
                 Case ReserveringStatus.Geannuleerd
                     e.DisplayText = "Geannuleerde factuur"
-                Case ReserveringStatus.Gecrediteerd
+                Case ReserveringStatus.GecrediteerdeFactuur
                     e.DisplayText = "Gecrediteerd"
                 Case Else
                     ' Statuses without their own caption fall back to the enum's string form.

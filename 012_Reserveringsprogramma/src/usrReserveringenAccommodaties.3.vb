@@ -14,13 +14,13 @@ Partial Class usrReserveringenAccommodaties
             ' Days are only added here and the collection is not cleared first. The
             ' ReservationGroup setter clears it before adding the same days.
             Select Case Garrofen.ReserveringsProgramma.Controllers.OnlineInstellingenBeheerController.InstanceGet().GetObservableObject().Weekend
-                Case Garrofen.Data.Models.Weekend.Weekend
+                Case Garrofen.Data.Models.Weekend.FriSat
                     SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Friday)
                     SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Saturday)
-                Case Garrofen.Data.Models.Weekend.ZondagMaandag
+                Case Garrofen.Data.Models.Weekend.SatSun
                     SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Saturday)
                     SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Sunday)
-                Case Garrofen.Data.Models.Weekend.VrijdagZaterdagZondag
+                Case Garrofen.Data.Models.Weekend.FriSatSun
                     SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Friday)
                     SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Saturday)
                     SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Sunday)
@@ -187,13 +187,13 @@ Partial Class usrReserveringenAccommodaties
                 SchedulerControl1.OptionsView.ResourceHeaders.RotateCaption = False
                 SchedulerControl1.WorkDays.Clear()
                 Select Case Garrofen.ReserveringsProgramma.Controllers.OnlineInstellingenBeheerController.InstanceGet().GetObservableObject().Weekend
-                    Case Garrofen.Data.Models.Weekend.Weekend
+                    Case Garrofen.Data.Models.Weekend.FriSat
                         SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Friday)
                         SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Saturday)
-                    Case Garrofen.Data.Models.Weekend.ZondagMaandag
+                    Case Garrofen.Data.Models.Weekend.SatSun
                         SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Saturday)
                         SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Sunday)
-                    Case Garrofen.Data.Models.Weekend.VrijdagZaterdagZondag
+                    Case Garrofen.Data.Models.Weekend.FriSatSun
                         SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Friday)
                         SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Saturday)
                         SchedulerControl1.WorkDays.Add(DevExpress.XtraScheduler.WeekDays.Sunday)

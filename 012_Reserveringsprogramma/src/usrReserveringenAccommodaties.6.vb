@@ -139,7 +139,7 @@ Partial Public Class usrReserveringenAccommodaties
                                     accommodationIDsToUpdate.Add(accommodation.ID)
                                     ' Each gap pushes availability for the whole window from now
                                     ' to the chosen end date, not just the gap.
-                                    Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(DateTime.Now, frmBlokkeren.dtTotEnMet.DateTime, accommodation.ID, accommodation.ID, UpdateType.EmptyDates)
+                                    Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(DateTime.Now, frmBlokkeren.dtTotEnMet.DateTime, accommodation.ID, accommodation.ID, UpdateType.Block)
                                 End If
                             Next
                         Next
@@ -173,7 +173,7 @@ Partial Public Class usrReserveringenAccommodaties
                 AccommodatieBeheerController.AddBlokkering(accommodation.ID, SchedulerControl1.SelectedInterval.Start, SchedulerControl1.SelectedInterval.End.AddDays(-1), reasonobject.ToString(), True)
                 ' The raw interval end is the day after the block's last day, matching the
                 ' inclusive TotEnMet + 1 used when unblocking.
-                Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(SchedulerControl1.SelectedInterval.Start, SchedulerControl1.SelectedInterval.End, accommodation.ID, accommodation.ID, UpdateType.EmptyDates)
+                Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(SchedulerControl1.SelectedInterval.Start, SchedulerControl1.SelectedInterval.End, accommodation.ID, accommodation.ID, UpdateType.Block)
             Catch ex As Exception
                 XtraMessageBox.Show(Me, ex.Message)
             End Try
@@ -186,7 +186,7 @@ Partial Public Class usrReserveringenAccommodaties
             Dim accommodation As Accommodatie = CType(SchedulerStorage1.GetObjectRow(SchedulerControl1.SelectedResource), Accommodatie)
             Try
                 AccommodatieBeheerController.AddBlokkering(accommodation.ID, SchedulerControl1.SelectedInterval.Start, SchedulerControl1.SelectedInterval.End.AddDays(-1), "", True)
-                Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(SchedulerControl1.SelectedInterval.Start, SchedulerControl1.SelectedInterval.End, accommodation.ID, accommodation.ID, UpdateType.EmptyDates)
+                Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(SchedulerControl1.SelectedInterval.Start, SchedulerControl1.SelectedInterval.End, accommodation.ID, accommodation.ID, UpdateType.Block)
             Catch ex As Exception
                 XtraMessageBox.Show(Me, ex.Message)
             End Try
@@ -220,7 +220,7 @@ Partial Public Class usrReserveringenAccommodaties
 
                     ' TotEnMet is inclusive, so one day is added to give the channel update an end
                     ' just past the block.
-                    Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(blokkering.Vanaf, blokkering.TotEnMet.AddDays(1), accommodation.ID, accommodation.ID, UpdateType.EmptyDates)
+                    Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(blokkering.Vanaf, blokkering.TotEnMet.AddDays(1), accommodation.ID, accommodation.ID, UpdateType.Block)
                 End If
 
             Catch ex As Exception
@@ -277,7 +277,7 @@ Partial Public Class usrReserveringenAccommodaties
                     totenmet = blokkering.TotEnMet
                 End If
 
-                Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(vanaf, totenmet.AddDays(1), accommodation.ID, accommodation.ID, UpdateType.EmptyDates)
+                Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper).UpdateAvailabilityAsync(vanaf, totenmet.AddDays(1), accommodation.ID, accommodation.ID, UpdateType.Block)
             End If
 
         Catch ex As Exception

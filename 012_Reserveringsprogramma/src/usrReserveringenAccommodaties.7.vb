@@ -46,7 +46,7 @@ Partial Public Class usrReserveringenAccommodaties
 																					 ' Only the start date of the booking is checked
 																					 ' against a blocking, with both blocking dates
 																					 ' inclusive.
-																					 result = b.IngangsDatum <= source.Start.Date And b.EindDatum >= source.Start.Date
+																					 result = b.Vanaf <= source.Start.Date And b.TotEnMet >= source.Start.Date
 																					 Return result
 																				 End Function)
 
@@ -116,7 +116,7 @@ Partial Public Class usrReserveringenAccommodaties
 
 			Dim blokkering = accommodatie.AccommodatieBlokkering.FirstOrDefault(Function(b)
 																					 Dim result As Boolean
-																					 result = b.IngangsDatum <= source.Start.Date And b.EindDatum >= source.Start.Date
+																					 result = b.Vanaf <= source.Start.Date And b.TotEnMet >= source.Start.Date
 																					 Return result
 																				 End Function)
 
@@ -293,8 +293,8 @@ Partial Public Class usrReserveringenAccommodaties
 			Else
 				' Compares with the cell start including its time of day, unlike the date-only
 				' check in CopyTo and MoveTo.
-				Dim blokkering As AccommodatieBlokkering = accommodatie.AccommodatieBlokkering.FirstOrDefault(Function(b) (b.IngangsDatum <= info.Interval.Start AndAlso
-																					  b.EindDatum >= info.Interval.Start))
+				Dim blokkering As AccommodatieBlokkering = accommodatie.AccommodatieBlokkering.FirstOrDefault(Function(b) (b.Vanaf <= info.Interval.Start AndAlso
+																					  b.TotEnMet >= info.Interval.Start))
 				If blokkering Is Nothing Then
 					e.Info = New ToolTipControlInfo(info, info.Interval.Start.ToString("D"))
 				Else

@@ -104,6 +104,13 @@ namespace Garrofen.Business.Interfaces
         Basis_IcalExport = ICal,
         TapkeySmartLocks = Tapkey,
         /// <summary>
+        /// As 012's reservation screens write them: the Facility and Keyplan links, check-in, and the
+        /// cash register link.
+        /// </summary>
+        Facility = Facility2,
+        IsActiveKeyplan = Keyplan,
+        KassaKoppelingModule = Cash,
+        /// <summary>
         /// Modules 012 asks for that no licence knows: Geen, so they are never active. All is
         /// every bit (any module active).
         /// </summary>
@@ -150,6 +157,13 @@ namespace Garrofen.Business.Interfaces
         ReservatieDagProgramma = Geen,
         ChangemaailEnPrintproducten = Geen,
         Online = Geen,
+        Provision = Geen,
+        Touroperator = Geen,
+        Facturen = Geen,
+        Audit = Geen,
+        ThuiswinkelModule = Geen,
+        BrightPlaces = Geen,
+        CheckIn = CheckInOut,
         All = -1L
     }
 }

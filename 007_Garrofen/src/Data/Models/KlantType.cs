@@ -20,6 +20,10 @@ namespace Garrofen.Data.Models
 		/// <summary>
 		/// Internal customer (own use), as 030's reservation list tells it apart.
 		/// </summary>
-		Intern = 2
+		Intern = 2,
+		/// <summary>
+		/// Business customer, as 012's planning board tells it apart.
+		/// </summary>
+		Bedrijf = 3
 	}
 }

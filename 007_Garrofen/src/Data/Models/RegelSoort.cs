@@ -109,5 +109,14 @@ namespace Garrofen.Data.Models
 		Boeking = Accommodatie,
 		Sluitperiode = Blokkering,
 		Credit = 40,
+		/// <summary>
+		/// Kinds 012's reservation screens add or test that have no stored value above.
+		/// </summary>
+		AccommodatieReserverenVerzekering = 41,
+		AccommodatieBeschikbaarheidsverzekering = 42,
+		Voorziening = 43,
+		Multiple = 44,
+		Totaal = 45,
+		ReserveringOnderdeel = 46,
 	}
 }

@@ -126,5 +126,32 @@ namespace Garrofen.Data.Models
 		None = 89,
 		OptionGeannuleerd = 90,
 		AanvraagInDefinitief = 91,
+		/// <summary>
+		/// Statuses 012's reservation screens test or create that no stored number stands for.
+		/// </summary>
+		Offerte = 101,
+		Voorlopig = 102,
+		Onbekend = 103,
+		Gerealiseerd = 104,
+		Vastzetten = 105,
+		Geschrapt = 106,
+		Verplaatst = 107,
+		GeannuleerdLaatste = 108,
+		Vervallen = 109,
+		BetaalLink = 110,
+		AanbetalingFactuur = 111,
+		AanbetalingVervallen = 112,
+		AanbetalingBetaald = 113,
+		DefinitieveFactuur = 114,
+		GereserveerdEnFactuur = 115,
+		DTB_Nieuw = 116,
+		DTB_Pending = 117,
+		CP_Nieuw = 118,
+		CheckinWaitingList = 119,
+		CheckoutNoFoundNoCheckin = 120,
+		OptieNaarDefinitief = 121,
+		OptieNaarDefinitiefExactSyncError = 122,
+		OptieNaarDefinitiefHotekSyncError = 123,
+		OptieNaarDefinitiefUitIbizaSyncError = 124,
 	}
 }

@@ -26,5 +26,10 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		Unknown,
 		UnknownPrice,
+		/// <summary>
+		/// Fields missing for a price, and a composite line already priced, as 012's reservation editor tests them.
+		/// </summary>
+		VeldenOntbrekend,
+		SamengesteldVerwerkt,
 	}
 }
