@@ -85,9 +85,9 @@ Partial Public Class usrAccommodatieEditor
 
             ' The dropdown lists the room types in the order they are added here. Each item's
             ' value is the enum member itself.
-            cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Undefined), AccommodationRoomType.Undefined, -1))
+            cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.None), AccommodationRoomType.None, -1))
             cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Bedroom), AccommodationRoomType.Bedroom, -1))
-            cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Diningroom), AccommodationRoomType.Diningroom, -1))
+            cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Dining), AccommodationRoomType.Dining, -1))
             cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Kitchen), AccommodationRoomType.Kitchen, -1))
             cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Bathroom), AccommodationRoomType.Bathroom, -1))
             cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Livingroom), AccommodationRoomType.Livingroom, -1))
@@ -98,7 +98,7 @@ Partial Public Class usrAccommodatieEditor
             cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Frontyard), AccommodationRoomType.Frontyard, -1))
             cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Terrace), AccommodationRoomType.Terrace, -1))
             cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Hall), AccommodationRoomType.Hall, -1))
-            cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Study), AccommodationRoomType.Study, -1))
+            cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Office), AccommodationRoomType.Office, -1))
             cmbRoomType.Properties.Items.Add(New DevExpress.XtraEditors.Controls.ImageComboBoxItem(EnumExtensions.GetDisplayName(AccommodationRoomType.Balcony), AccommodationRoomType.Balcony, -1))
 
             btnAddRoom.Text = ResourceStrings.AddRoom

@@ -120,6 +120,13 @@ Public Class frmReizigers
         Refresh()
     End Sub
 
+    ''' <summary>
+    ''' Shows edited cells at once in the master and detail grids.
+    ''' </summary>
+    Private Sub ForceRefresh()
+        GridControl1.RefreshDataSource()
+    End Sub
+
     Private Sub frmAddReiziger_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         btnAnnuleren.Text = UIStrings.Annuleren
         btnOk.Text = UIStrings.Ok

@@ -111,11 +111,11 @@ Partial Public Class usrAccommodatieEditor
 
         Dim VarModules As New List(Of Channel)
         If LicentiecodeController.IsModuleActive(GarrofenModule.BookingChannelManager) Then
-            VarModules.Add(Channel.BookingChannelManager)
+            VarModules.Add(Channel.BookingCom)
         End If
 
         If LicentiecodeController.IsModuleActive(GarrofenModule.ATL) Then
-            VarModules.Add(Channel.ATL)
+            VarModules.Add(Channel.AtLeisure)
         End If
 
         If LicentiecodeController.IsModuleActive(GarrofenModule.Hcontrol) Then
@@ -144,8 +144,8 @@ Partial Public Class usrAccommodatieEditor
         Dim acco = _controller.Accommomodatie
 
         'Als een accommodatie niet is gekoppeld aan de channel manager dan hoeven er geen restricties of prijzen doorgestuurd te worden
-        If acco.SyncWithChannelManager = False AndAlso acco.TorPriceSyncType = TorPriceSyncType.Nothing AndAlso acco.ATLPriceSyncType = ATLPriceSyncType.Nothing AndAlso
-            Not acco.AccommodatieChannelSettings.Any(Function(x) x.ChannelPriceType <> ChannelPriceType.Nothing) Then
+        If acco.SyncWithChannelManager = False AndAlso acco.TorPriceSyncType = TorPriceSyncType.None AndAlso acco.ATLPriceSyncType = ATLPriceSyncType.None AndAlso
+            Not acco.AccommodatieChannelSettings.Any(Function(x) x.ChannelPriceType <> ChannelPriceType.None) Then
 
             Exit Sub
         End If

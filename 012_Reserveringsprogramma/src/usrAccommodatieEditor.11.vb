@@ -41,7 +41,7 @@ Partial Public Class usrAccommodatieEditor
     End Sub
 
     Private Sub GridViewAccommodatieKosten_CustomColumnSort(sender As Object, e As CustomColumnSortEventArgs) Handles GridViewAccommodatieKosten.CustomColumnSort
-        If e.Column.FieldName = NameOf(AccommodatieKosten.Regelnummer) Then
+        If e.Column.FieldName = NameOf(ExtraKosten.Regelnummer) Then
             e.Handled = True
             Try
 
@@ -63,7 +63,7 @@ Partial Public Class usrAccommodatieEditor
     End Sub
 
     Private Sub GridViewAccommodatieKosten_CustomColumnDisplayText(sender As Object, e As CustomColumnDisplayTextEventArgs) Handles GridViewAccommodatieKosten.CustomColumnDisplayText
-        If e.Column.FieldName = NameOf(AccommodatieKosten.Regelnummer) Then
+        If e.Column.FieldName = NameOf(ExtraKosten.Regelnummer) Then
             If e.ListSourceRowIndex >= 0 Then
                 ' ListSourceRowIndex is used directly as an index into the controller's list. The
                 ' grid must therefore stay bound to that same list, in the same order.
@@ -172,38 +172,38 @@ Partial Public Class usrAccommodatieEditor
         ' customization form, so the user cannot show them again.
         For Each column As GridColumn In GridViewBedtypes.Columns
             Select Case column.FieldName
-                Case NameOf(KampeerPlaats.BedNumber)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.BedNumber)
                     column.Caption = My.Resources.UIStrings.BedNumber
                     column.VisibleIndex = 0
-                Case NameOf(KampeerPlaats.SuitedForSenior)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForSenior)
                     column.Caption = My.Resources.UIStrings.SuitedForSenior
                     column.VisibleIndex = 1
-                Case NameOf(KampeerPlaats.SuitedForAdult)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForAdult)
                     column.Caption = My.Resources.UIStrings.SuitedForAdult
                     column.VisibleIndex = 2
-                Case NameOf(KampeerPlaats.SuitedForYouth)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForYouth)
                     column.Caption = My.Resources.UIStrings.SuitedForYouth
                     column.VisibleIndex = 3
-                Case NameOf(KampeerPlaats.SuitedForChild)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForChild)
                     column.Caption = My.Resources.UIStrings.SuitedForChild
                     column.VisibleIndex = 4
-                Case NameOf(KampeerPlaats.SuitedForBaby)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForBaby)
                     column.Caption = My.Resources.UIStrings.SuitedForBaby
                     column.VisibleIndex = 5
-                Case NameOf(KampeerPlaats.BedType)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.BedType)
                     column.Caption = "Bedtype"
                     column.VisibleIndex = 6
                     Dim res = New RepositoryItemImageComboBox()
 
-                    res.Items.Add(New ImageComboBoxItem(BedType.None.GetDisplayName(), BedType.None))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Futon.GetDisplayName(), BedType.Futon))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Standard.GetDisplayName(), BedType.Standard))
+                    res.Items.Add(New ImageComboBoxItem(BedType.FutonMat.GetDisplayName(), BedType.FutonMat))
                     res.Items.Add(New ImageComboBoxItem(BedType.Cot.GetDisplayName(), BedType.Cot))
                     res.Items.Add(New ImageComboBoxItem(BedType.Camping_bed.GetDisplayName(), BedType.Camping_bed))
                     res.Items.Add(New ImageComboBoxItem(BedType.Coach_Elongated.GetDisplayName(), BedType.Coach_Elongated))
                     res.Items.Add(New ImageComboBoxItem(BedType.Coach_Rectangular.GetDisplayName(), BedType.Coach_Rectangular))
                     res.Items.Add(New ImageComboBoxItem(BedType.Roll_away_bed.GetDisplayName(), BedType.Roll_away_bed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Sofa_bed.GetDisplayName(), BedType.Sofa_bed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Bunk_bed_top_bed.GetDisplayName(), BedType.Bunk_bed_top_bed))
+                    res.Items.Add(New ImageComboBoxItem(BedType.SofaBed.GetDisplayName(), BedType.SofaBed))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Bunk.GetDisplayName(), BedType.Bunk))
 
                     column.ColumnEdit = res
                 ' Hidden columns are also kept out of the customization form.
@@ -222,39 +222,39 @@ Partial Public Class usrAccommodatieEditor
     Private Sub GridViewBedtypes2_DataSourceChanged(sender As Object, e As EventArgs) Handles GridViewBedtypes2.DataSourceChanged
         For Each column As GridColumn In GridViewBedtypes2.Columns
             Select Case column.FieldName
-                Case NameOf(KampeerPlaats.BedNumber)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.BedNumber)
                     column.Caption = My.Resources.UIStrings.BedNumber
                     column.VisibleIndex = 1
-                Case NameOf(KampeerPlaats.SuitedForSenior)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForSenior)
                     column.Caption = My.Resources.UIStrings.SuitedForSenior
                     column.VisibleIndex = 2
-                Case NameOf(KampeerPlaats.SuitedForAdult)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForAdult)
                     column.Caption = My.Resources.UIStrings.SuitedForAdult
                     column.VisibleIndex = 3
                     column.OptionsColumn.AllowEdit = False
-                Case NameOf(KampeerPlaats.SuitedForYouth)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForYouth)
                     column.Caption = My.Resources.UIStrings.SuitedForYouth
                     column.VisibleIndex = 4
-                Case NameOf(KampeerPlaats.SuitedForChild)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForChild)
                     column.Caption = My.Resources.UIStrings.SuitedForChild
                     column.VisibleIndex = 5
-                Case NameOf(KampeerPlaats.SuitedForBaby)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForBaby)
                     column.Caption = My.Resources.UIStrings.SuitedForBaby
                     column.VisibleIndex = 6
-                Case NameOf(KampeerPlaats.BedType)
+                Case NameOf(Garrofen.Data.Models.SleepPlace.BedType)
                     column.Caption = "Bedtype"
                     column.VisibleIndex = 7
                     Dim res = New RepositoryItemImageComboBox()
 
-                    res.Items.Add(New ImageComboBoxItem(BedType.None.GetDisplayName(), BedType.None))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Futon.GetDisplayName(), BedType.Futon))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Standard.GetDisplayName(), BedType.Standard))
+                    res.Items.Add(New ImageComboBoxItem(BedType.FutonMat.GetDisplayName(), BedType.FutonMat))
                     res.Items.Add(New ImageComboBoxItem(BedType.Cot.GetDisplayName(), BedType.Cot))
                     res.Items.Add(New ImageComboBoxItem(BedType.Camping_bed.GetDisplayName(), BedType.Camping_bed))
                     res.Items.Add(New ImageComboBoxItem(BedType.Coach_Elongated.GetDisplayName(), BedType.Coach_Elongated))
                     res.Items.Add(New ImageComboBoxItem(BedType.Coach_Rectangular.GetDisplayName(), BedType.Coach_Rectangular))
                     res.Items.Add(New ImageComboBoxItem(BedType.Roll_away_bed.GetDisplayName(), BedType.Roll_away_bed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Sofa_bed.GetDisplayName(), BedType.Sofa_bed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Bunk_bed_top_bed.GetDisplayName(), BedType.Bunk_bed_top_bed))
+                    res.Items.Add(New ImageComboBoxItem(BedType.SofaBed.GetDisplayName(), BedType.SofaBed))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Bunk.GetDisplayName(), BedType.Bunk))
 
                     column.ColumnEdit = res
                 Case Else
@@ -301,21 +301,21 @@ Partial Public Class usrAccommodatieEditor
         Dim ds As Integer = GridViewBedtypes.GetDataSourceRowIndex(var)
 
         Select Case e.Column.FieldName
-            Case NameOf(KampeerPlaats.BedNumber)
+            Case NameOf(Garrofen.Data.Models.SleepPlace.BedNumber)
                 Exit Sub
-            Case NameOf(KampeerPlaats.SuitedForSenior)
+            Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForSenior)
                 _controller.WijzigBedVoorSr(ds, CBool(e.Value))
-            Case NameOf(KampeerPlaats.SuitedForAdult)
+            Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForAdult)
                 _controller.WijzigBedVoorAdult(ds, CBool(e.Value))
-            Case NameOf(KampeerPlaats.SuitedForChild)
+            Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForChild)
                 _controller.WijzigBedVoorChild(ds, CBool(e.Value))
-            Case NameOf(KampeerPlaats.SuitedForYouth)
+            Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForYouth)
                 _controller.WijzigBedVoorYouth(ds, CBool(e.Value))
-            Case NameOf(KampeerPlaats.SuitedForBaby)
+            Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForBaby)
                 _controller.WijzigBedVoorBaby(ds, CBool(e.Value))
-            Case NameOf(KampeerPlaats.SuitedForBaby)
+            Case NameOf(Garrofen.Data.Models.SleepPlace.SuitedForBaby)
                 _controller.WijzigBedVoorBaby(ds, CBool(e.Value))
-            Case NameOf(KampeerPlaats.BedType)
+            Case NameOf(Garrofen.Data.Models.SleepPlace.BedType)
                 _controller.WijzigBedType(ds, CInt(e.Value))
             ' Any column that can be edited in this grid needs a case here, otherwise editing it
             ' throws.

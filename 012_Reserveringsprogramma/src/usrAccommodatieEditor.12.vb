@@ -161,7 +161,7 @@ Partial Public Class usrAccommodatieEditor
                         _controller.WijzigBedType(dataSourceIndex, CInt(e.Value))
 
                     Case "CheckMarkSelection"
-                        Dim sp = CType(GridViewBedtypes2.GetRow(e.RowHandle), SleepPlace)
+                        Dim sp = CType(GridViewBedtypes2.GetRow(e.RowHandle), Garrofen.Data.Models.SleepPlace)
                         _controller.WijzigSleepplaceRoom(dataSourceIndex, Accommodatieruimte.ID)
                     Case Else
                         ' Any column not listed here is rejected with an exception.

@@ -65,7 +65,7 @@ Partial Public Class usrAccommodatieEditor
 
             ' Holding Ctrl fetches a single listing instead of 20.
             Dim aantal As Integer = If(My.Computer.Keyboard.CtrlKeyDown = True, 1, 20)
-            Dim listings = Await GarrofenServices.GetListingsAsync(listingId, aantal)
+            Dim listings = Await Garrofen.ReserveringsProgramma.GarrofenServices.GetListingsAsync(listingId, aantal)
             For Each l In listings
                 txtAirbnbRoomid.Properties.Items.Add(l)
             Next
@@ -78,13 +78,13 @@ Partial Public Class usrAccommodatieEditor
     Private Async Sub SimpleButton2_Click_1(sender As Object, e As EventArgs)
         Try
             If TypeOf txtAirbnbRoomid.EditValue Is Garrofen.Airbnb.Models.AirbnbListing Then
-                Dim isChanged = Await GarrofenServices.ConnectListingAsync(CType(txtAirbnbRoomid.EditValue, Garrofen.Airbnb.Models.AirbnbListing).id, False)
+                Dim isChanged = Await Garrofen.ReserveringsProgramma.GarrofenServices.ConnectListingAsync(CType(txtAirbnbRoomid.EditValue, Garrofen.Airbnb.Models.AirbnbListing).id, False)
                 If isChanged Then
                     XtraMessageBox.Show(Me, "Listing connection adjusted", "Listing connected")
                 End If
 
             Else
-                Dim isChanged = Await GarrofenServices.ConnectListingAsync(txtAirbnbRoomid.EditValue, False)
+                Dim isChanged = Await Garrofen.ReserveringsProgramma.GarrofenServices.ConnectListingAsync(txtAirbnbRoomid.EditValue, False)
                 If isChanged Then
                     XtraMessageBox.Show(Me, "Listing connection adjusted", "Listing connected")
                 End If
@@ -106,7 +106,7 @@ Partial Public Class usrAccommodatieEditor
             End If
             ' With no id, the form opens on a new, empty listing.
             If String.IsNullOrEmpty(listingId) = False Then
-                Dim listings = Await GarrofenServices.GetListingsAsync(listingId, 1)
+                Dim listings = Await Garrofen.ReserveringsProgramma.GarrofenServices.GetListingsAsync(listingId, 1)
                 aListing = listings.FirstOrDefault()
             Else
                 aListing = New Garrofen.Airbnb.Models.AirbnbListing()
@@ -114,7 +114,7 @@ Partial Public Class usrAccommodatieEditor
 
             Using f As New frmAirbnbListing(aListing, _controller.Accommomodatie)
                 If f.ShowDialog(Me) = DialogResult.OK Then
-                    Dim id = Await GarrofenServices.CreateUpdateAirbnbListingContent(_controller.Accommomodatie.ID, f._airbnbListing, True)
+                    Dim id = Await Garrofen.ReserveringsProgramma.GarrofenServices.CreateUpdateAirbnbListingContent(_controller.Accommomodatie.ID, f._airbnbListing, True)
                     ' A returned id that differs from the box means another listing is now linked,
                     ' so the accommodation is read again to show it.
                     If id <> CStr(txtAirbnbRoomid.EditValue) Then
@@ -139,7 +139,7 @@ Partial Public Class usrAccommodatieEditor
             Else
                 listingId = txtAirbnbRoomid.EditValue
             End If
-            Dim priceSettings As Garrofen.Airbnb.Models.ListingPriceSettings = Await GarrofenServices.ListingPriceSettings(listingId, New Garrofen.Airbnb.Models.ListingPriceSettings, False)
+            Dim priceSettings As Garrofen.Airbnb.Models.ListingPriceSettings = Await Garrofen.ReserveringsProgramma.GarrofenServices.ListingPriceSettings(listingId, New Garrofen.Airbnb.Models.ListingPriceSettings, False)
             ' With no stored settings, the form gets empty fee and tax lists rather than Nothing.
             If priceSettings Is Nothing Then
                 priceSettings = New Garrofen.Airbnb.Models.ListingPriceSettings
@@ -151,7 +151,7 @@ Partial Public Class usrAccommodatieEditor
             Using f As New frmAirbnbPriceSetting(priceSettings)
                 If f.ShowDialog(Me) = DialogResult.OK Then
                     ' The edited settings are sent only when the dialog closes with OK.
-                    Await GarrofenServices.ListingPriceSettings(listingId, f.PriceSettings, True)
+                    Await Garrofen.ReserveringsProgramma.GarrofenServices.ListingPriceSettings(listingId, f.PriceSettings, True)
                 End If
             End Using
 

@@ -57,17 +57,17 @@ Partial Public Class usrAccommodatieEditor
 
     Private Shared Function ConditieTypeToString(v As ConditieType) As String
         Select Case v
-            Case ConditieType.CVanaf
+            Case ConditieType.KleinerDan
                 Return $"En {My.Resources.UIStrings.KleinerDan}"
-            Case ConditieType.CVoor
+            Case ConditieType.GelijkAan
                 Return $"En {My.Resources.UIStrings.GelijkAan}"
-            Case ConditieType.CMeerDan
+            Case ConditieType.GroterDan
                 Return $"En {My.Resources.UIStrings.GroterDan}"
-            Case ConditieType.OfVanaf
+            Case ConditieType.OfKleinerDan
                 Return $"Of {My.Resources.UIStrings.KleinerDan}"
-            Case ConditieType.OfVoor
+            Case ConditieType.OfGelijkAan
                 Return $"Of {My.Resources.UIStrings.GelijkAan}"
-            Case ConditieType.OfMeerDan
+            Case ConditieType.OfGroterDan
                 Return $"Of {My.Resources.UIStrings.GroterDan}"
             Case Else
                 Return ""
@@ -76,29 +76,29 @@ Partial Public Class usrAccommodatieEditor
 
     Private Shared Function ConditieVeldToString(v As ConditieVeld) As String
         Select Case v
-            Case ConditieVeld.AantalDagen
+            Case ConditieVeld.AantalNachten
                 Return My.Resources.UIStrings.AantalNachten
             Case ConditieVeld.AantalPersonen
                 Return My.Resources.UIStrings.AantalPersonen
-            Case ConditieVeld.AankomstDatum
+            Case ConditieVeld.DatumAankomst
                 ' The resource is a format string whose example is filled with today's date, so
                 ' the label is fixed at the time the lookup list is built.
                 Return String.Format(My.Resources.UIStrings.DatumAankomstJjjjmmddBijvoorbeeldX0YyyyMMd, DateTime.Now)
-            Case ConditieVeld.ReserveringsDatum
+            Case ConditieVeld.DatumReservering
                 Return String.Format(My.Resources.UIStrings.DatumReserveringJjjjmmddBijvoorbeeldX0Yyyy, DateTime.Now)
-            Case ConditieVeld.VertrekDatum
+            Case ConditieVeld.DatumVertrek
                 Return String.Format(My.Resources.UIStrings.DatumVertrekJjjjmmddBijvoorbeeldX0YyyyMMdd, DateTime.Now)
-            Case ConditieVeld.HuisDieren
+            Case ConditieVeld.AantalHuisdieren
                 Return $"{My.Resources.UIStrings.Aantal} huisdieren"
-            Case ConditieVeld.Kinderen
+            Case ConditieVeld.AantalKinderen
                 Return $"{My.Resources.UIStrings.Aantal} kinderen"
-            Case ConditieVeld.Jongeren
+            Case ConditieVeld.AantalJongeren
                 Return $"{My.Resources.UIStrings.Aantal} jongeren"
-            Case ConditieVeld.Volwassen
+            Case ConditieVeld.AantalVolwassen
                 Return $"{My.Resources.UIStrings.Aantal} volwassenen"
-            Case ConditieVeld.Senior
+            Case ConditieVeld.AantalSenior
                 Return $"{My.Resources.UIStrings.Aantal} senior"
-            Case ConditieVeld.Baby
+            Case ConditieVeld.AantalBaby
                 Return $"{My.Resources.UIStrings.Aantal} baby"
             Case ConditieVeld.AankomstDag
                 ' Sunday = 0 follows the numbering of DayOfWeek.
@@ -356,7 +356,7 @@ Partial Public Class usrAccommodatieEditor
 
     End Sub
 
-    Private Sub FillKenmerkenForControl(panel As DevExpress.XtraEditors.XtraPanel, kenmerken As Dictionary(Of String, List(Of Kenmerk)), handler As EventHandler)
+    Private Sub FillKenmerkenForControl(panel As Control, kenmerken As Dictionary(Of String, List(Of Kenmerk)), handler As EventHandler)
         Try
             panel.SuspendLayout()
             ' Existing controls are removed so a rebuild does not stack editors on the old ones.

@@ -205,11 +205,11 @@ Partial Public Class usrAccommodatieEditor
 
             ' Only the first Booking.com setting is used. When there is none, these fields keep
             ' their previous values.
-            Dim bookingComChannelSet = observable.AccommodatieChannelSettings.FirstOrDefault(Function(x) x.ChannelType = Garrofen.Data.Models.ChannelType.Booking)
+            Dim bookingComChannelSet = observable.AccommodatieChannelSettings.FirstOrDefault(Function(x) x.ChannelType = Garrofen.Data.Models.ChannelType.BookingCom)
             If bookingComChannelSet IsNot Nothing Then
                 BookingComRoomCodeTextEdit.Text = bookingComChannelSet.ChannelAccommodatieIdentifier
                 BookingComRateCodeTextEdit.Text = bookingComChannelSet.ChannelRateCode
-                BookingComSyncPricesCheckEdit.Checked = bookingComChannelSet.ChannelPriceType = AccommodatieChannelSetting.PriceType.SyncFromROMAN
+                BookingComSyncPricesCheckEdit.Checked = bookingComChannelSet.ChannelPriceType = ChannelPriceType.PerNight
                 BookingComToeslagTextEdit.EditValue = bookingComChannelSet.Toeslag
                 BookingComIsToeslagPercentageCheckEdit.Checked = bookingComChannelSet.ToeslagIsPercentage
 

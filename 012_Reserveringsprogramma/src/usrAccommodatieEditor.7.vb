@@ -123,7 +123,7 @@ Partial Public Class usrAccommodatieEditor
 
             Dim varDict As New Dictionary(Of String, List(Of Kenmerk))
             Dim varList As List(Of Kenmerk) = KenmerkenLijstController.InstanceGet().FetchAll(Me._controller.Accommomodatie.IsObject, False)
-            varList = (From k In varList Where k.TypeKenmerk = TypeKenmerk.Kamer).ToList
+            varList = (From k In varList Where k.FeatureType <> FeatureType.None).ToList
             ' A Sortering of 0 means no position. It is replaced by Integer.MaxValue so those
             ' features come after all numbered ones, and ties are broken by Naam. The replacement
             ' is written onto the Kenmerk objects themselves, so after this sort they no longer
@@ -283,26 +283,26 @@ volgende:
                     camp.Width = DrawingUtils.PixelsToScreen(200)
                     camp.Visible = False
                     FillKosten()
-                Case NameOf(AccommodatieKosten.Omschrijving)
+                Case NameOf(AccommodatieEigenaarRegel.Omschrijving)
                     camp.Caption = My.Resources.UIStrings.Omschrijving
                     camp.VisibleIndex = 0
                     camp.Width = DrawingUtils.PixelsToScreen(200)
-                Case NameOf(AccommodatieKosten.ProvisiePercentage)
+                Case NameOf(AccommodatieEigenaarRegel.ProvisiePercentage)
                     camp.Caption = My.Resources.UIStrings.Provisie4
                     camp.VisibleIndex = 0
                     camp.ColumnEdit = UIHelper.getNumericCalcEdit("P2")
                     camp.Width = DrawingUtils.PixelsToScreen(120)
-                Case NameOf(AccommodatieKosten.ProvisieBedragInclusief)
+                Case NameOf(AccommodatieEigenaarRegel.ProvisieBedragInclusief)
                     camp.Caption = My.Resources.UIStrings.Provisie3
                     camp.VisibleIndex = 0
                     camp.ColumnEdit = UIHelper.getCurrencyCalcEdit
                     camp.OptionsColumn.ReadOnly = True
-                Case NameOf(AccommodatieKosten.PrijsInclusief)
+                Case NameOf(AccommodatieEigenaarRegel.PrijsInclusief)
                     camp.Caption = My.Resources.UIStrings.PrijsInclusief
                     camp.VisibleIndex = 0
                     camp.ColumnEdit = UIHelper.getCurrencyCalcEdit
                     camp.Width = DrawingUtils.PixelsToScreen(120)
-                Case NameOf(AccommodatieKosten.Datum)
+                Case NameOf(AccommodatieEigenaarRegel.Datum)
                     camp.Caption = My.Resources.UIStrings.Datum1
                     camp.VisibleIndex = 0
                     camp.ColumnEdit = UIHelper.GetDateEdit()

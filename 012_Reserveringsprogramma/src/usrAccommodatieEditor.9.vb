@@ -71,7 +71,7 @@ Partial Public Class usrAccommodatieEditor
                     ' The number is taken before loading. A file that then fails to load leaves a
                     ' gap in OrderNumber.
                     index += 1
-                    Dim bm As New Drawing.Bitmap(File)
+                    Dim bm As New System.Drawing.Bitmap(File)
 
                     Using str As New System.IO.MemoryStream
                         ' Every added photo is stored as PNG, whatever its source format.

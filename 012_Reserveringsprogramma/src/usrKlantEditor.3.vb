@@ -55,7 +55,7 @@ Partial Public Class usrKlantEditor
 
         For Each itm As LayoutBrief In brieven
             ' Invoice layouts are left out of this menu.
-            If itm.Type <> DocumentType.Factuur Then
+            If itm.Type <> BriefType.Factuur Then
                 ' One submenu per layout, with print, preview, e-mail and save. All four share one
                 ' handler; the layout in Tag tells it which letter was picked.
                 Dim barsub As New BarSubItem(btnBrieven.Manager, itm.Naam)

@@ -28,4 +28,6 @@ Public Enum CrudActie
 	Alle = 7
 	' Unsaved changes of an accommodation (usrAccommodatieEditor).
 	Conceptwijzigingen = 8
+	' A reservation's status changed: the customer editor reloads its booking history.
+	Status = 9
 End Enum

@@ -40,6 +40,19 @@ namespace Garrofen.Data.Models
 		[EnumMember]//D
 		Dining,
 		[EnumMember]//E
-		Extra
+		Extra,
+		/// <summary>
+		/// Room types 012's accommodation editor offers beyond the ones above.
+		/// </summary>
+		[EnumMember]
+		ToiletBathroom,
+		[EnumMember]
+		Garden,
+		[EnumMember]
+		Frontyard,
+		[EnumMember]
+		Terrace,
+		[EnumMember]
+		Balcony
 	}
 }

@@ -19,6 +19,14 @@ namespace Garrofen.Data.Models
         SofaBed=102,
         Twin=113,
         Single=203,
-        Bunk=4001
+        Bunk=4001,
+        /// <summary>
+        /// Bed types 012's accommodation editor offers beyond the ones above.
+        /// </summary>
+        Cot=1,
+        Camping_bed=2,
+        Coach_Elongated=3,
+        Coach_Rectangular=4,
+        Roll_away_bed=5
     }
 }

@@ -56,6 +56,13 @@ namespace Garrofen.Data.Models
 		NrHotelierIo = 34,
 		NrAtraveo = 35,
 		NrAirbnb = 36,
-		NrEtraveli = 37
+		NrEtraveli = 37,
+		/// <summary>
+		/// Channel managers 012's accommodation editor sends prices to when their module is active.
+		/// </summary>
+		Hcontrol = 38,
+		Novinco = 39,
+		Megatix = 40,
+		Unispace = 41
 	}
 }
