@@ -197,6 +197,15 @@ Namespace Controllers
 
         End Function
 
+        ''' <summary>
+        ''' Keeps a planboard row only when the reservation departs on or after LastDate, the rule
+        ''' the month query applies. A cached month keeps the rows of the LastDate it was loaded
+        ''' with, so rows of an earlier LastDate are dropped here.
+        ''' </summary>
+        Private Shared Function filterreservering(item As PlanboardViewModel) As Boolean
+            Return item.Vertrekdatum >= LastDate
+        End Function
+
 #End Region
 
 #End Region
