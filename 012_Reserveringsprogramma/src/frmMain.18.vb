@@ -174,7 +174,7 @@ Partial Public Class frmMain
             ElseIf (_channelmanager = "tor") And LicentiecodeController.IsModuleActive(GarrofenModule.Tor) Then
 
                 Using updatechannelreservationhelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
-                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync({Channel.Tor})
+                    Await updatechannelreservationhelper.UpdateAvailabilityFullAsync({Channel.Travelbase})
 
                 End Using
             ElseIf (_channelmanager = "airbnb") Then

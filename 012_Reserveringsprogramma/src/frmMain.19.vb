@@ -57,7 +57,7 @@ Partial Public Class frmMain
                 End Using
             ElseIf _channelmanager = "tor" And LicentiecodeController.IsModuleActive(GarrofenModule.tor) Then
                 Using tor = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
-                    Await tor.UpdatePricesFull(DateTime.Now, DateTime.Now.AddYears(2), {Garrofen.Data.Models.Channel.Tor})
+                    Await tor.UpdatePricesFull(DateTime.Now, DateTime.Now.AddYears(2), {Garrofen.Data.Models.Channel.Travelbase})
                 End Using
             ElseIf _channelmanager = "airbnb" And LicentiecodeController.IsModuleActive(GarrofenModule.airbnb) Then
                 Using airbnb = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()

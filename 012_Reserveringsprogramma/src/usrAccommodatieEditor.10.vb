@@ -139,7 +139,7 @@ Partial Public Class usrAccommodatieEditor
         VarModules.Add(Channel.Website)
 
 
-        VarModules.Add(Channel.TOR)
+        VarModules.Add(Channel.Travelbase)
 
         Dim acco = _controller.Accommomodatie
 

@@ -98,7 +98,7 @@ Namespace Controllers
 
                     'prices updaten
                     If LicentiecodeController.IsModuleActive(GarrofenModule.Tor) Then
-                        Await _UpdateChannels.UpdatePrices(regel.KostenVanaf.GetValueOrDefault(varReservering.Aankomstdatum), regel.KostenTotEnMet.GetValueOrDefault(varReservering.Vertrekdatum), regel.Accommodatie.Value, varReservering.Reserveringnummer.GetValueOrDefault, {Channel.Tor})
+                        Await _UpdateChannels.UpdatePrices(regel.KostenVanaf.GetValueOrDefault(varReservering.Aankomstdatum), regel.KostenTotEnMet.GetValueOrDefault(varReservering.Vertrekdatum), regel.Accommodatie.Value, varReservering.Reserveringnummer.GetValueOrDefault, {Channel.Travelbase})
                     End If
 
                     Await _UpdateChannels.UpdatePrices(regel.KostenVanaf.GetValueOrDefault(varReservering.Aankomstdatum), regel.KostenTotEnMet.GetValueOrDefault(varReservering.Vertrekdatum), regel.Accommodatie.Value, varReservering.Reserveringnummer.GetValueOrDefault, {Channel.BookingCom})

@@ -46,11 +46,11 @@ namespace Garrofen.Business.Handlers
         {
             InstellingBase setting = _settings.GetSettings();
             // A row that failed on its third try is logged as fatal before its last attempt.
-            if (await _unitOfWork.UpdateChannels.AsNoTracking().AnyAsync(r => r.RetryCount == 3 && r.Channel == Channel.Tor && r.Success == false))
+            if (await _unitOfWork.UpdateChannels.AsNoTracking().AnyAsync(r => r.RetryCount == 3 && r.Channel == Channel.Travelbase && r.Success == false))
             {
                 _logger.Fatal($"Allotments not updated to channelmanagers for TOR for {setting.CubilisEmail} in {setting.Naam}");
             }
-            List<UpdateChannels> updatechannels = await _unitOfWork.UpdateChannels.FindWhere(r => r.Channel == Channel.Tor && r.Success == false && r.RetryCount <= 3).ToListAsync();
+            List<UpdateChannels> updatechannels = await _unitOfWork.UpdateChannels.FindWhere(r => r.Channel == Channel.Travelbase && r.Success == false && r.RetryCount <= 3).ToListAsync();
             foreach (UpdateChannels updateChannel in updatechannels)
             {
                 // Raised to 4 first, so whatever happens this run the row is not selected again.

@@ -20,7 +20,6 @@ namespace Garrofen.Data.Models
 		Ical,
 		Local,
         Airbnb,
-		Tor,
         /// <summary>
         /// Channels 012 names that have no value above.
         /// </summary>
