@@ -118,7 +118,7 @@ namespace Garrofen.Business.Handlers
                 {
                     adultPricePP = acc.MinAantalPersonen ?? 2;
                 }
-                if (acc.ATLPriceSyncType == ATLPriceSyncType.Manual)
+                if (acc.ATLPriceSyncType == ATLPriceSyncType.PerPeriodCalculated)
                 {
                     if (message.BijTeWerken != null && message.BijTeWerken.Any())
                     {
@@ -140,7 +140,7 @@ namespace Garrofen.Business.Handlers
 
                         // Replaces data for each accommodation. A previous accommodation's list is
                         // never carried over in this branch.
-                        data = results.ConvertAll(c => c);
+                        data = results.ConvertAll<Boekingstabel>(c => c);
                     }
                     else
                     {
@@ -156,7 +156,7 @@ namespace Garrofen.Business.Handlers
                             AllowedDiscounts = allowedActions,
                             ForceDirectBookTable = true
                         });
-                        data = results.ConvertAll(c => c);
+                        data = results.ConvertAll<Boekingstabel>(c => c);
                     }
                 }
                 else if (message.BijTeWerken != null && message.BijTeWerken.Any())
@@ -219,9 +219,9 @@ namespace Garrofen.Business.Handlers
                     case ATLPriceSyncType.PerNight:
                         SyncPerNightPrices(acc, data, message.Unset);
                         break;
-                    // Manual accommodations get period prices from the free-period lookup and send
+                    // PerPeriodCalculated accommodations get period prices from the free-period lookup and send
                     // them the same way as PerPeriod.
-                    case ATLPriceSyncType.Manual:
+                    case ATLPriceSyncType.PerPeriodCalculated:
                         SyncPerPeriodPrices(acc, data, message.Unset);
                         break;
                     case ATLPriceSyncType.None:

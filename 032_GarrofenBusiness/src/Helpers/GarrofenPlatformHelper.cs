@@ -66,7 +66,7 @@ namespace Garrofen.Business.Helpers
             var response = await _client.PostAsync<CostsResponse>(request);
             return response;
         }
-        public async Task<ArrangementsResponse> Arrangements(ArrangementsRequest request)
+        public async Task<ArrangementsResponse> Arrangements(Garrofen.OTA.Classes.ArrangementsRequest request)
         {
             var response = await _client.PostAsync<ArrangementsResponse>(request);
             return response;

@@ -12,7 +12,7 @@ namespace Garrofen.Business.Helpers
         void Init(string username, string password);
         Task<AccommodationsResponse> Accommodations(AccommodationsRequest request);
         Task<ActionsResponse> Actions(ActionsRequest request);
-        Task<ArrangementsResponse> Arrangements(ArrangementsRequest request);
+        Task<ArrangementsResponse> Arrangements(Garrofen.OTA.Classes.ArrangementsRequest request);
         Task<ParkSettingsResponse> ParkSettings(ParkSettingsRequest request);
         Task<CostsResponse> Costs(CostsRequest request);
         Task<CountriesResponse> Countries(CountriesRequest request);
