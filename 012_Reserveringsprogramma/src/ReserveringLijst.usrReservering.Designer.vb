@@ -7,7 +7,7 @@ Partial Class usrReservering
     Try
       ' note: Dit zorgt niet voor memory leak, hiermee wordt de reference weggenomen van de ReserveringLijstController zodat de usrReservering
       ' weggemaakt kan worden door de garbage collector..
-      ReserveringLijstController.InstanceGet.RemoveObserver(Me)
+      Controllers.ReserveringLijstController.InstanceGet.RemoveObserver(Me)
       ' bewaren splitsingslijn
       My.Settings.frmResNavHorizontal = Me.SplitContainer1.Horizontal
       If disposing AndAlso components IsNot Nothing Then

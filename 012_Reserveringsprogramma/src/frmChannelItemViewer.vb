@@ -16,7 +16,7 @@ Public Class frmChannelItemViewer
         ' This call is required by the designer.
         InitializeComponent()
 
-        Dim cr = FromJsonString(Of ChannelReservation)(item.SerializedChannelReservation)
+        Dim cr = StringUtils.FromJsonString(Of ChannelReservation)(item.SerializedChannelReservation)
         _previousItem = previousLogItem
 
         ' Add any initialization after the InitializeComponent() call.

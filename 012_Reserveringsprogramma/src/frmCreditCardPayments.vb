@@ -123,7 +123,7 @@ Public Class frmCreditCardPayments
     Private Sub StartPayment(param As Object)
         Dim par = CType(param, CreditCardPaymentRow)
 
-        Dim ccvController As New Business.Controllers.CcvPaymentProvider
+        Dim ccvController As New Garrofen.Business.Controllers.CcvPaymentProvider
         Dim onlineAccount = OnlineInstellingenBeheerController.InstanceGet.GetObservableObject.Gebruikersnaam
         Dim instellingBase = InstellingenBeheerController.InstanceGet.GetObservableObject()
 
