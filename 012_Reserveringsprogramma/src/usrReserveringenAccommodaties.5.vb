@@ -405,15 +405,15 @@ Partial Public Class usrReserveringenAccommodaties
                     ' Tags hold the signed ARGB value, for example Color.Blue.ToArgb() is
                     ' &HFF0000FF, which is -16776961. The last item has Nothing as its Tag.
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_blue) With {.Tag = Drawing.Color.Blue.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_blue) With {.Tag = System.Drawing.Color.Blue.ToArgb()})
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_green) With {.Tag = Drawing.Color.Green.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_green) With {.Tag = System.Drawing.Color.Green.ToArgb()})
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_yellow) With {.Tag = Drawing.Color.Yellow.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_yellow) With {.Tag = System.Drawing.Color.Yellow.ToArgb()})
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_red) With {.Tag = Drawing.Color.Red.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_red) With {.Tag = System.Drawing.Color.Red.ToArgb()})
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_grey) With {.Tag = Drawing.Color.Gray.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_grey) With {.Tag = System.Drawing.Color.Gray.ToArgb()})
                     colorMnu.Items.Add(
                         New SchedulerMenuItem("", AddressOf SetColor) With {.Tag = Nothing})
 

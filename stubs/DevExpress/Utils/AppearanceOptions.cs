@@ -9,6 +9,7 @@ namespace DevExpress.Utils
         public bool UseTextOptions { get; set; }
         public bool UseImage { get; set; }
         public bool UseBackColor2 { get; set; }
+        public bool UseImageAlign { get; set; }
 
         public void Assign(AppearanceOptions o)
         {

@@ -16,6 +16,7 @@ namespace DevExpress.XtraEditors
         }
         public event NavigatorButtonClickEventHandler ButtonClick;
         public NavigatorButtons Buttons { get; } = new NavigatorButtons();
+        public NavigatorCustomButtons CustomButtons { get { return Buttons.CustomButtons; } }
         public INavigatableControl NavigatableControl { get; set; }
         public string TextStringFormat { get; set; }
         public bool ShowToolTips { get; set; }

@@ -16,7 +16,7 @@ namespace DevExpress.XtraBars.Docking
         public bool DockModeVS { get; set; }
         public DockingOptions DockingOptions { get; } = new DockingOptions();
         public IEnumerable<DockPanel> Panels { get { return Form == null ? Enumerable.Empty<DockPanel>() : All(Form); } }
-        public IEnumerable<DockPanel> RootPanels { get { return Panels; } }
+        public DockPanelCollection RootPanels { get; } = new DockPanelCollection();
         public DockPanel ActivePanel { get; set; }
         /// Auto-hide strips the designer registers (they sit in the form's controls).
         public List<AutoHideContainer> AutoHideContainers { get; } = new List<AutoHideContainer>();

@@ -16,6 +16,8 @@ namespace DevExpress.XtraBars.Ribbon
         public bool Visible { get { return visible; } set { visible = value; OnChanged(); } }
         public RibbonPageGroupCollection Groups { get; private set; }
         public BarItemImageOptions ImageOptions { get; } = new BarItemImageOptions();
+        /// How groups shrink when the ribbon is narrow; held, not applied.
+        public System.Collections.Generic.List<ReduceOperation> ReduceOperations { get; } = new System.Collections.Generic.List<ReduceOperation>();
         public object Tag { get; set; }
         public string KeyTip { get; set; }
         public RibbonControl Ribbon { get; internal set; }

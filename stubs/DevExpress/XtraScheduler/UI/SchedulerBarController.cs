@@ -8,6 +8,8 @@ namespace DevExpress.XtraScheduler.UI
     public class SchedulerBarController : Component, ISupportInitialize
     {
         SchedulerControl control;
+        public SchedulerBarController() { }
+        public SchedulerBarController(IContainer container) { container?.Add(this); }
         public Collection<BarItem> BarItems { get; } = new Collection<BarItem>();
         public SchedulerControl Control
         {
