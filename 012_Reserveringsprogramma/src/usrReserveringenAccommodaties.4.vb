@@ -113,7 +113,7 @@ Partial Public Class usrReserveringenAccommodaties
 teken:
 
             If My.Settings.AnnuleringenInPlanbordTonen AndAlso
-               _cancellations.Any(Function(x) resourceViewInfo.Interval.Start >= x.Vertrekdatum.Date AndAlso resourceViewInfo.Interval.End < x.Aankomstdatum.Date AndAlso x.AccommodatieId = blokkering.Accommodatie) AndAlso blokkering IsNot Nothing Then
+               _cancellations.Any(Function(x) resourceViewInfo.Interval.Start >= x.Vertrekdatum.Date AndAlso resourceViewInfo.Interval.End < x.Aankomstdatum.Date AndAlso x.AccommodatieId.Contains(blokkering.Accommodatie)) AndAlso blokkering IsNot Nothing Then
                 e.DrawDefault()
                 Using brushGray As New SolidBrush(varBlockColor.GetValueOrDefault(Color.FromArgb(70, 70, 70)))
                     e.Cache.FillRectangle(brushGray, rec)
@@ -121,12 +121,12 @@ teken:
 
                 ' Teken een rood vakje bovenaan indien het een annulering betreft, teken eea even dik, tenzij gecombineerd
                 Dim cancelRec As New Rectangle(e.Bounds.Location, New Size(e.Bounds.Size.Width, 10))
-                If _cancellations.Any(Function(x) x.Vertrekdatum.Date = resourceViewInfo.Interval.Start AndAlso x.AccommodatieId = blokkering.Accommodatie) Then
+                If _cancellations.Any(Function(x) x.Vertrekdatum.Date = resourceViewInfo.Interval.Start AndAlso x.AccommodatieId.Contains(blokkering.Accommodatie)) Then
                     ' On a departure day the red bar starts at the middle. With an 80 px cell it
                     ' runs from 40 px with a width of 50.
                     cancelRec = New Rectangle(cancelRec.X + CInt(cancelRec.Width / 2), cancelRec.Y, CInt(cancelRec.Width / 2) + 10, 10)
                 End If
-                If _cancellations.Any(Function(x) x.Aankomstdatum.Date = resourceViewInfo.Interval.End.Date AndAlso x.AccommodatieId = blokkering.Accommodatie) Then
+                If _cancellations.Any(Function(x) x.Aankomstdatum.Date = resourceViewInfo.Interval.End.Date AndAlso x.AccommodatieId.Contains(blokkering.Accommodatie)) Then
                     ' On an arrival day the current width is halved. If the cell is both a
                     ' departure and an arrival day, the 50 px from the step above becomes 25.
                     cancelRec = New Rectangle(cancelRec.X, cancelRec.Y, CInt(cancelRec.Width / 2), 10)

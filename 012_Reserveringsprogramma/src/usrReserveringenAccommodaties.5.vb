@@ -204,7 +204,7 @@ Partial Public Class usrReserveringenAccommodaties
                         For Each schedulerResource In SchedulerStorage1.Resources.Items
                             Dim dbAccom As Accommodatie = SchedulerStorage1.GetObjectRow(schedulerResource)
                             Dim resas As IEnumerable(Of ReserveringLijstItem) = foundAccommodations.Where(Function(r)
-                                                                                                              Return r.AccommodatieID = dbAccom.ID AndAlso r.VerwijderdIndicator = 0
+                                                                                                              Return r.AccommodatieID.Contains(dbAccom.ID) AndAlso r.VerwijderdIndicator = 0
                                                                                                           End Function)
 
                             ' Swap candidates are limited to accommodations with exactly one
@@ -215,7 +215,7 @@ Partial Public Class usrReserveringenAccommodaties
                                 ' Non-deleted fetched reservations in the same accommodation whose
                                 ' arrival date equals the departure date of that single
                                 ' reservation.
-                                Dim singleArrivals = (From r In foundAccommodations Where r.VerwijderdIndicator = 0 AndAlso r.Aankomstdatum = deps.Vertrekdatum AndAlso r.AccommodatieID = deps.AccommodatieID)
+                                Dim singleArrivals = (From r In foundAccommodations Where r.VerwijderdIndicator = 0 AndAlso r.Aankomstdatum = deps.Vertrekdatum AndAlso r.AccommodatieID.Intersect(deps.AccommodatieID).Any())
 
                                 ' Records the pair (reservation ID, accommodation ID) only when
                                 ' exactly one such arrival exists and it is a different

@@ -121,7 +121,7 @@ Partial Public Class usrReserveringenAccommodaties
                     If frmBlokkeren.DialogResult = Windows.Forms.DialogResult.OK Then
                         SplashScreenManager.ShowForm(GetType(WaitForm1), True, True)
                         For Each accommodation In AccommodatieLijstController.InstanceGet().FetchAll()
-                            Dim reserveringen = ReserveringLijstController.FetchAll(DateTime.Now, frmBlokkeren.dtTotEnMet.DateTime, Nothing).Where(Function(c As ReserveringLijstItem) c.AccommodatieID = accommodation.ID)
+                            Dim reserveringen = ReserveringLijstController.FetchAll(DateTime.Now, frmBlokkeren.dtTotEnMet.DateTime, Nothing).Where(Function(c As ReserveringLijstItem) c.AccommodatieID.Contains(accommodation.ID))
                             Dim qq = From c In reserveringen
                                      Order By c.Aankomstdatum
                             ' The i < Count - 1 test skips the last reservation, which has no

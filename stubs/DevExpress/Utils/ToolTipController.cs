@@ -81,7 +81,8 @@ namespace DevExpress.Utils
             if (args.Info != null && args.Info.SuperTip != null && string.IsNullOrEmpty(text)) text = args.Info.SuperTip.ToString();
             var show = new ToolTipControllerShowEventArgs(obj, text) { SelectedControl = control, SuperTip = args.Info?.SuperTip, IconType = args.Info != null ? args.Info.IconType : IconType };
             BeforeShow?.Invoke(this, show);
-            if (show.Show && !string.IsNullOrEmpty(show.ToolTip)) tip.Show(show.ToolTip, control, e.Location.X + 16, e.Location.Y + 16, AutoPopDelay);
+            if (show.Show && !string.IsNullOrEmpty(show.ToolTip) && !show.AutoHide) tip.Show(show.ToolTip, control, e.Location.X + 16, e.Location.Y + 16);
+            else if (show.Show && !string.IsNullOrEmpty(show.ToolTip)) tip.Show(show.ToolTip, control, e.Location.X + 16, e.Location.Y + 16, AutoPopDelay);
             else tip.Hide(control);
         }
 

@@ -15,6 +15,8 @@ namespace DevExpress.Utils
         public ToolTipIconType IconType { get; set; }
         public System.Drawing.Image Image { get; set; }
         public bool AllowHtmlText { get; set; }
+        /// False keeps the tip up until the mouse leaves the object.
+        public bool AutoHide { get; set; } = true;
         public bool Show { get; set; } = true;
     }
 }

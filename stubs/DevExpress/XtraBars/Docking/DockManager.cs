@@ -18,6 +18,8 @@ namespace DevExpress.XtraBars.Docking
         public IEnumerable<DockPanel> Panels { get { return Form == null ? Enumerable.Empty<DockPanel>() : All(Form); } }
         public DockPanelCollection RootPanels { get; } = new DockPanelCollection();
         public DockPanel ActivePanel { get; set; }
+        /// Panel layouts are not kept between runs here.
+        public void SaveLayoutToRegistry(string path) { }
         /// Auto-hide strips the designer registers (they sit in the form's controls).
         public List<AutoHideContainer> AutoHideContainers { get; } = new List<AutoHideContainer>();
         public object MenuManager { get; set; }
