@@ -20,7 +20,6 @@ namespace Garrofen.Data.Models
 		Ical,
 		Local,
         Airbnb,
-		Tor,
         /// <summary>
         /// Channels 012 names that have no value above.
         /// </summary>
@@ -56,6 +55,13 @@ namespace Garrofen.Data.Models
 		NrHotelierIo = 34,
 		NrAtraveo = 35,
 		NrAirbnb = 36,
-		NrEtraveli = 37
+		NrEtraveli = 37,
+		/// <summary>
+		/// Channel managers 012's accommodation editor sends prices to when their module is active.
+		/// </summary>
+		Hcontrol = 38,
+		Novinco = 39,
+		Megatix = 40,
+		Unispace = 41
 	}
 }
