@@ -153,7 +153,7 @@ Partial Public Class usrReserveringenAccommodaties
                                         Return compare
                                     End Function)
 
-                        For Each reservationGroup In groups
+                        For Each reservationGroup As ReserveringGroep In groups
 
                             ' Accommodations without a group go directly under the header menu
                             ' instead of into a folder submenu.
