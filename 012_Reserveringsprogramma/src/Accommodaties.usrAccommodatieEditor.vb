@@ -28,7 +28,7 @@ Partial Public Class usrAccommodatieEditor
     Implements IObserver(Of Accommodatie, ViewUpdateArgs)
     Implements IObserver(Of List(Of Taal), ViewUpdateArgs)
 
-    Private ReadOnly _commissionAgreementsController As New CommissionAgreementsController
+    Private _commissionAgreementsController As New CommissionAgreementsController
     Private varIsReadOnly As Boolean = False
     Private _fillChannelInfo As Boolean = False
 

@@ -134,7 +134,7 @@ Partial Public Class usrAccommodatieEditor
         ' The lock list is loaded once per database name and kept for the life of the process.
         ' Later validations read the cache, and nothing shown here refreshes it. The first load
         ' blocks the UI thread through RunSync.
-        Dim validLocks As List(Of BoundLock) = _locks.GetOrAdd(DatabaseController.DatabaseName, Function(k) AsyncHelpers.RunSync(Async Function() DatabaseController.List(Of BoundLock)()))
+        Dim validLocks As List(Of BoundLock) = _locks.GetOrAdd(DatabaseController.DatabaseName, Function(k) AsyncHelpers.RunSync(Function() New TKApiHelper().GetALLLocksAsync()))
 
         If String.IsNullOrWhiteSpace(e.Value) Then
             e.IsValid = True

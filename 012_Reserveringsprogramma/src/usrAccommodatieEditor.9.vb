@@ -372,7 +372,7 @@ Partial Public Class usrAccommodatieEditor
             ' Empty and invoice statuses get their own captions. Every other status uses its enum
             ' text.
             Select Case CInt(e.CellValue)
-                Case ReserveringStatus.Leeg
+                Case ReserveringStatus.ZonderAccommodatie
                     e.DisplayText = My.Resources.UIStrings.Order
                 Case ReserveringStatus.Factuur
                     e.DisplayText = My.Resources.UIStrings.Factuur
@@ -394,7 +394,7 @@ Partial Public Class usrAccommodatieEditor
                     Column.MinWidth = DrawingUtils.PixelsToScreen(80)
                     Column.Caption = Dto.Resources.ResourceStrings.Status
 
-                Case NameOf(ReserveringLijstItem.Nummer)
+                Case NameOf(Reservering.Reserveringnummer)
                     Column.VisibleIndex = 4
                     Column.Caption = Dto.Resources.ResourceStrings.Number
 
@@ -402,11 +402,11 @@ Partial Public Class usrAccommodatieEditor
                     Column.VisibleIndex = 6
                     Column.ColumnEdit = UIHelper.getCurrencyCalcEdit
                     Column.Caption = Dto.Resources.ResourceStrings.TotaalIncBtw
-                Case NameOf(ReserveringLijstItem.TotaalBtw)
+                Case NameOf(Reservering.TotaalBtw)
                     Column.VisibleIndex = 7
                     Column.ColumnEdit = UIHelper.getCurrencyCalcEdit
                     Column.Caption = Dto.Resources.ResourceStrings.VAT
-                Case NameOf(ReserveringLijstItem.TotaalExclusiefBtw)
+                Case NameOf(Reservering.TotaalExclusiefBtw)
                     Column.VisibleIndex = 8
                     Column.ColumnEdit = UIHelper.getCurrencyCalcEdit
                     Column.Caption = Dto.Resources.ResourceStrings.TotalExcludingVAT
@@ -521,7 +521,7 @@ Partial Public Class usrAccommodatieEditor
                     Column.Caption = Dto.Resources.ResourceStrings.Minimum
                 Case NameOf([Prijs].Aankomstdagen)
                     Column.Caption = Dto.Resources.ResourceStrings.ArrivalDays
-                Case NameOf([Prijs].Prijs1)
+                Case NameOf([Prijs].PrijsWaarde)
                     Column.Caption = My.Resources.UIStrings.Prijs
                 Case NameOf([Prijs].AantalNachten)
                     Column.Caption = My.Resources.UIStrings.Aantal1

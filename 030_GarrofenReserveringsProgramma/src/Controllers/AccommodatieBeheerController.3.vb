@@ -195,12 +195,12 @@ Namespace Controllers
         ''' These field setters change the accommodation in memory and notify observers. Nothing is
         ''' committed here.
         ''' </summary>
-        Public Sub WijzigBtwTariefAccommodatie(id As Integer?)
+        Public Sub WijzigBtwTariefAccommodatie(Optional id As Integer? = Nothing)
             Accommomodatie.BtwTarief = id
             Notify(Accommomodatie, New ViewUpdateArgs(False, CrudActie.None, "WijzigBtwTariefAccommodatie", id))
         End Sub
 
-        Public Sub WijzigCode(code As Integer?)
+        Public Sub WijzigCode(Optional code As Integer? = Nothing)
             Accommomodatie.Code = code
             Notify(Accommomodatie, New ViewUpdateArgs(False, CrudActie.None, "WijzigCode", code))
         End Sub

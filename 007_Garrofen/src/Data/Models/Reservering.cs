@@ -81,6 +81,14 @@ namespace Garrofen.Data.Models
             // shows -50 outstanding.
             get { return this.TotaalInclusiefBtw.GetValueOrDefault() - this.Betaald.GetValueOrDefault(); }
         }
+        /// <summary>
+        /// The VAT of the booking: total including less total excluding VAT (012's history grids).
+        /// </summary>
+        [NotMapped]
+        public decimal TotaalBtw
+        {
+            get { return this.TotaalInclusiefBtw.GetValueOrDefault() - this.TotaalExclusiefBtw.GetValueOrDefault(); }
+        }
         #region Creditcard online
         public string OnlineBetalenIDs { get; set; }
         #endregion
