@@ -163,6 +163,8 @@ namespace Garrofen.Business.Interfaces
         Audit = Geen,
         ThuiswinkelModule = Geen,
         BrightPlaces = Geen,
+        LongStay = Geen,
+        Daldavex = Geen,
         CheckIn = CheckInOut,
         All = -1L
     }
