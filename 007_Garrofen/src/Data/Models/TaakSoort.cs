@@ -25,6 +25,18 @@ namespace Garrofen.Data.Models
       EmailOption = 8,
       EmailCancel = 9,
       EmailIncompleteOptions = 10,
-      EmailDowngrade = 11
+      EmailDowngrade = 11,
+      /// <summary>
+      /// As 012's task editor writes them: Brief is the letter task; the others are kinds of their
+      /// own.
+      /// </summary>
+      Brief = VerstuurBrief,
+      Classificatie = 12,
+      Verschoon = 13,
+      MailOverzicht = 14,
+      MailKoppelDocument = 15,
+      GoogleCalendar = 16,
+      MailOpHerinnering = 17,
+      Mail = 18
    }
 }

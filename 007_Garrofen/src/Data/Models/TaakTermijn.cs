@@ -7,6 +7,11 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		Dagen,
 		Uren,
-		Minuten
+		Minuten,
+		/// <summary>
+		/// Intervals 012's task editor leaves out for fields that are no date.
+		/// </summary>
+		Termijn,
+		Aantal
 	}
 }

@@ -21,6 +21,24 @@ namespace Garrofen.Data.Models
 		AanbetaaldatumAanvullendeFactuur,
 		RestbetaaldatumAanvullendeFactuur,
 		OptieGoedgekeurdEigenaarDatum,
-		OptieAfgekeurdEigenaarDatum
+		OptieAfgekeurdEigenaarDatum,
+		/// <summary>
+		/// Fields 012's task editor names: Geen is no field (never offered), the others are the
+		/// payment, amount and term fields it leaves out for calendar and mail tasks.
+		/// </summary>
+		Geen,
+		Aantal,
+		Termijn,
+		VoorNa,
+		Datum,
+		UitvoerDatum,
+		Bedrag,
+		OpmerkingIntern,
+		Resterend,
+		Activering,
+		SluitVoorDatum,
+		Sluiting,
+		Betaling,
+		Locatie
 	}
 }
