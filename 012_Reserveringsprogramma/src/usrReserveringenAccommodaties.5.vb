@@ -153,7 +153,7 @@ Partial Public Class usrReserveringenAccommodaties
                                         Return compare
                                     End Function)
 
-                        For Each reservationGroup In groups
+                        For Each reservationGroup As ReserveringGroep In groups
 
                             ' Accommodations without a group go directly under the header menu
                             ' instead of into a folder submenu.
@@ -204,7 +204,7 @@ Partial Public Class usrReserveringenAccommodaties
                         For Each schedulerResource In SchedulerStorage1.Resources.Items
                             Dim dbAccom As Accommodatie = SchedulerStorage1.GetObjectRow(schedulerResource)
                             Dim resas As IEnumerable(Of ReserveringLijstItem) = foundAccommodations.Where(Function(r)
-                                                                                                              Return r.AccommodatieID = dbAccom.ID AndAlso r.VerwijderdIndicator = 0
+                                                                                                              Return r.AccommodatieID.Contains(dbAccom.ID) AndAlso r.VerwijderdIndicator = 0
                                                                                                           End Function)
 
                             ' Swap candidates are limited to accommodations with exactly one
@@ -215,7 +215,7 @@ Partial Public Class usrReserveringenAccommodaties
                                 ' Non-deleted fetched reservations in the same accommodation whose
                                 ' arrival date equals the departure date of that single
                                 ' reservation.
-                                Dim singleArrivals = (From r In foundAccommodations Where r.VerwijderdIndicator = 0 AndAlso r.Aankomstdatum = deps.Vertrekdatum AndAlso r.AccommodatieID = deps.AccommodatieID)
+                                Dim singleArrivals = (From r In foundAccommodations Where r.VerwijderdIndicator = 0 AndAlso r.Aankomstdatum = deps.Vertrekdatum AndAlso r.AccommodatieID.Intersect(deps.AccommodatieID).Any())
 
                                 ' Records the pair (reservation ID, accommodation ID) only when
                                 ' exactly one such arrival exists and it is a different
@@ -405,15 +405,15 @@ Partial Public Class usrReserveringenAccommodaties
                     ' Tags hold the signed ARGB value, for example Color.Blue.ToArgb() is
                     ' &HFF0000FF, which is -16776961. The last item has Nothing as its Tag.
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_blue) With {.Tag = Drawing.Color.Blue.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_blue) With {.Tag = System.Drawing.Color.Blue.ToArgb()})
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_green) With {.Tag = Drawing.Color.Green.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_green) With {.Tag = System.Drawing.Color.Green.ToArgb()})
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_yellow) With {.Tag = Drawing.Color.Yellow.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_yellow) With {.Tag = System.Drawing.Color.Yellow.ToArgb()})
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_red) With {.Tag = Drawing.Color.Red.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_red) With {.Tag = System.Drawing.Color.Red.ToArgb()})
                     colorMnu.Items.Add(
-                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_grey) With {.Tag = Drawing.Color.Gray.ToArgb()})
+                        New SchedulerMenuItem("", AddressOf SetColor, My.Resources.bullet_square_grey) With {.Tag = System.Drawing.Color.Gray.ToArgb()})
                     colorMnu.Items.Add(
                         New SchedulerMenuItem("", AddressOf SetColor) With {.Tag = Nothing})
 

@@ -16,8 +16,10 @@ namespace DevExpress.XtraBars.Docking
         public bool DockModeVS { get; set; }
         public DockingOptions DockingOptions { get; } = new DockingOptions();
         public IEnumerable<DockPanel> Panels { get { return Form == null ? Enumerable.Empty<DockPanel>() : All(Form); } }
-        public IEnumerable<DockPanel> RootPanels { get { return Panels; } }
+        public DockPanelCollection RootPanels { get; } = new DockPanelCollection();
         public DockPanel ActivePanel { get; set; }
+        /// Panel layouts are not kept between runs here.
+        public void SaveLayoutToRegistry(string path) { }
         /// Auto-hide strips the designer registers (they sit in the form's controls).
         public List<AutoHideContainer> AutoHideContainers { get; } = new List<AutoHideContainer>();
         public object MenuManager { get; set; }
