@@ -99,7 +99,7 @@ namespace Garrofen.Business.Handlers
 		            }
 	            }
 
-				_reservationController.Update(save: false, updateEntireValue: true);
+				_reservationController.Update(UpdateCheckAction.None, false, true);
 				return true;
 			}
 			else
@@ -115,7 +115,7 @@ namespace Garrofen.Business.Handlers
 				returnId = _reservationController.AddBetaling();
 				_reservationController.WijzigBetaling( returnId, message.PayDate , betaalwijze, externalId, message.Amount, message.Description);
 			}
-			_reservationController.Update( save: false, updateEntireValue: true);
+			_reservationController.Update(UpdateCheckAction.None, false, true);
             return true;
         }
     }

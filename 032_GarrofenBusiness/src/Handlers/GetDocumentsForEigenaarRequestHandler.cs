@@ -35,9 +35,9 @@ public class GetDocumentsForEigenaarRequestHandler: IHandleAsync<GetDocumentsFor
         {
             var status = new[]
                            {
-                               (int) EReserveringStatus.Approved,
-                               (int) EReserveringStatus.Completed,
-                               (int) EReserveringStatus.TaxCompleted
+                               (int) ReserveringStatus.Bevestiging,
+                               (int) ReserveringStatus.Factuur,
+                               (int) ReserveringStatus.EindAfrekening
                            };
             var reservering = this._unitOfWork.Reservering.AsNoTracking().Where( r => r.IsDeleted == null && status.Contains( r.Status ) && ( r.KlantID == message.Eigenaar || r.FactuurKlantID == (int?) message.Eigenaar ) && r.TotaalInclusiefBtw != null && r.TotaalInclusiefBtw != 0 );
             if ( message.Count > 0)

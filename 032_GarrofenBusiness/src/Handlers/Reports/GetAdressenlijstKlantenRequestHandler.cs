@@ -85,7 +85,7 @@ namespace Garrofen.Business.Handlers.Reports
                     if (a.Eigenaar == klant.Id)
                     {
                         AccommodatiePlaceholder toVoegen = new AccommodatiePlaceholder();
-                        toVoegen = _accommodatiePlaceholderHelper.LoadAccommodatie(toVoegen, a, 1, _richEditDocumentServerHelper, taalCode: taalmail);
+                        toVoegen = _accommodatiePlaceholderHelper.LoadAccommodatie(toVoegen, a, 1, _richEditDocumentServerHelper, _klantPlaceholderHelper, taalmail);
                         klant.Accommodaties.Add(toVoegen);
                     }
                 }

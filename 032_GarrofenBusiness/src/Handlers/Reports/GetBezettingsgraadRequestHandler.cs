@@ -121,6 +121,20 @@ namespace Garrofen.Business.Handlers.Reports
         }
 
         /// <summary>
+        /// The accommodation's lines whose reservation has a night in vanaf through totEnMet, by
+        /// arrival. Statuses as 030's lists: 1, 2 and 16, and 0 only with inclusiefReserveringen.
+        /// </summary>
+        private List<ReserveringRegel> GetReserveringRegelsInPeriode(int accommodatieId, DateTime vanaf, DateTime totEnMet, bool inclusiefReserveringen)
+        {
+            int[] status = inclusiefReserveringen ? new[] { 0, 1, 2, 16 } : new[] { 1, 2, 16 };
+            DateTime begin = vanaf.Date, eind = totEnMet.Date.AddDays(1);
+            return _unitOfWork.ReserveringRegel.Include(r => r.Reservering1.Klant)
+                .Where(r => r.Accommodatie == accommodatieId && r.Reservering1.IsDeleted == null && status.Contains(r.Reservering1.Status)
+                    && r.Reservering1.Aankomstdatum < eind && r.Reservering1.Vertrekdatum > begin)
+                .OrderBy(r => r.Reservering1.Aankomstdatum).ToList();
+        }
+
+        /// <summary>
         /// Prices a stay by building a reservation in memory for the accommodation, sized to its
         /// sleeping places (1 when unknown), and reading the first line's price excluding VAT.
         /// </summary>

@@ -61,7 +61,7 @@ namespace Garrofen.Business.Handlers.Reservation
             var handler = new FetchReservationsForOwnerRequestHandler(_unitOfWork, _settingsController);
             var accommodationIds = new List<int> {message.ObjectID};
             var ownerAuthInfo = await _unitOfWork.Klant.FindWhere(k =>
-                    k.KlantType == (int) Global.Enums.OwnerType.Eigenaar &&
+                    k.KlantType == (int) EKlantType.Eigenaar &&
                     k.Email.ToLower() == message.Email.ToLower() &&
                     k.Openid == message.UserAuthId)
                 .Select(k => new
@@ -128,8 +128,8 @@ namespace Garrofen.Business.Handlers.Reservation
                 {
                     bookingState = OwnerBookingState.None;
                 }
-                else if (reservation.Status == (int) Global.Enums.ReservationState.Provisoir ||
-                         reservation.Status == (int) Global.Enums.ReservationState.Fixed)
+                else if (reservation.Status == (int) ReserveringStatus.Reservering ||
+                         reservation.Status == (int) ReserveringStatus.Bevestiging)
                 {
                     if (reservation.ApprovedByOwnerAt != null)
                         bookingState = OwnerBookingState.Accepted;
