@@ -92,7 +92,7 @@ namespace Garrofen.Business.Handlers
                 // reservation.
                 _controller.DisableBerekenRegel = true;
                 _controller.WijzigKlant(klant,true);
-                _controller.Reservering.Status = (int)ReserveringStatus.ReserveringAanvraag;
+                _controller.Reservering.Status = (int)ReserveringStatus.Aanvraag;
                 // DateTime.Parse uses the current culture of the process, so the same text can
                 // give a different date on a server with other regional settings. Text that cannot
                 // be parsed throws a FormatException.
@@ -201,9 +201,9 @@ namespace Garrofen.Business.Handlers
                 _controller.WijzigKlant(owner,true);
             }
             
-            // Portal bookings start as PendingArrival, whereas website bookings start as a booking
+            // Portal bookings start confirmed (Bevestiging), whereas website bookings start as a booking
             // request.
-            _controller.Reservering.Status = (int)ReserveringStatus.PendingArrival;
+            _controller.Reservering.Status = (int)ReserveringStatus.Bevestiging;
             int id = _controller.AddAccommodatie(message.AccommodationId,true);
             int aantaldagen = (int)(message.Departure - message.Arrival).TotalDays;
             int dagen = (int)(message.Arrival - DateTime.UtcNow).TotalDays;
@@ -237,7 +237,7 @@ namespace Garrofen.Business.Handlers
                     var cost = _costController.GetById(kosteID);
                     // A quantity is only written for these two price kinds. For every other kind,
                     // the line keeps whatever quantity the controller gives it.
-                    if (cost.PrijsSoort == PrijsSoort.Standaard|| cost.PrijsSoort == PrijsSoort.InterneOmslagPP)
+                    if (cost.PrijsSoort == PrijsSoort.PerStuk|| cost.PrijsSoort == PrijsSoort.PerPersoon)
                     {
                         _controller.WijzigAantal(ind,aantalkosten);
                     }

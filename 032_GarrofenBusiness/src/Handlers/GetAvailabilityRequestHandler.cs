@@ -4,6 +4,7 @@ using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Dto;
 using Garrofen.Messaging.Interfaces;
+using Garrofen.ReserveringsProgramma;
 using Garrofen.ReserveringsProgramma.Controllers;
 using ServiceStack.Logging;
 using System;
@@ -86,12 +87,11 @@ namespace Garrofen.Business.Handlers
                 // than reported as zero.
                 if (changesindices.Any(d=>d.IntersectsWith(new DateRange(from.Date, from.Date, false))))
                 {
-                    // An accommodation counts as available unless its status is FALSE or
-                    // GROEP_BESCHIKBAAR_FALSE; e.g. five rows on a day with two FALSE gives 3.
+                    // An accommodation counts as available unless its status is Gereserveerd
+                    // (booked or not bookable online); e.g. five rows on a day with two Gereserveerd gives 3.
                     count = beschikbaarheidList
                         .Where(b => b.Datum.Date == from.Date)
-                        .Where(b => b.BeschikbaarEnum != BeschikBaarheidEnum.FALSE &&
-                                    b.BeschikbaarEnum != BeschikBaarheidEnum.GROEP_BESCHIKBAAR_FALSE)
+                        .Where(b => b.BeschikbaarEnum != BeschikBaarheidEnum.Gereserveerd)
                         .Count();
 
                     // An error flag on any row for the day overrides the count for the whole day.
