@@ -74,7 +74,7 @@ namespace Garrofen.Business.Handlers
             mailBodyHtml += "<tr><td>Accommodatie(s)</td><td>" + string.Join(", ", _controller.GetAccommodatiesInReservering().Select(x => x.Naam)) + "</td></tr></table>";
             mailBodyHtml += "<br>Met vriendelijke groet,<br>Team Garrofen";
 
-            await _emailController.SendMailAsync((await _settingsController.GetSettingsOnlineAsync()).EmailAdres, "Reservering geannuleerd via Garrofen API", string.Empty, mailBodyHtml, "noreply@mailer.example", "Garrofen");
+            await _emailController.SendMailAsync((await _settingsController.GetSettingsOnlineAsync()).EmailAdres, "Reservering geannuleerd via Garrofen API", string.Empty, mailBodyHtml, "noreply@mailer.example", "Garrofen", false);
         }
 
         public async Task<bool> Handle(CancelReservationRequest message)
@@ -99,7 +99,7 @@ namespace Garrofen.Business.Handlers
             {
                 case ReserveringStatus.Reservering:
                 case ReserveringStatus.Optie:
-                case ReserveringStatus.Concept:
+                case ReserveringStatus.Voorlopig:
                 case ReserveringStatus.Offerte:
 
                     _controller.DisableNotify = true;
@@ -131,7 +131,7 @@ namespace Garrofen.Business.Handlers
                     _controller.MaakAnnulering(DateTime.UtcNow, 0, null, cancellationPercentage, cancellationCosts, "");
 
                     _Logger.Debug("Saving cancellation");
-                    var (reservering, annulering) = await _controller.UpdateFromChannelAsync();
+                    var (reservering, annulering) = await _controller.UpdateFromChannelAsync(UpdateCheckAction.None);
                     try
                     {
 

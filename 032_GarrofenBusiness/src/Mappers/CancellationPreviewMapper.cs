@@ -9,7 +9,7 @@ namespace Garrofen.Business.Mappers;
 /// </summary>
 public static class CancellationPreviewMapper
 {
-    public static CancellationPreviewDto MapToDto(CancellationPreview cancellationPreview)
+    public static CancellationPreviewDto MapToDto(this CancellationPreview cancellationPreview)
     {
         return new CancellationPreviewDto
         {
@@ -39,7 +39,7 @@ public static class CancellationPreviewMapper
         };
     }
 
-    public static CancellationPreview MapFromDto(CancellationPreviewDto cancellationPreview)
+    public static CancellationPreview MapFromDto(this CancellationPreviewDto cancellationPreview)
     {
         return new CancellationPreview
         {

@@ -1,5 +1,6 @@
 using System;
 using System.Threading.Tasks;
+using Garrofen.Business.Helpers;
 using Garrofen.Business.Mappers;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
