@@ -2,6 +2,7 @@ using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Data.Interfaces;
+using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
 using System;
 using System.Collections.Generic;
@@ -27,16 +28,16 @@ namespace Garrofen.Business.Handlers.Reports
         }
         public List<ReserveringPlaceholder> Handle(GetAanwezigheidslijstRequest message)
         {
-            // Statuses to include; Gereserveerd is only added when plain reservations are
+            // Statuses to include (as 030's lists); Reservering is only added when plain reservations are
             // requested, the other three always apply.
             int[] mvrItems;
             if (message.InclusiefReserveringen)
             {
-                mvrItems = new int[4] {(int)ReserveringStatus.Gereserveerd, (int)ReserveringStatus.Besteld, (int)ReserveringStatus.InformatieOntbreekt, (int)ReserveringStatus.Uitgecheckt };
+                mvrItems = new int[4] {(int)ReserveringStatus.Reservering, (int)ReserveringStatus.Bevestiging, (int)ReserveringStatus.Factuur, (int)ReserveringStatus.DeelFactuur };
             }
             else
             {
-                mvrItems = new int[3] { (int)ReserveringStatus.Besteld, (int)ReserveringStatus.InformatieOntbreekt, (int)ReserveringStatus.Uitgecheckt };
+                mvrItems = new int[3] { (int)ReserveringStatus.Bevestiging, (int)ReserveringStatus.Factuur, (int)ReserveringStatus.DeelFactuur };
             }
 
             // A null AangepastVanaf means no change filter, so every matching booking is returned.
@@ -66,7 +67,7 @@ namespace Garrofen.Business.Handlers.Reports
                                                 rr => rr.Reservering,
                                                 (r, rr) => new { r, rr })
                                         .Where(h =>  //Geen verwijderde regels tonen
-                                                    (h.r.IsDeleted == false)
+                                                    (h.r.IsDeleted == null)
                                                     //Filter op de mvrStatus
                                                     && (mvrItems.Contains(h.r.Status))
                                                      //Filter alleen de reserveringen die op dit tijdstip aanwezig moeten zijn

@@ -39,12 +39,12 @@ namespace Garrofen.Business.Handlers.Reports
             var lMandant = _unitOfWork.InstellingenOnline.FindAll().Select(i => i.Gebruikersnaam).FirstOrDefault();
             // New reservations count only when requested; confirmed, partly paid and fully paid
             // ones always count.
-            var lstStatus = new List<ReserveringStatus>();
+            var lstStatus = new List<int>();
             if (message.InclusiefReserveringen)
-                lstStatus.Add(ReserveringStatus.Nieuw);
-            lstStatus.Add(ReserveringStatus.Bevestigd);
-            lstStatus.Add(ReserveringStatus.Aanbetaald);
-            lstStatus.Add(ReserveringStatus.Voldaan);
+                lstStatus.Add((int)ReserveringStatus.Open);
+            lstStatus.Add((int)ReserveringStatus.Bevestigd);
+            lstStatus.Add((int)ReserveringStatus.GedeeltelijkBetaald);
+            lstStatus.Add((int)ReserveringStatus.Betaald);
 
             var accommodaties = _unitOfWork.Accommodatie.AsNoTracking().Where(a => a.IsDeleted == null).ToList();
             // Reservation IDs per accommodation; 0 means no matching reservation, because
