@@ -44,8 +44,8 @@ namespace Garrofen.Business.Handlers
             var reserveringen = _unitOfWork.Reservering.IncludeOptimizedByPath("Klant").IncludeOptimizedByPath("ReserveringRegel.Accommodatie1").IncludeOptimizedByPath("ReserveringRegel.ExtraKosten1")
                 .Where(r => subquery.Contains(r.ID) && r.IsDeleted == null &&
                             (r.Aankomstdatum >= from && r.Aankomstdatum <= until || r.Vertrekdatum >= from && r.Vertrekdatum <= until) && (
-                                (alsoOptions && (r.Status == ReserveringStatus.Mededeling || r.Status == ReserveringStatus.Interesse)) ||
-                                (r.Status == ReserveringStatus.HuurVerhouding || r.Status == ReserveringStatus.Optie) || (r.KlantID == message.OwnerId || r.FactuurKlantID == message.OwnerId)
+                                (alsoOptions && (r.Status == (int)ReserveringStatus.Optie || r.Status == (int)ReserveringStatus.Aanvraag)) ||
+                                (r.Status == (int)ReserveringStatus.Bevestiging || r.Status == (int)ReserveringStatus.Reservering) || (r.KlantID == message.OwnerId || r.FactuurKlantID == message.OwnerId)
                             ))
                             .OrderBy(r => r.Aankomstdatum);
 
