@@ -13,6 +13,7 @@
   using System.Collections.Generic;
   using System.Linq;
   using System.Threading.Tasks;
+  using Rateplan = Garrofen.Data.Models.Rateplan;
   
   namespace Garrofen.Business.Handlers
   {
