@@ -104,7 +104,7 @@ namespace Garrofen.Business.Handlers
                 reservation.End = DateTime.ParseExact(message.DepartureDate, "yyyy-MM-dd", System.Globalization.CultureInfo.InvariantCulture);
                 reservation.CreationDate = DateTime.UtcNow;
                 reservation.ReceivedAt = DateTime.UtcNow;
-                reservation.ChannelType = ChannelType.AtLeisure;
+                reservation.ChannelType = Garrofen.Gateways.Interfaces.ChannelManagers.ChannelType.AtLeisure;
                 // The database name serves as the hotel code, which tells the queue reader which
                 // data store the reservation belongs to.
                 reservation.HotelCode = _UnitOfWork.DatabaseName;
@@ -229,7 +229,7 @@ namespace Garrofen.Business.Handlers
                 _controller.WijzigExternReserveringsnummer(message.LeisureBookingId);
                 _controller.WijzigBron("@Leisure");
 
-                var reserveringRegel = _controller.AddAccommodatie(accommodationIdToUse);
+                var reserveringRegel = _controller.AddAccommodatie(accommodationIdToUse, true);
                 // The dates are set again after the unit is added, so the new accommodation line
                 // takes the stay dates.
                 _controller.WijzigAankomstDatum(DateTime.ParseExact(message.ArrivalDate, "yyyy-MM-dd", CultureInfo.InvariantCulture));
@@ -262,7 +262,7 @@ namespace Garrofen.Business.Handlers
                 {
                     // If the detailed price calculation fails, the line's existing unit price is
                     // used instead.
-                    accommodationPrice = _controller.BepaalAccommodatiePrijs(_controller.Reservering.ReserveringRegel[reserveringRegel], accommodation, _controller.Reservering.Aankomstdatum, _controller.Reservering.Vertrekdatum, actions, discounts).Prijs.Price;
+                    accommodationPrice = _controller.BepaalAccommodatiePrijs(_controller.Reservering.ReserveringRegel[reserveringRegel], accommodation, _controller.Reservering.Aankomstdatum, _controller.Reservering.Vertrekdatum, actions, discounts, null, null, null).Prijs.Price;
 
                 }
                 catch (Exception)
@@ -314,7 +314,7 @@ namespace Garrofen.Business.Handlers
                         if (kostenregel.Extrakosten.HasValue)
                         {
                             var cost = _costController.GetById(kostenregel.Extrakosten.Value);
-                            if (cost.IngebrepenBijHuur == InbegrepenBijHuur.Verplicht)
+                            if (cost.IngebrepenBijHuur == InbegrepenBijHuur.UitHuurHalen)
                             {
                                 if (settings.PrijzenInclusiefBtw)
                                 {

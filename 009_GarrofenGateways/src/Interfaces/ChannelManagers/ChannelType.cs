@@ -38,6 +38,8 @@ namespace Garrofen.Gateways.Interfaces.ChannelManagers
         /// <summary>
         /// Other name of Tor, as ReadTorV3Reservations writes it (Tor displays as Travelbase).
         /// </summary>
-        Travelbase = Tor
+        Travelbase = Tor,
+        [Description("AtLeisure"), Display(Name = "AtLeisure")]
+        AtLeisure = 12
     }
 }
