@@ -9,6 +9,7 @@ using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
+using ServiceStack;
 using ServiceStack.Logging;
 using Garrofen.Data.Interfaces;
 using Garrofen.Business.Interfaces.Models;
@@ -50,9 +51,9 @@ namespace Garrofen.Business.Handlers
             _log = LogManager.GetLogger(GetType());
             _configuration = configuration;
             _connectionString = connectionString;
-            _httpclient = httpClientProvider.GetClient(HttpClientType.garrofen_web_reports);
-            _storageBlobGateway = storageBlobGatewayProvider.GetBlobGateway(StorageBlobGatewayType.EenmaligeLinkForSpecifiedOwnerReservationDocument);
-            _storageBlobGatewayDocuments = storageBlobGatewayProvider.GetBlobGateway(StorageBlobGatewayType.Documenten);
+            _httpclient = httpClientProvider.GetClient(HttpClientType.Reportserver);
+            _storageBlobGateway = storageBlobGatewayProvider.GetBlobGateway(StorageBlobGatewayType.Documents);
+            _storageBlobGatewayDocuments = storageBlobGatewayProvider.GetBlobGateway(StorageBlobGatewayType.Documents);
             _settingsController = settingsController;
         }
         public async Task<string> Handle(OpenDocumentForOwnerRequest message)
@@ -77,13 +78,13 @@ namespace Garrofen.Business.Handlers
             // gives -1, which still goes into the blob name and the render request.
             switch ((ReserveringStatus)reservation.Status)
             {
-                case ReserveringStatus.OptieGedaan:
+                case ReserveringStatus.Factuur:
                     layoutid = setting.OwnerLayoutInvoice.GetValueOrDefault(-1);
                     break;
-                case ReserveringStatus.OpenExtraBetaald:
+                case ReserveringStatus.AanvullendeFactuur:
                     layoutid = setting.OwnerLayoutExtraInvoice.GetValueOrDefault(-1);
                     break;
-                case ReserveringStatus.OpenEindBetaald:
+                case ReserveringStatus.EindAfrekening:
                     layoutid = setting.OwnerLayoutEndInvoice.GetValueOrDefault(-1);
                     break;
                 default:
@@ -131,9 +132,9 @@ namespace Garrofen.Business.Handlers
                             new DocumentGenerateQueueMessage
                             {
                                 DocumentIdentifier = documentidentifier,
-                                DocumentType = DocumentType.Reservation,
+                                DocumentType = DocumentType.Document,
                                 DocumentTypeID = layoutid,
-                                GenerateType = DocumentGenerateType.PDF,
+                                GenerateType = DocumentGenerateType.Print,
                                 ReservationID = reservation.ID,
                                 ReservationStatus = (ReserveringStatus)reservation.Status
                             }.ToJson(),
