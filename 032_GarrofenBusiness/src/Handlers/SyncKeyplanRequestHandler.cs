@@ -32,7 +32,7 @@ namespace Garrofen.Business.Handlers
         public SyncKeyplanRequestHandler(IUnitOfWork unitOfWork, IReservationController reserveringController,
             IProvideHttpClient httpclient, IPublishEvent eventPublisher)
         {
-            _httpclient = httpclient.GetClient(HttpClientType.NoProxy);
+            _httpclient = httpclient.GetClient(HttpClientType.Keyplan);
             _unitOfWork = unitOfWork;
             _reserveringController = reserveringController;
             _eventPublisher = eventPublisher;
@@ -65,7 +65,7 @@ namespace Garrofen.Business.Handlers
                             join rr in _unitOfWork.ReserveringRegel.FindAll() on r.ID equals rr.Reservering
                             where r.IsDeleted == null && r.Status == 10 &&
                                   r.BronReserveringID != null && bronIds.Contains(r.BronReserveringID.Value) &&
-                                  rr.RegelSoort == RegelSoort.Extrakosten
+                                  rr.RegelSoort == RegelSoort.ExtraKosten
                             select new {rr, r.BronReserveringID})
                         .ToListAsync();
 
@@ -153,7 +153,7 @@ namespace Garrofen.Business.Handlers
                                     if (regel.Accommodatie == null || !bungalows.Any(a =>
                                             a.reference == regel.Accommodatie.Value.ToString()))
                                         continue;
-                                    if (regel.HideOnPrint || regel.RegelSoort != RegelSoort.Reservering)
+                                    if (regel.HideOnPrint || regel.RegelSoort != RegelSoort.Accommodatie)
                                         continue;
 
                                     var keyplanreservation = CreateReservation(reservering, regel,
@@ -236,7 +236,7 @@ namespace Garrofen.Business.Handlers
                                             if (regel.Accommodatie == null || !bungalows.Any(a =>
                                                     a.reference == regel.Accommodatie.Value.ToString()))
                                                 continue;
-                                            if (regel.HideOnPrint || regel.RegelSoort != RegelSoort.Reservering)
+                                            if (regel.HideOnPrint || regel.RegelSoort != RegelSoort.Accommodatie)
                                                 continue;
 
                                             var keyplanreservation = CreateReservation(reservering, regel,
@@ -387,22 +387,22 @@ namespace Garrofen.Business.Handlers
                     if (kplanacc != null)
                     {
                         if (kplanacc.available &&
-                            acc.AccommodationAvailability != AccommodationAvailability.available)
+                            acc.AccommodationAvailability != AccommodationAvailability.Available)
                         {
                             this._logger.Info(
                                 "Accommodation " + acc.Naam + " changed to Available according to Keyplan info", kplanacc);
-                            acc.AccommodationAvailability = AccommodationAvailability.available;
+                            acc.AccommodationAvailability = AccommodationAvailability.Available;
                             _unitOfWork.Accommodatie.Update(acc);
                             hasexecuted = true;
                         }
 
                         if (!kplanacc.available &&
-                            acc.AccommodationAvailability != AccommodationAvailability.notAvailable)
+                            acc.AccommodationAvailability != AccommodationAvailability.NotAvailable)
                         {
                             this._logger.Info(
                                 "Accommodation " + acc.Naam + " changed to NotAvailable according to Keyplan info",
                                 kplanacc);
-                            acc.AccommodationAvailability = AccommodationAvailability.notAvailable;
+                            acc.AccommodationAvailability = AccommodationAvailability.NotAvailable;
                             _unitOfWork.Accommodatie.Update(acc);
                             hasexecuted = true;
                         }

@@ -153,5 +153,9 @@ namespace Garrofen.Data.Models
 		OptieNaarDefinitiefExactSyncError = 122,
 		OptieNaarDefinitiefHotekSyncError = 123,
 		OptieNaarDefinitiefUitIbizaSyncError = 124,
+		/// <summary>
+		/// An option running until departure, as 032's Keyplan sync tests it (no stored number).
+		/// </summary>
+		OptionToDeparture = 125,
 	}
 }
