@@ -166,7 +166,7 @@ namespace Garrofen.Business.Handlers
             var tourOperators = await _customerController.GetTouroperators();
             var settingsOnline = await _settingsController.GetSettingsOnlineAsync();
             var settings = await _settingsController.GetSettingsAsync();
-            var nonBlockedAccommodations = new List<BookedPeriod>();
+            var nonBlockedAccommodations = new List<Garrofen.Dto.BookedPeriod>();
 
             // Counts the accommodation lines added so far. This count picks which room code the
             // next accommodation price line uses.
@@ -260,7 +260,7 @@ namespace Garrofen.Business.Handlers
                             {
                                 // A guest birthdate must be exactly yyyy-MM-dd or ParseExact
                                 // throws, which sends the whole import to the failure path.
-                                _reserveringController.AddReiziger(guest.initials + " " + guest.infix + " " + guest.lastname, DateTime.ParseExact(guest.birthdate, "yyyy-MM-dd", CultureInfo.InvariantCulture), String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, klant.Land);
+                                _reserveringController.AddReiziger(guest.initials + " " + guest.infix + " " + guest.lastname, DateTime.ParseExact(guest.birthdate, "yyyy-MM-dd", CultureInfo.InvariantCulture), String.Empty, String.Empty, String.Empty, String.Empty, String.Empty, klant.Land, String.Empty, String.Empty);
                             }
                         }
 
@@ -315,7 +315,7 @@ namespace Garrofen.Business.Handlers
                             }
                             else
                             {
-                                var rid = _reserveringController.AddReserveringRegel(RegelSoort.Overig);
+                                var rid = _reserveringController.AddReserveringRegel(RegelSoort.Kosten);
                                 try
                                 {
                                     // Cost-code lookup failures are swallowed. The line still gets
@@ -356,7 +356,7 @@ namespace Garrofen.Business.Handlers
                         CubilisBeheerController.NotifyRecieved(item.resnr, settings);
                         if (settingsOnline.SendMailAfterChannelBooking)
                         {
-                            _emailController.SendMail(settingsOnline.EmailAdres, "Import boeking Cubilis", $"Beste Garrofen gebruiker,{Environment.NewLine}Er is een nieuwe boeking van Cubilis met id {item.resnr}.{Environment.NewLine}{Environment.NewLine}Met vriendelijke groet,{Environment.NewLine}Planner.example", String.Empty, "info@planner.example", "Garrofen");
+                            _emailController.SendMail(settingsOnline.EmailAdres, "Import boeking Cubilis", $"Beste Garrofen gebruiker,{Environment.NewLine}Er is een nieuwe boeking van Cubilis met id {item.resnr}.{Environment.NewLine}{Environment.NewLine}Met vriendelijke groet,{Environment.NewLine}Planner.example", String.Empty, "info@planner.example", "Garrofen", false);
                         }
                         return;
                     }
@@ -411,11 +411,11 @@ namespace Garrofen.Business.Handlers
                 {
                     // This text is for bookings that came without a room id. Calls in this handler
                     // always pass false, so they get the other message.
-                    _emailController.SendMail(settingsOnline.EmailAdres, "Fout bij importeren boeking Cubilis", $"Beste Garrofen gebruiker,{Environment.NewLine}Er kon een boeking met id {boekingid} vanuit Cubilis niet geplaatst worden omdat er geen room ID is meegegeven. probeer de boeking handmatig te verwerken.{Environment.NewLine}{Environment.NewLine}Met vriendelijke groet,{Environment.NewLine}Planner.example", String.Empty, "info@planner.example", "Garrofen");
+                    _emailController.SendMail(settingsOnline.EmailAdres, "Fout bij importeren boeking Cubilis", $"Beste Garrofen gebruiker,{Environment.NewLine}Er kon een boeking met id {boekingid} vanuit Cubilis niet geplaatst worden omdat er geen room ID is meegegeven. probeer de boeking handmatig te verwerken.{Environment.NewLine}{Environment.NewLine}Met vriendelijke groet,{Environment.NewLine}Planner.example", String.Empty, "info@planner.example", "Garrofen", false);
                 }
                 else
                 {
-                    _emailController.SendMail(settingsOnline.EmailAdres, "Fout bij importeren boeking Cubilis", $"Beste Garrofen gebruiker,{Environment.NewLine}Er kon een boeking met id {boekingid} vanuit Cubilis niet geplaatst worden. Probeer ruimte vrij te maken in het planbord zodat de reservering alsnog geplaatst kan worden.{Environment.NewLine}{Environment.NewLine}De boeking is te vinden onder de Downloads met de status 'Fout'. U kunt na het maken van ruimte deze boeking verder verwerken op de juiste accommodatie.{Environment.NewLine}{Environment.NewLine}Met vriendelijke groet,{Environment.NewLine}Planner.example", String.Empty, "info@planner.example", "Garrofen");
+                    _emailController.SendMail(settingsOnline.EmailAdres, "Fout bij importeren boeking Cubilis", $"Beste Garrofen gebruiker,{Environment.NewLine}Er kon een boeking met id {boekingid} vanuit Cubilis niet geplaatst worden. Probeer ruimte vrij te maken in het planbord zodat de reservering alsnog geplaatst kan worden.{Environment.NewLine}{Environment.NewLine}De boeking is te vinden onder de Downloads met de status 'Fout'. U kunt na het maken van ruimte deze boeking verder verwerken op de juiste accommodatie.{Environment.NewLine}{Environment.NewLine}Met vriendelijke groet,{Environment.NewLine}Planner.example", String.Empty, "info@planner.example", "Garrofen", false);
                 }
             }
         }
