@@ -295,7 +295,7 @@ Partial Public Class frmReservering
             Dim menu As New PopupMenu
             AddHandler menu.BeforePopup, AddressOf MenuPopup
 
-            For Each layout In layouts
+            For Each layout As ReserveringLayoutLijstItem In layouts
                 Dim nbutton = New BarButtonItem() With {
                  .DropDownControl = mnuVerzenden,
                  .Caption = layout.Naam

@@ -21,6 +21,7 @@ namespace DevExpress.Utils
         public Color BackColor2 { get { return backColor2; } set { backColor2 = value; Options.UseBackColor2 = !value.IsEmpty; OnChanged(); } }
         public Color BorderColor { get { return borderColor; } set { borderColor = value; Options.UseBorderColor = !value.IsEmpty; OnChanged(); } }
         public Image Image { get { return image; } set { image = value; Options.UseImage = value != null; OnChanged(); } }
+        public ContentAlignment ImageAlign { get; set; }
         public LinearGradientMode GradientMode { get; set; }
         public void SetFont(Font value) { Font = value; }
         public int FontSizeDelta { get; set; }
