@@ -46,7 +46,7 @@ Partial Public Class usrReserveringEditor
             ' Snapshot of the travellers before the dialog opens, one hash per (Geboortedatum,
             ' Accommodatie, ID) tuple. After OK it is compared with the same projection of
             ' frm.Reizigers to decide whether prices are recalculated.
-            Dim currentReizigers As List(Of Integer) = (From r In Controller.Reservering.ReserveringReiziger Select (r.Geboortedatum, r.Accommodatie, r.ID).GetHashCode).ToList
+            Dim currentReizigers As List(Of Integer) = (From r In Controller.Reservering.ReserveringReiziger Select Hash = (r.Geboortedatum, r.Accommodatie, r.ID).GetHashCode).ToList
 
             Using frm As New frmReizigers(Controller) With {.StartPosition = FormStartPosition.CenterParent}
                 ' The dialog is 100 pixels, converted by PixelsToScreen, narrower and shorter than
@@ -74,7 +74,7 @@ Partial Public Class usrReserveringEditor
                         Controller.WijzigAantalSenior(CInt(frm.txtSeniorAantal.EditValue), False)
                     End If
 
-                    Dim newReizigers As List(Of Integer) = (From r In frm.Reizigers Select (r.Geboortedatum, r.Accommodatie, r.ID).GetHashCode).ToList
+                    Dim newReizigers As List(Of Integer) = (From r In frm.Reizigers Select Hash = (r.Geboortedatum, r.Accommodatie, r.ID).GetHashCode).ToList
 
                     ' Recalculate when the form asks for it, the traveller count differs, or
                     ' either hash list has an entry the other lacks. Except works on distinct
