@@ -53,15 +53,14 @@ namespace Garrofen.Business.Handlers.Reservation
 
             switch (request.Status)
             {
-                case ReserveringStatus.Option:
-                    _controller.Update(UpdateCheckAction.Maile, removeMessageToHotelWhenMailing: true,
-                        skipSession: true, skipOpmerkingenUpdate: false);
+                case ReserveringStatus.Optie:
+                    _controller.Update(UpdateCheckAction.Maile, false, true);
                     break;
-                case ReserveringStatus.Confirmation:
+                case ReserveringStatus.Bevestigd:
                     _controller.MaakBevestiging(DateTime.UtcNow);
                     break;
-                case ReserveringStatus.Invoiced:
-                case ReserveringStatus.InvoicedWithoutPayment:
+                case ReserveringStatus.Gefactureerd:
+                case ReserveringStatus.NietBetaald:
                     _controller.MaakFactuur(DateTime.UtcNow);
                     break;
                 case ReserveringStatus.Cancelled:
@@ -90,11 +89,9 @@ namespace Garrofen.Business.Handlers.Reservation
             var reservation = _controller.Reservering;
             originalReservation = reservation.ToJsonString();
            
-            // This Update runs for every status, including one that matches no case. For Option
-            // the reservation is therefore updated twice, first with the message to the hotel
-            // removed, then with it kept.
-            _controller.Update(UpdateCheckAction.Maile, removeMessageToHotelWhenMailing: false,
-                skipSession: true, skipOpmerkingenUpdate: true);
+            // This Update runs for every status, including one that matches no case. For Optie
+            // the reservation is therefore updated twice.
+            _controller.Update(UpdateCheckAction.Maile, false, true);
 
             // Re-read after Update so the audit "after" snapshot and the message thread use the
             // controller's current reservation.
