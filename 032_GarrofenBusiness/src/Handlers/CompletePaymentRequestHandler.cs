@@ -42,7 +42,7 @@ namespace Garrofen.Business.Handlers
             _unitOfWork = unitOfWork;
             _redisClient = redisClient;
             _haveConnectionString = haveConnectionString;
-            _channelQueue = queueProvider.GetQueue(StorageQueueGatewayType.ApplicationChannelQueue);
+            _channelQueue = queueProvider.GetQueue(StorageQueueGatewayType.ChannelManager);
             _log = LogManager.GetLogger(GetType());
         }
 
@@ -73,7 +73,7 @@ namespace Garrofen.Business.Handlers
                 await _channelQueue
                     .AddMessageAsync(
                         messageToSend,
-                        visibilityTimeout: TimeSpan.FromSeconds(3)
+                        initialDelay: TimeSpan.FromSeconds(3)
                     );
 
                 return new PaymentResult { Success = true };
@@ -91,7 +91,7 @@ namespace Garrofen.Business.Handlers
 
                 if (message.IsCcv)
                 {
-                    paymentProvider = _paymentCreator.Create(PaymentProvider.CCV);
+                    paymentProvider = _paymentCreator.Create(PaymentProvider.Ccv);
                 }
                 else
                 {
@@ -190,7 +190,7 @@ namespace Garrofen.Business.Handlers
                         // captured as JSON before any change, so the audit record can show before
                         // and after.
                         var currentStatus = _controller.Read(reservering.ID);
-                        var oldReservering = StringUtils.ToJsonString(_controller.Reservering);
+                        var oldReservering = ReserveringsProgramma.StringUtils.ToJsonString(_controller.Reservering);
                         reservering.Status = (int)currentStatus;
 
                         // These flags turn off notifications, rent cost recalculation and
@@ -247,7 +247,7 @@ namespace Garrofen.Business.Handlers
 
                                 _log.Debug("Comitted by updating reservation");
 
-                                await _auditHelper.AddAuditRecordAsync(CrudAction.Update, BusinessType.Reserveringen, oldReservering, StringUtils.ToJsonString(_controller.Reservering), _controller.Reservering.ID, "Boeking gewijzigd via completepayment");
+                                await _auditHelper.AddAuditRecordAsync(CrudAction.Update, BusinessType.Reserveringen, oldReservering, ReserveringsProgramma.StringUtils.ToJsonString(_controller.Reservering), _controller.Reservering.ID, "Boeking gewijzigd via completepayment");
 
                                 // UpdateAsync has already saved the reservation together with the
                                 // payment status changes. Skipping the final commit avoids a

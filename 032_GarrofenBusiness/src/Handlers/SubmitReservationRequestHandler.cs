@@ -66,6 +66,152 @@ namespace Garrofen.Business.Handlers
 			_redisClient = redisClient;
         }
 
+        /// <summary>
+        /// Books a reservation from the website: finds or creates the customer, builds the
+        /// reservation on the controller (units, guests, costs, package, rate plan), prices and
+        /// saves it, starts the online payment and sends the confirmation mails.
+        /// </summary>
+        public async Task<SubmitReservationResult> Handle(SubmitReservationRequest message)
+        {
+            _Logger.Info(nameof(SubmitReservationRequestHandler));
+            try
+            {
+                var settings = await _settingsController.GetSettingsAsync();
+                var instellingenOnline = _settingsController.GetSettingsOnline();
+                var klant = await GetKlant(message);
+
+                _controller.Create();
+                _controller.DisableBereken = true;
+                _controller.DisableBerekenRegel = true;
+                _controller.WijzigKlant(klant, true);
+                // Website bookings start as a booking request unless the caller names a status.
+                _controller.Reservering.Status = (int)(message.ReservationStatusForGarrofen ?? ReserveringStatus.Aanvraag);
+                _controller.WijzigAankomstDatum(message.Arrival);
+                _controller.WijzigVertrekDatum(message.Departure);
+                _controller.WijzigAantalVolwassen(message.Adults);
+                _controller.WijzigAantalKind(message.Childs);
+                _controller.WijzigAantalJongeren(message.Youths);
+                _controller.WijzigAantalBaby(message.Babies);
+                _controller.WijzigAantalSenior(message.Seniors);
+                _controller.WijzigAantalHuisdier(message.Pets);
+
+                // One unit per requested accommodation; a group or a missing unit gets a free unit
+                // of the group, the preferred one when it is free.
+                var units = message.Accomodations?.ToList() ?? new List<Accomodation>();
+                if (units.Count == 0)
+                    units.Add(new Accomodation { ObjectId = message.AccommodationId > 0 ? message.AccommodationId : (int?)null, GroupId = message.GroupId, ArrangementId = message.ArrangementId, PreferenceAccommodation = message.PreferenceAccommodation });
+                foreach (var unit in units)
+                {
+                    var accommodationId = unit.ObjectId ?? 0;
+                    if (accommodationId == 0)
+                    {
+                        var group = _UnitOfWork.Accommodatie.FindWhere(a => a.ReserveringGroepID == unit.GroupId && a.OnlineBeschikbaar && a.IsDeleted == null).Select(a => a.ID).ToList();
+                        var free = await _provideFreeAccommodation.GetFreeAccommodations(group, message.Arrival, message.Departure);
+                        accommodationId = free.Contains(unit.PreferenceAccommodation ?? 0) ? unit.PreferenceAccommodation.Value : free.FirstOrDefault();
+                        if (accommodationId == 0)
+                            throw new Exception("No accommodation available");
+                    }
+                    var regel = _controller.AddAccommodatie(accommodationId, true);
+                    if (message.RateplanId.HasValue)
+                        _controller.WijzigRateplan(regel, message.RateplanId);
+                    foreach (var arrangementId in message.ArrangementIds ?? (unit.ArrangementId.HasValue ? new[] { unit.ArrangementId.Value } : new int[0]))
+                        _controller.AddArrangment(new ArrangementAccommodatie(arrangementId, accommodationId));
+                }
+
+                // Costs: "id,amount,..." pairs; CostsWithPrice: "id,amount,priceInCents,..." triples.
+                _controller.DisableBerekenRegel = false;
+                var costs = message.ExtraCosts?.ToList() ?? new List<Api.Services.ExtraCostSpecification>();
+                var pairs = (message.Costs ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(int.Parse).ToArray();
+                for (var i = 0; i + 1 < pairs.Length; i += 2)
+                    costs.Add(new Api.Services.ExtraCostSpecification { CostId = pairs[i], Amount = pairs[i + 1] });
+                var triples = (message.CostsWithPrice ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(int.Parse).ToArray();
+                for (var i = 0; i + 2 < triples.Length; i += 3)
+                    costs.Add(new Api.Services.ExtraCostSpecification { CostId = triples[i], Amount = triples[i + 1], PriceInCents = triples[i + 2] });
+                foreach (var cost in costs)
+                {
+                    var ind = _controller.AddReserveringRegel(RegelSoort.ExtraKosten);
+                    _controller.WijzigCode(ind, cost.CostId);
+                    _controller.WijzigAantal(ind, cost.Amount);
+                    if (cost.PriceInCents.HasValue)
+                        _controller.WijzigEenheidPrijs(ind, cost.PriceInCents.Value / 100m);
+                    if (cost.From.HasValue)
+                        _controller.WijzigKostenVanaf(ind, cost.From);
+                    if (cost.Until.HasValue)
+                        _controller.WijzigKostenTotEnMet(ind, cost.Until);
+                }
+
+                _controller.WijzigTaal(klant.Taal);
+                _controller.WijzigMemo(message.Comments);
+                _controller.WijzigGevondenVia(message.WhereFound);
+                _controller.WijzigBron(string.IsNullOrWhiteSpace(message.Source) ? "Online" : message.Source);
+                _controller.WijzigExternReserveringsnummer(message.ExternalReservationNumber);
+                _controller.WijzigVrijveld1(message.FreeField1);
+                _controller.WijzigVrijveld2(message.FreeField2);
+                _controller.WijzigVrijveld3(message.FreeField3);
+                _controller.WijzigVrijveld4(message.FreeField4);
+                _controller.WijzigVrijveld5(message.FreeField5);
+                if (!string.IsNullOrWhiteSpace(message.TouroperatorName))
+                {
+                    var touroperator = await _UnitOfWork.Touroperator.FindWhere(t => t.Naam == message.TouroperatorName || t.ChannelManagerCode == message.TouroperatorName).Select(t => t.ID).FirstOrDefaultAsync();
+                    if (touroperator != 0)
+                        _controller.WijzigTouroperator(touroperator);
+                }
+
+                if (message.Travelers?.Length > 0)
+                {
+                    var reizigers = message.Travelers.Select(t =>
+                    {
+                        var reiziger = new ReserveringReiziger { Accommodatie = t.AccommodationId };
+                        AssignTravelerPropertiesToReiziger(klant, t, reiziger);
+                        return reiziger;
+                    }).ToList();
+                    _controller.SetReizigers(reizigers);
+                }
+                else
+                    _controller.SetReizigers(_controller.AutoAssignTravelers().SelectMany(a => a.Travelers).ToList());
+
+                _controller.DisableNotify = true;
+                _controller.DisableBereken = false;
+                _controller.Herberekenen();
+                if (message.ExpectedCheckinTime.HasValue)
+                    _controller.WijzigAankomstDatumMetTijd(message.Arrival.Date + message.ExpectedCheckinTime.Value.TimeOfDay);
+
+                // A visible unit line without a price means no price was found for the stay.
+                if (_controller.Reservering.ReserveringRegel.Any(r => r.Accommodatie.HasValue && r.PrijsInclusief == 0 && r.Korting != 100 && !r.HideOnPrint))
+                    throw new Exception($"No price available for accommodation with id: {message.AccommodationId}, parameters: {message.ToDebugString()}");
+
+                var reservation = _controller.Reservering;
+                _controller.Update(UpdateCheckAction.NoCheck, false, true, true);
+
+                var payment = await StartPayment(message, settings, klant, instellingenOnline);
+                if (!string.IsNullOrEmpty(payment.PaymentID))
+                {
+                    _UnitOfWork.ReserveringPaymentStatus.Add(new ReserveringPaymentStatus
+                    {
+                        PaymentId = payment.PaymentID, Success = payment.Success, Pending = payment.Pending, ReservationId = reservation.ID, Amount = payment.Amount,
+                        PaymentError = payment.PaymentError, PaymentUrl = payment.PaymentUrl, WebhookUrl = message.TargetPayReportUrl, ReturnUrl = message.TargetPayReturnUrl
+                    });
+                    _UnitOfWork.CommitWithoutDateTime();
+                }
+
+                if (!message.SkipSendMail && instellingenOnline.SendMailAfterBooking)
+                    await SendOnlineMail(klant, reservation, instellingenOnline);
+
+                return new SubmitReservationResult
+                {
+                    Reservering = reservation,
+                    TargetpayUrl = payment.PaymentUrl,
+                    TargetpayResultCode = payment.PaymentError,
+                    TargetpayTransactionId = payment.PaymentID
+                };
+            }
+            catch (Exception ex)
+            {
+                _Logger.Fatal("Fout bij opslaan reservering", ex);
+                throw;
+            }
+        }
+
         private static void AssignTravelerPropertiesToReiziger(Klant klant, Traveler traveler, ReserveringReiziger reiziger)
         {
             reiziger.Naam = traveler.FullName;
@@ -79,10 +225,10 @@ namespace Garrofen.Business.Handlers
             reiziger.Plaats = traveler.City;
             reiziger.Land = traveler.CountryId == 0 ? klant.Land : traveler.CountryId;
             reiziger.Kenteken = traveler.LicencePlate;
-            reiziger.Geslacht = traveler.Gender;
+            reiziger.Geslacht = (Geslacht)traveler.Gender;
             reiziger.IdKaart = traveler.IdCardNumber;
             reiziger.IdKaartDatum = traveler.IdCardDate;
-            reiziger.IdKaartType = traveler.IdCardType;
+            reiziger.IdKaartType = (IdKaartType)traveler.IdCardType;
             reiziger.Aankomst = traveler.Arrival;
             reiziger.Vertrek = traveler.Departure;
 
