@@ -56,6 +56,62 @@
           }
   
           /// <summary>
+          /// Builds the reservation a website guest would book, priced but not saved, with the
+          /// extra costs that can be added, the possible departures from the arrival, the units
+          /// free for the stay (with the pets they take) and the rate plans of the booked units.
+          /// A stay that cannot be booked gives an empty proposal carrying the reason.
+          /// </summary>
+          public async Task<Tuple<Reservering, List<ExtraKosten>, List<DateTime>, List<int>, List<Rateplan>, List<AccommodationWithPetCount>>> Handle(GetReservationProspectRequest message)
+          {
+              _log.Info(nameof(GetReservationProspectHandler));
+              _controller.Create();
+              _controller.DisableBereken = true;
+              _controller.DisableBerekenRegel = true;
+              if (message.Customer != null)
+                  _controller.WijzigKlant(message.Customer, true);
+              try
+              {
+                  await SubmitReservationRequestHandler.BuildReservation(_controller, _UnitOfWork, _provideFreeAccommodation, new SubmitReservationRequest
+                  {
+                      Arrival = message.Arrival, Departure = message.Departure, AccommodationId = message.AccommodationId, GroupId = message.GroupId,
+                      Adults = message.Adults, Childs = message.Childs, Youths = message.Youths, Babies = message.Babies, Seniors = message.Seniors, Pets = message.Pets,
+                      Costs = message.Costs, CostsWithPrice = message.CostsWithPrice, ExtraCosts = message.ExtraCosts, ArrangementId = message.ArrangementId,
+                      ArrangementIds = message.ArrangementIds, RateplanId = message.RateplanId, PreferenceAccommodation = message.PreferenceAccommodation ?? 0,
+                      Accomodations = message.Accomodations, TouroperatorName = message.Touroperator
+                  });
+              }
+              catch (Exception e)
+              {
+                  return NullResult(e.Message);
+              }
+              if (message.LanguageId > 0)
+                  _controller.WijzigTaal(message.LanguageId);
+              _controller.DisableNotify = true;
+              _controller.DisableBereken = false;
+              _controller.Herberekenen();
+              var reservering = _controller.Reservering;
+              if (!message.AreEmptyPricesAllowed && reservering.ReserveringRegel.Any(r => r.Accommodatie.HasValue && r.PrijsInclusief == 0 && r.Korting != 100 && !r.HideOnPrint))
+                  return NullResult("No price available");
+
+              var voorraad = await _CostController.GetOutstandingCostsAsync(message.Arrival, message.Departure);
+              var kosten = KostenLijstController.GetKostenLijst(reservering, _controller.GetAccommodatiesInReserveringForExtraKosten(), true, _controller.AllCosts(), voorraad)
+                  .Where(k => k.ID > 0).ToList();
+              var units = reservering.ReserveringRegel.Where(r => r.Accommodatie.HasValue).Select(r => r.Accommodatie.Value).ToList();
+              var departures = await _dispatcher.DispatchWithResultAsync(new GetPossibleDeparturesRequest
+              {
+                  From = message.Arrival, ObjectIds = units, Persons = message.Adults + message.Childs + message.Youths + message.Seniors, NumberOfPets = message.Pets
+              });
+              var group = _UnitOfWork.Accommodatie.FindWhere(a => (a.ID == message.AccommodationId || a.ReserveringGroepID == message.GroupId) && a.OnlineBeschikbaar && a.IsDeleted == null)
+                  .Select(a => a.ID).ToList();
+              var free = await _provideFreeAccommodation.GetFreeAccommodations(group, message.Arrival, message.Departure);
+              var pets = _UnitOfWork.Accommodatie.FindWhere(a => free.Contains(a.ID))
+                  .Select(a => new AccommodationWithPetCount { AccommodationId = a.ID, NumberOfPets = a.HuisdierenToegestaan ? a.AantalHuisdieren : 0 }).ToList();
+              var rateplans = _UnitOfWork.RateplanAccommodation.FindWhere(ra => units.Contains(ra.AccommodationID) && ra.Rateplan.IsDeleted == null)
+                  .Select(ra => ra.Rateplan).Distinct().ToList();
+              return Tuple.Create(reservering, kosten, departures, free, rateplans, pets);
+          }
+
+          /// <summary>
           /// Builds an empty proposal that carries a message, in the same tuple shape as a full
           /// answer, so it can be returned wherever a normal result is expected.
           /// </summary>

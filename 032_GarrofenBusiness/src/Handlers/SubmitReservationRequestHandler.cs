@@ -86,60 +86,7 @@ namespace Garrofen.Business.Handlers
                 _controller.WijzigKlant(klant, true);
                 // Website bookings start as a booking request unless the caller names a status.
                 _controller.Reservering.Status = (int)(message.ReservationStatusForGarrofen ?? ReserveringStatus.Aanvraag);
-                _controller.WijzigAankomstDatum(message.Arrival);
-                _controller.WijzigVertrekDatum(message.Departure);
-                _controller.WijzigAantalVolwassen(message.Adults);
-                _controller.WijzigAantalKind(message.Childs);
-                _controller.WijzigAantalJongeren(message.Youths);
-                _controller.WijzigAantalBaby(message.Babies);
-                _controller.WijzigAantalSenior(message.Seniors);
-                _controller.WijzigAantalHuisdier(message.Pets);
-
-                // One unit per requested accommodation; a group or a missing unit gets a free unit
-                // of the group, the preferred one when it is free.
-                var units = message.Accomodations?.ToList() ?? new List<Accomodation>();
-                if (units.Count == 0)
-                    units.Add(new Accomodation { ObjectId = message.AccommodationId > 0 ? message.AccommodationId : (int?)null, GroupId = message.GroupId, ArrangementId = message.ArrangementId, PreferenceAccommodation = message.PreferenceAccommodation });
-                foreach (var unit in units)
-                {
-                    var accommodationId = unit.ObjectId ?? 0;
-                    if (accommodationId == 0)
-                    {
-                        var group = _UnitOfWork.Accommodatie.FindWhere(a => a.ReserveringGroepID == unit.GroupId && a.OnlineBeschikbaar && a.IsDeleted == null).Select(a => a.ID).ToList();
-                        var free = await _provideFreeAccommodation.GetFreeAccommodations(group, message.Arrival, message.Departure);
-                        accommodationId = free.Contains(unit.PreferenceAccommodation ?? 0) ? unit.PreferenceAccommodation.Value : free.FirstOrDefault();
-                        if (accommodationId == 0)
-                            throw new Exception("No accommodation available");
-                    }
-                    var regel = _controller.AddAccommodatie(accommodationId, true);
-                    if (message.RateplanId.HasValue)
-                        _controller.WijzigRateplan(regel, message.RateplanId);
-                    foreach (var arrangementId in message.ArrangementIds ?? (unit.ArrangementId.HasValue ? new[] { unit.ArrangementId.Value } : new int[0]))
-                        _controller.AddArrangment(new ArrangementAccommodatie(arrangementId, accommodationId));
-                }
-
-                // Costs: "id,amount,..." pairs; CostsWithPrice: "id,amount,priceInCents,..." triples.
-                _controller.DisableBerekenRegel = false;
-                var costs = message.ExtraCosts?.ToList() ?? new List<Api.Services.ExtraCostSpecification>();
-                var pairs = (message.Costs ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(int.Parse).ToArray();
-                for (var i = 0; i + 1 < pairs.Length; i += 2)
-                    costs.Add(new Api.Services.ExtraCostSpecification { CostId = pairs[i], Amount = pairs[i + 1] });
-                var triples = (message.CostsWithPrice ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(int.Parse).ToArray();
-                for (var i = 0; i + 2 < triples.Length; i += 3)
-                    costs.Add(new Api.Services.ExtraCostSpecification { CostId = triples[i], Amount = triples[i + 1], PriceInCents = triples[i + 2] });
-                foreach (var cost in costs)
-                {
-                    var ind = _controller.AddReserveringRegel(RegelSoort.ExtraKosten);
-                    _controller.WijzigCode(ind, cost.CostId);
-                    _controller.WijzigAantal(ind, cost.Amount);
-                    if (cost.PriceInCents.HasValue)
-                        _controller.WijzigEenheidPrijs(ind, cost.PriceInCents.Value / 100m);
-                    if (cost.From.HasValue)
-                        _controller.WijzigKostenVanaf(ind, cost.From);
-                    if (cost.Until.HasValue)
-                        _controller.WijzigKostenTotEnMet(ind, cost.Until);
-                }
-
+                await BuildReservation(_controller, _UnitOfWork, _provideFreeAccommodation, message);
                 _controller.WijzigTaal(klant.Taal);
                 _controller.WijzigMemo(message.Comments);
                 _controller.WijzigGevondenVia(message.WhereFound);
@@ -150,13 +97,6 @@ namespace Garrofen.Business.Handlers
                 _controller.WijzigVrijveld3(message.FreeField3);
                 _controller.WijzigVrijveld4(message.FreeField4);
                 _controller.WijzigVrijveld5(message.FreeField5);
-                if (!string.IsNullOrWhiteSpace(message.TouroperatorName))
-                {
-                    var touroperator = await _UnitOfWork.Touroperator.FindWhere(t => t.Naam == message.TouroperatorName || t.ChannelManagerCode == message.TouroperatorName).Select(t => t.ID).FirstOrDefaultAsync();
-                    if (touroperator != 0)
-                        _controller.WijzigTouroperator(touroperator);
-                }
-
                 if (message.Travelers?.Length > 0)
                 {
                     var reizigers = message.Travelers.Select(t =>
@@ -209,6 +149,75 @@ namespace Garrofen.Business.Handlers
             {
                 _Logger.Fatal("Fout bij opslaan reservering", ex);
                 throw;
+            }
+        }
+
+        /// <summary>
+        /// Puts the stay on the controller's new reservation: dates, guests, a unit per requested
+        /// accommodation (a free unit of the group when none is named), rate plan, packages, costs
+        /// and tour operator. Used for a booking and for a prospect.
+        /// </summary>
+        internal static async Task BuildReservation(IReserveringBeheerController controller, IUnitOfWork unitOfWork, IProvideFreeAccommodation provideFreeAccommodation, SubmitReservationRequest message)
+        {
+            controller.WijzigAankomstDatum(message.Arrival);
+            controller.WijzigVertrekDatum(message.Departure);
+            controller.WijzigAantalVolwassen(message.Adults);
+            controller.WijzigAantalKind(message.Childs);
+            controller.WijzigAantalJongeren(message.Youths);
+            controller.WijzigAantalBaby(message.Babies);
+            controller.WijzigAantalSenior(message.Seniors);
+            controller.WijzigAantalHuisdier(message.Pets);
+
+            // One unit per requested accommodation; a group or a missing unit gets a free unit
+            // of the group, the preferred one when it is free.
+            var units = message.Accomodations?.ToList() ?? new List<Accomodation>();
+            if (units.Count == 0)
+                units.Add(new Accomodation { ObjectId = message.AccommodationId > 0 ? message.AccommodationId : (int?)null, GroupId = message.GroupId, ArrangementId = message.ArrangementId, PreferenceAccommodation = message.PreferenceAccommodation });
+            foreach (var unit in units)
+            {
+                var accommodationId = unit.ObjectId ?? 0;
+                if (accommodationId == 0)
+                {
+                    var group = unitOfWork.Accommodatie.FindWhere(a => a.ReserveringGroepID == unit.GroupId && a.OnlineBeschikbaar && a.IsDeleted == null).Select(a => a.ID).ToList();
+                    var free = await provideFreeAccommodation.GetFreeAccommodations(group, message.Arrival, message.Departure);
+                    accommodationId = free.Contains(unit.PreferenceAccommodation ?? 0) ? unit.PreferenceAccommodation.Value : free.FirstOrDefault();
+                    if (accommodationId == 0)
+                        throw new Exception("No accommodation available");
+                }
+                var regel = controller.AddAccommodatie(accommodationId, true);
+                if (message.RateplanId.HasValue)
+                    controller.WijzigRateplan(regel, message.RateplanId);
+                foreach (var arrangementId in message.ArrangementIds ?? (unit.ArrangementId.HasValue ? new[] { unit.ArrangementId.Value } : new int[0]))
+                    controller.AddArrangment(new ArrangementAccommodatie(arrangementId, accommodationId));
+            }
+
+            // Costs: "id,amount,..." pairs; CostsWithPrice: "id,amount,priceInCents,..." triples.
+            controller.DisableBerekenRegel = false;
+            var costs = message.ExtraCosts?.ToList() ?? new List<Api.Services.ExtraCostSpecification>();
+            var pairs = (message.Costs ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(int.Parse).ToArray();
+            for (var i = 0; i + 1 < pairs.Length; i += 2)
+                costs.Add(new Api.Services.ExtraCostSpecification { CostId = pairs[i], Amount = pairs[i + 1] });
+            var triples = (message.CostsWithPrice ?? "").Split(new[] { ',' }, StringSplitOptions.RemoveEmptyEntries).Select(int.Parse).ToArray();
+            for (var i = 0; i + 2 < triples.Length; i += 3)
+                costs.Add(new Api.Services.ExtraCostSpecification { CostId = triples[i], Amount = triples[i + 1], PriceInCents = triples[i + 2] });
+            foreach (var cost in costs)
+            {
+                var ind = controller.AddReserveringRegel(RegelSoort.ExtraKosten);
+                controller.WijzigCode(ind, cost.CostId);
+                controller.WijzigAantal(ind, cost.Amount);
+                if (cost.PriceInCents.HasValue)
+                    controller.WijzigEenheidPrijs(ind, cost.PriceInCents.Value / 100m);
+                if (cost.From.HasValue)
+                    controller.WijzigKostenVanaf(ind, cost.From);
+                if (cost.Until.HasValue)
+                    controller.WijzigKostenTotEnMet(ind, cost.Until);
+            }
+
+            if (!string.IsNullOrWhiteSpace(message.TouroperatorName))
+            {
+                var touroperator = await unitOfWork.Touroperator.FindWhere(t => t.Naam == message.TouroperatorName || t.ChannelManagerCode == message.TouroperatorName).Select(t => t.ID).FirstOrDefaultAsync();
+                if (touroperator != 0)
+                    controller.WijzigTouroperator(touroperator);
             }
         }
 

@@ -16,6 +16,15 @@ namespace Garrofen.Business.Helpers
     public class ArrangementHelper
     {
         /// <summary>
+        /// Blocking twin of GetValid, for callers that cannot await.
+        /// </summary>
+        public static List<(Arrangement Arrangement, ReserveringRegel Reserveringregel)> GetValidSynced(DateTime aankomstdatum, DateTime vertrekdatum,
+            ReserveringRegel[] reserveringRegels, int aantalPersonen, List<CostOutstanding> voorraad, IUnitOfWork unitOfWork, bool isVertrekdagEnabled)
+        {
+            return Task.Run(() => GetValid(aankomstdatum, vertrekdatum, reserveringRegels, aantalPersonen, voorraad, unitOfWork, isVertrekdagEnabled)).GetAwaiter().GetResult();
+        }
+
+        /// <summary>
         /// Finds the arrangements the booking lines qualify for and prices each one for each line.
         /// Only the line holding the cheapest offer keeps its arrangement, costs and tax. Every
         /// other matched line is cleared and has its arrangement ID set to null. The booking lines
@@ -31,8 +40,8 @@ namespace Garrofen.Business.Helpers
             var vertrek = vertrekdatum.Date;
             // The first query finds price IDs for the stay dates. The second loads every
             // booking-table row that shares those IDs, including rows dated outside the stay.
-            var prijsIds = unitOfWork.Boekingstabels.GetDbSet().Where(p => accommodaties.Contains(p.AccommodatieID) && p.Datum >= aankomst && p.Datum <= vertrek).Select(p => p.PrijsID).ToList();
-            var boekTable = await unitOfWork.Boekingstabels.GetDbSet().Where(p => prijsIds.Contains(p.PrijsID)).ToListAsync();
+            var prijsIds = unitOfWork.Boekingstabel.FindWhere(p => accommodaties.Contains(p.AccommodatieID) && p.Datum >= aankomst && p.Datum <= vertrek).Select(p => p.PrijsID).ToList();
+            var boekTable = await unitOfWork.Boekingstabel.FindWhere(p => prijsIds.Contains(p.PrijsID)).ToListAsync();
             var prijslijst = reserveringRegels.SelectMany(r => boekTable.Where(b => b.AccommodatieID == r.Accommodatie).Select(i => new BoekTabel
             {
                 MinimumAantalNachten = i.MinimumAantalNachten,
@@ -68,22 +77,22 @@ namespace Garrofen.Business.Helpers
             var arrangementIds = await unitOfWork.ArrangementAccommodaties.GetAsync<int>(r => accommodaties.Contains(r.Accommodatie), r => r.Arrangement).ConfigureAwait(false);
             // Only arrangements that are live right now, in both the publish and the reservation
             // window, are picked up. Their booking period must also cover the whole stay.
-            var arrangementen = await unitOfWork.ArrangementSets.GetAsync(a => arrangementIds.Contains(a.ID)
-                                                                        && a.ArrangementOp == "Maximale persoonsbezetting"
+            var arrangementen = await unitOfWork.Arrangement.GetAsync(a => arrangementIds.Contains(a.ID)
+                                                                        && a.ArrangementOp == nameof(ArrangementOp.MaximaleBezetting)
                                                                         && a.PublisherePeriodeVan <= now
                                                                         && a.PublisherePeriodeTot >= now
-                                                                        && a.ReserveringsPeriodeVan <= now
-                                                                        && a.ReserveringsPeriodeTot >= now
-                                                                        && a.BoekingsPeriodeVan <= aankomstdatum
-                                                                        && a.BoekingsPeriodeTot >= vertrekdatum
+                                                                        && a.BoekVanaf <= now
+                                                                        && a.BoekTotEnMet >= now
+                                                                        && a.AankomstVanaf <= aankomstdatum
+                                                                        && a.AankomstTotEnMet >= vertrekdatum
                                                                         && ((isVertrekdagEnabled && a.UitcheckdatumVan >= vertrekdatum && a.UitcheckdatumTot <= vertrekdatum) || (!isVertrekdagEnabled && a.UitcheckdatumVan <= vertrekdatum && a.UitcheckdatumTot >= vertrekdatum))
                                                                         ).ConfigureAwait(false);
             // The discount amount is always taken from the first price row. For example, 10% on a
             // price of 250 gives 25. If no price rows were found, prijslijst[0] throws.
             foreach (var arr in arrangementen)
             {
-                if (arr.Kortingspercentage != null)
-                    arr.KortingspercentageBedrag = arr.Kortingspercentage.Value / 100 * prijslijst[0].Prijs;
+                if (arr.KortingHuur != 0)
+                    arr.KortingspercentageBedrag = arr.KortingHuur / 100 * prijslijst[0].Prijs;
                 else
                     arr.KortingspercentageBedrag = 0;
             }
@@ -95,23 +104,23 @@ namespace Garrofen.Business.Helpers
                 var header = prijslijst.First(p => p.IsPrijsPerPersoon);
                 var feestdagids = arrangementIds.Where(i => i >= 69 && i <= 72).ToList();
                 if (header.MinimumAantalNachten > 2)
-                    arrangementen.AddRange(await unitOfWork.ArrangementSets.GetAsync(a => feestdagids.Contains(a.ID)));
+                    arrangementen.AddRange(await unitOfWork.Arrangement.GetAsync(a => feestdagids.Contains(a.ID)));
                 else
                 {
-                    foreach (var arr in await unitOfWork.ArrangementSets.GetAsync(a => feestdagids.Contains(a.ID)))
+                    foreach (var arr in await unitOfWork.Arrangement.GetAsync(a => feestdagids.Contains(a.ID)))
                         excludes.Add(arr.ID);
                 }
             }
 
             // Each arrangement yields one row per cost. An arrangement with no costs drops out of
             // the result. Enum.Parse throws if a cost has an unknown calculation basis.
-            var KostenLijst = arrangementen.SelectMany(arr => arr.ArrangementCosts.Select(c => new
+            var KostenLijst = arrangementen.SelectMany(arr => arr.ArrangementExtraKosten.Select(c => new
             {
-                c.ID,
-                c.Bedrag,
-                c.StandaardBedrag,
+                ID = c.ExtraKosten,
+                Bedrag = (decimal?)c.Prijs,
+                StandaardBedrag = c.Prijs,
                 Arrangement = arr,
-                Wijze = (ArrangementKostenBerekening)Enum.Parse(typeof(ArrangementKostenBerekening), c.BerekeningsGrondslag)
+                Wijze = c.isPercentageDiscount ? ArrangementKostenBerekening.Percentage : ArrangementKostenBerekening.Bedrag
             })).ToList();
             var costids = KostenLijst.Select(l => l.ID).ToList();
             var costs = await unitOfWork.ExtraKosten.GetAsync(e => costids.Contains(e.ID));
@@ -144,8 +153,8 @@ namespace Garrofen.Business.Helpers
             var arrangementprijzen = KostenLijst.SelectMany(l => prijzen, (l, p) => new
             {
                 l.Arrangement,
-                l.Arrangement.BoekingsPeriodeTot,
-                l.Arrangement.BoekingsPeriodeVan,
+                l.Arrangement.AankomstTotEnMet,
+                l.Arrangement.AankomstVanaf,
                 l.Arrangement.BoekXDagenVooraf,
                 l.Arrangement.BoeknachtenFilter,
                 l.Arrangement.ID,
@@ -153,14 +162,14 @@ namespace Garrofen.Business.Helpers
                 l.Arrangement.Online,
                 l.Arrangement.PublisherePeriodeTot,
                 l.Arrangement.PublisherePeriodeVan,
-                l.Arrangement.ReserveringsPeriodeTot,
-                l.Arrangement.ReserveringsPeriodeVan,
+                l.Arrangement.BoekTotEnMet,
+                l.Arrangement.BoekVanaf,
                 l.Arrangement.UitcheckdatumTot,
                 l.Arrangement.UitcheckdatumVan,
                 l.Arrangement.Valuta,
                 l.Arrangement.WebTitel,
                 l.Arrangement.ArrangementType,
-                l.Arrangement.Kortingspercentage,
+                l.Arrangement.KortingHuur,
                 l.Arrangement.KortingspercentageBedrag,
                 l.Arrangement.OnderAanbod,
                 l.Wijze,
@@ -172,7 +181,7 @@ namespace Garrofen.Business.Helpers
                 l.Arrangement.Aankomstdag,
                 l.Arrangement.Vertrekdag,
                 l.Arrangement.ArrangementOp,
-                l.Arrangement.Aantalpersonen,
+                l.Arrangement.AantalPersonen,
                 p.Accommodatie,
                 p.Datum,
                 p.EindDatum,
@@ -200,13 +209,11 @@ namespace Garrofen.Business.Helpers
                 var arrangements = reserveringRegels.Where(r => r.Accommodatie == i.Accommodatie).ToList();
                 // Matched lines get their people counts from earlier reservation records. These
                 // counts are added to the aantalPersonen passed in.
-                var reserveringen = arrangements.FirstOrDefault() == null ? new() : await unitOfWork.Anonomiseer.GetAsync(r => arrangements.Select(r => r.ReserveringID).Contains((int)r.ID));
-                var totalPersonen = (short)(reserveringen.Sum(r => r.Aantakindereen + r.Aantalkinderentwee + r.Aantalkinderendrie +
-                                                                r.AantalVolwassene + r.AantalVolwasseneTwee + r.AantalVolwasseneDrie +
-                                                                r.AantalZiekOuder + r.Aantalkraamvrouw + r.Aantalsenioren +
-                                                                r.Aantalgehandicapten + r.Aantalbegeleiders + r.Aantalverpleegkundigen) + aantalPersonen);
-                var totalbabies = (reserveringen.Sum(r => r.Aantalbaby) + arrangements.Sum(r => r.Aantalbabies));
-                var totalChildren = (short)reserveringen.Sum(r => r.Aantakindereen + r.Aantalkinderentwee + r.Aantalkinderendrie);
+                var reserveringIds = arrangements.Select(r => r.Reservering).ToList();
+                var reserveringen = arrangements.FirstOrDefault() == null ? new() : await unitOfWork.Reservering.GetAsync(r => reserveringIds.Contains(r.ID));
+                var totalPersonen = (short)(reserveringen.Sum(r => (r.Kind ?? 0) + (r.Jongeren ?? 0) + r.Volwassen + (r.Senior ?? 0)) + aantalPersonen);
+                var totalbabies = (reserveringen.Sum(r => r.Baby ?? 0) + arrangements.Sum(r => r.Aantalbabies));
+                var totalChildren = (short)reserveringen.Sum(r => (r.Kind ?? 0) + (r.Jongeren ?? 0));
                 // When the type is null, it is treated as a week arrangement. Parsing ignores
                 // case, and an unknown name throws.
                 switch ((ArrangementType)Enum.Parse(typeof(ArrangementType), i.ArrangementType ?? nameof(ArrangementType.WeekArrangement), true))
@@ -244,7 +251,7 @@ namespace Garrofen.Business.Helpers
                     case ArrangementOp.MaximaleBezetting:
                         // The arrangement's person limit must be at least the group size. With a
                         // Wijze of 0, an amount of 50 on a price of 200 gives a value of 25.
-                        if (i.Aantalpersonen < aantalPersonen)
+                        if (i.AantalPersonen < aantalPersonen)
                             continue;
                         if (i.Wijze == 0)
                             arrangementValue += i.Bedrag * 100 / arrangementListPrice;
@@ -554,11 +561,11 @@ namespace Garrofen.Business.Helpers
             // The result of this call is not used here.
             var totaalTable = firstarr.ToArragementTotaalTable(aankomstdatum.Date, vertrekdatum.Date, firstresult.Reserveringregel.ArrangementKosten, firstresult.Reserveringregel.ArrangementTax, true);
 
-            firstresult.Reserveringregel.ArrangementIDID = firstarr.Arrangement.ID;
+            firstresult.Reserveringregel.ArrangementID = firstarr.Arrangement.ID;
             // This finds the winning line again by line number, so that copies with the same
             // number get its costs.
             var firstrreservering = reserveringRegels.Where(r => r.Regelnummer == firstarr.Reserveringregel.Regelnummer).First();
-            firstrreservering.ArrangementIDID = firstarr.Arrangement.ID;
+            firstrreservering.ArrangementID = firstarr.Arrangement.ID;
             firstrreservering.ArrangementKosten = firstresult.Reserveringregel.ArrangementKosten;
             firstrreservering.ArrangementTax = firstresult.Reserveringregel.ArrangementTax;
 
@@ -577,7 +584,7 @@ namespace Garrofen.Business.Helpers
                     {
                         reservering.ArrangementKosten = 0;
                         reservering.ArrangementTax = 0;
-                        reservering.ArrangementIDID = null;
+                        reservering.ArrangementID = null;
                     }
                 }
             }

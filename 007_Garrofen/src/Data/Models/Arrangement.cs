@@ -63,6 +63,34 @@ namespace Garrofen.Data.Models
         public bool NeedsConfirmationFromGuest { get; set; }
         public bool ShowOnBookingPage { get; set; }
 
+        // Package rules the online package check (032 ArrangementHelper) reads: how the package
+        // applies (ArrangementOp, ArrangementType names), publish and check-out windows, room
+        // sizes, fixed dates and extra-person amounts; KortingspercentageBedrag is computed, not stored.
+        public string ArrangementOp { get; set; }
+        public string ArrangementType { get; set; }
+        public DateTime? PublisherePeriodeVan { get; set; }
+        public DateTime? PublisherePeriodeTot { get; set; }
+        public DateTime? UitcheckdatumVan { get; set; }
+        public DateTime? UitcheckdatumTot { get; set; }
+        public int? BoekXDagenVooraf { get; set; }
+        public string BoeknachtenFilter { get; set; }
+        public int? MinimaleBoekdagenVooraf { get; set; }
+        public bool Online { get; set; }
+        public string Valuta { get; set; }
+        public string WebTitel { get; set; }
+        public int OnderAanbod { get; set; }
+        public int SingleStay { get; set; }
+        public int DoubleStay { get; set; }
+        public int TripleStay { get; set; }
+        public int QuadStay { get; set; }
+        public DateTime? Aankomstdag { get; set; }
+        public DateTime? Vertrekdag { get; set; }
+        public decimal? ExtraPerson { get; set; }
+        public decimal? ExtraChild { get; set; }
+        public decimal? ExtraSenior { get; set; }
+        public decimal? ExtraBaby { get; set; }
+        public decimal KortingspercentageBedrag { get; set; }
+
         public virtual IList<ArrangementAccommodaties> ArrangementAccommodaties { get; set; }
         public virtual IList<ArrangementAfbeelding> ArrangementAfbeelding { get; set; }
         public virtual IList<ArrangementExtraKosten> ArrangementExtraKosten { get; set; }

@@ -8,6 +8,7 @@ namespace Garrofen.Data.Models.Mapping
         {
             HasKey(t => t.ID);
             ToTable("Arrangement");
+            Ignore(t => t.KortingspercentageBedrag);
         }
     }
 }

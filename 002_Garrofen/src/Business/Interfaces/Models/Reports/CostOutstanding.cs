@@ -25,5 +25,8 @@ namespace Garrofen.Business.Interfaces.Models.Reports
         public System.DateTime Date { get; set; }
 
         public List<ReserveringPlaceholder> Reservations { get; set; }
+
+        /// <summary>VAT rate (percent) charged on the cost when its stock is used up.</summary>
+        public decimal Tarief { get; set; }
     }
 }
