@@ -415,5 +415,78 @@ namespace Garrofen.Tests
             }
             Assert.Equal(ChangePasswordResult.Success, Change("nieuwwachtwoord", "nogeenwachtwoord", "nogeenwachtwoord"));
         }
+
+        // A new group with accommodations and its bookings: (accommodation index, customer type,
+        // status, booked on, arrival, departure, rent, extra cost).
+        private static int SeedGroup(int accommodaties, params (int acc, KlantType type, int status, DateTime geboekt, DateTime aankomst, DateTime vertrek, decimal huur, decimal kosten)[] boekingen)
+        {
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var groep = new ReserveringGroep { Naam = "Groep " + Guid.NewGuid().ToString("N").Substring(0, 8) };
+                var kosten = new ExtraKosten { Code = groep.Naam, BtwPercentage = uow.BtwPercentage.FindAll().First().ID };
+                uow.ReserveringGroep.Add(groep);
+                uow.ExtraKosten.Add(kosten);
+                var accs = Enumerable.Range(0, accommodaties).Select(i => new Accommodatie { Naam = groep.Naam + i, ReserveringGroep = groep }).ToList();
+                accs.ForEach(a => uow.Accommodatie.Add(a));
+                uow.Commit();
+                foreach (var b in boekingen)
+                {
+                    var r = new Reservering { Klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1, KlantType = (int)b.type }, Status = b.status, Datum = b.geboekt, Aankomstdatum = b.aankomst, Vertrekdatum = b.vertrek };
+                    uow.Reservering.Add(r);
+                    var btw = uow.BtwPercentage.FindAll().First().ID;
+                    uow.ReserveringRegel.Add(new ReserveringRegel { Reservering1 = r, Accommodatie = accs[b.acc].ID, RegelSoort = RegelSoort.Accommodatie, PrijsExclusief = b.huur, PrijsInclusief = b.huur, Percentage = btw });
+                    if (b.kosten != 0) uow.ReserveringRegel.Add(new ReserveringRegel { Reservering1 = r, Extrakosten = kosten.ID, RegelSoort = RegelSoort.Kosten, PrijsExclusief = b.kosten, PrijsInclusief = b.kosten, Percentage = btw });
+                }
+                uow.Commit();
+                return groep.ID;
+            }
+        }
+
+        [Fact]
+        public void TheBookingPositionSpreadsInvoicedRentOverTheMonthsOfTheStayAndKeepsOwnersAndLastYearApart()
+        {
+            var groep = SeedGroup(1,
+                (0, KlantType.Klant, 2, new DateTime(2030, 12, 1), new DateTime(2031, 1, 30), new DateTime(2031, 2, 3), 400m, 0m),
+                (0, KlantType.Klant, 0, new DateTime(2030, 12, 1), new DateTime(2031, 3, 10), new DateTime(2031, 3, 12), 1000m, 0m),
+                (0, KlantType.Eigenaar, 2, new DateTime(2030, 1, 1), new DateTime(2030, 6, 10), new DateTime(2030, 6, 12), 300m, 0m));
+
+            var stand = Dispatcher(c => c.RegisterType<IHandle<GetBoekingStandRequest, List<Boekingsstand>>, GetBoekingsstandHandler>())
+                .DispatchWithResult(new GetBoekingStandRequest { Year = 2031, Groups = new List<int> { groep } }).Single(s => s.GroepID == groep);
+
+            Assert.Equal(new[] { 200m, 200m, 0m }, new[] { stand.Jan.HuurOmzet, stand.Feb.HuurOmzet, stand.Mrt.HuurOmzet });
+            Assert.Equal(300m, stand.Jun.HuurEigenarenVorigJaar);
+            Assert.Equal(400m, stand.Totaal.Totaal);
+        }
+
+        [Fact]
+        public void TheRevenueProgressionPutsRentAndCostsInTheWeekOfArrivalWithRunningTotals()
+        {
+            var groep = SeedGroup(1, (0, KlantType.Klant, 2, new DateTime(2031, 1, 1), new DateTime(2031, 1, 15), new DateTime(2031, 1, 22), 500m, 50m));
+
+            var weken = Dispatcher(c => c.RegisterType<IHandle<GetOmzetverloopRequest, OmzetVerloop>, GetOmzetverloopHandler>())
+                .DispatchWithResult(new GetOmzetverloopRequest { Start = new DateTime(2031, 1, 6), Weeknummer = 4, DateType = DateType.ArrivalDate, Groups = new List<int> { groep } }).WeekOmzet;
+
+            Assert.Equal(new[] { 2, 3, 4, 5 }, weken.Select(w => w.Weeknummer));
+            Assert.Equal(new[] { 0m, 500m, 0m, 0m }, weken.Select(w => w.Revenue));
+            Assert.Equal(50m, weken[1].Cost);
+            Assert.Equal(500m, weken[3].RevenueRunningTotal);
+        }
+
+        [Fact]
+        public void ThePickupCountsTheNightsBookedInTheReferenceRangeApartFromTheEarlierOnes()
+        {
+            var groep = SeedGroup(2,
+                (0, KlantType.Klant, 1, new DateTime(2031, 5, 10), new DateTime(2031, 7, 1), new DateTime(2031, 7, 3), 300m, 0m),
+                (1, KlantType.Klant, 2, new DateTime(2031, 3, 1), new DateTime(2031, 7, 2), new DateTime(2031, 7, 4), 200m, 0m));
+
+            var dagen = Dispatcher(c => c.RegisterType<IHandle<GetPickupReportRequest, List<Pickup>>, GetPickupReportHandler>())
+                .DispatchWithResult(new GetPickupReportRequest { PeildatumVanaf = new DateTime(2031, 5, 1), PeildatumTotenMet = new DateTime(2031, 5, 31), From = new DateTime(2031, 7, 1), Until = new DateTime(2031, 7, 3) })
+                .Single(p => p.GroupID == groep).Pickups;
+
+            Assert.Equal(new[] { 1, 2, 1 }, dagen.Select(d => d.RentNights));
+            Assert.Equal(new[] { 1, 1, 0 }, dagen.Select(d => d.RentNightsPickup));
+            Assert.Equal(125m, dagen[1].ADR);
+            Assert.Equal(1m, dagen[1].Occupation);
+        }
     }
 }

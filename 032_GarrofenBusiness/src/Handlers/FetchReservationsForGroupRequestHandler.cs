@@ -109,7 +109,7 @@ namespace Garrofen.Business.Handlers
                 // keeps one id per reservation however many lines match.
                 var subquery = _unitOfWork.ReserveringRegel.AsNoTracking().Where(r => r.Accommodatie != null).Where(r => accommodatieIds.Contains(r.Accommodatie.Value)).Select(r => r.Reservering).Distinct();
                 var reserveringen = _unitOfWork.Reservering.IncludeOptimizedByPath("Klant").IncludeOptimizedByPath("ReserveringRegel.Accommodatie1")
-                    .Where(r => subquery.Contains(r.ID) && r.IsDeleted == null && (r.Aankomstdatum >= from && r.Aankomstdatum <= until) && (r.Status == ReserveringStatus.HuurVerhouding || r.Status == ReserveringStatus.Optie))
+                    .Where(r => subquery.Contains(r.ID) && r.IsDeleted == null && (r.Aankomstdatum >= from && r.Aankomstdatum <= until) && (r.Status == (int)ReserveringStatus.HuurVerhouding || r.Status == (int)ReserveringStatus.Optie))
                     .OrderBy(r => r.Aanbetalingsdatum);
                 result.AccommodationCount = await accommodatieIds.CountAsync();
                 result.Reservations = await reserveringen.ToListAsync();

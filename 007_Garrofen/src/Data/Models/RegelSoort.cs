@@ -118,5 +118,6 @@ namespace Garrofen.Data.Models
 		Multiple = 44,
 		Totaal = 45,
 		ReserveringOnderdeel = 46,
+		NoChange = 47,
 	}
 }

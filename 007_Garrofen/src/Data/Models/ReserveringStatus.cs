@@ -157,5 +157,9 @@ namespace Garrofen.Data.Models
 		/// An option running until departure, as 032's Keyplan sync tests it (no stored number).
 		/// </summary>
 		OptionToDeparture = 125,
+		/// <summary>
+		/// 032's reports: owners' rentals, and the invoiced stages the VAT report counts (no stored number).
+		/// </summary>
+		HuurVerhouding = 126, DefinitieveBevestiging = 127, DefinitieveBevesting = 128, Voltooid = 129, VertrekDefinitief = 130, VoorlopigeEindafrekening = 131, Ingeschreven = 132,
 	}
 }

@@ -77,14 +77,14 @@ namespace Garrofen.Business.Handlers.Reports
                     (int) ReserveringStatus.VertrekDefinitief,
                     (int) ReserveringStatus.VoorlopigeEindafrekening,
                     (int) ReserveringStatus.Ingeschreven,
-                    (int) ReserveringStatus.Eindafrekening
+                    (int) ReserveringStatus.EindAfrekening
                 };
             }
             // Combined invoices are chosen by their own invoice date, separately from the
             // reservations they cover.
             var verzamelfacturenIds = _unitOfWork.Reservering
                 .AsNoTracking()
-                .Where(r => r.Status == (int)ReserveringStatus.Verzamelfactuur 
+                .Where(r => r.Status == (int)ReserveringStatus.VerzamelFactuur 
                             && r.IsDeleted == null
                        && r.Factuurdatum >= message.From && r.Factuurdatum <= message.Until)
                 .Select(r => r.ID)
@@ -115,7 +115,7 @@ namespace Garrofen.Business.Handlers.Reports
                     // Lines on a final settlement get their own category, and zero-priced lines
                     // are skipped. There is no else, so a settlement line that is also an
                     // accommodation or cost line is counted again under those categories.
-                    if (reservering.Status == ReserveringStatus.Eindafrekening.ToString())
+                    if (reservering.Status == ReserveringStatus.EindAfrekening.ToString())
                     {
                         if (regel.PrijsInclusief == 0)
                         {
