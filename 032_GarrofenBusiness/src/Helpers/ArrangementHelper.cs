@@ -77,7 +77,7 @@ namespace Garrofen.Business.Helpers
             var arrangementIds = await unitOfWork.ArrangementAccommodaties.GetAsync<int>(r => accommodaties.Contains(r.Accommodatie), r => r.Arrangement).ConfigureAwait(false);
             // Only arrangements that are live right now, in both the publish and the reservation
             // window, are picked up. Their booking period must also cover the whole stay.
-            var arrangementen = await unitOfWork.Arrangement.GetAsync(a => arrangementIds.Contains(a.ID)
+            var arrangementen = await unitOfWork.Arrangement.IncludeOptimized(a => a.ArrangementExtraKosten).GetAsync(a => arrangementIds.Contains(a.ID)
                                                                         && a.ArrangementOp == nameof(ArrangementOp.MaximaleBezetting)
                                                                         && a.PublisherePeriodeVan <= now
                                                                         && a.PublisherePeriodeTot >= now
@@ -104,10 +104,10 @@ namespace Garrofen.Business.Helpers
                 var header = prijslijst.First(p => p.IsPrijsPerPersoon);
                 var feestdagids = arrangementIds.Where(i => i >= 69 && i <= 72).ToList();
                 if (header.MinimumAantalNachten > 2)
-                    arrangementen.AddRange(await unitOfWork.Arrangement.GetAsync(a => feestdagids.Contains(a.ID)));
+                    arrangementen.AddRange(await unitOfWork.Arrangement.IncludeOptimized(a => a.ArrangementExtraKosten).GetAsync(a => feestdagids.Contains(a.ID)));
                 else
                 {
-                    foreach (var arr in await unitOfWork.Arrangement.GetAsync(a => feestdagids.Contains(a.ID)))
+                    foreach (var arr in await unitOfWork.Arrangement.IncludeOptimized(a => a.ArrangementExtraKosten).GetAsync(a => feestdagids.Contains(a.ID)))
                         excludes.Add(arr.ID);
                 }
             }
@@ -561,11 +561,11 @@ namespace Garrofen.Business.Helpers
             // The result of this call is not used here.
             var totaalTable = firstarr.ToArragementTotaalTable(aankomstdatum.Date, vertrekdatum.Date, firstresult.Reserveringregel.ArrangementKosten, firstresult.Reserveringregel.ArrangementTax, true);
 
-            firstresult.Reserveringregel.ArrangementID = firstarr.Arrangement.ID;
+            firstresult.Reserveringregel.ArrangementIDID = firstarr.Arrangement.ID;
             // This finds the winning line again by line number, so that copies with the same
             // number get its costs.
             var firstrreservering = reserveringRegels.Where(r => r.Regelnummer == firstarr.Reserveringregel.Regelnummer).First();
-            firstrreservering.ArrangementID = firstarr.Arrangement.ID;
+            firstrreservering.ArrangementIDID = firstarr.Arrangement.ID;
             firstrreservering.ArrangementKosten = firstresult.Reserveringregel.ArrangementKosten;
             firstrreservering.ArrangementTax = firstresult.Reserveringregel.ArrangementTax;
 
@@ -584,7 +584,7 @@ namespace Garrofen.Business.Helpers
                     {
                         reservering.ArrangementKosten = 0;
                         reservering.ArrangementTax = 0;
-                        reservering.ArrangementID = null;
+                        reservering.ArrangementIDID = null;
                     }
                 }
             }

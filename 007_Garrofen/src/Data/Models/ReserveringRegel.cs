@@ -112,7 +112,9 @@ namespace Garrofen.Data.Models
         public virtual List<ReserveringRegel> SubRegels { get; set; }
         public virtual ReserveringRegel Parent { get; set; }
         public RegelSoort RegelSoort { get; set; }
-        // Package cost and its tax on the line, and the babies in the line's unit (032 ArrangementHelper).
+        // The package the online check found best for the line (apart from the chosen ArrangementID), its
+        // cost and tax, and the babies in the line's unit (032 ArrangementHelper).
+        public int? ArrangementIDID { get; set; }
         public decimal ArrangementKosten { get; set; }
         public decimal ArrangementTax { get; set; }
         public int Aantalbabies { get; set; }
