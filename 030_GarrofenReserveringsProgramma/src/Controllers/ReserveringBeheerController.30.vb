@@ -157,7 +157,7 @@ Namespace Controllers
             Return False
         End Function
 
-        Public Event ReserveringIsAlGewijzigd As EventHandler(Of ReserveringIsAlGewijzigdEventArgs)
+        Public Event ReserveringIsAlGewijzigd As EventHandler(Of ReserveringIsAlGewijzigdEventArgs) Implements IReserveringBeheerController.ReserveringIsAlGewijzigd
         Public Event BeforeReserveringOpslaan As EventHandler(Of BeforeOpslaanEventArgs)
 
 

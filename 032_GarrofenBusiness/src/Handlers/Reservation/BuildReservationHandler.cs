@@ -52,7 +52,7 @@ namespace Garrofen.Business.Handlers.Reservation
 
             switch (message.Action)
             {
-                case BuildReservationAction.Create:
+                case BuildReservationAction.New:
                     _controller.Create();
 
                     // Notify and recalculation stay off while accommodations, dates, adults and
@@ -68,14 +68,14 @@ namespace Garrofen.Business.Handlers.Reservation
                     {
                         foreach (int accommodationId in message.Payload.AccommodationIds)
                         {
-                            _controller.AddAccommodatie(accommodationId, silent: true);
+                            _controller.AddAccommodatie(accommodationId, true);
                         }
                     }
 
                     _controller.WijzigAankomstDatum(message.Payload.Arrival.Value);
                     _controller.WijzigVertrekDatum(message.Payload.Departure.Value);
-                    _controller.WijzigAantalVolwassen(message.Payload.Adults, silent: true);
-                    if (message.Payload.GuestId != null) _controller.WijzigKlant(message.Payload.GuestId.Value, silent: true);
+                    _controller.WijzigAantalVolwassen(message.Payload.Adults);
+                    if (message.Payload.GuestId != null) _controller.WijzigKlant(message.Payload.GuestId.Value, true);
 
                     _controller.Reservering.BronReserveringID = message.Payload.SourceReservationId;
 
@@ -86,18 +86,18 @@ namespace Garrofen.Business.Handlers.Reservation
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.CreateUsingOrderRegels:
+                case BuildReservationAction.NewAdditionalOrder:
                     _controller.CreateOrderReservering(message.Payload.ReservationId.Value);
                     return _controller.Reservering.ToReservation();
                 case BuildReservationAction.CreateUsingOrderRegelId:
                     _controller.CreateOrderReservering(message.Payload.ReservationId.Value);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.Read:
+                case BuildReservationAction.ReadById:
                     _controller.Read(message.Payload.ReservationId.Value);
                     // UpdateReizigers runs after loading so the traveller list matches the loaded
                     // reservation before it is returned.
-                    _controller.UpdateReizigers(onlyDelete: false);
+                    _controller.UpdateReizigers();
                     return _controller.Reservering.ToReservation();
                 case BuildReservationAction.ReadByNumber:
                     // ReservationNumber must parse as an int, or Int32.Parse throws
@@ -105,11 +105,11 @@ namespace Garrofen.Business.Handlers.Reservation
                     // OriginalStatus so that a later Save can see which status the reservation
                     // came from.
                     ReserveringStatus originalStatus = _controller.ReadByNumber(Int32.Parse(message.Payload.ReservationNumber));
-                    _controller.UpdateReizigers(onlyDelete: false);
+                    _controller.UpdateReizigers();
                     Garrofen.OTA.Classes.Definitions.Reservation result = _controller.Reservering.ToReservation();
                     result.OriginalStatus = (int)originalStatus;
                     return result;
-                case BuildReservationAction.ChangeArrivalTime:
+                case BuildReservationAction.ChangeArrival:
                     // The edit actions are stateless on the server. Each one rebuilds the
                     // controller state from the reservation the client sends, applies one change
                     // and returns the new state without saving it.
@@ -118,49 +118,49 @@ namespace Garrofen.Business.Handlers.Reservation
                     _controller.WijzigAankomstDatumMetTijd(message.Payload.Arrival.Value);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeDepartureTime:
+                case BuildReservationAction.ChangeDeparture:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.WijzigVertrekDatumMetTijd(message.Payload.Departure.Value);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeAdultCategory:
+                case BuildReservationAction.ChangeAdults:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
-                    _controller.WijzigAantalVolwassen(message.Payload.Adults, silent: true);
+                    _controller.WijzigAantalVolwassen(message.Payload.Adults);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeChildCategory:
+                case BuildReservationAction.ChangeChildren:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
-                    _controller.WijzigAantalKind(message.Payload.Children, silent: true);
+                    _controller.WijzigAantalKind(message.Payload.Children);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeYouthCategory:
+                case BuildReservationAction.ChangeYouths:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
-                    _controller.WijzigAantalJongeren(message.Payload.Youths, silent: true);
+                    _controller.WijzigAantalJongeren(message.Payload.Youths);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeInfantCategory:
+                case BuildReservationAction.ChangeBabies:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
-                    _controller.WijzigAantalBaby(message.Payload.Babies, silent: true);
+                    _controller.WijzigAantalBaby(message.Payload.Babies);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeSeniorCategory:
+                case BuildReservationAction.ChangeSeniors:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
-                    _controller.WijzigAantalSenior(message.Payload.Seniors, silent: true);
+                    _controller.WijzigAantalSenior(message.Payload.Seniors);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangePetCategory:
+                case BuildReservationAction.ChangePets:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.WijzigAantalHuisdier(message.Payload.Pets);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeAmount:
+                case BuildReservationAction.ChangeRowAmount:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     // The row is found by Regelnummer and passed on by its list index. An unknown
@@ -169,21 +169,21 @@ namespace Garrofen.Business.Handlers.Reservation
                         message.Payload.Amount);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeUnitPrice:
+                case BuildReservationAction.ChangeRowUnitPrice:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.WijzigEenheidPrijs(_controller.Reservering.ReserveringRegel.FindIndex(x => x.Regelnummer == message.Payload.RowNumber),
                         message.Payload.UnitPrice);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeDiscount:
+                case BuildReservationAction.ChangeRowDiscount:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.WijzigKorting(_controller.Reservering.ReserveringRegel.FindIndex(x => x.Regelnummer == message.Payload.RowNumber),
                         message.Payload.Percentage);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeOnRequestDates:
+                case BuildReservationAction.ChangeRowDates:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.WijzigKostenVanaf(_controller.Reservering.ReserveringRegel.FindIndex(x => x.Regelnummer == message.Payload.RowNumber),
@@ -194,13 +194,13 @@ namespace Garrofen.Business.Handlers.Reservation
                         message.Payload.Departure);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeCustomer:
+                case BuildReservationAction.ChangeMainGuest:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
-                    _controller.WijzigKlant(message.Payload.GuestId.Value, silent: true);
+                    _controller.WijzigKlant(message.Payload.GuestId.Value, true);
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeInvoiceCustomer:
+                case BuildReservationAction.ChangeInvoiceGuest:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.WijzigFactuurKlant(message.Payload.GuestId.Value);
@@ -216,7 +216,7 @@ namespace Garrofen.Business.Handlers.Reservation
                     _controller.SetReservering(message.Reservation.ToReservering());
                     // The current travellers are passed back into SetReizigers so the controller
                     // runs its traveller logic on the list the client sent.
-                    _controller.SetReizigers(_controller.Reservering.ReserveringReiziger.ToList(), silent: true);
+                    _controller.SetReizigers(_controller.Reservering.ReserveringReiziger.ToList());
 
                     return _controller.Reservering.ToReservation();
 
@@ -242,7 +242,7 @@ namespace Garrofen.Business.Handlers.Reservation
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.AddAccommodation:
+                case BuildReservationAction.AddAccommodations:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     foreach (int accommodationId in message.Payload.AccommodationIds)
@@ -250,9 +250,9 @@ namespace Garrofen.Business.Handlers.Reservation
                         _controller.AddAccommodatie(
                             accommodationId,
                             true,
-                            arrival: message.Payload.Arrival,
-                            departure: message.Payload.Departure,
-                            autoSync: true);
+                            kostenVanaf: message.Payload.Arrival,
+                            kostenTotEnMet: message.Payload.Departure,
+                            shouldUpdateReizigers: true);
                     }
 
                     return _controller.Reservering.ToReservation();
@@ -265,7 +265,7 @@ namespace Garrofen.Business.Handlers.Reservation
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.RemoveAccommodation:
+                case BuildReservationAction.DeleteAccommodations:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     foreach (int accommodationId in message.Payload.AccommodationIds)
@@ -293,14 +293,14 @@ namespace Garrofen.Business.Handlers.Reservation
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.RemoveExtraCost:
+                case BuildReservationAction.DeleteExtraCost:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.RemoveReserveringRegel(_controller.Reservering.ReserveringRegel.FindIndex(x => x.Regelnummer == message.Payload.RowNumber));
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.RemoveInformationalLine:
+                case BuildReservationAction.DeleteInformationalLine:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.RemoveInformationalLine(_controller.Reservering.InformationalReservationLines.FindIndex(x =>
@@ -342,14 +342,14 @@ namespace Garrofen.Business.Handlers.Reservation
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeTouroperatorAmount:
+                case BuildReservationAction.ChangeTouroperatorProvisionAmount:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.WijzigTouroperatorProvisieBedrag(message.Payload.Amount);
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.ChangeTouroperatorPercentage:
+                case BuildReservationAction.ChangeTouroperatorProvisionPercentage:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     _controller.WijzigTouroperatorProvisiePercentage(message.Payload.Percentage);
@@ -383,7 +383,7 @@ namespace Garrofen.Business.Handlers.Reservation
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.RemovePayment:
+                case BuildReservationAction.DeletePayment:
                     _controller.SetReservering(message.Reservation.ToReservering());
 
                     // Single() requires exactly one payment with this ID. No match or more than
@@ -393,26 +393,26 @@ namespace Garrofen.Business.Handlers.Reservation
                     _controller.RemoveBetaling(_controller.Reservering.Betaling.IndexOf(betaling));
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.SaveOptie:
+                case BuildReservationAction.Unblock:
                     // The save actions attach the rebuilt reservation to the context instead of
                     // only setting it, so that the Update calls that follow can write it.
                     _controller.AttachAndSet(message.Reservation.ToReservering());
 
                     // Option and booking differ only in isAfgesloten, and only the option path
                     // refreshes the travellers.
-                    _controller.WijzigBlokkering(isAfgesloten: false, isBooking: false);
-                    _controller.UpdateReizigers(onlyDelete: false);
+                    _controller.WijzigBlokkering(false);
+                    _controller.UpdateReizigers();
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.SaveBooking:
+                case BuildReservationAction.Block:
                     _controller.AttachAndSet(message.Reservation.ToReservering());
 
-                    _controller.WijzigBlokkering(isAfgesloten: true, isBooking: false);
+                    _controller.WijzigBlokkering(true);
 
                     return _controller.Reservering.ToReservation();
 
-                case BuildReservationAction.Save:
+                case BuildReservationAction.Update:
                     _controller.AttachAndSet(message.Reservation.ToReservering());
 
                     // Handling ReserveringIsAlGewijzigd by setting e.Cancel = true cancels that
@@ -493,7 +493,7 @@ namespace Garrofen.Business.Handlers.Reservation
                     catch (Exception unhandledError)
                     {
                         error = unhandledError.Message;
-                        _log.Error(unhandledError, unhandledError.Message);
+                        _log.Error(unhandledError.Message, unhandledError);
                     }
 
                     // This runs on success and on a swallowed error alike. On error the returned
@@ -514,7 +514,7 @@ namespace Garrofen.Business.Handlers.Reservation
                     await _controller.DeleteAsync();
                     return null;
 
-                case BuildReservationAction.Cancel:
+                case BuildReservationAction.CreateCredit:
                     // Cancel reloads the stored reservation by ID and ignores the client's other
                     // fields. It then writes a credit note and saves before the Geannuleerd status
                     // message is sent.
@@ -565,7 +565,7 @@ namespace Garrofen.Business.Handlers.Reservation
                 {
                     UserID = userId,
                     Message = bericht,
-                    GarrofenMessageType = GarrofenMessageType.NotApplicable
+                    GarrofenMessageType = GarrofenMessageType.System
                 };
 
                 await _garrofenMessageService.AddSystemMessageToThread(BusinessType.Reserveringen, reservationId, message);

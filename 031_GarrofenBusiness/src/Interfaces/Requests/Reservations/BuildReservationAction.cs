@@ -52,5 +52,7 @@ public enum BuildReservationAction
     DeleteInformationalLine,
     NewAdditionalOrder,
     NewAdditionalInvoice,
-    CreateCredit
+    CreateCredit,
+    CreateUsingOrderRegelId,
+    UpdateGuestList
 }
