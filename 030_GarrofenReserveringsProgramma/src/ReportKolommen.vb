@@ -24,4 +24,31 @@ Friend Module ReportKolommen
         detail.Name = "Detail"
         report.Bands.AddRange(New DevExpress.XtraReports.UI.Band() {pageHeader, detail})
     End Sub
+    ''' <summary>
+    ''' A visible parameter of the report whose type is that of its default value.
+    ''' </summary>
+    Friend Sub Vraag(report As DevExpress.XtraReports.UI.XtraReport, naam As String, omschrijving As String, waarde As Object)
+        report.Parameters.Add(New DevExpress.XtraReports.Parameters.Parameter With {.Name = naam, .Description = omschrijving, .Type = waarde.GetType(), .Value = waarde, .Visible = True})
+    End Sub
+
+    ''' <summary>
+    ''' The parameters DatumVanaf and DatumTotEnMet, both today.
+    ''' </summary>
+    Friend Sub VraagPeriode(report As DevExpress.XtraReports.UI.XtraReport)
+        Vraag(report, "DatumVanaf", My.Resources.ControllerStrings.Vanaf, Date.Now.Date)
+        Vraag(report, "DatumTotEnMet", My.Resources.ControllerStrings.TotEnMet, Date.Now.Date)
+    End Sub
+
+    ''' <summary>
+    ''' The cost groups of the known extra costs become the choices of the parameter Groep.
+    ''' </summary>
+    Friend Sub VraagKostenGroep(e As DevExpress.XtraReports.Parameters.ParametersRequestEventArgs, extraKostenController As Garrofen.Business.Interfaces.IExtraKostenController)
+        For Each parameterInfo In e.ParametersInformation.Where(Function(p) p.Parameter.Name = "Groep")
+            Dim lookUpSettings As New DevExpress.XtraReports.Parameters.StaticListLookUpSettings
+            For Each groep In extraKostenController.ReadAllBaseInfo().Select(Function(k) k.Group).Where(Function(g) Not String.IsNullOrEmpty(g)).Distinct()
+                lookUpSettings.LookUpValues.Add(New DevExpress.XtraReports.Parameters.LookUpValue(groep, groep))
+            Next
+            parameterInfo.Parameter.LookUpSettings = lookUpSettings
+        Next
+    End Sub
 End Module

@@ -1,0 +1,11 @@
+Partial Class Bezettingsgraad
+    Private Sub InitializeComponent()
+        lblHeader = New DevExpress.XtraReports.UI.XRLabel() With {.Text = Garrofen.Dto.Resources.ResourceStrings.Bezettingsgraad}
+        Detail = New DevExpress.XtraReports.UI.DetailBand()
+        ReportKolommen.Opzet(Me, lblHeader, Detail)
+        ReportKolommen.VoegToe(Detail, "Omschrijving", "AantalDagenVerhuurd", "TotaalAantalDagen", "PercentageVerhuurd", "TheoretischeHuur", "WerkelijkeHuur")
+    End Sub
+
+    Friend WithEvents lblHeader As DevExpress.XtraReports.UI.XRLabel
+    Friend WithEvents Detail As DevExpress.XtraReports.UI.DetailBand
+End Class
