@@ -210,9 +210,9 @@ Public Class frmCatControl
         ' it is parsed first and used as the fallback. For example, a Factuurnummer of Nothing
         ' with an HcontrolPin of "4321" gives 4321.
         Dim pinnummer As Integer = Integer.Parse(controller.Reservering.HcontrolPin)
-        If instelling.CatPinNumberType = CatPinNumberType.Reserveringnummer Then
+        If instelling.CatPinNumberType = CatPinNumberType.ReservationNumber Then
             pinnummer = controller.Reservering.Reserveringnummer.GetValueOrDefault(pinnummer)
-        ElseIf instelling.CatPinNumberType = CatPinNumberType.FACT_S Then
+        ElseIf instelling.CatPinNumberType = CatPinNumberType.InvoiceNumber Then
             pinnummer = controller.Reservering.Factuurnummer.GetValueOrDefault(pinnummer)
         End If
 
@@ -230,9 +230,9 @@ Public Class frmCatControl
     Private Sub InsertCard(plates As List(Of Kenteken), instelling As Instelling, catController As CatControlSystemsController, controller As ReserveringBeheerController)
 
         Dim pinnummer As Integer = Integer.Parse(controller.Reservering.HcontrolPin)
-        If instelling.CatPinNumberType = CatPinNumberType.Reserveringnummer Then
+        If instelling.CatPinNumberType = CatPinNumberType.ReservationNumber Then
             pinnummer = controller.Reservering.Reserveringnummer.GetValueOrDefault(pinnummer)
-        ElseIf instelling.CatPinNumberType = CatPinNumberType.FACT_S Then
+        ElseIf instelling.CatPinNumberType = CatPinNumberType.InvoiceNumber Then
             pinnummer = controller.Reservering.Factuurnummer.GetValueOrDefault(pinnummer)
         End If
 

@@ -1,6 +1,5 @@
 Option Compare Text
 
-Imports DevExpress.Utils
 Imports DevExpress.XtraEditors.Repository
 Imports DevExpress.XtraCharts
 Imports System.Drawing.Drawing2D

@@ -69,7 +69,7 @@ Partial Public Class usrPrijzenbeheer
             Try
                 Using controller = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
                     ' Blocks the UI thread until every channel has been updated.
-                    AsyncHelpers.RunSync(Function() controller.UpdateChannels(boekingsTabelAccommodaties, channels, startDate, endDate))
+                    AsyncHelpers.RunSync(Function() controller.UpdatePrices(startDate, endDate, boekingsTabelAccommodaties.ToArray(), channels.ToArray()))
                 End Using
             Catch
             End Try

@@ -103,7 +103,7 @@ Partial Public Class usrPrijzenbeheer
                 tabel.HandmatigAangepast = True
 
                 ' Each table is added once, so it is saved and sent to the channels only once.
-                If Not boekingen.Any(Function(x) x = tabel) Then boekingen.Add(tabel)
+                If Not boekingen.Any(Function(x) x Is tabel) Then boekingen.Add(tabel)
                 ' Under a group, the change is also applied to every arrangement row with the same
                 ' Tag in each accommodation of that group.
                 If treeItem.Parent.ItemType = PrijsTreeItemType.Group Then
@@ -114,7 +114,7 @@ Partial Public Class usrPrijzenbeheer
                                     tabel = DirectCast(CallByName(arrangementItem, gv.Columns.Item(pt.Y).FieldName), Boekingstabel)
                                     ChangeBoekingsTabel(tabel, mnuitem.Caption)
                                     tabel.HandmatigAangepast = True
-                                    If Not boekingen.Any(Function(x) x = tabel) Then boekingen.Add(tabel)
+                                    If Not boekingen.Any(Function(x) x Is tabel) Then boekingen.Add(tabel)
                                 End If
                             Next
                         End If

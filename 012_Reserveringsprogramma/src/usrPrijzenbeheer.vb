@@ -110,4 +110,13 @@ Partial Public Class usrPrijzenbeheer
         Private _inChanging As Boolean
         Private orgValue As Boekingstabel
 #End Region
+
+    ''' <summary>
+    ''' Turns the toolbar off while prices load or change, and on again once the grid is filled.
+    ''' </summary>
+    Private Sub EnableDisableButtons(enabled As Boolean)
+        For Each item As DevExpress.XtraBars.BarItem In BarManager1.Items
+            item.Enabled = enabled
+        Next
+    End Sub
 End Class

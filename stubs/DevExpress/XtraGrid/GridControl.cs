@@ -73,6 +73,7 @@ namespace DevExpress.XtraGrid
                 e.Handled = gv.RaiseCustomDrawCell(new RowCellCustomDrawEventArgs(e.RowIndex, c, gv.GetRowCellValue(e.RowIndex, c), Convert.ToString(e.FormattedValue), e.CellBounds, e.Graphics, a, () => e.Paint(e.ClipBounds, DataGridViewPaintParts.All)));
             };
             Controls.Add(table);
+            Controls.Add(new Scrolling.VCrkScrollBar(table));
             EmbeddedNavigator.NavigatableControl = this;
             Controls.Add(EmbeddedNavigator);
         }

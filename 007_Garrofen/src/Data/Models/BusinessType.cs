@@ -38,5 +38,7 @@ namespace Garrofen.Data.Models
 		Actie = Acties,
 		PaymentOption = Betaalwijze,
 		Prices = Prijs,
+		Boekingstabel = Prijs,
+		Boekingen = Prijs,
 	}
 }

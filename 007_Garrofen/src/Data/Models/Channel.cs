@@ -62,6 +62,15 @@ namespace Garrofen.Data.Models
 		Hcontrol = 38,
 		Novinco = 39,
 		Megatix = 40,
-		Unispace = 41
+		Unispace = 41,
+		/// <summary>
+		/// Channels 012's price overview (usrPrijzenbeheer) sends changed prices to.
+		/// </summary>
+		Bol = 42,
+		EnNL = 43,
+		EnNL2 = 44,
+		Italiansi = 45,
+		Facade = 46,
+		Partouroverzicht = 47
 	}
 }

@@ -34,5 +34,14 @@ namespace Garrofen.Data.Models
 		NightlyPrice = Standaard,
 		TriplePrice = TripleStay,
 		QuadPrice = QuadStay,
+		/// <summary>
+		/// As 012's price overview (usrPrijzenbeheer) names them.
+		/// </summary>
+		SingleUse = SingeStay,
+		StandardUse = Standaard,
+		TripleUse = TripleStay,
+		QuadUse = QuadStay,
+		ExtraCustomer = ExtraPerson,
+		verblijfsprijsinformatie = Standaard,
 	}
 }

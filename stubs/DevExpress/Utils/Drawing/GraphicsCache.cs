@@ -18,5 +18,7 @@ namespace DevExpress.Utils.Drawing
         public void DrawString(string s, Font f, Brush b, Rectangle r, StringFormat sf) { Graphics.DrawString(s, f, b, r, sf); }
         public void DrawImage(Image img, Rectangle r) { if (img != null) Graphics.DrawImage(img, r); }
         public void Dispose() { }
+        public void FillRectangle(Brush b, float x, float y, float width, float height) { Graphics.FillRectangle(b, x, y, width, height); }
+        public void DrawString(string s, Font f, Brush b, float x, float y) { Graphics.DrawString(s, f, b, x, y); }
     }
 }
