@@ -64,7 +64,7 @@ Partial Public Class frmImport
     ''' The result is order dependent: the same strings in another order give a different value.
     ''' </summary>
     Function GenerateUniqueHashCode(strings As List(Of String)) As Integer
-        Dim combinedString As New Text.StringBuilder
+        Dim combinedString As New System.Text.StringBuilder
         For Each s In strings
             combinedString.Append(s.GetHashCode)
         Next
@@ -127,7 +127,7 @@ Partial Public Class frmImport
         Dim list = Controllers.AccommodatieLijstController.InstanceGet.FetchAll
 
         For i As Integer = 0 To _dataTable2.Count - 1
-            Dim accom = (From x In list Where x.ImportId = _dataTable2(i)(_idcolumn)).FirstOrDefault
+            Dim accom = (From x In list Where x.ID = _dataTable2(i)(_idcolumn)).FirstOrDefault
             If accom IsNot Nothing Then
                 namen.Add(accom.Naam)
             End If

@@ -67,13 +67,13 @@ Partial Public Class frmImport
 
                 'Talen
                 Dim allTalen = TaalLijstController.InstanceGet.FetchAll.OrderBy(Function(t) t.ID)
-                Dim omschrijvingen As String() = {omschrijvingNl, omschrijvingEn, omschrijvingDe, omschrijvingFr, omschrijvingItalie}
+                Dim omschrijvingPerTaal As String() = {omschrijvingNl, omschrijvingEn, omschrijvingDe, omschrijvingFr, omschrijvingItalie}
                 ' Descriptions are matched by position against the languages sorted by ID. The
                 ' lowest ID gets the NL column, the next EN, and so on. With three languages only
                 ' NL, EN and DE are used. Languages beyond the fifth are left untouched. With
                 ' none, the upper bound is -1 and the loop does not run.
                 For i = 0 To Math.Min(allTalen.Count() - 1, 4) '5 Talen
-                    ctr.WijzigOmschrijving(allTalen(i).ID, omschrijvingen(i))
+                    ctr.WijzigOmschrijving(allTalen(i).ID, omschrijvingPerTaal(i))
                 Next
 
                 ' Every imported promotion is linked to all accommodations. The list is fetched

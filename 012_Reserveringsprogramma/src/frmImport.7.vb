@@ -107,7 +107,7 @@ Partial Public Class frmImport
                                     ' whose remainder is not a whole number throws here, and the
                                     ' reservation is reported as not processed.
                                     Dim tags = Emailadres.Split(";")
-                                    For Each tag In tags
+                                    For Each tag As String In tags
                                         If tag.Contains("x1") Then
                                             reservering.Reservering.Volwassen = Integer.Parse(tag.Replace("x1", ""))
                                         End If

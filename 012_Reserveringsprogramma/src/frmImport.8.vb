@@ -174,4 +174,24 @@ Public Class ImportMapping
     ''' </summary>
     Public Property TargetField As Integer
 
+    ''' <summary>
+    ''' Target field numbers of the promotion and accommodation imports, by name.
+    ''' </summary>
+    Public Const Actie_Naam = TargetFieldsActie.Naam, Actie_Code = TargetFieldsActie.Code, Actie_AankomstVanaf = TargetFieldsActie.AankomstVanaf,
+        Actie_AankomstTot = TargetFieldsActie.AankomstTot, Actie_ActieStart = TargetFieldsActie.ActieStart, Actie_ActieEind = TargetFieldsActie.ActieEind,
+        Actie_MagCombineren = TargetFieldsActie.MagCombineren, Actie_OpTotaal = TargetFieldsActie.OpTotaal, Actie_VastePrijs = TargetFieldsActie.VastePrijs,
+        Actie_IsKorting = TargetFieldsActie.IsKorting, Actie_OmschrijvingNL = TargetFieldsActie.Taal1Naam, Actie_OmschrijvingEN = TargetFieldsActie.Taal2Naam,
+        Actie_OmschrijvingDE = TargetFieldsActie.Taal3Naam, Actie_OmschrijvingFR = TargetFieldsActie.Taal4Naam, Actie_OmschrijvingIT = TargetFieldsActie.Taal5Naam
+    Public Const ReserveringsGroep_ReserveringsGroep = TargetFieldsAccommodatie.ReserveringsGroep, Accommodatie_Naam = TargetFieldsAccommodatie.Naam, Accommodatie_Min = TargetFieldsAccommodatie.Min,
+        Accommodatie_Max = TargetFieldsAccommodatie.Max, Accommodatie_Huisdieren = TargetFieldsAccommodatie.Huisdieren, Accommodatie_HuisdierenMax = TargetFieldsAccommodatie.HuisdierenMax,
+        Accommodatie_OnlineTonen = TargetFieldsAccommodatie.OnlineTonen, Accommodatie_Eigenaar = TargetFieldsAccommodatie.Eigenaar, Accommodatie_GrootboekrekeningNr = TargetFieldsAccommodatie.GrootboekrekeningNr,
+        Accommodatie_Specificatiecode = TargetFieldsAccommodatie.Specificatiecode, Accommodatie_Kleur = TargetFieldsAccommodatie.Kleur, Accommodatie_AanbetalingPercentage = TargetFieldsAccommodatie.AanbetalingPercentage,
+        Accommodatie_AanbetalingBedrag = TargetFieldsAccommodatie.AanbetalingBedrag, Accommodatie_AankomstTijd = TargetFieldsAccommodatie.AankomstTijd, Accommodatie_VertrekTijd = TargetFieldsAccommodatie.VertrekTijd,
+        Accommodatie_ExcludeFromReports = TargetFieldsAccommodatie.ExcludeFromReports, Accommodatie_OmzetTonen = TargetFieldsAccommodatie.OmzetTonen, Accommodatie_PouleAfrekenenMetEigenaar = TargetFieldsAccommodatie.PouleAfrekenenMetEigenaar,
+        Accommodatie_IsMaster = TargetFieldsAccommodatie.IsMaster, Accommodatie_Postcode = TargetFieldsAccommodatie.Postcode, Accommodatie_Adres = TargetFieldsAccommodatie.Adres,
+        Accommodatie_Plaats = TargetFieldsAccommodatie.Plaats, Accommodatie_Land = TargetFieldsAccommodatie.Land, Accommodatie_WebsiteURL = TargetFieldsAccommodatie.WebsiteURL,
+        Accommodatie_GeoCode = TargetFieldsAccommodatie.GeoCode, Accommodatie_Locatie = TargetFieldsAccommodatie.Locatie, Accommodatie_Memo = TargetFieldsAccommodatie.Memo,
+        Accommodatie_VrijVeld1 = TargetFieldsAccommodatie.VrijVeld1, Accommodatie_VrijVeld2 = TargetFieldsAccommodatie.VrijVeld2, Accommodatie_VrijVeld3 = TargetFieldsAccommodatie.VrijVeld3,
+        Accommodatie_VrijVeld4 = TargetFieldsAccommodatie.VrijVeld4, Accommodatie_VrijVeld5 = TargetFieldsAccommodatie.VrijVeld5
+
 End Class

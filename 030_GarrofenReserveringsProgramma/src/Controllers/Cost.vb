@@ -12,6 +12,8 @@ Public Enum DagenVanDeWeek
     Vrijdag = 16
     Zaterdag = 32
     Zondag = 64
+    ' Every day of the week.
+    Iedere = 127
 End Enum
 
 Public Enum AankomstVertrek

@@ -118,5 +118,9 @@ namespace Garrofen.Data.Models
 		Multiple = 44,
 		Totaal = 45,
 		ReserveringOnderdeel = 46,
+		/// <summary>
+		/// Pitch line, counted with the accommodation lines by 012's reservation import.
+		/// </summary>
+		Terrein = 47,
 	}
 }

@@ -11,7 +11,7 @@ namespace DevExpress.DataAccess.Native.Excel
     {
         public DataView(string[] names, IList<object[]> rows)
         {
-            AddRange(rows.Select(r => new ViewRow(r)));
+            AddRange(rows.Select((r, i) => new ViewRow(r) { Index = i }));
             Columns = names.Select((n, i) => new ViewColumn(n, i, TypeOf(i))).ToList();
         }
         public List<ViewColumn> Columns { get; }
