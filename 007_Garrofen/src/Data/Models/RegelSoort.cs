@@ -118,9 +118,10 @@ namespace Garrofen.Data.Models
 		Multiple = 44,
 		Totaal = 45,
 		ReserveringOnderdeel = 46,
+		NoChange = 47,
 		/// <summary>
 		/// Pitch line, counted with the accommodation lines by 012's reservation import.
 		/// </summary>
-		Terrein = 47,
+		Terrein = 48,
 	}
 }
