@@ -16,5 +16,12 @@ namespace CubilisClasses
         public OTA_HotelResRSTotal[] Total { get; set; }
         [XmlElement]
         public OTA_HotelResRSHotelReservationResGlobalInfoProfiles Profiles { get; set; }
+        /// <summary>
+        /// The card guarantee and the reservation ids, in the shape of the SmartHOTEL OTA classes.
+        /// </summary>
+        [XmlElement]
+        public SmartHotelClasses.Classes.Dto.Guarantee Guarantee { get; set; }
+        [XmlArrayItem("HotelReservationID", IsNullable = false)]
+        public SmartHotelClasses.Classes.Dto.HotelReservationID[] HotelReservationIDs { get; set; }
     }
 }

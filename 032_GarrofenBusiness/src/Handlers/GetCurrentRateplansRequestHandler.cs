@@ -37,7 +37,7 @@ namespace Garrofen.Business.Handlers
             // deleted plan also refreshes it. If every timestamp is null, the default DateTime is
             // passed. The key includes _UnitOfWork.Hash so each unit-of-work hash keeps its own
             // list.
-            var List = _cacheClient.GetOrAddWithDateChanged(cacheKey, (s, c) =>
+            var List = _cacheClient.GetOrAddWithDateChanged<Rateplan>(cacheKey, (s, c) =>
             {
                 // Undeleted plans are loaded with their prices, closures, countries and costs. The
                 // anonymous projection returns only the image's byte length through

@@ -41,11 +41,11 @@ namespace Garrofen.Business.Handlers
             // Future() defers this query; it is only sent to the database when ToList() is called
             // on it below, together with any other pending future queries.
             var updatePrices = _unitOfWork.UpdateChannels
-                .FindWhere(u => u.Channel == Channel.HomeBooking && u.UpdateType == Enums.UpdateType.Prices && u.CreatedOn > message.TimeStamp)
+                .FindWhere(u => u.Channel == Channel.DeltaUpdates && u.UpdateType == UpdateType.Prices && u.CreatedOn > message.TimeStamp)
                 .Future();
 
             var updateAllotment = await _unitOfWork.UpdateChannels
-                .FindWhere(u => u.Channel == Channel.HomeBooking && (u.UpdateType == Enums.UpdateType.Availability || u.UpdateType == Enums.UpdateType.Restrictions) && u.CreatedOn > message.TimeStamp)
+                .FindWhere(u => u.Channel == Channel.DeltaUpdates && (u.UpdateType == UpdateType.Availability || u.UpdateType == UpdateType.Restrictions) && u.CreatedOn > message.TimeStamp)
                 .ToListAsync();
 
             // Maps every non-deleted accommodation to its booking group, which may be null. An
@@ -92,8 +92,8 @@ namespace Garrofen.Business.Handlers
 
                 List<BoekingsTabelWithCost> prices = result.Prices;
 
-                var test = await _bookingPeriodController.GetFreePeriods(fromprice, untilprice, null, null, null, null, (int)DataKinds.None,
-                    null, null, null, null, null, null, true, null, objects);
+                var test = await _bookingPeriodController.GetFreePeriods(fromprice, untilprice, null, null, null, null, 0,
+                    null, null, null, null, null, null, true, null, objects, null, null);
 
                 prices.AddRange(test);
             }
@@ -105,7 +105,7 @@ namespace Garrofen.Business.Handlers
 
                 foreach (var objectId in objects)
                 {
-                    var x = await _bookingPeriodController.GetBookedPeriods(objectId, mindate, maxdate);
+                    var x = await _bookingPeriodController.GetBookedPeriods(objectId, mindate, maxdate, false, false, false, false, false);
                     // Emits one entry per calendar day from mindate to maxdate inclusive, for
                     // every accommodation that has an availability or restriction change.
                     for (DateTime from = mindate; from <= maxdate; from = from.AddDays(1))
@@ -152,8 +152,8 @@ namespace Garrofen.Business.Handlers
 
                 List<BoekingsTabelWithCost> prices = result.Prices;
 
-                var test = await _bookingPeriodController.GetFreePeriods(fromprice, untilprice, objects, null, null, null, (int)DataKinds.None,
-                    null, null, null, null, null, null, true, null, null);
+                var test = await _bookingPeriodController.GetFreePeriods(fromprice, untilprice, objects, null, null, null, 0,
+                    null, null, null, null, null, null, true, null, null, null, null);
 
                 prices.AddRange(test);
             }
@@ -169,7 +169,7 @@ namespace Garrofen.Business.Handlers
                     List<Availability> availability = result.Availability;
                     // In group mode the controller computes availability per group, rather than
                     // the day-by-day loop used for single accommodations.
-                    availability.AddRange(await _bookingPeriodController.GetAvailability(mindate, maxdate, objectId));
+                    availability.AddRange(await _bookingPeriodController.GetAvailability(mindate, maxdate, objectId, null));
                 }
             }
 

@@ -15,6 +15,7 @@ using Garrofen.Messaging.Interfaces;
 using Garrofen.ReserveringsProgramma.Controllers;
 using ServiceStack.Caching;
 using ServiceStack.Logging;
+using ChannelType = Garrofen.Gateways.Interfaces.ChannelManagers.ChannelType;
 
 namespace Garrofen.Business.Handlers
 {
@@ -98,9 +99,9 @@ namespace Garrofen.Business.Handlers
                         // below reads its ID without a check.
                         if (cancelResult.ExistingReservation != null)
                         {
-                            _auditHelper.AddAuditRecord(Interfaces.Models.CrudAction.Importeren, BusinessType.Reservering, null, null, cancelResult.ExistingReservation.ID, "Cancelled reservation received from " + channelReservation.ChannelType.GetDescription(), channelReservation.ReceivedAt, TimeZoneInfo.Utc);
+                            _auditHelper.AddAuditRecord(Interfaces.Models.CrudAction.Create, BusinessType.Reservering, null, null, cancelResult.ExistingReservation.ID, "Cancelled reservation received from " + channelReservation.ChannelType.GetDescription(), channelReservation.ReceivedAt, TimeZoneInfo.Utc);
                         }
-                        _auditHelper.AddAuditRecord(Interfaces.Models.CrudAction.Verwijderen, BusinessType.Reservering, cancelResult.ExistingReservation.ToJsonString(), null, cancelResult.ExistingReservation.ID, "Imported cancelled reservation from " + channelReservation.ChannelType.GetDescription());
+                        _auditHelper.AddAuditRecord(Interfaces.Models.CrudAction.Delete, BusinessType.Reservering, cancelResult.ExistingReservation.ToJsonString(), null, cancelResult.ExistingReservation.ID, "Imported cancelled reservation from " + channelReservation.ChannelType.GetDescription());
 
                         SendSuccessMail(channelReservation, cancelResult);
                     }
@@ -182,7 +183,7 @@ namespace Garrofen.Business.Handlers
                 return (existingReservation, null, CancellationResult.GuestAlreadyArrived);
             }
 
-            switch (existingReservation.Status)
+            switch ((ReserveringStatus)existingReservation.Status)
             {
                 case ReserveringStatus.Tentatief:
                 case ReserveringStatus.Optie:
@@ -238,7 +239,7 @@ namespace Garrofen.Business.Handlers
                         // Only Booking.com and Airbnb send a fee, as a service named "Cancellation
                         // fee". The first match is used, and a null price becomes 0. For other
                         // channels the fee stays null.
-                        if (channelReservation.ChannelType == ChannelType.Booking_Com || channelReservation.ChannelType == ChannelType.Airbnb)
+                        if (channelReservation.ChannelType == ChannelType.BookingCom || channelReservation.ChannelType == ChannelType.Airbnb)
                         {
                             if (channelReservation.Services.Any(x => x.Description == "Cancellation fee"))
                             {
@@ -251,7 +252,7 @@ namespace Garrofen.Business.Handlers
                         // cancellationFeeCost stays null and the cancellation still goes ahead.
                         try
                         {
-                            cancellationFeeCost = _costController.GetByCodeOrDescription("Cancellation fee");
+                            cancellationFeeCost = _costController.GetByCodeOrDescription("Cancellation fee", null);
                         }
                         catch { }
 
@@ -262,9 +263,9 @@ namespace Garrofen.Business.Handlers
                         // (Annulering). The Annulering is passed back as NewReservation, and the
                         // success mail uses it to show the new number.
                         var result = _reserveringController.UpdateFromChannel(UpdateCheckAction.WijzigingDoorvoeren, true);
-                        var reservation = result.Reservation;
+                        var reservation = result.Item1;
 
-                        var annulering = result.Annulering;
+                        var annulering = result.Item2;
 
                         await _importReservationsHelper.AddChannelReservationLog(channelReservation, existingReservation.ID);
 

@@ -20,6 +20,7 @@ using ServiceStack;
 using ServiceStack.Caching;
 using ServiceStack.Logging;
 using Garrofen.Shared;
+using ChannelType = Garrofen.Gateways.Interfaces.ChannelManagers.ChannelType;
 
 namespace Garrofen.Business.Handlers
 {
@@ -211,7 +212,7 @@ namespace Garrofen.Business.Handlers
                 
                 // AirBnB bookings write the memo to the internal memo. All other channels use the
                 // regular memo.
-                if (channelReservation.ChannelType == ChannelType.AirBnB)
+                if (channelReservation.ChannelType == ChannelType.Airbnb)
                     _reserveringController.WijzigMemoIntern(memo);
                 else
                     _reserveringController.WijzigMemo(memo);
@@ -237,7 +238,7 @@ namespace Garrofen.Business.Handlers
                 var accommodations = await GetBookableAccommodations(channelReservation, aankomst.Value, vertrek.Value, naam);
                 var hasFailedWhileAddingAccommodations = false;
                 var hasFailedWhileAddingAccommodationsMessage = "";
-                ReserveringRegel internalRoom = null;
+                Accommodatie internalRoom = null;
 
                 // With no list, the room loop and the rate-plan costs are skipped. The reservation
                 // is still calculated and then ends in the failure path.
@@ -358,7 +359,7 @@ namespace Garrofen.Business.Handlers
                 _reserveringController.Bereken();
                 _reserveringController.BerekenBetaaldatums();
 
-                _reserveringController.Reservering.Status = (short)Status.Optie;
+                _reserveringController.Reservering.Status = (short)ReserveringStatus.Optie;
 
                 // Thrown only after the reservation is fully calculated. The catch below then
                 // saves it with status 5 and the collected messages end up in the log.
@@ -373,7 +374,7 @@ namespace Garrofen.Business.Handlers
                 if (existingReservation != null)
                     return existingReservation;
 
-                return _reserveringController.UpdateFromChannel().reservation;
+                return _reserveringController.UpdateFromChannel(UpdateCheckAction.None).Item1;
             }
             catch (Exception e)
             {
@@ -385,7 +386,7 @@ namespace Garrofen.Business.Handlers
                 // Status 5 marks a reservation saved after a failed import, so it is not left as
                 // an option.
                 _reserveringController.Reservering.Status = 5; // Import foutmelding
-                return _reserveringController.UpdateFromChannel().reservation;
+                return _reserveringController.UpdateFromChannel(UpdateCheckAction.None).Item1;
             }
             finally
             {

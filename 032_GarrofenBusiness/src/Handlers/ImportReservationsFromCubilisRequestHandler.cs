@@ -14,6 +14,7 @@ using Newtonsoft.Json;
 using ServiceStack;
 using ServiceStack.Caching;
 using ServiceStack.Logging;
+using ChannelType = Garrofen.Gateways.Interfaces.ChannelManagers.ChannelType;
 using System;
 using System.Collections.Generic;
 using System.Globalization;
@@ -42,8 +43,8 @@ namespace Garrofen.Business.Handlers
 			_settingsController = settingsController;
 			_cacheClient = cacheClient;
 			_UnitOfWork = unitOfWork;
-			_newReservationsQueue = queueProvider.GetQueue(StorageQueueGatewayType.ChannelReservationsNew);
-			_modifiedReservationsQueue = queueProvider.GetQueue(StorageQueueGatewayType.ChannelReservationsModified);
+			_newReservationsQueue = queueProvider.GetQueue(StorageQueueGatewayType.NewReservations);
+			_modifiedReservationsQueue = queueProvider.GetQueue(StorageQueueGatewayType.ModifiedReservations);
 			_Logger = LogManager.GetLogger(this.GetType());
 		}
 
@@ -65,13 +66,13 @@ namespace Garrofen.Business.Handlers
 			OTA_HotelResRS reservationList;
 			if (string.IsNullOrWhiteSpace(message.Xml))
 			{
-				reservationList = CubilisHelperController.GetReservations(settings.CubilisEmail, settings.CubilisPassword);
+				reservationList = CubilisHelperController.GetReservations(settings.CubilisEmail, settings.CubilisPassword, DateTime.MinValue, false);
 			}
 			else
 			{
 				// Supplied XML skips the fetch from the channel manager, and its raw text is kept
 				// as the original XML.
-				reservationList = message.Xml.FromXmlString<OTA_HotelResRS>();
+				reservationList = Garrofen.Shared.XmlConverter<OTA_HotelResRS>.ToObject(message.Xml);
 				reservationList.Xml = message.Xml;
 			}
 

@@ -2,6 +2,7 @@ using System;
 using System.Collections.Generic;
 using System.Linq;
 using System.Threading.Tasks;
+using System.Xml.Linq;
 using Garrofen.Business.Controllers;
 using Garrofen.Business.Helpers;
 using Garrofen.Business.Interfaces;
@@ -36,8 +37,8 @@ namespace Garrofen.Business.Handlers
 
         public ImportReservationsFromSmartHotelRequestHandler(IUnitOfWork unitOfWork, ISettingsController settingsController, IStorageQueueGatewayProvider queueProvider, ICacheClient cacheClient, IDispatcher dispatcher)
         {
-            _newReservationsQueue = queueProvider.GetQueue(StorageQueueGatewayType.CmReservationAdded);
-            _modifiedReservationsQueue = queueProvider.GetQueue(StorageQueueGatewayType.CmReservationModified);
+            _newReservationsQueue = queueProvider.GetQueue(StorageQueueGatewayType.NewReservations);
+            _modifiedReservationsQueue = queueProvider.GetQueue(StorageQueueGatewayType.ModifiedReservations);
             _settingsController = settingsController;
             _cacheClient = cacheClient;
             _dispatcher = dispatcher;
@@ -63,7 +64,7 @@ namespace Garrofen.Business.Handlers
             // supplied, then the supplied reservation, then the XML.
             if (string.IsNullOrWhiteSpace(message.Xml) && message.Reservation == null)
             {
-                result = SmartHotelController.GetReservations(settings.SmartHotelHotelCode, settings.SmartHotelAgentSine, settings.SmartHotelPassword.Decrypt(), settings.SmartHotelUrl, settings.SmartHotelAPIKey.Decrypt());
+                result = SmartHotelClasses.Classes.SmartHotelController.GetReservations(settings.SmartHotelHotelCode, settings.SmartHotelAgentSine, settings.SmartHotelPassword.Decrypt(), settings.SmartHotelUrl, settings.SmartHotelAPIKey.Decrypt());
             }
             else if (message.Reservation != null)
             {
@@ -71,7 +72,7 @@ namespace Garrofen.Business.Handlers
             }
             else
             {
-                var xmlResult = message.Xml.FromXmlString<OTA_ResRetrieveRS>();
+                var xmlResult = XmlConverter<OTA_ResRetrieveRS>.ToObject(message.Xml);
                 result = new GetReservationResponse
                 {
                     HotelReservations = xmlResult?.ReservationsList?.HotelReservation,
@@ -88,7 +89,7 @@ namespace Garrofen.Business.Handlers
             }
             // The hotel's service catalogue is fetched once per run and is used to describe each
             // reservation's extras.
-            var services = SmartHotelController.GetServices(settings.SmartHotelHotelCode, settings.SmartHotelAgentSine, settings.SmartHotelPassword.Decrypt(), settings.SmartHotelUrl, settings.SmartHotelAPIKey.Decrypt());
+            var services = SmartHotelClasses.Classes.SmartHotelController.GetServices(settings.SmartHotelHotelCode, settings.SmartHotelAgentSine, settings.SmartHotelPassword.Decrypt(), settings.SmartHotelUrl, settings.SmartHotelAPIKey.Decrypt());
 
             var newList = new List<ChannelReservation>();
             var modifiedList = new List<ChannelReservation>();
@@ -379,7 +380,7 @@ namespace Garrofen.Business.Handlers
 
                 foreach (var r in newList)
                 {
-                    SmartHotelController.NotifyReservationRecievedNew(settings.SmartHotelHotelCode, settings.SmartHotelAgentSine, settings.SmartHotelPassword.Decrypt(), r.UniqueID, settings.SmartHotelUrl, settings.SmartHotelAPIKey.Decrypt());
+                    SmartHotelClasses.Classes.SmartHotelController.NotifyReservationRecievedNew(settings.SmartHotelHotelCode, settings.SmartHotelAgentSine, settings.SmartHotelPassword.Decrypt(), r.UniqueID, settings.SmartHotelUrl, settings.SmartHotelAPIKey.Decrypt());
                 }
             }
 
@@ -391,7 +392,7 @@ namespace Garrofen.Business.Handlers
                 // Changed and cancelled reservations are confirmed with the same call as new ones.
                 foreach (var r in modifiedList)
                 {
-                    SmartHotelController.NotifyReservationRecievedNew(settings.SmartHotelHotelCode, settings.SmartHotelAgentSine, settings.SmartHotelPassword.Decrypt(), r.UniqueID, settings.SmartHotelUrl, settings.SmartHotelAPIKey.Decrypt());
+                    SmartHotelClasses.Classes.SmartHotelController.NotifyReservationRecievedNew(settings.SmartHotelHotelCode, settings.SmartHotelAgentSine, settings.SmartHotelPassword.Decrypt(), r.UniqueID, settings.SmartHotelUrl, settings.SmartHotelAPIKey.Decrypt());
                 }
             }
         }

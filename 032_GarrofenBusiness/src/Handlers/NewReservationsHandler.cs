@@ -91,7 +91,7 @@ namespace Garrofen.Business.Handlers
             _logger.Info("NewReservationsHandler",message);
             // Only reservations in these statuses are returned; any other status is excluded even
             // if it was changed recently.
-            var statussen = new[] { (int)Status.BOEKING, (int)Status.DEFINITIEF, (int)Status.INWACHTLIJST, (int)Status.OPTIE, (int)Status.WAARSCHUWING };
+            var statussen = new[] { (int)ReserveringStatus.Reservering, (int)ReserveringStatus.Definitief, (int)ReserveringStatus.Wachtlijst, (int)ReserveringStatus.Optie, (int)ReserveringStatus.Fout };
             // now is midnight at the start of today, not the current time, so every date filter
             // below compares against the start of the day.
             DateTime now = DateTime.Now.Date;
@@ -100,7 +100,7 @@ namespace Garrofen.Business.Handlers
             DateTime since = now.AddMinutes(-message.SinceInMinutes);
             // This query is never executed on its own; it is embedded in the reservation query as
             // a subquery, so the audit and reservation filters run as one database statement.
-            var auditIds = _UnitOfWork.Audit.FindWhere(a => a.ObjectType == (int)AuditObjectTypes.Reservering && a.Actie == (int)AuditTypes.Mutation
+            var auditIds = _UnitOfWork.Audit.FindWhere(a => a.ObjectType == (int)BusinessType.Reservering && a.Actie == (int)Garrofen.Business.Interfaces.Models.CrudAction.Update
             && a.Datum > since).Select(a=>a.ObjectID);
             // IncludeOptimizedByPath loads the customer, the accommodation lines and the extra
             // costs of each line in separate queries, avoiding one wide joined result.

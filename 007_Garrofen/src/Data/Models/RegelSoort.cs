@@ -118,5 +118,9 @@ namespace Garrofen.Data.Models
 		Multiple = 44,
 		Totaal = 45,
 		ReserveringOnderdeel = 46,
+		/// <summary>
+		/// A cost line a rate plan adds (032's channel reservation import).
+		/// </summary>
+		RateplanToeslag = 47,
 	}
 }

@@ -157,5 +157,12 @@ namespace Garrofen.Data.Models
 		/// An option running until departure, as 032's Keyplan sync tests it (no stored number).
 		/// </summary>
 		OptionToDeparture = 125,
+		/// <summary>
+		/// Statuses 032's channel cancellation import tests (no stored number).
+		/// </summary>
+		Tentatief = 126,
+		Wachtlijst = 127,
+		Feestdag = 128,
+		BevestigdDefinitief = 129,
 	}
 }

@@ -39,6 +39,17 @@ namespace Garrofen.Data.Models
 		SluitVoorDatum,
 		Sluiting,
 		Betaling,
-		Locatie
+		Locatie,
+		/// <summary>
+		/// Events 032's task generation counts a term from: an option reservation made, a credit
+		/// invoice made, a deposit request sent or paid, a bank transfer processed, the concierge
+		/// informed.
+		/// </summary>
+		StatusAangemaaktMetOptie,
+		CreditfactuurAangemaakt,
+		VoorschotverzoekVerzondenReservering,
+		VoorschotverzoekBetaaldReservering,
+		OverschrijvingVerwerkt,
+		ConciergeIngelecht
 	}
 }

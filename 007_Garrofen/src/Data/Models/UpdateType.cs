@@ -69,6 +69,7 @@ namespace Garrofen.Data.Models
         AlwaysOn = 23,
         CheckCoverPeriodForExistingBookingPrices = 24,
         DuplicateBookingPrices = 25,
-        DuplicateBookingPricesUpdateToUpdate = 26
+        DuplicateBookingPricesUpdateToUpdate = 26,
+        Restrictions = 27
     }
 }

@@ -40,6 +40,17 @@ namespace Garrofen.Gateways.Interfaces.ChannelManagers
         /// </summary>
         Travelbase = Tor,
         [Description("AtLeisure"), Display(Name = "AtLeisure")]
-        AtLeisure = 12
+        AtLeisure = 12,
+        /// <summary>
+        /// Channels 032's channel reservation imports test.
+        /// </summary>
+        [Description("Webhotelier"), Display(Name = "Webhotelier")]
+        Webhotelier = 20,
+        [Description("Lastminute"), Display(Name = "Lastminute")]
+        Lastminute = 21,
+        [Description("Direct booking API"), Display(Name = "Direct booking API")]
+        DirectBookingApi = 22,
+        [Description("Google Hotel Ads"), Display(Name = "Google Hotel Ads")]
+        GoogleHotelAds = 23
     }
 }

@@ -75,15 +75,15 @@ namespace Garrofen.Business.Handlers.Taken
                     case TaakVeld.Nu:
                         maxSpan = TimeSpan.FromMinutes(5);
                         break;
-                    case TaakVeld.AankomstReservering:
+                    case TaakVeld.Aankomstdatum:
                         maxSpan = TimeSpan.FromMinutes(15);
                         break;
                     case TaakVeld.OptieVervaldatum:
-                    case TaakVeld.StatusGoedgekeurd:
-                    case TaakVeld.StatusAfgekeurd:
+                    case TaakVeld.OptieGoedgekeurdEigenaarDatum:
+                    case TaakVeld.OptieAfgekeurdEigenaarDatum:
                         maxSpan = TimeSpan.FromHours(1);
                         break;
-                    case TaakVeld.VertrekReservering:
+                    case TaakVeld.Vertrekdatum:
                         maxSpan = TimeSpan.FromMinutes(15);
                         break;
                     case TaakVeld.StatusAangemaaktMetOptie:
@@ -98,10 +98,10 @@ namespace Garrofen.Business.Handlers.Taken
                     case TaakVeld.Bevestigingdatum:
                         maxSpan = TimeSpan.FromHours(1);
                         break;
-                    case TaakVeld.Annuleringdatum:
+                    case TaakVeld.Annuleringsdatum:
                         maxSpan = TimeSpan.FromHours(1);
                         break;
-                    case TaakVeld.Aanbetalingsdatum:
+                    case TaakVeld.Aanbetaaldatum:
                         maxSpan = TimeSpan.FromHours(1);
                         break;
                     case TaakVeld.Betaaldatum:
@@ -110,7 +110,7 @@ namespace Garrofen.Business.Handlers.Taken
                     case TaakVeld.OverschrijvingVerwerkt:
                         maxSpan = TimeSpan.FromHours(1);
                         break;
-                    case TaakVeld.ReviewIngediend:
+                    case TaakVeld.ReviewDatum:
                         maxSpan = TimeSpan.FromMinutes(15);
                         break;
                     default:
@@ -198,13 +198,13 @@ namespace Garrofen.Business.Handlers.Taken
             {
                 case TaakVeld.Nu:
                     return GenerateTasksFromNow(definitie);
-                case TaakVeld.AankomstReservering:
+                case TaakVeld.Aankomstdatum:
                     return await GenerateTasksFromReservation(definitie);
                 case TaakVeld.OptieVervaldatum:
-                case TaakVeld.StatusGoedgekeurd:
-                case TaakVeld.StatusAfgekeurd:
+                case TaakVeld.OptieGoedgekeurdEigenaarDatum:
+                case TaakVeld.OptieAfgekeurdEigenaarDatum:
                     return await GenerateTasksFromReservation(definitie);
-                case TaakVeld.VertrekReservering:
+                case TaakVeld.Vertrekdatum:
                     return await GenerateTasksFromReservation(definitie);
                 case TaakVeld.StatusAangemaaktMetOptie:
                     return await GenerateTasksFromReservation(definitie);
@@ -214,15 +214,15 @@ namespace Garrofen.Business.Handlers.Taken
                     return await GenerateTasksFromReservation(definitie);
                 case TaakVeld.Bevestigingdatum:
                     return await GenerateTasksFromReservation(definitie);
-                case TaakVeld.Annuleringdatum:
+                case TaakVeld.Annuleringsdatum:
                     return await GenerateTasksFromReservation(definitie);
-                case TaakVeld.Aanbetalingsdatum:
+                case TaakVeld.Aanbetaaldatum:
                     return await GenerateTasksFromReservation(definitie);
                 case TaakVeld.Betaaldatum:
                     return await GenerateTasksFromReservation(definitie);
                 case TaakVeld.OverschrijvingVerwerkt:
                     return await GenerateTasksFromPayment(definitie);
-                case TaakVeld.ReviewIngediend:
+                case TaakVeld.ReviewDatum:
                     return await GenerateTasksFromReview(definitie);
                 default:
                     return new List<Taak>();
@@ -239,9 +239,9 @@ namespace Garrofen.Business.Handlers.Taken
             {
                 case TaakVeld.Nu:
                     return GenerateRepeatTaskFromNow(definitie, addedTasks);
-                case TaakVeld.AankomstReservering:
+                case TaakVeld.Aankomstdatum:
                     return GenerateRepeatTasksFromReservation(definitie, addedTasks);
-                case TaakVeld.VertrekReservering:
+                case TaakVeld.Vertrekdatum:
                     return GenerateRepeatTasksFromReservation(definitie, addedTasks);
                 case TaakVeld.StatusAangemaaktMetOptie:
                     return GenerateRepeatTasksFromReservation(definitie, addedTasks);
@@ -251,7 +251,7 @@ namespace Garrofen.Business.Handlers.Taken
                     return GenerateRepeatTasksFromReservation(definitie, addedTasks);
                 case TaakVeld.Bevestigingdatum:
                     return GenerateRepeatTasksFromReservation(definitie, addedTasks);
-                case TaakVeld.Annuleringdatum:
+                case TaakVeld.Annuleringsdatum:
                     return GenerateRepeatTasksFromReservation(definitie, addedTasks);
                 case TaakVeld.OverschrijvingVerwerkt:
                     return GenerateRepeatTasksFromPayment(definitie, addedTasks);
@@ -268,9 +268,9 @@ namespace Garrofen.Business.Handlers.Taken
         {
             switch (definitie.SluitingVeld)
             {
-                case TaakVeld.AankomstReservering:
+                case TaakVeld.Aankomstdatum:
                     return await CloseRepeatTaskFromReservation(definitie, addedTasks);
-                case TaakVeld.VertrekReservering:
+                case TaakVeld.Vertrekdatum:
                     return await CloseRepeatTaskFromReservation(definitie, addedTasks);
                 case TaakVeld.StatusAangemaaktMetOptie:
                     return await CloseRepeatTaskFromReservation(definitie, addedTasks);
@@ -280,7 +280,7 @@ namespace Garrofen.Business.Handlers.Taken
                     return await CloseRepeatTaskFromReservation(definitie, addedTasks);
                 case TaakVeld.Bevestigingdatum:
                     return await CloseRepeatTaskFromReservation(definitie, addedTasks);
-                case TaakVeld.Annuleringdatum:
+                case TaakVeld.Annuleringsdatum:
                     return await CloseRepeatTaskFromReservation(definitie, addedTasks);
                 case TaakVeld.OverschrijvingVerwerkt:
                     return await CloseRepeatTaskFromPayment(definitie, addedTasks);
@@ -402,7 +402,7 @@ namespace Garrofen.Business.Handlers.Taken
 
             // The latest task across stored and this-run tasks sets the interval base, so
             // repetitions made earlier in the same run count.
-            var laatstUitgevoerd = result.Select(t => t.UitvoerDatum).Max();
+            var laatstUitgevoerd = result.Select(t => t.UitvoerDatum).Max().GetValueOrDefault();
 
             var start = false;
 
@@ -479,7 +479,7 @@ namespace Garrofen.Business.Handlers.Taken
 
             // Oude saas huisjes hebben actief vanaf 0 waardoor de taak oneindig in alle 
             // oude reservering gaat proberen aan te maken, dit voorkomt dat
-            if (definitie.ActiefVeld != TaakVeld.Aanbetalingsdatum && definitie.ActiefVeld != TaakVeld.OverschrijvingVerwerkt && definitie.ActiefVanaf < now && definitie.ActiefVoorNa == TaakVoorNa.Voor)
+            if (definitie.ActiefVeld != TaakVeld.Aanbetaaldatum && definitie.ActiefVeld != TaakVeld.OverschrijvingVerwerkt && definitie.ActiefVanaf < now && definitie.ActiefVoorNa == TaakVoorNa.Voor)
             {
                 // For "before" triggers ActiefVanaf is moved up to now, so only reservations whose
                 // trigger date is still ahead qualify. This object is later passed to Update in
@@ -520,7 +520,7 @@ namespace Garrofen.Business.Handlers.Taken
 
             switch (definitie.ActiefVeld)
             {
-                case TaakVeld.AankomstReservering:
+                case TaakVeld.Aankomstdatum:
                     #region aankomst
                     // Each trigger has its own set of reservation statuses that qualify; the
                     // numbers are compared to Reservering.Status as stored.
@@ -545,7 +545,7 @@ namespace Garrofen.Business.Handlers.Taken
                     }
                     break;
                 #endregion
-                case TaakVeld.VertrekReservering:
+                case TaakVeld.Vertrekdatum:
                     #region vertrek
                     statussen = new[] { 1, 2 };
                     switch (definitie.ActiefTermijn)
@@ -607,7 +607,7 @@ namespace Garrofen.Business.Handlers.Taken
                     }
                     break;
                 #endregion
-                case TaakVeld.StatusGoedgekeurd:
+                case TaakVeld.OptieGoedgekeurdEigenaarDatum:
                     #region status goedgekeurd
                     statussen = new[] { 7, 0 };
                     switch (definitie.ActiefTermijn)
@@ -626,7 +626,7 @@ namespace Garrofen.Business.Handlers.Taken
                     }
                     break;
                 #endregion
-                case TaakVeld.StatusAfgekeurd:
+                case TaakVeld.OptieAfgekeurdEigenaarDatum:
                     #region status afgekeurd
                     statussen = new[] { 7, 0 };
                     switch (definitie.ActiefTermijn)
@@ -702,7 +702,7 @@ namespace Garrofen.Business.Handlers.Taken
                     }
                     break;
                 #endregion
-                case TaakVeld.Annuleringdatum:
+                case TaakVeld.Annuleringsdatum:
                     #region annuleringdatum
                     statussen = new[] { 3 };
                     switch (definitie.ActiefTermijn)
@@ -721,7 +721,7 @@ namespace Garrofen.Business.Handlers.Taken
                     }
                     break;
                 #endregion
-                case TaakVeld.Aanbetalingsdatum:
+                case TaakVeld.Aanbetaaldatum:
                     #region aanbetalingsdatum
                     statussen = new[] { 1, 2 };
                     switch (definitie.ActiefTermijn)
@@ -882,7 +882,7 @@ namespace Garrofen.Business.Handlers.Taken
                 // run, is marked IsLast.
                 if (!id.Any(t => t.IsLast) && !addedTasks.Any(t => t.ReservationId == id.Key && t.IsLast))
                 {
-                    var laatstUitgevoerd = id.Select(t => t.UitvoerDatum).Max();
+                    var laatstUitgevoerd = id.Select(t => t.UitvoerDatum).Max().GetValueOrDefault();
 
                     // The next date is computed from the last task, not from the current time, so
                     // repetitions can be dated in the future.
@@ -985,7 +985,7 @@ namespace Garrofen.Business.Handlers.Taken
                 {
                     // Only arrival and departure are shifted by the zone offset; the other closing
                     // dates are compared as stored.
-                    case (TaakVeld.AankomstReservering):
+                    case (TaakVeld.Aankomstdatum):
                         switch (definitie.SluitingTermijn)
                         {
                             case (TaakTermijn.Dagen):
@@ -1002,7 +1002,7 @@ namespace Garrofen.Business.Handlers.Taken
                                 break;
                         }
                         break;
-                    case (TaakVeld.VertrekReservering):
+                    case (TaakVeld.Vertrekdatum):
                         switch (definitie.SluitingTermijn)
                         {
                             case (TaakTermijn.Dagen):
@@ -1059,7 +1059,7 @@ namespace Garrofen.Business.Handlers.Taken
                                 break;
                         }
                         break;
-                    case (TaakVeld.Annuleringdatum):
+                    case (TaakVeld.Annuleringsdatum):
                         switch (definitie.SluitingTermijn)
                         {
                             case (TaakTermijn.Dagen):
@@ -1326,7 +1326,7 @@ namespace Garrofen.Business.Handlers.Taken
             {
                 if (!id.Any(t => t.IsLast) && !addedTasks.Any(t => t.PaymentId == id.Key && t.IsLast))
                 {
-                    var laatstUitgevoerd = id.Select(t => t.UitvoerDatum).Max();
+                    var laatstUitgevoerd = id.Select(t => t.UitvoerDatum).Max().GetValueOrDefault();
 
                     var now = DateTime.UtcNow;
                     var start = false;
