@@ -1,6 +1,7 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
+using System.Threading.Tasks;
 using Garrofen.Business.Interfaces;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Requests;
@@ -93,6 +94,116 @@ namespace Garrofen.Business.Handlers
             _sendGridGateway = sendGridGateway;
             // The logger is named after the runtime type, so a subclass logs under its own name.
             _Logger = LogManager.GetLogger(GetType());
+        }
+
+        /// <summary>
+        /// Fetches the booking's details and handles it by its state: a cancellation deletes a
+        /// booking not yet invoiced (else the operator is told to cancel by hand), a change to a
+        /// known booking is left to the operator, a new booking is placed on free accommodations
+        /// whose TorCode is the room type (without them it is saved with status Fout). The booking
+        /// is then marked synced at Webhotelier.
+        /// </summary>
+        public async Task Handle(ImportReservationFromWebhoteliersRequest message)
+        {
+            var settings = _settingsController.GetSettings();
+            var data = await WebhotelierBeheerController.GetReservationDetailsAsync(settings, message.Reservation.id, _httpClient);
+            if (data == null)
+                return;
+            string boekingid = data.id.ToString();
+            var existing = _UnitOfWork.Reservering.AsNoTracking().FirstOrDefault(r => r.IsDeleted == null && r.ExternReserveringnummer == boekingid);
+
+            if ((message.Reservation.syncType ?? "").ToLower().Contains("cancel") || !string.IsNullOrWhiteSpace(data.cancellation_reason))
+            {
+                if (existing != null && (existing.Status == (int)ReserveringStatus.Optie || existing.Status == (int)ReserveringStatus.Reservering))
+                {
+                    _reserveringController.Read(existing.ID);
+                    _reserveringController.Delete();
+                    SendSuccessCancelMail(boekingid);
+                }
+                else if (existing != null)
+                    SendFailCancelMail(boekingid);
+            }
+            else if (existing != null)
+                SendMail(boekingid, existing.Reserveringnummer.ToString());
+            else
+                await ImportNew(data, boekingid);
+
+            await WebhotelierBeheerController.MarkAsSyncedAsync(settings, message.Reservation.id, _httpClient);
+        }
+
+        private async Task ImportNew(WebhotelierClasses.Data data, string boekingid)
+        {
+            _Logger.Info("Importing reservation " + boekingid + " Webhotelier");
+            DateTime aankomst = data.roomStay.from.Date;
+            DateTime vertrek = data.roomStay.to.Date;
+            var accommodations = _accommodationController.GetByTorCode(data.roomStay.roomType);
+            var free = await _provideFreeAccommodation.GetFreeAccommodations(accommodations.Select(a => a.ID).ToList(), aankomst, vertrek);
+            int rooms = Math.Max(1, data.roomStay.rooms);
+
+            _reserveringController.Create();
+            Klant klant = _customerController.CreateCustomer(KlantType.Klant);
+            var client = data.clientInfo ?? new WebhotelierClasses.ClientInfo();
+            klant.Voornaam = client.firstName;
+            klant.Achternaam = client.lastName;
+            klant.Contactpersoon = string.Join(" ", new[] { client.firstName, client.lastName }.Where(n => !string.IsNullOrEmpty(n)));
+            klant.Adres = client.address;
+            klant.Postcode = client.postal;
+            klant.Woonplaats = client.location;
+            klant.TelefoonMobiel = client.tel;
+            klant.Email = client.email;
+            klant.Bedrijfsnaam = client.company;
+            var land = await _countryController.FetchByName(client.country);
+            if (land != null)
+                klant.Land = land.ID;
+            klant = _customerController.UpdateCustomer(klant);
+
+            _reserveringController.DisableBereken = true;
+            _reserveringController.WijzigKlant(klant, true);
+            _reserveringController.WijzigAankomstDatum(aankomst);
+            _reserveringController.WijzigVertrekDatum(vertrek);
+            _reserveringController.WijzigBron(data.bookInfo?.source ?? "Webhotelier");
+            _reserveringController.WijzigExternReserveringsnummer(boekingid);
+            _reserveringController.WijzigAantalVolwassen(data.rooms?.Sum(r => r.adults) ?? 1, false);
+            _reserveringController.WijzigMemo(string.Join(Environment.NewLine, new[] { data.roomStay.rateName,
+                _BoardTypes.TryGetValue(data.roomStay.board, out var board) ? board : null, client.remarks, data.special_requests }.Where(t => !string.IsNullOrWhiteSpace(t))));
+
+            // The stay's total is spread evenly over the rooms booked.
+            decimal roomPrice = (decimal)(data.pricing?.price ?? 0) / rooms;
+            int? accommodatieId = null;
+            foreach (var id in free.Take(rooms))
+            {
+                int row = _reserveringController.AddAccommodatie(id, false, null, null, false);
+                _reserveringController.WijzigEenheidPrijs(row, roomPrice);
+                _reserveringController.LockRow(row, true);
+                accommodatieId = id;
+            }
+            foreach (var extra in data.extras ?? new List<WebhotelierClasses.Extra>())
+            {
+                int row = _reserveringController.AddReserveringRegel(RegelSoort.Kosten);
+                var cost = _costController.GetByCodeOrDescription(extra.name, accommodatieId);
+                if (cost != null)
+                    _reserveringController.WijzigCode(row, cost);
+                _reserveringController.WijzigOmschrijving(row, extra.name);
+                _reserveringController.WijzigAantal(row, extra.quantity);
+                _reserveringController.WijzigEenheidPrijs(row, extra.quantity == 0 ? extra.price : extra.price / extra.quantity);
+            }
+
+            _reserveringController.DisableNotify = true;
+            try
+            {
+                _reserveringController.DisableBereken = false;
+                _reserveringController.Bereken();
+                _reserveringController.BerekenBetaaldatums();
+                bool placed = free.Count >= rooms;
+                _reserveringController.Reservering.Status = placed ? (int)ReserveringStatus.Optie : (int)ReserveringStatus.Fout;
+                _reserveringController.Update(UpdateCheckAction.Conflicts, false, true);
+                if (!placed)
+                    SendMail(boekingid);
+            }
+            finally
+            {
+                _reserveringController.DisableNotify = false;
+            }
         }
 
         /// <summary>

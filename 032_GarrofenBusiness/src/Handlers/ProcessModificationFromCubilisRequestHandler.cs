@@ -160,7 +160,22 @@ namespace Garrofen.Business.Handlers
             return _UnitOfWork.Reservering.AsNoTracking().FirstOrDefault(r => r.IsDeleted == null && r.ExternReserveringnummer == reservering.resnr);
         }
 
-        public async Task Handle(ProcessModificationFromCubilisRequest message)
+        public Task Handle(ProcessModificationFromCubilisRequest message)
+        {
+            return Modify(message.Reservation, message.Source, GetReserving,
+                new ImportReservationFromCubilisRequest() { Reservation = message.Reservation, Source = message.Source },
+                () => CubilisBeheerController.NotifyRecieved(message.Reservation.resnr, _settingsController.GetSettings()),
+                SendMail, SendSuccessMail);
+        }
+
+        /// <summary>
+        /// Applies a channel's change to the booking that find returns; without one the change is
+        /// imported as new through importAsNew. notify acknowledges receipt to the channel, and
+        /// failMail/successMail tell the operator (SmartHOTEL uses this with its own parts).
+        /// </summary>
+        internal async Task Modify(Business.Interfaces.Models.ReservationDetails reservationCubilis, string source,
+            Func<Business.Interfaces.Models.ReservationDetails, Task<Reservering>> find, IRequest importAsNew, System.Action notify,
+            System.Action<string, string> failMail, System.Action<string, string> successMail)
         {
             InstellingBase instellingen = _settingsController.GetSettings();
 
@@ -168,16 +183,15 @@ namespace Garrofen.Business.Handlers
             List<BookedPeriod> periods = new List<BookedPeriod>();
 
             int accCount = 0;
-            var reservationCubilis = message.Reservation;
 
-            var reservation = await GetReserving(message.Reservation);
+            var reservation = await find(reservationCubilis);
             // Without a matching reservation the change is handled as a new booking, and this
             // handler stops there.
             if (reservation == null)
             {
                 using (var dispatcher = _container.Resolve<IDispatcher>())
                 {
-                    await dispatcher.DispatchAsync(new ImportReservationFromCubilisRequest() { Reservation = message.Reservation, Source = message.Source });
+                    await dispatcher.DispatchAsync(importAsNew);
                 }
                 return;
             }
@@ -251,7 +265,7 @@ namespace Garrofen.Business.Handlers
                     if (!accommodationsToBook.Where(a => a.CubilisId == itemCode).Any())
                     {
                         _Logger.Fatal("Geen vrije accommodatie gevonden " + itemCode + " voor " + _settingsController.GetSettingsOnline().EmailAdres);
-                        SendMail(reservationCubilis.resnr, reservation.Reserveringnummer.ToString());
+                        failMail(reservationCubilis.resnr, reservation.Reserveringnummer.ToString());
 
                         List<int> nonBlocked = _provideFreeAccommodation.GetAllNonBlocked(accCodes, aankomst, vertrek);
                         accommodationsToBook.AddRange(accommodations.Where(a => a.CubilisId == itemCode && nonBlocked.Contains(a.ID)));
@@ -295,7 +309,7 @@ namespace Garrofen.Business.Handlers
                 _reserveringController.DisableBerekenRegel = true;
                 _reserveringController.WijzigAankomstDatum(aankomst);
                 _reserveringController.WijzigVertrekDatum(vertrek);
-                _reserveringController.WijzigBron(message.Source);
+                _reserveringController.WijzigBron(source);
                 _reserveringController.WijzigExternReserveringsnummer(reservationCubilis.resnr);
 
                 _reserveringController.WijzigAantalVolwassen(reservationCubilis.persons, false);
@@ -416,7 +430,7 @@ namespace Garrofen.Business.Handlers
 
                 // The tour operator is matched on its name or its channel manager code, ignoring
                 // case.
-                var touroperator = tourOperators.Where(t => t.Naam.ToLower() == message.Source.ToLower() || t.ChannelManagerCode.ToLower() == message.Source.ToLower()).FirstOrDefault();
+                var touroperator = tourOperators.Where(t => t.Naam.ToLower() == source.ToLower() || t.ChannelManagerCode.ToLower() == source.ToLower()).FirstOrDefault();
                 if (touroperator != null)
                 {
                     _reserveringController.WijzigTouroperator(touroperator);
@@ -424,14 +438,14 @@ namespace Garrofen.Business.Handlers
 
                 _reserveringController.Update(UpdateCheckAction.OverrideReservation, false, true);
                 // Receipt is acknowledged only after the update has been saved.
-                CubilisBeheerController.NotifyRecieved(reservationCubilis.resnr, _settingsController.GetSettings()); ;
+                notify();
 
-                SendSuccessMail(reservationCubilis.resnr, reservation.Reserveringnummer.ToString());
+                successMail(reservationCubilis.resnr, reservation.Reserveringnummer.ToString());
             }
             else
             {
-                SendMail(message.Reservation.resnr, reservation.Reserveringnummer.GetValueOrDefault().ToString());
-                CubilisBeheerController.NotifyRecieved(reservationCubilis.resnr, _settingsController.GetSettings());
+                failMail(reservationCubilis.resnr, reservation.Reserveringnummer.GetValueOrDefault().ToString());
+                notify();
             }
         }
     }

@@ -1,4 +1,6 @@
 using System;
+using System.Linq;
+using System.Threading.Tasks;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;
 using Garrofen.Business.Services;
@@ -51,6 +53,27 @@ namespace Garrofen.Business.Handlers
             _provideFreeAccommodation = provideFreeAccommodation;
             _CacheClient = cacheClient;
             _Logger = LogManager.GetLogger(GetType());
+        }
+
+        /// <summary>
+        /// Applies the change as the Cubilis modification does, with SmartHOTEL's parts: the booking
+        /// is found by its external number alone, a change without one is imported as a new
+        /// SmartHOTEL booking, receipt is confirmed to SmartHOTEL and the mails name SmartHOTEL.
+        /// </summary>
+        public Task Handle(ProcessModificationFromSmartHotelRequest message)
+        {
+            var cubilis = new ProcessModificationFromCubilisRequestHandler(_UnitOfWork, _settingsController, _customerController, _accommodationController,
+                _bookingperiodController, _reserveringController, _countryController, _costController, _provideFreeAccommodation, _CacheClient, _container, _sendGridGateway);
+            return cubilis.Modify(message.Reservation, message.Source,
+                r => Task.FromResult(_UnitOfWork.Reservering.AsNoTracking().FirstOrDefault(x => x.IsDeleted == null && x.ExternReserveringnummer == r.resnr)),
+                new ImportReservationFromSmartHotelRequest { Reservation = message.Reservation, Source = message.Source },
+                () =>
+                {
+                    var settings = _settingsController.GetSettings();
+                    SmartHotelClasses.Classes.SmartHotelController.NotifyReservationRecievedNew(settings.SmartHotelHotelCode, settings.SmartHotelAgentSine, Garrofen.Shared.Cryptography.Decrypt(settings.SmartHotelPassword),
+                        message.Reservation.UniqueID, settings.SmartHotelUrl, Garrofen.Shared.Cryptography.Decrypt(settings.SmartHotelAPIKey));
+                },
+                SendMail, SendSuccessMail);
         }
 
         /// <summary>

@@ -24,5 +24,9 @@ public enum HttpClientType
     BookingcomSecure = 15,
     Reportserver = 16,
     Smtp2WebApi = 17,
-    WebAPIClient = 18
+    WebAPIClient = 18,
+    /// <summary>
+    /// The shared client of handlers that name a timeout profile rather than a service.
+    /// </summary>
+    MediumTimeout = 19
 }
