@@ -118,9 +118,10 @@ namespace Garrofen.Data.Models
 		Multiple = 44,
 		Totaal = 45,
 		ReserveringOnderdeel = 46,
+		NoChange = 47,
 		/// <summary>
 		/// A cost line a rate plan adds (032's channel reservation import).
 		/// </summary>
-		RateplanToeslag = 47,
+		RateplanToeslag = 48,
 	}
 }
