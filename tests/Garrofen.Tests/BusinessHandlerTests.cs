@@ -33,14 +33,14 @@ namespace Garrofen.Tests
     // DIContainerConfiguration, data from the garrofen_test database (MariaDB).
     public class BusinessHandlerTests
     {
-        private class Connection : IHaveConnectionString
+        internal class Connection : IHaveConnectionString
         {
             public string ConnectionString { get; set; } = MariaDbSetup.ConnectionString("garrofen_test");
             public string Server { get; set; }
             public string Database { get; set; }
         }
 
-        private static IDispatcher Dispatcher(Action<IUnityContainer> register)
+        internal static IDispatcher Dispatcher(Action<IUnityContainer> register)
         {
             var container = new UnityContainer();
             container.RegisterInstance<IHaveConnectionString>(new Connection());
