@@ -123,5 +123,9 @@ namespace Garrofen.Data.Models
 		/// Pitch line, counted with the accommodation lines by 012's reservation import.
 		/// </summary>
 		Terrein = 48,
+		/// <summary>
+		/// A cost line a rate plan adds (032's channel reservation import).
+		/// </summary>
+		RateplanToeslag = 49,
 	}
 }
