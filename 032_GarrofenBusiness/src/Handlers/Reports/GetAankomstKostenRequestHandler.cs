@@ -4,6 +4,7 @@ using System.Linq;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Business.Interfaces.Requests;
+using Garrofen.Data.Models;
 using Garrofen.Messaging.Interfaces;
 
 namespace Garrofen.Business.Handlers.Reports
@@ -27,27 +28,27 @@ namespace Garrofen.Business.Handlers.Reports
             
             var statussen = new[]
             {
-                (int)ReserveringStatus.Geboekt,
-                (int)ReserveringStatus.Checkin,
-                (int)ReserveringStatus.Checkout
+                (int)ReserveringStatus.Bevestigd,
+                (int)ReserveringStatus.Checkedin,
+                (int)ReserveringStatus.Checkedout
             };
             
             // Arrival and departure are both inclusive at From and Until, so a stay that only
             // spans the period without arriving or departing in it is left out. Sublet stays are
             // excluded.
-            var ids = _unitOfWork.Context.ReserveringDbModels.Where(_ => _.Onderhuur == null &&
-                                                                          statussen.Contains(_.StatusValue) &&
+            var ids = _unitOfWork.Reservering.Where(_ => _.BronReserveringID == null &&
+                                                                          statussen.Contains(_.Status) &&
                                                                           ((_.Aankomstdatum >= message.From && _.Aankomstdatum <= message.Until) ||
-                                                                          (_.Vertrekdatum >= message.From && _.Vertrekdatum <= message.Until))).Select(_ => _.Id);
+                                                                          (_.Vertrekdatum >= message.From && _.Vertrekdatum <= message.Until))).Select(_ => _.ID).ToList();
             // Each id loads its own placeholder with its cost lines.
             foreach (var id in ids)
             {
-                var placeholder = _reserveringPlaceholders.CreateWithReserveringregels(id);
+                var placeholder = _reserveringPlaceholders.CreatePlaceholdersByIds(new List<int> { id }).Single();
                 // A cost line without its own start date is treated as starting on the stay's
                 // arrival date. Only the date parts are compared, so a line starting late on the
                 // Until day still counts. Stays whose lines all fall outside the group or period
                 // stay in the result with an empty list.
-                placeholder.ReserveringregelPlaceholders = placeholder.ReserveringregelPlaceholders.Where(rr => rr.ExtraKosten != null && rr.ExtraKosten.Groep == message.ExtraKosten &&
+                placeholder.ReserveringRegels = placeholder.ReserveringRegels.Where(rr => rr.ExtraKosten != null && rr.ExtraKosten.Groep == message.ExtraKosten &&
                     (rr.KostenVanaf.GetValueOrDefault(placeholder.Aankomstdatum).Date >= message.From.Date && rr.KostenVanaf.GetValueOrDefault(placeholder.Aankomstdatum).Date <= message.Until.Date)).ToList();
                 placeholderList.Add(placeholder);
             }

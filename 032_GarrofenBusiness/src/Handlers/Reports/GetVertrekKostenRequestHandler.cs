@@ -27,54 +27,27 @@ namespace Garrofen.Business.Handlers.Reports
         public List<ReserveringPlaceholder> Handle(GetVertrekKostenRequest message)
         {
             var statussen = new[] { 0, 1 };
-            var regelsQuery = _unitOfWork.Reserveringsregels.Query(new { message.From, message.Until, statussen, message.TerreinId }).AllAsQueryable()
-                .Where(p => !p.Waitinglist);
-
-            // A null IsSeizoensgebonden applies neither filter, so seasonal and non-seasonal
-            // bookings are both kept.
-            if (message.IsSeizoensgebonden == true)
-            {
-                regelsQuery = regelsQuery.Where(p => p.Reservering.OHulpverleners.OSeizoen != null);
-            }
-            else if (message.IsSeizoensgebonden == false)
-            {
-                regelsQuery = regelsQuery.Where(p => p.Reservering.OHulpverleners.OSeizoen == null);
-            }
-
-            // This stays a query, so the id filter below runs as a subquery in the database
-            // instead of loading the ids first.
-            var ids = regelsQuery.Select(p => p.Id);
-
-            // The second query loads the full booking graph, with tracking, that the placeholder
-            // factory reads.
-            var reserveringsregels = _unitOfWork.Reserveringsregels.QueryB(new { CompleteReservering = true }).AllWithTracking()
-                .Where(p => !p.Waitinglist)
-                .Where(p => ids.Contains(p.Id))
-                .Include(p => p.Reservering.ContactPersoon.Contactpersoonnaw)
-                .Include(rr => rr.Bezettingsgraad.Terreinhoofdgroepen.Select(r => r.Discounttype))
-                .Include(p => p.Korting)
-                .Include(p => p.TerreinOnbeschikbaarheid.TerreinOnderhoudsgroep1)
-                .Include(p => p.Onderhuur)
-                .ToList();
+            // Reservations (not sub-reservations) staying in the period; the lines below decide.
+            var ids = _unitOfWork.Reservering.Where(p => p.BronReserveringID == null && p.IsDeleted == null && statussen.Contains(p.Status)
+                && p.Aankomstdatum <= message.Until && p.Vertrekdatum >= message.From.Date).Select(p => p.ID).ToList();
 
             var placeholders = new List<ReserveringPlaceholder>();
 
-            foreach (var regel in reserveringsregels)
+            foreach (var placeholder in _reserveringPlaceholders.CreatePlaceholdersByIds(ids))
             {
-                var placeholder = _reserveringPlaceholders.Create(regel);
                 // Bookings for which no placeholder is created are skipped.
                 if (placeholder != null)
                 {
                     // A line with no KostenTotEnMet counts as due on the booking's departure date;
                     // only the date parts are compared, so both range ends are inclusive whole
                     // days.
-                    var regels = placeholder.Reserveringregels
+                    var regels = placeholder.ReserveringRegels
                         .Where(rr =>
                             (rr.KostenTotEnMet.GetValueOrDefault(placeholder.Vertrekdatum).Date >= message.From.Date) &&
                                 (rr.KostenTotEnMet.GetValueOrDefault(placeholder.Vertrekdatum).Date <= message.Until.Date));
-                    // Zero means no extra-cost group filter; otherwise only lines whose
+                    // Empty means no extra-cost group filter; otherwise only lines whose
                     // ExtraKosten belongs to that group count.
-                    if (message.ExtraKosten != 0)
+                    if (!string.IsNullOrEmpty(message.ExtraKosten))
                     {
                         regels = regels.Where(rr => rr.ExtraKosten != null && rr.ExtraKosten.Groep == message.ExtraKosten);
                     }
@@ -87,7 +60,7 @@ namespace Garrofen.Business.Handlers.Reports
                 }
             }
 
-            return placeholders.OrderBy(p => p.Terreinnaam).ToList();
+            return placeholders.OrderBy(p => p.Accommodatie).ToList();
         }
     }
 }
