@@ -435,6 +435,7 @@ namespace Garrofen.Data
         public IRepository<Garrofen.Models.UsedPricePart> UsedPricePart { get; private set; }
         public IRepository<Models.ChannelReservationLog> ChannelReservationLog { get; private set; }
         public string DatabaseName { get; private set; }
+        public ReservationRepository ReservationRepository => new ReservationRepository(_context);
         public IRepository<Models.GeneratedDocument> GeneratedDocument { get; private set; }
         public IRepository<Garrofen.Models.Prices.PriceLayer> PriceLayer { get; private set; }
         public IRepository<Garrofen.Models.Prices.PriceDefinition> PriceDefinition { get; private set; }

@@ -135,5 +135,6 @@ namespace Garrofen.Data.Interfaces
         void ExecuteNonQuery(string command, int commandTimeout = 30, params object[] args);
         void SetForBulkOperations();
         void DetectChanges();
+        ReservationRepository ReservationRepository { get; }
     }
 }

@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;
 using Garrofen.Api.Responses;
@@ -9,7 +10,7 @@ using ServiceStack.Logging;
 namespace Garrofen.Business.Handlers
 {
     /// <summary>
-    /// Builds the arrivals-and-stays list for one domain and culture, turning each repository row
+    /// Builds the arrivals-and-stays list for the asked day, turning each repository row
     /// into a ReservationData that carries the key card.
     /// </summary>
     public class GetCurrentArrivalsAndStaysHandler : IHandleAsync<GetCurrentArrivalsAndStaysRequest, List<ReservationData>>
@@ -25,9 +26,9 @@ namespace Garrofen.Business.Handlers
         {
             // Starts empty so a null or empty repository result yields an empty list, never null.
             var list = new List<ReservationData>();
-            // The culture is passed through to the repository; each row's V1 is the departure date
+            // The day is passed through to the repository; each row's V1 is the departure date
             // and V2 the arrival date, in that order.
-            var arrivalAndStayList = await _UnitOfWork.ReservationRepository.GetCurrentAriivalsOrStays(message.OutputCulture, message.domainid);
+            var arrivalAndStayList = await _UnitOfWork.ReservationRepository.GetCurrentAriivalsOrStays(message.FromDate);
             if (arrivalAndStayList != null && arrivalAndStayList.Count > 0)
             {
                 list = CreateReservationData(arrivalAndStayList);
@@ -50,17 +51,17 @@ namespace Garrofen.Business.Handlers
             foreach (var element in list)
             {
                 var reservationData = new ReservationData();
-                reservationData.DepartureDate = element.V1;
-                reservationData.ArrivalDate = element.V2;
-                reservationData.ReservationNumber = element.V3;
+                reservationData.Departure = element.V1;
+                reservationData.Arrival = element.V2;
+                reservationData.ReservationNumber = Convert.ToInt32(element.V3);
                 reservationData.LastName = element.V4;
                 reservationData.FirstName = element.V5;
-                reservationData.RoomName = element.V6;
+                reservationData.ObjectName = element.V6;
                 reservationData.Status = element.V7;
                 reservationData.Guid = element.V8;
                 // V9 and V10 are ints, so these ids are never null strings.
                 reservationData.RoomStayGuestId = element.V9.ToString();
-                reservationData.RoomId = element.V10.ToString();
+                reservationData.ObjectId = Convert.ToInt32(element.V10);
                 // V11 is nullable; a row without a value throws InvalidOperationException here and
                 // fails the whole request.
                 reservationData.CommunicationCount = element.V11.Value;

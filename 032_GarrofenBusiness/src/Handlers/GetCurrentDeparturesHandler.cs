@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 using System.Threading.Tasks;
 using Garrofen.Api.Responses;
@@ -9,7 +10,7 @@ using ServiceStack.Logging;
 namespace Garrofen.Business.Handlers
 {
     /// <summary>
-    /// Builds today's departures for one domain and culture; same row shape as arrivals, but the
+    /// Builds the asked day's departures (today by default); same row shape as arrivals, but the
     /// key card is not mapped.
     /// </summary>
     public class GetCurrentDeparturesHandler : IHandleAsync<GetCurrentDeparturesRequest, List<DepartureData>>
@@ -26,7 +27,7 @@ namespace Garrofen.Business.Handlers
         {
             // Starts empty so a null or empty repository result yields an empty list, never null.
             var list = new List<DepartureData>();
-            var listOfReservations = await _UnitOfWork.ReservationRepository.GetCurrentDepartures(message.OutputCulture, message.domainid);
+            var listOfReservations = await _UnitOfWork.ReservationRepository.GetCurrentDepartures(message.departureDate);
             if (listOfReservations != null && listOfReservations.Count > 0)
             {
                 list = CreateReservationData(listOfReservations);
@@ -47,16 +48,16 @@ namespace Garrofen.Business.Handlers
             foreach (var element in list)
             {
                 var reservationData = new DepartureData();
-                reservationData.DepartureDate = element.V1;
-                reservationData.ArrivalDate = element.V2;
-                reservationData.ReservationNumber = element.V3;
+                reservationData.Departure = element.V1;
+                reservationData.Arrival = element.V2;
+                reservationData.ReservationNumber = Convert.ToInt32(element.V3);
                 reservationData.LastName = element.V4;
                 reservationData.FirstName = element.V5;
-                reservationData.RoomName = element.V6;
+                reservationData.ObjectName = element.V6;
                 reservationData.Status = element.V7;
                 reservationData.Guid = element.V8;
                 reservationData.RoomStayGuestId = element.V9.ToString();
-                reservationData.RoomId = element.V10.ToString();
+                reservationData.ObjectId = Convert.ToInt32(element.V10);
                 // A null V11 throws InvalidOperationException and aborts the whole list.
                 reservationData.CommunicationCount = element.V11.Value;
                 reservationData.PaymentCard = element.V12;

@@ -76,6 +76,14 @@ namespace Garrofen.Api.Responses
     /// </summary>
     [DataMember]
     public string Mobile { get; set; }
+    /// <summary>
+    /// Reservation status text, GUID, guest id, number of documents sent for it and payment card.
+    /// </summary>
+    [DataMember] public string Status { get; set; }
+    [DataMember] public string Guid { get; set; }
+    [DataMember] public string RoomStayGuestId { get; set; }
+    [DataMember] public int CommunicationCount { get; set; }
+    [DataMember] public string PaymentCard { get; set; }
 
   }
 

@@ -3,10 +3,11 @@ using System.Runtime.Serialization;
 namespace Garrofen.Api.Responses
 {
     /// <summary>
-    /// Adds no members. It has the same shape as DepartureData under its own contract name.
+    /// DepartureData under its own contract name, with the key card (pin) of the stay.
     /// </summary>
     [DataContract]
     public class ReservationData : DepartureData
     {
+        [DataMember] public string KeyCard { get; set; }
     }
 }
