@@ -49,4 +49,10 @@ Public Class CbsReport
         lblHeader.Text = Garrofen.Dto.Resources.ResourceStrings.CBSReportHeader & " " & _settingsController.GetSettings().Naam
         DataSource = _reportController.GetCbsEnqueteRapport(Parameters("DatumVanaf").Value, Parameters("DatumTotEnMet").Value, Parameters("ZonderEigenaren").Value, Parameters("Accommodatie").Value)
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)(), Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IAccommodationController)(), Garrofen.Shared.AppDependencyResolver.Current.GetService(Of ISettingsController)())
+    End Sub
 End Class

@@ -28,4 +28,10 @@ Public Class EigenarenEigenGebruikReport
         Dim groepen = _reportController.GetEigenGebruikGroep(vanaf, totEnMet, New List(Of ReserveringStatus) From {ReserveringStatus.Reservering, ReserveringStatus.Bevestiging, ReserveringStatus.Factuur})
         DataSource = groepen.SelectMany(Function(g) g.Items.Select(Function(i) New With {g.Groep, i.Accommodatie, i.Klantnaam, i.Aankomstdatum, i.Vertrekdatum, i.AantalNachten})).ToList()
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)())
+    End Sub
 End Class

@@ -44,4 +44,10 @@ Public Class EigenarenOmzetReport
         Dim omzet = _reportController.GetOmzetlijstEigenarenReport(Parameters("DatumVanaf").Value, Parameters("DatumTotEnMet").Value, Parameters("Reserveringen").Value, Parameters("Bevestigingen").Value, Parameters("Facturen").Value, If(accommodatie = 0, Nothing, CType(accommodatie, Integer?)))
         DataSource = omzet.SelectMany(Function(a) a.Items.Select(Function(i) New With {a.Accommodatie, i.Reserveringnummer, i.Gast, i.Aankomstdatum, i.Vertrekdatum, i.HuurOmzet, i.ExtraOmzet, i.ProvisieBedrag})).ToList()
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)(), Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IAccommodationController)())
+    End Sub
 End Class

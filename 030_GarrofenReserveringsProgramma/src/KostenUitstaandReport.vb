@@ -36,4 +36,10 @@ Public Class KostenUitstaandReport
     Protected Overridable Function Uitstaand(vanaf As Date, totEnMet As Date, groep As String) As IEnumerable
         Return _costsController.GetOutstandingCosts(vanaf, totEnMet, True, Nothing, False, groep)
     End Function
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of ICostsController)(), Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IExtraKostenController)())
+    End Sub
 End Class

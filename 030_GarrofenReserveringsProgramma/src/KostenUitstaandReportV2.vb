@@ -15,4 +15,10 @@ Public Class KostenUitstaandReportV2
         Dim groepen = If(String.IsNullOrEmpty(groep), New List(Of String), New List(Of String) From {groep})
         Return _costsController.GetOutstandingCostsV2(vanaf, totEnMet, groepen).SelectMany(Function(dag) dag.OutstandingCosts).ToList()
     End Function
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of ICostsController)(), Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IExtraKostenController)())
+    End Sub
 End Class

@@ -24,4 +24,10 @@ Public Class KostenVoorraadReport
     Private Sub KostenVoorraadReport_DataSourceDemanded(sender As Object, e As EventArgs) Handles Me.DataSourceDemanded
         DataSource = _costsController.GetOutstandingCosts(Parameters("DatumVanaf").Value, Parameters("DatumTotEnMet").Value, True)
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of ICostsController)())
+    End Sub
 End Class

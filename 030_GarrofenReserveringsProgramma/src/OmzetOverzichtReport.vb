@@ -24,4 +24,10 @@ Public Class OmzetOverzichtReport
     Private Sub OmzetOverzichtReport_DataSourceDemanded(sender As Object, e As EventArgs) Handles Me.DataSourceDemanded
         DataSource = _reportController.GetBtwReport(Parameters("DatumVanaf").Value, Parameters("DatumTotEnMet").Value, Parameters("InclEindafrekeningen").Value)
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)())
+    End Sub
 End Class

@@ -39,4 +39,10 @@ Public Class OmzetverloopReport
         Dim groepen = _accommodationController.GetAllGroups(False).Select(Function(g) g.ID).ToList()
         DataSource = _reportController.GetOmzetverloop(Parameters("Start").Value, Parameters("DateType").Value, week, Parameters("Opties").Value, Parameters("Bevestigingen").Value, Parameters("Gastnachten").Value, groepen, Nothing, Parameters("ExclBtw").Value).WeekOmzet
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)(), Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IAccommodationController)())
+    End Sub
 End Class

@@ -29,4 +29,10 @@ Public Class PickupReport
         Dim pickups = _reportController.GetPickup(Parameters("PeildatumVanaf").Value, Parameters("PeildatumTotEnMet").Value, Parameters("DatumVanaf").Value, Parameters("DatumTotEnMet").Value, Parameters("AlleenPickup").Value, Parameters("MetAnnuleringen").Value)
         DataSource = pickups.SelectMany(Function(p) p.Pickups.Select(Function(d) New With {p.GroepNaam, d.Year, d.Month, d.Day, d.RentNights, d.RentNightsPickup, d.Occupation, d.Revenue, d.RevenuePickup})).ToList()
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)())
+    End Sub
 End Class

@@ -39,4 +39,10 @@ Public Class SchoonmaaklijstHotel
         Dim groepen = If(String.IsNullOrEmpty(groep), New List(Of String), New List(Of String) From {groep})
         DataSource = _reportController.GetSchoonmaaklijstHotelReport(Parameters("DatumVanaf").Value, Parameters("DatumTotEnMet").Value, Parameters("Interval").Value, Parameters("MetVerblijf").Value, Parameters("OpVertrek").Value, Parameters("OpAankomst").Value, groepen, Parameters("MetBlokkeringen").Value)
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)(), Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IExtraKostenController)())
+    End Sub
 End Class

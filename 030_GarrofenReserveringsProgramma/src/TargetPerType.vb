@@ -23,4 +23,10 @@ Public Class TargetPerType
     Private Sub TargetPerType_DataSourceDemanded(sender As Object, e As EventArgs) Handles Me.DataSourceDemanded
         DataSource = _reportController.GetTargetPerType(Parameters("Jaar").Value)
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)())
+    End Sub
 End Class

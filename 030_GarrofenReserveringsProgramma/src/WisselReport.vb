@@ -24,4 +24,10 @@ Public Class WisselReport
     Private Sub WisselReport_DataSourceDemanded(sender As Object, e As EventArgs) Handles Me.DataSourceDemanded
         DataSource = _reportController.GetWisselLijstReport(Parameters("DatumVanaf").Value, Parameters("DatumTotEnMet").Value, Parameters("Inclusiefstatusreservering").Value, True, False)
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)())
+    End Sub
 End Class

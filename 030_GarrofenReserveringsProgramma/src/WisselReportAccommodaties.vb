@@ -28,4 +28,10 @@ Public Class WisselReportAccommodaties
         lblHeader.Text = String.Format("{0} {1} {2:d}", Garrofen.Dto.Resources.ResourceStrings.Wissel, _settingsController.GetSettings().Naam, datum)
         DataSource = _reportController.GetWisselLijstReport(datum, datum, Parameters("Inclusiefstatusreservering").Value, False, True)
     End Sub
+    ''' <summary>
+    ''' Without arguments (report designer, GetReportRequestHandler): the services from the resolver.
+    ''' </summary>
+    Public Sub New()
+        Me.New(Garrofen.Shared.AppDependencyResolver.Current.GetService(Of IReportController)(), Garrofen.Shared.AppDependencyResolver.Current.GetService(Of ISettingsController)())
+    End Sub
 End Class

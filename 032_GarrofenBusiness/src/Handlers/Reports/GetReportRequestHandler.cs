@@ -4,6 +4,7 @@ using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Data.Models;
 using Garrofen.ReserveringsProgramma.Controllers;
 using Garrofen.ReserveringsProgramma;
+using Garrofen.ReserveringsProgramma.Reports;
 using Garrofen.Messaging.Interfaces;
 using DevExpress.XtraReports.UI;
 using ServiceStack.Logging;
@@ -132,16 +133,16 @@ namespace Garrofen.Business.Handlers.Reports
                     if (message.ShouldHaveParameterlessConstructor) return new AankomstlijstGasten();
                     // Arrivals, departures, present guests and all reservations share one report
                     // class and differ only by the list type passed in.
-                    return new ReserveringenLijstMetMemo(ReserveringLijstType.Aankomst, _reportController, _reserveringlijstPlaceholderHelper);
+                    return new ReserveringenLijstMetMemo(ReserveringLijstType.AankomstlijstKlanten, _reportController, _reserveringlijstPlaceholderHelper);
                 case "VertreklijstGasten":
                     if (message.ShouldHaveParameterlessConstructor) return new VertreklijstGasten();
-                    return new ReserveringenLijstMetMemo(ReserveringLijstType.Vertrek, _reportController, _reserveringlijstPlaceholderHelper);
+                    return new ReserveringenLijstMetMemo(ReserveringLijstType.VertreklijstKlanten, _reportController, _reserveringlijstPlaceholderHelper);
                 case "Aanwezigheidslijst":
                     if (message.ShouldHaveParameterlessConstructor) return new Aanwezigheidslijst();
-                    return new ReserveringenLijstMetMemo(ReserveringLijstType.Aanwezig, _reportController, _reserveringlijstPlaceholderHelper);
+                    return new ReserveringenLijstMetMemo(ReserveringLijstType.Aanwezigheidslijst, _reportController, _reserveringlijstPlaceholderHelper);
                 case "ReserveringenAlle":
                     if (message.ShouldHaveParameterlessConstructor) return new ReserveringenAlle();
-                    return new ReserveringenLijstMetMemo(ReserveringLijstType.All, _reportController, _reserveringlijstPlaceholderHelper);
+                    return new ReserveringenLijstMetMemo(ReserveringLijstType.AlleReserveringen, _reportController, _reserveringlijstPlaceholderHelper);
                 case "ReserveringenOpenstaand":
                     if (message.ShouldHaveParameterlessConstructor) return new ReserveringenOpenstaand();
                     // The outstanding reservation lists share one class; the list type alone
@@ -152,7 +153,7 @@ namespace Garrofen.Business.Handlers.Reports
                     return new ReserveringenLijstOpenstaand(ReserveringLijstType.OpenstaandMetAanbetaling, _reportController, _reserveringlijstPlaceholderHelper);
                 case "ReserveringenZonderAanbetalingen":
                     if (message.ShouldHaveParameterlessConstructor) return new ReserveringenZonderAanbetalingen();
-                    return new ReserveringenLijstOpenstaand(ReserveringLijstType.ZonderAanbetaling, _reportController, _reserveringlijstPlaceholderHelper);
+                    return new ReserveringenLijstOpenstaand(ReserveringLijstType.OpenstaandZonderAanbetaling, _reportController, _reserveringlijstPlaceholderHelper);
                 case "ReserveringenVervallenAanbetalingen":
                     if (message.ShouldHaveParameterlessConstructor) return new ReserveringenVervallenAanbetalingen();
                     return new ReserveringenLijstOpenstaand(ReserveringLijstType.VervallenAanbetaling, _reportController, _reserveringlijstPlaceholderHelper);
@@ -166,24 +167,24 @@ namespace Garrofen.Business.Handlers.Reports
                     if (message.ShouldHaveParameterlessConstructor) return new ReserveringenFacturenAlle();
                     // All invoice, overdue and owner settlement lists use one class, switched by
                     // the invoice list type.
-                    return new FactuurLijst(FactuurLijstType.Alle, _reportController, _reserveringlijstPlaceholderHelper);
+                    return new FactuurLijst(FactuurLijstType.AlleFacturen, _reportController, _reserveringlijstPlaceholderHelper);
                 case "ReserveringenFacturenOpenstaand":
                     if (message.ShouldHaveParameterlessConstructor) return new ReserveringenFacturenOpenstaand();
-                    return new FactuurLijst(FactuurLijstType.Openstaand, _reportController, _reserveringlijstPlaceholderHelper);
+                    return new FactuurLijst(FactuurLijstType.OpenstaandeFacturen, _reportController, _reserveringlijstPlaceholderHelper);
                 case "ReserveringenFacturenVervallen":
                     if (message.ShouldHaveParameterlessConstructor) return new ReserveringenFacturenVervallen();
-                    return new FactuurLijst(FactuurLijstType.Vervallen, _reportController, _reserveringlijstPlaceholderHelper);
+                    return new FactuurLijst(FactuurLijstType.VervallenFacturen, _reportController, _reserveringlijstPlaceholderHelper);
                 case "ReserveringenFacturenGefactureerdeKosten":
                     if (message.ShouldHaveParameterlessConstructor) return new ReserveringenFacturenGefactureerdeKosten();
                     // The same cost report serves per-reservation and per-group totals, chosen by
                     // the report type argument.
-                    return new KostenReport(_reportController, _reserveringlijstPlaceholderHelper, _extraKostenController, KostenReportType.Reservering);
+                    return new KostenReport(_reportController, _reserveringlijstPlaceholderHelper, _extraKostenController, KostenReportType.PerCost);
                 case "ReserveringenFacturenGefactureerdeKostenPerGroup":
                     if (message.ShouldHaveParameterlessConstructor) return new ReserveringenFacturenGefactureerdeKostenPerGroup();
-                    return new KostenReport(_reportController, _reserveringlijstPlaceholderHelper, _extraKostenController, KostenReportType.Groep);
+                    return new KostenReport(_reportController, _reserveringlijstPlaceholderHelper, _extraKostenController, KostenReportType.PerGroup);
                 case "GeboektVanuitKassa":
                     if (message.ShouldHaveParameterlessConstructor) return new GeboektVanuitKassa();
-                    return new KostenReportKassa(_reportController, _reserveringlijstPlaceholderHelper, _extraKostenController, KostenReportType.GeboektVanuitKassa);
+                    return new KostenReportKassa(_reportController, _reserveringlijstPlaceholderHelper, _extraKostenController, KostenReportType.CashRegister);
                 case "AccommodatieWissellijst":
                     // Here the parameterless and data-bound forms are the same class, using
                     // different constructors.
@@ -235,10 +236,10 @@ namespace Garrofen.Business.Handlers.Reports
                     if (message.ShouldHaveParameterlessConstructor) return new AankomstKostenLijst();
                     // Arrival and departure cost lists share one class and differ only by the
                     // analysis type.
-                    return new KostenAantallenReport(AnalyseType.AankomstKosten, _reportController, _reserveringlijstPlaceholderHelper, _extraKostenController);
+                    return new KostenAantallenReport(AnalyseType.AankomstKostenLijst, _reportController, _reserveringlijstPlaceholderHelper, _extraKostenController);
                 case "VertrekKostenLijst":
                     if (message.ShouldHaveParameterlessConstructor) return new VertrekKostenLijst();
-                    return new KostenAantallenReport(AnalyseType.VertrekKosten, _reportController, _reserveringlijstPlaceholderHelper, _extraKostenController);
+                    return new KostenAantallenReport(AnalyseType.VertrekKostenLijst, _reportController, _reserveringlijstPlaceholderHelper, _extraKostenController);
                 case "KostenVoorraad":
                     if (message.ShouldHaveParameterlessConstructor) return new KostenVoorraadReport();
                     return new KostenVoorraadReport(_costsController);
@@ -259,7 +260,7 @@ namespace Garrofen.Business.Handlers.Reports
                     return new AdressenlijstKlanten(KlantType.Eigenaar, _reportController);
                 case "EigenarenEindafrekeningen":
                     if (message.ShouldHaveParameterlessConstructor) return new EigenarenEindafrekeningen();
-                    return new FactuurLijst(FactuurLijstType.Eigenaren, _reportController, _reserveringlijstPlaceholderHelper);
+                    return new FactuurLijst(FactuurLijstType.Eindafrekeningen, _reportController, _reserveringlijstPlaceholderHelper);
                 case "EigenarenOmzet":
                     if (message.ShouldHaveParameterlessConstructor) return new EigenarenOmzetReport();
                     return new EigenarenOmzetReport(_reportController, _accommodationController);
