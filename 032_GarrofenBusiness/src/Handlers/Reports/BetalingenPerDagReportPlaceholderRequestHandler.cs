@@ -1,3 +1,4 @@
+using System;
 using System.Collections.Generic;
 using System.Data.Entity;
 using System.Linq;
@@ -22,23 +23,22 @@ namespace Garrofen.Business.Handlers.Reports
         }
 
         /// <summary>
-        /// Groups paid amounts of the reservation by payment date and method, then adds invoice
-        /// specification lines for date and method pairs not yet present.
+        /// Groups the paid amounts by payment date and method.
         /// </summary>
         public List<BetalingenPerDagPlaceholder> Handle(BetalingenPerDagReportPlaceholderRequest message)
         {
-            var reservering = _unitOfWork.Reservering.Include(b => b.BetalingenSpecificatie).FirstOrDefault(b => b.ReserveringsID == message.ExactboekingID);
+            // The payments in the period on reservations numbered in the range, by the chosen
+            // methods, and imported ones (booked in a journal) when asked; only those not yet
+            // exported when asked.
+            var wijze = message.wijze ?? new int[0];
+            DateTime from = message.From.Date, until = message.Until.Date.AddDays(1);
+            var reserveringIds = _unitOfWork.Reservering.AsNoTracking().Where(r => r.IsDeleted == null && r.Reserveringnummer >= message.FromReservationId && r.Reserveringnummer <= message.UntilReservationId).Select(r => r.ID);
             var result = new List<BetalingenPerDagPlaceholder>();
-
-            foreach(var lReserveringID in reservering.BetalingVanReservering)
             {
-                var betalingen = _unitOfWork.Betaling.AsNoTracking().Where(b => b.BetalingVanReservering == lReserveringID);
+                var betalingen = _unitOfWork.Betaling.AsNoTracking().Where(b => reserveringIds.Contains(b.BetalingVanReservering) && b.Datum >= from && b.Datum < until
+                    && ((message.OokImports && b.Journaalpost.HasValue && b.Via < 0) || wijze.Contains(b.Via)) && (!message.alleenTeExporteren || !b.Journaalpost.HasValue)).ToList();
                 foreach (var lBetaling in betalingen)
                 {
-                    // Only paid payments count towards the totals; other statuses are skipped
-                    // entirely.
-                    if (lBetaling.Status != BetalingStatus.Betaald)
-                        continue;
                     var betaalwijze = _unitOfWork.Betaalwijze.AsNoTracking().FirstOrDefault(b => b.ID == lBetaling.Via);
                     // Payments whose method cannot be found are grouped together under one shared
                     // "Onbekend" bucket.
@@ -74,25 +74,6 @@ namespace Garrofen.Business.Handlers.Reports
                             }
                         );
                     }
-                }
-                //render betalingen
-                foreach (var betaling in reservering.BetalingenSpecificatie)
-                {
-                    // A specification line is skipped when any entry already has its date and
-                    // method, so its amount is not added to that total.
-                    if (result.Any(b => b.Betalingsdatum == betaling.Factuurdatum.Value &&
-                                        b.Betaalwijze == betaling.Betaalwijze))
-                    {
-                        continue;
-                    }
-                    result.Add(
-                        new BetalingenPerDagPlaceholder
-                        {
-                            Betalingsdatum = betaling.Factuurdatum.Value,
-                            Bedrag = betaling.Factuurbedrag,
-                            Betaalwijze = betaling.Betaalwijze
-                        }
-                    );
                 }
             }
 
