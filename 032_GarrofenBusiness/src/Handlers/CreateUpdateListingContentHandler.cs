@@ -48,8 +48,8 @@ namespace Garrofen.Business.Handlers
                 .IncludeOptimized(a => a.AccommodatieChannelSettings)
                 .IncludeOptimized(a => a.AccommodatieLand)
                 .IncludeOptimized(a => a.AccommodatieAfbeelding)
-                .IncludeOptimizedByPath(a => a.AccommodationRoom.AccommodationRoomFeature.Kenmerk)
-                .IncludeOptimizedByPath(a => a.AccommodationRoom.SleepPlaces)
+                .IncludeOptimizedByPath("AccommodationRoom.AccommodationRoomFeature.Kenmerk")
+                .IncludeOptimizedByPath("AccommodationRoom.SleepPlaces")
                 .Where(a => a.ID == message.ObjectId)
                 .FirstOrDefault();
             if (accommodation == null)
@@ -145,15 +145,15 @@ namespace Garrofen.Business.Handlers
         {
             switch (bedType)
             {
-                case BedType.Eenpersoons: return "single_bed";
-                case BedType.Tweepersoons: return "double_bed";
-                case BedType.Futon: return "futon_bed";
-                case BedType.Kingsize: return "king_bed";
-                case BedType.Queensize: return "queen_bed";
-                case BedType.Slaapbank: return "sofa_bed";
+                case BedType.Single: return "single_bed";
+                case BedType.Double: return "double_bed";
+                case BedType.FutonMat: return "futon_bed";
+                case BedType.ExtralargeDouble: return "king_bed";
+                case BedType.LargeDouble: return "queen_bed";
+                case BedType.SofaBed: return "sofa_bed";
                 case BedType.TweepersoonsHoogLaag: return "double_bed";
                 case BedType.EenpersoonsHoogLaag: return "single_bed";
-                case BedType.Stapelbed: return "bunk_bed";
+                case BedType.Bunk: return "bunk_bed";
                 default: return "single_bed";
             }
         }
@@ -165,20 +165,20 @@ namespace Garrofen.Business.Handlers
         {
             switch (roomtype)
             {
-                case AccommodationRoomType.Overig: return "other";
-                case AccommodationRoomType.Woonkamer: return "living_room";
-                case AccommodationRoomType.Keuken: return "kitchen";
-                case AccommodationRoomType.DouchecabineEnWc: return "full_bathroom";
+                case AccommodationRoomType.Extra: return "other";
+                case AccommodationRoomType.LivingRoom: return "living_room";
+                case AccommodationRoomType.Kitchen: return "kitchen";
+                case AccommodationRoomType.ToiletBathroom: return "full_bathroom";
                 case AccommodationRoomType.Toilet: return "half_bathroom";
-                case AccommodationRoomType.Slaapkamer: return "bedroom";
-                case AccommodationRoomType.Entree: return "entry";
+                case AccommodationRoomType.Bedroom: return "bedroom";
+                case AccommodationRoomType.Hall: return "entry";
                 case AccommodationRoomType.Kast: return "other";
                 case AccommodationRoomType.CV: return "other";
-                case AccommodationRoomType.Werkkamer: return "office";
+                case AccommodationRoomType.Office: return "office";
                 case AccommodationRoomType.Garage: return "garage";
-                case AccommodationRoomType.Bergruimte: return "basement";
-                case AccommodationRoomType.Achtertuin: return "other";
-                case AccommodationRoomType.Eetkamer: return "dining_room";
+                case AccommodationRoomType.Storache: return "basement";
+                case AccommodationRoomType.Garden: return "other";
+                case AccommodationRoomType.Dining: return "dining_room";
                 case AccommodationRoomType.Strandhuts: return "other";
                 default: return "other";
             }
@@ -204,11 +204,11 @@ namespace Garrofen.Business.Handlers
                 };
                 foreach (var amenity in room.AccommodationRoomFeature)
                 {
-                    if (amenity.Kenmerk.FeatureType != FeatureType.noFeature)
+                    if (amenity.Kenmerk.FeatureType != FeatureType.None)
                     {
                         string caption = AirbnbListing.GetAirbnbString(amenity.Kenmerk.FeatureType);
                         // Both bathroom features are sent as an en-suite bathroom for the room.
-                        if (amenity.Kenmerk.FeatureType == FeatureType.IndividuelleAfsluitbareBadkamer || amenity.Kenmerk.FeatureType == FeatureType.Badkamer)
+                        if (amenity.Kenmerk.FeatureType == FeatureType.IndividuelleAfsluitbareBadkamer || amenity.Kenmerk.FeatureType == FeatureType.Bathroom)
                             caption = "en_suite_bathroom";
 
                         if (!string.IsNullOrWhiteSpace(caption))
@@ -220,7 +220,7 @@ namespace Garrofen.Business.Handlers
                 var groups = room.SleepPlaces.GroupBy(s => s.BedType);
                 foreach (var bedType in groups)
                 {
-                    newroom.beds.Add(new Models.Bed
+                    newroom.beds.Add(new Garrofen.Airbnb.Models.Bed
                     {
                         type = GetBedType(bedType.Key),
                         quantity = bedType.Count()
@@ -230,7 +230,7 @@ namespace Garrofen.Business.Handlers
                 // The first living room gets room number 0, and every other room is numbered from
                 // 1 in order. For living room, bedroom, living room, kitchen this gives 0, 1, 2,
                 // 3.
-                if (room.AccommodationRoomType == AccommodationRoomType.Woonkamer && !rooms.Any(r => r.room_number == 0))
+                if (room.AccommodationRoomType == AccommodationRoomType.LivingRoom && !rooms.Any(r => r.room_number == 0))
                 {
                     newroom.room_number = 0;
                 }
@@ -363,8 +363,8 @@ namespace Garrofen.Business.Handlers
             {
                 dynamic newamenty = new System.Dynamic.ExpandoObject();
                 newamenty.is_present = true;
-                if (!message.AirbnbListing.amenities.ContainsKey(cat))
-                    message.AirbnbListing.amenities.Add(cat, newamenty);
+                if (!((IDictionary<string, object>)message.AirbnbListing.amenities).ContainsKey(cat))
+                    ((IDictionary<string, object>)message.AirbnbListing.amenities).Add(cat, newamenty);
             }
 
             if (currentlisting != null)
@@ -375,8 +375,8 @@ namespace Garrofen.Business.Handlers
                     {
                         dynamic newamenty = new System.Dynamic.ExpandoObject();
                         newamenty.is_present = false;
-                        if (!message.AirbnbListing.amenities.ContainsKey(amenty.Key))
-                            message.AirbnbListing.amenities.Add(amenty.Key, newamenty);
+                        if (!((IDictionary<string, object>)message.AirbnbListing.amenities).ContainsKey(amenty.Key))
+                            ((IDictionary<string, object>)message.AirbnbListing.amenities).Add(amenty.Key, newamenty);
                     }
                 }
             }

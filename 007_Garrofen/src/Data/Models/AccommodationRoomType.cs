@@ -53,6 +53,15 @@ namespace Garrofen.Data.Models
 		[EnumMember]
 		Terrace,
 		[EnumMember]
-		Balcony
+		Balcony,
+		/// <summary>
+		/// A closet, the central-heating room and beach huts, as 032's listing content names them.
+		/// </summary>
+		[EnumMember]
+		Kast,
+		[EnumMember]
+		CV,
+		[EnumMember]
+		Strandhuts
 	}
 }

@@ -27,6 +27,11 @@ namespace Garrofen.Data.Models
         Camping_bed=2,
         Coach_Elongated=3,
         Coach_Rectangular=4,
-        Roll_away_bed=5
+        Roll_away_bed=5,
+        /// <summary>
+        /// High-low beds 032's listing content names (no code of their own).
+        /// </summary>
+        EenpersoonsHoogLaag=4002,
+        TweepersoonsHoogLaag=4003
     }
 }

@@ -81,5 +81,9 @@ namespace Garrofen.Data.Models
         Fireextinguishers=5202,//Brandblussers
         Carbonmonoxidedetector=5211,//Koolmonoxidemelders
         WIFI=5212,//WIFI
+        /// <summary>
+        /// A private lockable bathroom, as 032's listing content names it (no code of its own).
+        /// </summary>
+        IndividuelleAfsluitbareBadkamer=5999,
 	}
 }
