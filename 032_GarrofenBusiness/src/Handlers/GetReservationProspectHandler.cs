@@ -18,7 +18,8 @@
   namespace Garrofen.Business.Handlers
   {
       public partial class GetReservationProspectHandler : 
-          IHandleAsync<GetReservationProspectRequest, Tuple<Reservering, List<ExtraKosten>, List<DateTime>, List<int>, List<Rateplan>, List<AccommodationWithPetCount>>>
+          IHandleAsync<GetReservationProspectRequest, Tuple<Reservering, List<ExtraKosten>, List<DateTime>, List<int>, List<Rateplan>, List<AccommodationWithPetCount>>>,
+          IHandle<GetReservationProspectRequest, Tuple<Reservering, List<ExtraKosten>, List<DateTime>, List<int>, List<Rateplan>, List<AccommodationWithPetCount>>>
       {
           private IReserveringBeheerController _controller;
           private readonly IUnitOfWork _UnitOfWork;
@@ -109,6 +110,14 @@
               var rateplans = _UnitOfWork.RateplanAccommodation.FindWhere(ra => units.Contains(ra.AccommodationID) && ra.Rateplan.IsDeleted == null)
                   .Select(ra => ra.Rateplan).Distinct().ToList();
               return Tuple.Create(reservering, kosten, departures, free, rateplans, pets);
+          }
+
+          /// <summary>
+          /// The same proposal for callers that cannot await (GetReservationProspectSynced).
+          /// </summary>
+          Tuple<Reservering, List<ExtraKosten>, List<DateTime>, List<int>, List<Rateplan>, List<AccommodationWithPetCount>> IHandle<GetReservationProspectRequest, Tuple<Reservering, List<ExtraKosten>, List<DateTime>, List<int>, List<Rateplan>, List<AccommodationWithPetCount>>>.Handle(GetReservationProspectRequest message)
+          {
+              return Task.Run(() => Handle(message)).GetAwaiter().GetResult();
           }
 
           /// <summary>

@@ -123,16 +123,19 @@ namespace Garrofen.Business.Handlers
                 var reservation = _controller.Reservering;
                 _controller.Update(UpdateCheckAction.NoCheck, false, true, true);
 
+                _auditHelper.AddAuditRecord(Interfaces.Models.CrudAction.Create, BusinessType.Reserveringen, null, ReserveringsProgramma.StringUtils.ToJsonString(reservation), reservation.ID, $"Online boeking via {reservation.Bron}");
+                // The guest's files (base64) go with the reservation as attachments.
+                foreach (var (naam, bestand) in new[] { (message.AttachmentName, message.Attachment), (message.AttachmentName2, message.Attachment2) })
+                    if (!string.IsNullOrEmpty(bestand))
+                        _UnitOfWork.Bijlage.Add(new Bijlage { Bestand = Convert.FromBase64String(bestand), BusinessId = reservation.ID, BusinessType = BusinessType.Reservering, Naam = naam, Datum = DateTime.UtcNow });
                 var payment = await StartPayment(message, settings, klant, instellingenOnline);
                 if (!string.IsNullOrEmpty(payment.PaymentID))
-                {
                     _UnitOfWork.ReserveringPaymentStatus.Add(new ReserveringPaymentStatus
                     {
                         PaymentId = payment.PaymentID, Success = payment.Success, Pending = payment.Pending, ReservationId = reservation.ID, Amount = payment.Amount,
                         PaymentError = payment.PaymentError, PaymentUrl = payment.PaymentUrl, WebhookUrl = message.TargetPayReportUrl, ReturnUrl = message.TargetPayReturnUrl
                     });
-                    _UnitOfWork.CommitWithoutDateTime();
-                }
+                _UnitOfWork.CommitWithoutDateTime();
 
                 if (!message.SkipSendMail && instellingenOnline.SendMailAfterBooking)
                     await SendOnlineMail(klant, reservation, instellingenOnline);
