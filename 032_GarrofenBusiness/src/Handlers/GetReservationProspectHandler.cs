@@ -108,7 +108,7 @@
               var pets = _UnitOfWork.Accommodatie.FindWhere(a => free.Contains(a.ID))
                   .Select(a => new AccommodationWithPetCount { AccommodationId = a.ID, NumberOfPets = a.HuisdierenToegestaan ? a.AantalHuisdieren : 0 }).ToList();
               var rateplans = _UnitOfWork.RateplanAccommodation.FindWhere(ra => units.Contains(ra.AccommodationID) && ra.Rateplan.IsDeleted == null)
-                  .Select(ra => ra.Rateplan).Distinct().ToList();
+                  .Select(ra => ra.Rateplan).ToList().Distinct().ToList();
               return Tuple.Create(reservering, kosten, departures, free, rateplans, pets);
           }
 
