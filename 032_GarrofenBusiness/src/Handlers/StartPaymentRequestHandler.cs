@@ -76,7 +76,7 @@ namespace Garrofen.Business.Handlers
 			var result = await provider.StartPayment(apiKey, OnlinePaymentMethods.Ideal, message.Amount, description,
 				message.ReturnUrl, webhookUrl, string.Empty, language, settingsOnline.CurrencyMyReservation);
 
-			if (!ReserveringsProgramma.DateExtensions.IsNullOrEmptyOrWhiteSpace(result.PaymentError))
+			if (!DateExtensions.IsNullOrEmptyOrWhiteSpace(result.PaymentError))
 				_log.Error("PaymentProvider error - StartPayment failed for Database " + _UnitOfWork.DatabaseName +
 				           ", PaymentID " + result.PaymentID + ", Method " + result.Method + ", error: " +
 				           result.PaymentError);
