@@ -571,7 +571,7 @@ Public Class frmMailMessage
             Me.mnuBrieven.Manager.Items.Remove(Me.mnuBrieven.ItemLinks(i).Item)
         Next
 
-        For Each layout In LayoutBriefLijstController.InstanceGet.FetchAll
+        For Each layout As LayoutBrief In LayoutBriefLijstController.InstanceGet.FetchAll
             If layout.Type <> 1 Then
                 ' The comma list may contain spaces, so entries are trimmed. For example, "3, 7"
                 ' with layoutId 7 attaches the letter. A Nothing list gives Nothing, which If

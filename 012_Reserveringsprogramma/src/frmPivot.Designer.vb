@@ -83,7 +83,7 @@ Partial Class frmPivot
         '
         'ReserveringlijstPlaceholderBindingSource
         '
-        Me.ReserveringlijstPlaceholderBindingSource.DataSource = GetType(Reserveringsprogramma.ReserveringlijstPlaceholder)
+        Me.ReserveringlijstPlaceholderBindingSource.DataSource = GetType(Garrofen.ReserveringsProgramma.ReserveringlijstPlaceholder)
         '
         'ReserveringBindingSource
         '

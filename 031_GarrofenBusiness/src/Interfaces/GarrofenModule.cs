@@ -166,6 +166,7 @@ namespace Garrofen.Business.Interfaces
         LongStay = Geen,
         Daldavex = Geen,
         CheckIn = CheckInOut,
-        All = -1L
+        All = -1L,
+        GenereerBrieven = Geen
     }
 }

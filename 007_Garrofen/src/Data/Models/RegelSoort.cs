@@ -118,5 +118,9 @@ namespace Garrofen.Data.Models
 		Multiple = 44,
 		Totaal = 45,
 		ReserveringOnderdeel = 46,
+		/// <summary>
+		/// 012's mail merge: the dated rent lines, i.e. the accommodation lines.
+		/// </summary>
+		Datumschrijving = Accommodatie,
 	}
 }
