@@ -118,6 +118,11 @@ namespace Garrofen.Data.Models
 		Multiple = 44,
 		Totaal = 45,
 		ReserveringOnderdeel = 46,
+		NoChange = 47,
+		/// <summary>
+		/// Pitch line, counted with the accommodation lines by 012's reservation import.
+		/// </summary>
+		Terrein = 48,
 		/// <summary>
 		/// 012's mail merge: the dated rent lines, i.e. the accommodation lines.
 		/// </summary>
