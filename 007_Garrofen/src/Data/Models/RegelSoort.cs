@@ -119,5 +119,13 @@ namespace Garrofen.Data.Models
 		Totaal = 45,
 		ReserveringOnderdeel = 46,
 		NoChange = 47,
+		/// <summary>
+		/// Pitch line, counted with the accommodation lines by 012's reservation import.
+		/// </summary>
+		Terrein = 48,
+		/// <summary>
+		/// A cost line a rate plan adds (032's channel reservation import).
+		/// </summary>
+		RateplanToeslag = 49,
 	}
 }

@@ -161,5 +161,12 @@ namespace Garrofen.Data.Models
 		/// 032's reports: owners' rentals, and the invoiced stages the VAT report counts (no stored number).
 		/// </summary>
 		HuurVerhouding = 126, DefinitieveBevestiging = 127, DefinitieveBevesting = 128, Voltooid = 129, VertrekDefinitief = 130, VoorlopigeEindafrekening = 131, Ingeschreven = 132,
+		/// <summary>
+		/// Statuses 032's channel cancellation import tests (no stored number).
+		/// </summary>
+		Tentatief = 133,
+		Wachtlijst = 134,
+		Feestdag = 135,
+		BevestigdDefinitief = 136,
 	}
 }
