@@ -173,10 +173,10 @@ Partial Public Class usrReserveringenAccommodaties
 
 
             If Me.UsrFilter1.ActivatedFilters.Count > 0 Then
-                For Each filter In Me.UsrFilter1.ActivatedFilters
+                For Each filter As Integer In Me.UsrFilter1.ActivatedFilters
                     ' Every activated feature must be present on the row; one missing feature
                     ' hides it.
-                    If row.AccommodatieKenmerk.Any(Function(c) c.Kenmerk = filter) Then
+                    If row.AccommodatieKenmerk.Any(Function(c) c.KenmerkID = filter) Then
                         'ok
                     Else
                         e.Cancel = True
@@ -329,8 +329,8 @@ Partial Public Class usrReserveringenAccommodaties
 
             Dim hitInfoStart = Me.SchedulerControl1.ActiveView.ViewInfo.CalcHitInfo(_startHitInfoPoint, False)
 
-            Dim viStart As SelectableIntervalViewInfo = hitInfo.ViewInfo
-            Dim viDest As SelectableIntervalViewInfo = hitInfoStart.ViewInfo
+            Dim viStart As Drawing.SelectableIntervalViewInfo = hitInfo.ViewInfo
+            Dim viDest As Drawing.SelectableIntervalViewInfo = hitInfoStart.ViewInfo
 
             ' This is the number of days between the cell where the drag entered and the drop
             ' cell. Moving a booking in time is refused and the view is reloaded; only moves

@@ -330,4 +330,10 @@ Partial Public Class frmReservering
         ' the single-layout button. CInt turns a missing Tag (Nothing) into 0.
         _layoutId = CInt(CType(CType(s, PopupMenu).Activator, DevExpress.XtraBars.BarItemLink).Item.Tag)
     End Sub
+    ''' <summary>
+    ''' Click on a plug-in's button: runs the plug-in on the reservation being edited.
+    ''' </summary>
+    Private Sub pluginClick(plugin As IGarrofenPluginReservering)
+        plugin.Execute()
+    End Sub
 End Class

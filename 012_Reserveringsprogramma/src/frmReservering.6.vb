@@ -145,7 +145,7 @@ Partial Public Class frmReservering
                 btnReservering.Caption = My.Resources.UIStrings.Order
                 btnBrieven.Visibility = BarItemVisibility.Never
                 btnNieuweKlant.Visibility = BarItemVisibility.Never
-                btnNieuweKosten.RibbonStyle = RibbonItemStyles.All
+                btnNieuweKosten.RibbonStyle = DevExpress.XtraBars.Ribbon.RibbonItemStyles.All
                 pagePlugins.Visible = False
                 btnReizigerToevoegen.Visibility = BarItemVisibility.Never
                 btnNieuweOrder.Visibility = BarItemVisibility.Never

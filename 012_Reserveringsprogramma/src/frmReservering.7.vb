@@ -544,4 +544,18 @@ Partial Public Class frmReservering
 			varController.BtwTarievenCorrigeren()
 		End If
 	End Sub
+	''' <summary>
+	''' Fills the ReportHTML document variable of the mail text with the report exported as HTML,
+	''' read again from the start of its stream.
+	''' </summary>
+	Private Sub Document_CalculateDocumentVariable(sender As Object, e As DevExpress.XtraRichEdit.CalculateDocumentVariableEventArgs, stream As Stream, reader As StreamReader)
+		If e.VariableName = "ReportHTML" Then
+			Dim htmlServer As New RichEditDocumentServer()
+			stream.Position = 0
+			reader.DiscardBufferedData()
+			htmlServer.HtmlText = reader.ReadToEnd()
+			e.Value = htmlServer
+			e.Handled = True
+		End If
+	End Sub
 End Class

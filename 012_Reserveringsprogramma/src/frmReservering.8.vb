@@ -271,7 +271,7 @@ Partial Public Class frmReservering
                 If dlg.ShowDialog(Me) = DialogResult.OK Then
                     SplashScreenManager.ShowForm(GetType(WaitForm1), True, True)
 
-                    For Each id In dlg.SelectedIds
+                    For Each id As Integer In dlg.SelectedIds
                         Dim intRegelID = varController.AddReserveringRegel(RegelSoort.Accommodatie)
                         varController.WijzigAccommodatie(intRegelID, id)
                     Next
@@ -360,7 +360,7 @@ Partial Public Class frmReservering
                 If dlg.ShowDialog(Me) = DialogResult.OK Then
                     ' The dialog's text boxes are read before the await and inside the Using
                     ' block, while the dialog still exists.
-                    Dim success = Await GarrofenServices.CancelReservation(reservationItem.ChannelReservationId, dlg.txtMessageAirbnb.Text, dlg.txtMessageGuest.Text, dlg.txtReason.Text, dlg.txtSubReason.Text)
+                    Dim success = Await Garrofen.ReserveringsProgramma.GarrofenServices.CancelReservation(reservationItem.ChannelReservationId, dlg.txtMessageAirbnb.Text, dlg.txtMessageGuest.Text, dlg.txtReason.Text, dlg.txtSubReason.Text)
 
                     ' A False result shows no message.
                     If success Then

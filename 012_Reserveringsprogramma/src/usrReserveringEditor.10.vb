@@ -219,7 +219,7 @@ Partial Public Class usrReserveringEditor
             Dim lookup As SearchLookUpEdit = DirectCast(sender, SearchLookUpEdit)
             With lookup
                 If .EditValue IsNot Nothing Then
-                    usrTouroperators.OpenItem(lookup.EditValue)
+                    usrTouroperators.OpenItem(CInt(lookup.EditValue))
                 End If
             End With
         End If
@@ -230,7 +230,7 @@ Partial Public Class usrReserveringEditor
         ' update are not sent back to the controller.
         If Not varInViewupdate Then
             If cmbTouroperator.EditValue Is Nothing Then
-                Controller.WijzigTouroperator(Nothing)
+                Controller.WijzigTouroperator(CType(Nothing, Integer?))
             Else
                 Controller.WijzigTouroperator(CInt(cmbTouroperator.EditValue))
             End If

@@ -354,8 +354,8 @@ Partial Public Class usrReserveringEditor
             Try
                 ' Any failure to decompress or read either object lands in the Catch below, which
                 ' shows the raw after-object instead.
-                voorReservering = CompressString.StringCompressor.DecompressString(Audit.ObjectVoor).FromJsonString(Of Garrofen.Data.Models.Reservering)()
-                Dim afterreservering = CompressString.StringCompressor.DecompressString(Audit.ObjectNa).FromJsonString(Of Garrofen.Data.Models.Reservering)()
+                voorReservering = StringUtils.FromJsonString(Of Garrofen.Data.Models.Reservering)(CompressString.StringCompressor.DecompressString(Audit.ObjectVoor))
+                Dim afterreservering = StringUtils.FromJsonString(Of Garrofen.Data.Models.Reservering)(CompressString.StringCompressor.DecompressString(Audit.ObjectNa))
 
                 Dim comparer As New CompareLogic()
                 ' Compare-NET-Objects stops after the first difference by default. This raises the

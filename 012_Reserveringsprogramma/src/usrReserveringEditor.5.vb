@@ -277,7 +277,7 @@ Partial Public Class usrReserveringEditor
                 If factuurklant Is Nothing Then
                     ' dump naar database om daarna de klant op te halen
                     Using classReader = New KlantBeheerController
-                        classReader.Read(observable.FactuurKlantID)
+                        classReader.Read(observable.FactuurKlantID.Value)
                         classReader.Klant.IsDeleted = Nothing
                         classReader.Update(False)
                         factuurklant = classReader.Klant
@@ -305,7 +305,7 @@ Partial Public Class usrReserveringEditor
                 If referredbyklant Is Nothing Then
                     ' dump naar database om daarna de klant op te halen
                     Using classReader = New KlantBeheerController
-                        classReader.Read(observable.Referredby)
+                        classReader.Read(observable.Referredby.Value)
                         classReader.Klant.IsDeleted = Nothing
                         classReader.Update(False)
                         referredbyklant = classReader.Klant

@@ -107,7 +107,7 @@ Partial Public Class usrReserveringEditor
 
                         Case RegelSoort.Multiple
                             If Selection.Id = 0 Then
-                                Controller.WijzigCode(RegelNummer, Nothing)
+                                Controller.WijzigCode(RegelNummer, CType(Nothing, ExtraKosten))
                             Else
                                 Controller.WijzigCode(RegelNummer, DirectCast(Selection.Id, Integer))
                             End If
@@ -128,7 +128,7 @@ Partial Public Class usrReserveringEditor
                 Case "RegelSoort"
                     Controller.WijzigRegelSoort(RegelNummer, CType(e.Value, RegelSoort))
                     Controller.WijzigAccommodatie(RegelNummer, Nothing)
-                    Controller.WijzigCode(RegelNummer, Nothing)
+                    Controller.WijzigCode(RegelNummer, CType(Nothing, ExtraKosten))
                     Controller.WijzigObject(RegelNummer, Nothing)
 
 

@@ -423,7 +423,7 @@ teken:
             Try
                 ' The audit record is written after the delete. If it fails, a message is shown
                 ' but the delete stands and the function still returns True.
-                AuditBeheerController.AddAuditRecord(CrudActie.Delete, BusinessType.Reservering, "", item.ToJsonString, item.ID, "Verwijderd door gebruiker", 0, Nothing)
+                AuditBeheerController.AddAuditRecord(CrudActie.Delete, BusinessType.Reservering, "", StringUtils.ToJsonString(item), item.ID, "Verwijderd door gebruiker", 0, Nothing)
             Catch exc As Exception
                 DevExpress.XtraEditors.XtraMessageBox.Show(Me, "Fout bij het opslaan van de auditing.", "Klant al gewijzigd", MessageBoxButtons.OK, MessageBoxIcon.Information)
             End Try

@@ -554,4 +554,22 @@ Partial Public Class usrReserveringenAccommodaties
 		' HandleDebouncedFetch, with its own interval. The callback runs on a thread-pool thread.
 		debounceTimer = New Timer(AddressOf HandleDebouncedFetch, e.Interval, DebounceIntervalMilliseconds, Timeout.Infinite)
 	End Sub
+    ''' <summary>
+    ''' Runs when the debounce timer fires, on a thread-pool thread. When the requested interval or
+    ''' the first and last visible rows differ from the last fetch, the bookings of the interval are
+    ''' read and bound, and the scheduler is refreshed; otherwise nothing happens.
+    ''' </summary>
+    Private Sub HandleDebouncedFetch(state As Object)
+        Dim interval = CType(state, TimeInterval)
+        Dim resources = GetVisibleResources()
+        Dim firstId = If(resources.Count > 0, CInt(resources(0).Id), -1)
+        Dim lastId = If(resources.Count > 0, CInt(resources(resources.Count - 1).Id), -1)
+        If interval.Start = lastFetchedInterval.Start AndAlso interval.End = lastFetchedInterval.End AndAlso firstId = oldFirstVisibleId AndAlso lastId = oldLastVisibleId Then Return
+        lastFetchedInterval = New TimeInterval(interval.Start, interval.End)
+        oldFirstVisibleId = firstId
+        oldLastVisibleId = lastId
+        cache.Clear()
+        SetDatasource(ReserveringLijstController.FetchAll(interval.Start, interval.End, Nothing))
+        RefreshDataSchedulerControl()
+    End Sub
 End Class

@@ -1061,4 +1061,12 @@ Public Class ReserveringLijstItem
 		reserveringLijstItem.RateplanIDs.AddRange(Me.RateplanIDs)
 		Return reserveringLijstItem
 	End Function
+    ''' <summary>
+    ''' 1 for a reservation that is marked deleted (status DTB_Deleted), else 0.
+    ''' </summary>
+    Public ReadOnly Property VerwijderdIndicator As Integer
+        Get
+            Return If(Status = Garrofen.Data.Models.ReserveringStatus.DTB_Deleted, 1, 0)
+        End Get
+    End Property
 End Class

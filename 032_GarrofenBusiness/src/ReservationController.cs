@@ -730,5 +730,17 @@ namespace Garrofen.Business
             return _dispatcher.DispatchWithResultAsync<List<Reservering>>(
                 new GetDocumentsForEigenaarRequest { OpenId = openId, Page = page, Count = count });
         }
+
+        public Task<PaymentResult> CheckPaymentState(string orderId) => GetPaymentInfo(orderId);
+
+        /// <summary>
+        /// Books a paid order on its reservation once: the payment's reference is the order id, so a
+        /// second call for the same order adds nothing.
+        /// </summary>
+        public async Task<bool> AddBetalingFromPaymentStatus(int reservationId, string orderId, string transactionReference, string gateway)
+        {
+            var info = await CheckPaymentState(orderId);
+            return _dispatcher.DispatchWithResult<bool>(new AddPaymentRequest { ReservationId = reservationId, Amount = info.Amount, PayDate = info.DatePayed, Description = orderId, CheckExisting = true });
+        }
     }
 }

@@ -42,7 +42,7 @@ Partial Public Class ReserveringBeheerController
         End Try
     End Sub
 
-    Public Sub WijzigAantalJongeren(jongeren As Integer?, Optional shouldUpdateReizigers As Boolean = False) Implements IReserveringBeheerController.WijzigAantalJongeren
+    Public Sub WijzigJongeren(jongeren As Integer?, Optional shouldUpdateReizigers As Boolean = False) Implements IReserveringBeheerController.WijzigAantalJongeren
         Dim oldValue = DisableNotify
 
         DisableNotify = True

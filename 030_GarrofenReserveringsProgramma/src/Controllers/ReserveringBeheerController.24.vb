@@ -206,7 +206,7 @@ Partial Public Class ReserveringBeheerController
         End Select
     End Function
 
-    Public Sub BepaalInstellingenVolgensEersteAccommodatie() Implements IReserveringBeheerController.BepaalInstellingenVolgensEersteAccommodatie
+    Public Sub BepaalVertrekDatumVolgensEersteAccommodatie() Implements IReserveringBeheerController.BepaalInstellingenVolgensEersteAccommodatie
 
         For Each regel In varReservering.ReserveringRegel
             If Not regel.Accommodatie Is Nothing Then

@@ -288,7 +288,7 @@ Partial Public Class ReserveringBeheerController
             ' date change still goes through.
             Try
                 If Reservering.Vertrekdatum <= Reservering.Aankomstdatum Then
-                    BepaalInstellingenVolgensEersteAccommodatie()
+                    BepaalVertrekDatumVolgensEersteAccommodatie()
                 End If
             Catch ex As Exception
             End Try
@@ -342,7 +342,7 @@ Partial Public Class ReserveringBeheerController
             varReservering.Aankomstdatum = New Date(datum.Year, datum.Month, datum.Day, Aankomsttijd.GetValueOrDefault.Hour, Aankomsttijd.GetValueOrDefault.Minute, 0)
             If Not DisableBereken Then
                 Try
-                    BepaalInstellingenVolgensEersteAccommodatie()
+                    BepaalVertrekDatumVolgensEersteAccommodatie()
                 Catch ex As Exception
                 End Try
             End If

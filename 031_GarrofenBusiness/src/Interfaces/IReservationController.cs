@@ -167,5 +167,7 @@ namespace Garrofen.Business.Interfaces
         /// </summary>
         Task<GetOwnerDashboardOccupancyResponse> GetOwnerDashboardOccupancy(string email, string userAuthId, int year, int objectID, bool selectGroup, int[] alsoSelectGroups);
         Task<GetOwnerDashboardRevenueResponse> GetOwnerDashboardRevenue(string email, string userAuthId, int year, int objectID, int[] alsoSelectGroups);
+        Task<PaymentResult> CheckPaymentState(string orderId);
+        Task<bool> AddBetalingFromPaymentStatus(int reservationId, string orderId, string transactionReference, string gateway);
     }
 }

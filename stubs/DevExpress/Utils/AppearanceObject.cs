@@ -5,7 +5,7 @@ using System.Drawing.Drawing2D;
 namespace DevExpress.Utils
 {
     // Colours, font and text layout of one visual element. Setting a value switches its Use... option on.
-    public class AppearanceObject : ICloneable
+    public class AppearanceObject : ICloneable, IDisposable
     {
         Font font; Color foreColor, backColor, backColor2, borderColor; Image image;
         public static readonly AppearanceObject EmptyAppearance = new AppearanceObject();
@@ -65,5 +65,6 @@ namespace DevExpress.Utils
         protected void OnChanged() { Changed?.Invoke(this, EventArgs.Empty); }
 
         static class Control { public static Font DefaultFont { get { return System.Windows.Forms.Control.DefaultFont; } } }
+        public void Dispose() { }
     }
 }

@@ -6,7 +6,7 @@ namespace DevExpress.Utils
     // A tool tip made of title, text and separator items.
     public class SuperToolTip
     {
-        public List<BaseToolTipItem> Items { get; } = new List<BaseToolTipItem>();
+        public ToolTipItemCollection Items { get; } = new ToolTipItemCollection();
         public bool AllowHtmlText { get; set; }
         public int MaxWidth { get; set; }
         public bool IsEmpty { get { return Items.Count == 0; } }

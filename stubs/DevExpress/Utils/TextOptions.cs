@@ -24,5 +24,14 @@ namespace DevExpress.Utils
         {
             HAlignment = o.HAlignment; VAlignment = o.VAlignment; WordWrap = o.WordWrap; Trimming = o.Trimming; HotkeyPrefix = o.HotkeyPrefix;
         }
+
+        /// Centred both ways, one line, cut with an ellipsis.
+        public static TextOptions DefaultOptionsCenteredWithEllipsis { get { return new TextOptions { HAlignment = HorzAlignment.Center, VAlignment = VertAlignment.Center, WordWrap = WordWrap.NoWrap, Trimming = Trimming.EllipsisCharacter }; } }
+
+        /// The format of these options, taking each option left at Default from defaults.
+        public StringFormat GetStringFormat(TextOptions defaults)
+        {
+            return new TextOptions { HAlignment = HAlignment == HorzAlignment.Default ? defaults.HAlignment : HAlignment, VAlignment = VAlignment == VertAlignment.Default ? defaults.VAlignment : VAlignment, WordWrap = WordWrap == WordWrap.Default ? defaults.WordWrap : WordWrap, Trimming = Trimming == Trimming.Default ? defaults.Trimming : Trimming }.GetStringFormat();
+        }
     }
 }

@@ -12,7 +12,7 @@ namespace DevExpress.XtraBars
         public BarButtonItem(BarManager manager, string caption, int imageIndex) : this(manager, caption) { ImageIndex = imageIndex; }
         public event ItemClickEventHandler DownChanged;
         public BarButtonStyle ButtonStyle { get; set; }
-        public object DropDownControl { get; set; }
+        public PopupMenu DropDownControl { get; set; }
         public bool ActAsDropDown { get; set; }
         public bool DropDownEnabled { get; set; } = true;
         public bool AllowAllUp { get; set; }

@@ -17,5 +17,6 @@ namespace DevExpress.XtraBars
             return base.Remove(item);
         }
         public BarItem FindById(int id) { return this.FirstOrDefault(i => i.Id == id); }
+        public BarButtonItem CreateButton(string caption) { var b = new BarButtonItem(manager, caption); Add(b); return b; }
     }
 }

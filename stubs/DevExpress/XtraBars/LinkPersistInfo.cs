@@ -15,6 +15,7 @@ namespace DevExpress.XtraBars
         }
         public LinkPersistInfo(BarLinkUserDefines userDefine, BarItem item, string userCaption, bool beginGroup, bool visible, bool userEditWidth, int userWidth, System.Drawing.Image userGlyph, BarItemPaintStyle paintStyle)
             : this(userDefine, item, userCaption, beginGroup, visible, userEditWidth, userWidth) { UserGlyph = userGlyph; UserPaintStyle = paintStyle; }
+        public LinkPersistInfo(BarLinkUserDefines userDefine, bool mostRecentlyUsed, BarItem item, bool beginGroup) : this(item, beginGroup) { UserDefine = userDefine; }
         public BarItem Item { get; set; }
         public bool BeginGroup { get; set; }
         public bool Visible { get; set; } = true;

@@ -7,7 +7,7 @@ using DevExpress.XtraEditors.Repository;
 namespace DevExpress.XtraEditors
 {
     // Combo with check boxes: the value lists the checked items' values separated by SeparatorChar.
-    public class CheckedComboBoxEdit : PopupContainerEdit
+    public class CheckedComboBoxEdit : PopupContainerEdit, DevExpress.Utils.Win.IPopupControl
     {
         CheckedListBox list;
         System.Collections.Generic.List<CheckedListBoxItem> shown;
@@ -64,5 +64,6 @@ namespace DevExpress.XtraEditors
             if (Properties.DataSource == null) for (int i = 0; i < shown.Count; i++) shown[i].Checked = list.GetItemChecked(i);
             return RaiseQueryResultValue(Properties.EditValueType == EditValueTypeCollection.List ? (object)values.ToList() : Join(values));
         }
+        public Form PopupWindow { get; } = new DevExpress.XtraEditors.Popup.CheckedPopupContainerForm();
     }
 }

@@ -134,7 +134,7 @@ namespace DevExpress.XtraScheduler
             if (res != null && storage != null)
                 foreach (var a in storage.GetAppointments(new TimeInterval(start, start.AddDays(DayCount))))
                     if (SameResource(a, res) && AppointmentBounds(a, row, dayWidth).Contains(p)) { hit.ViewInfo = new AppointmentViewInfo(a); hit.HitTest = SchedulerHitTest.AppointmentContent; }
-            if (hit.ViewInfo == null) hit.HitTest = res == null ? SchedulerHitTest.None : SchedulerHitTest.Cell;
+            if (hit.ViewInfo == null) { hit.HitTest = res == null ? SchedulerHitTest.None : SchedulerHitTest.Cell; if (res != null) hit.ViewInfo = new TimeCell { Resource = res, Interval = hit.Interval }; }
             return hit;
         }
 
@@ -184,16 +184,16 @@ namespace DevExpress.XtraScheduler
         {
             base.OnMouseDown(e);
             var hit = HitTest(e.Location);
-            dragged = e.Button == MouseButtons.Left ? hit.ViewInfo?.Appointment : null;
+            dragged = e.Button == MouseButtons.Left ? (hit.ViewInfo as AppointmentViewInfo)?.Appointment : null;
             dragFrom = e.Location;
             SelectedResource = hit.Resource;
             SelectedInterval = hit.Interval;
             SelectedAppointments.Clear();
-            if (hit.ViewInfo != null) SelectedAppointments.Add(hit.ViewInfo.Appointment);
+            if (hit.ViewInfo is AppointmentViewInfo avi) SelectedAppointments.Add(avi.Appointment);
             SelectionChanged?.Invoke(this, EventArgs.Empty);
             if (e.Button == MouseButtons.Right && PopupMenuShowing != null)
             {
-                var menu = new SchedulerPopupMenu(hit.ViewInfo != null ? SchedulerMenuItemId.AppointmentMenu : SchedulerMenuItemId.DefaultMenu);
+                var menu = new SchedulerPopupMenu(hit.ViewInfo is AppointmentViewInfo ? SchedulerMenuItemId.AppointmentMenu : SchedulerMenuItemId.DefaultMenu);
                 var args = new PopupMenuShowingEventArgs(menu);
                 PopupMenuShowing(this, args);
                 if (menu.Items.Count > 0) menu.Show(this, e.Location);
@@ -205,7 +205,7 @@ namespace DevExpress.XtraScheduler
         {
             base.OnMouseDoubleClick(e);
             var hit = HitTest(e.Location);
-            var apt = hit.ViewInfo?.Appointment;
+            var apt = (hit.ViewInfo as AppointmentViewInfo)?.Appointment;
             if (apt == null && hit.Resource != null) apt = new Appointment { Start = hit.Interval.Start, End = hit.Interval.End, ResourceId = hit.Resource.Id };
             if (apt != null) ShowEditAppointmentForm(apt);
         }

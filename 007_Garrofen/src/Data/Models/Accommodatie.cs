@@ -1,6 +1,7 @@
 using Garrofen.Data.Interfaces;
 using System;
 using System.Collections.Generic;
+using System.Linq;
 using System.ComponentModel;
 using System.ComponentModel.DataAnnotations;
 using System.ComponentModel.DataAnnotations.Schema;
@@ -317,6 +318,16 @@ namespace Garrofen.Data.Models
         {
             return Naam;
         }
+
+        /// <summary>Number of persons the accommodation holds: its sleeping places.</summary>
+        [NotMapped]
+        public int Capaciteit => Slaapplaatsen.GetValueOrDefault();
+
+        /// <summary>True when one of this accommodation's blocks overlaps the period of the given block.</summary>
+        public bool IsBlockedInDaterange(AccommodatieBlokkering blokkering) => AccommodatieBlokkering.Any(b => b.Vanaf <= blokkering.TotEnMet && blokkering.Vanaf <= b.TotEnMet);
+
+        /// <summary>True when this accommodation fills role rolIndex among the given accommodations and belongs to the package.</summary>
+        public bool Voldoet(IEnumerable<int> accommodaties, int rolIndex, int? arrangementId) => accommodaties.ElementAtOrDefault(rolIndex) == ID && (arrangementId == null || ArrangementAccommodaties?.Any(a => a.Arrangement == arrangementId) == true);
     }
 
     public class AccommodationRoom : IBusinessEntity

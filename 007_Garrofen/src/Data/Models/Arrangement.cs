@@ -75,5 +75,8 @@ namespace Garrofen.Data.Models
             // the current culture.
             return $"{Naam} | {AankomstVanaf} - {AankomstTotEnMet}";
         }
+
+        /// <summary>Both windows hold: the date lies in the arrival window and today in the booking window.</summary>
+        public bool IsValidForDate(DateTime datum) => AankomstVanaf.Date <= datum.Date && datum.Date <= AankomstTotEnMet.Date && BoekVanaf.Date <= DateTime.Today && DateTime.Today <= BoekTotEnMet.Date;
     }
 }

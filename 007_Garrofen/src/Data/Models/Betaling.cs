@@ -44,5 +44,8 @@ namespace Garrofen.Data.Models
         public ReserveringenView ReserveringBetaling { get; set; }
 
         public Nullable<System.DateTime> CreatedOn { get; set; }
+
+        /// <summary>The payment's number at the provider, kept as its reference.</summary>
+        [NotMapped] public string BetalingNummer => Referentie;
     }
 }

@@ -1,4 +1,5 @@
 using System;
+using System.ComponentModel.DataAnnotations.Schema;
 using Garrofen.Data.Interfaces;
 
 namespace Garrofen.Data.Models
@@ -26,5 +27,12 @@ namespace Garrofen.Data.Models
 
         public virtual Reservering Reservering { get; set; }
         public virtual ReserveringPaymentStatusTerminal ReserveringPaymentStatusTerminal { get; set; }
+
+        /// <summary>The payment's order at the provider: its payment id.</summary>
+        [NotMapped] public string OrderID => PaymentId;
+        /// <summary>The reference the payment was started with: its redirect id.</summary>
+        [NotMapped] public string TransactionReference => RedirectId;
+        /// <summary>Where the payment was made: a terminal or online.</summary>
+        [NotMapped] public string BetalingGateway => ReserveringPaymentStatusTerminal != null ? "Terminal" : "Online";
     }
 }

@@ -112,5 +112,9 @@ namespace Garrofen.Data.Models
         public virtual List<ReserveringRegel> SubRegels { get; set; }
         public virtual ReserveringRegel Parent { get; set; }
         public RegelSoort RegelSoort { get; set; }
+
+        /// <summary>Position of this line among the package lines of its reservation (set when the requested lines are read).</summary>
+        [NotMapped]
+        public int RolIndex { get; set; }
     }
 }

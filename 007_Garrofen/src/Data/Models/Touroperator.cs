@@ -44,5 +44,8 @@ namespace Garrofen.Data.Models
         public virtual BindingList<TouroperatorCosts> Costs { get; set; }
         public virtual BindingList<TouroperatorAction> Actions { get; set; }
         public virtual ICollection<Reservering> Reservering { get; set; }
+
+        /// <summary>Offered for new bookings: not disabled and not deleted.</summary>
+        public bool Actief => !Disabled && IsDeleted == null;
     }
 }

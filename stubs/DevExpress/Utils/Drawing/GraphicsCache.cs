@@ -18,5 +18,6 @@ namespace DevExpress.Utils.Drawing
         public void DrawString(string s, Font f, Brush b, Rectangle r, StringFormat sf) { Graphics.DrawString(s, f, b, r, sf); }
         public void DrawImage(Image img, Rectangle r) { if (img != null) Graphics.DrawImage(img, r); }
         public void Dispose() { }
+        public void DrawImage(Image img, int x, int y, int width, int height) { DrawImage(img, new Rectangle(x, y, width, height)); }
     }
 }

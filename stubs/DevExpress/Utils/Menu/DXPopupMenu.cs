@@ -11,7 +11,7 @@ namespace DevExpress.Utils.Menu
         public DXPopupMenu() { }
         public DXPopupMenu(EventHandler beforePopup) { if (beforePopup != null) BeforePopup += beforePopup; }
         public event EventHandler CloseUp;
-        public bool Visible { get { return strip != null && strip.Visible; } }
+        bool IDXDropDownControl.Visible { get { return strip != null && strip.Visible; } }
 
         public void Show(object manager, Control control, Point pos)
         {

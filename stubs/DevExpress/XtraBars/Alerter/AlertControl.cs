@@ -30,6 +30,7 @@ namespace DevExpress.XtraBars.Alerter
             FormLoad?.Invoke(this, new AlertFormLoadEventArgs(form));
             var e = new AlertFormEventArgs(form);
             BeforeFormShow?.Invoke(this, e);
+            if (e.Cancel) { form.Dispose(); return; }
             form.Location = e.Location;
             AlertFormList.Add(form);
             form.FormClosed += (s, a) => { AlertFormList.Remove(form); FormClosing?.Invoke(this, new AlertFormEventArgs(form)); };

@@ -10,6 +10,7 @@ namespace DevExpress.XtraBars.Alerter
         public AlertForm AlertForm { get; private set; }
         public AlertInfo Info { get { return AlertForm.Info; } }
         public Point Location { get; set; }
+        public bool Cancel { get; set; }
     }
     public delegate void AlertFormEventHandler(object sender, AlertFormEventArgs e);
 

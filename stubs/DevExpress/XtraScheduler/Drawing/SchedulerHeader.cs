@@ -8,7 +8,7 @@ namespace DevExpress.XtraScheduler.Drawing
     {
         public string Caption { get; set; }
     public DevExpress.Utils.AppearanceObject CaptionAppearance { get; } = new DevExpress.Utils.AppearanceObject();
-    public DevExpress.Utils.AppearanceObject Appearance { get; } = new DevExpress.Utils.AppearanceObject();
+    public AppearanceObjectEx Appearance { get; } = new AppearanceObjectEx();
     public ViewInfoPainter Paint { get; } = new ViewInfoPainter();
     }
 }

@@ -11,7 +11,7 @@ namespace DevExpress.XtraScheduler.Drawing
         public SchedulerHitTest HitTest { get; set; }
         public Resource Resource { get; set; }
         public TimeInterval Interval { get; set; }
-        public AppointmentViewInfo ViewInfo { get; set; }
+        public SelectableIntervalViewInfo ViewInfo { get; set; }
         public SelectableIntervalViewInfo SelectableIntervalViewInfo { get { return new SelectableIntervalViewInfo { Resource = Resource, Interval = Interval }; } }
         public bool Contains(SchedulerHitTest types) { return (HitTest & types) != 0; }
     }

@@ -164,6 +164,11 @@ namespace DevExpress.XtraGrid.Views.Base
         public int GetRowHandle(int dataSourceIndex) { int h = handles.IndexOf(dataSourceIndex); return h < 0 ? GridControl.InvalidRowHandle : h; }
         public int GetVisibleRowHandle(int visibleIndex) { return IsValidRowHandle(visibleIndex) ? visibleIndex : GridControl.InvalidRowHandle; }
         public int GetVisibleIndex(int rowHandle) { return IsValidRowHandle(rowHandle) ? rowHandle : -1; }
+        public int LocateByValue(int startRowHandle, DevExpress.XtraGrid.Columns.GridColumn column, object value)
+        {
+            for (int h = Math.Max(0, startRowHandle); h < handles.Count; h++) if (CriteriaOperator.Cmp(FieldValue(handles[h], column.FieldName), value) == 0) return h;
+            return GridControl.InvalidRowHandle;
+        }
         public int LocateByValue(string fieldName, object value)
         {
             for (int h = 0; h < handles.Count; h++) if (CriteriaOperator.Cmp(FieldValue(handles[h], fieldName), value) == 0) return h;
