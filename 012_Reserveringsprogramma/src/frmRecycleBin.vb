@@ -93,7 +93,7 @@ Public Class frmRecycleBin
             ' Channel enum. RunSync blocks the form until all channels have been updated.
             If selectedItem.BusinessType = BusinessType.Reservering Then
                 Using updateChannels As IUpdateChannelsHelper = Garrofen.Shared.Container.RootContainer.Resolve(Of IUpdateChannelsHelper)()
-                    AsyncHelpers.RunSync(Async Function() Await updateChannels.UpdateReservation(CType([Enum].GetValues(GetType(Channel)), Channel()), selectedItem.ID))
+                    AsyncHelpers.RunSync(Function() updateChannels.UpdateReservation(CType([Enum].GetValues(GetType(Channel)), Channel()), selectedItem.ID))
                 End Using
             End If
 
