@@ -43,7 +43,7 @@ Partial Public Class usrReserveringenAccommodaties
     ReadOnly lMyResourcesflag_red As Bitmap = My.Resources.flag_red
     ReadOnly lMyResourcesflag_checkered As Bitmap = My.Resources.flag_checkered
     ReadOnly lMyResourcesflag_key As DevExpress.Utils.Svg.SvgImage = My.Resources.svgImages.key
-    ReadOnly _prijzenBeheer As New usrPrijzenbeheer
+    Friend ReadOnly _prijzenBeheer As New usrPrijzenbeheer
     ReadOnly _searchKlanten As New usrSearchKlanten
     ReadOnly _holidayScaleHelper As HolidayTimescaleHelper = New HolidayTimescaleHelper()
     ''' <summary>
@@ -110,7 +110,7 @@ Partial Public Class usrReserveringenAccommodaties
                 DevExpress.Utils.Svg.SvgImageExtension.Render(My.Resources.svgImages.folder,
                                                               New System.Drawing.Size(16, 16))
 
-    Private ReadOnly _channelLog As New frmChannelLog
+    Friend ReadOnly _channelLog As New frmChannelLog
     Private ReadOnly takenlog As New usrSearchTaken
     Dim varInit As Boolean = True
 
