@@ -2,9 +2,9 @@ using System.Collections.Generic;
 
 namespace DevExpress.Utils
 {
-    // Items of a SuperToolTip.
+    // The items of a SuperToolTip, shown one under the other.
     public class ToolTipItemCollection : List<BaseToolTipItem>
     {
-        public ToolTipSeparatorItem AddSeparator() { var item = new ToolTipSeparatorItem(); Add(item); return item; }
+        public ToolTipSeparatorItem AddSeparator() { var s = new ToolTipSeparatorItem(); Add(s); return s; }
     }
 }

@@ -119,5 +119,9 @@ namespace Garrofen.Data.Models
 		Totaal = 45,
 		ReserveringOnderdeel = 46,
 		NoChange = 47,
+		/// <summary>
+		/// Pitch line, counted with the accommodation lines by 012's reservation import.
+		/// </summary>
+		Terrein = 48,
 	}
 }
