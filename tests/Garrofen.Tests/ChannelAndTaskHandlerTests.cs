@@ -24,8 +24,9 @@ namespace Garrofen.Tests
             int due, later, option, definitie;
             using (var uow = new UnitOfWork(new BusinessHandlerTests.Connection().ConnectionString))
             {
-                if (!uow.InstellingenOnline.FindAll().Any())
-                    uow.InstellingenOnline.Add(new InstellingenOnline { TijdZone = "Europe/Amsterdam" });
+                var instellingen = uow.InstellingenOnline.FindAll().FirstOrDefault();
+                if (instellingen == null) uow.InstellingenOnline.Add(instellingen = new InstellingenOnline());
+                instellingen.TijdZone = "Europe/Amsterdam";
                 var klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
                 uow.Klant.Add(klant);
                 Reservering Book(int days, ReserveringStatus status)
