@@ -349,7 +349,7 @@ Public Class frmMailMessage
         ' Only date lines that have an accommodation and are not hidden on print count. They are
         ' joined with a bare comma, e.g. "Chalet 4,Chalet 5".
         Dim accommodaties As List(Of String) = (From r As ReserveringRegel In reservering.ReserveringRegel
-                                                Where r.Accommodatie IsNot Nothing AndAlso r.RegelSoort = RegelSoort.Datumschrijving AndAlso r.HideOnPrint = False
+                                                Where r.Accommodatie IsNot Nothing AndAlso r.RegelSoort = RegelSoort.Accommodatie AndAlso r.HideOnPrint = False
                                                 Select r.Omschrijving).ToList()
 
         If (accommodaties IsNot Nothing) Then
@@ -571,7 +571,7 @@ Public Class frmMailMessage
             Me.mnuBrieven.Manager.Items.Remove(Me.mnuBrieven.ItemLinks(i).Item)
         Next
 
-        For Each layout In LayoutBriefLijstController.InstanceGet.FetchAll
+        For Each layout As LayoutBrief In LayoutBriefLijstController.InstanceGet.FetchAll
             If layout.Type <> 1 Then
                 ' The comma list may contain spaces, so entries are trimmed. For example, "3, 7"
                 ' with layoutId 7 attaches the letter. A Nothing list gives Nothing, which If
