@@ -49,7 +49,7 @@ namespace Garrofen.Business.Handlers.Reports
         public OmzetVerloop Handle(GetOmzetverloopRequest message)
         {
             var peil = message.Peildatum > DateTime.MinValue ? message.Peildatum : null;
-            var accIds = GetBoekingsstandHandler.Accommodaties(_unitOfWork, message.Groups, true, null).Select(a => a.ID).ToList();
+            var accIds = GetBoekingsstandHandler.Accommodaties(_unitOfWork, message.Groups, false, null).Select(a => a.ID).ToList();
             var statussen = GetBoekingsstandHandler.Statussen(message.ShowOptions, message.ShowConfirmations);
             int weken = message.Weeknummer > 0 ? message.Weeknummer : 52;
             var start = message.Start.Date;
