@@ -124,6 +124,10 @@ namespace Garrofen.Data.Models
 		/// </summary>
 		Terrein = 48,
 		/// <summary>
+		/// A cost line a rate plan adds (032's channel reservation import).
+		/// </summary>
+		RateplanToeslag = 49,
+		/// <summary>
 		/// 012's mail merge: the dated rent lines, i.e. the accommodation lines.
 		/// </summary>
 		Datumschrijving = Accommodatie,
