@@ -349,7 +349,7 @@ Public Class frmMailMessage
         ' Only date lines that have an accommodation and are not hidden on print count. They are
         ' joined with a bare comma, e.g. "Chalet 4,Chalet 5".
         Dim accommodaties As List(Of String) = (From r As ReserveringRegel In reservering.ReserveringRegel
-                                                Where r.Accommodatie IsNot Nothing AndAlso r.RegelSoort = RegelSoort.Datumschrijving AndAlso r.HideOnPrint = False
+                                                Where r.Accommodatie IsNot Nothing AndAlso r.RegelSoort = RegelSoort.Accommodatie AndAlso r.HideOnPrint = False
                                                 Select r.Omschrijving).ToList()
 
         If (accommodaties IsNot Nothing) Then

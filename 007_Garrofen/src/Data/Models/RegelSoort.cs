@@ -127,9 +127,5 @@ namespace Garrofen.Data.Models
 		/// A cost line a rate plan adds (032's channel reservation import).
 		/// </summary>
 		RateplanToeslag = 49,
-		/// <summary>
-		/// 012's mail merge: the dated rent lines, i.e. the accommodation lines.
-		/// </summary>
-		Datumschrijving = Accommodatie,
 	}
 }
