@@ -112,6 +112,10 @@ namespace Garrofen.Data.Models
         public virtual List<ReserveringRegel> SubRegels { get; set; }
         public virtual ReserveringRegel Parent { get; set; }
         public RegelSoort RegelSoort { get; set; }
+
+        /// <summary>Position of this line among the package lines of its reservation (set when the requested lines are read).</summary>
+        [NotMapped]
+        public int RolIndex { get; set; }
         // The package the online check found best for the line (apart from the chosen ArrangementID), its
         // cost and tax, and the babies in the line's unit (032 ArrangementHelper).
         public int? ArrangementIDID { get; set; }

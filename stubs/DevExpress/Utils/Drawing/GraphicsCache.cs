@@ -20,5 +20,6 @@ namespace DevExpress.Utils.Drawing
         public void Dispose() { }
         public void FillRectangle(Brush b, float x, float y, float width, float height) { Graphics.FillRectangle(b, x, y, width, height); }
         public void DrawString(string s, Font f, Brush b, float x, float y) { Graphics.DrawString(s, f, b, x, y); }
+        public void DrawImage(Image img, int x, int y, int width, int height) { DrawImage(img, new Rectangle(x, y, width, height)); }
     }
 }
