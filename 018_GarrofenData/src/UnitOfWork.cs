@@ -723,6 +723,11 @@ namespace Garrofen.Data
             _context.Configuration.ValidateOnSaveEnabled = false;
         }
 
+        /// <summary>
+        /// Content moved out of the database goes to blob storage.
+        /// </summary>
+        public StorageType StorageType => StorageType.BlobStorage;
+
         public void DetectChanges()
         {
             _context.ChangeTracker.DetectChanges();

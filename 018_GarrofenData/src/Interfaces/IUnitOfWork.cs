@@ -135,5 +135,9 @@ namespace Garrofen.Data.Interfaces
         void ExecuteNonQuery(string command, int commandTimeout = 30, params object[] args);
         void SetForBulkOperations();
         void DetectChanges();
+        /// <summary>
+        /// The store attachment content moved out of the database goes to (AttachmentStorageRecord.Store).
+        /// </summary>
+        StorageType StorageType { get; }
     }
 }

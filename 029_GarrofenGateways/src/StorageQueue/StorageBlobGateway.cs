@@ -6,6 +6,7 @@ using System.Threading.Tasks;
 using Microsoft.Extensions.Configuration;
 using Garrofen.Gateways.Interfaces.StorageBlob;
 using Microsoft.WindowsAzure.Storage;
+using Microsoft.WindowsAzure.Storage.Auth;
 using Microsoft.WindowsAzure.Storage.Blob;
 
 namespace Garrofen.Gateways.StorageQueue
@@ -367,8 +368,34 @@ namespace Garrofen.Gateways.StorageQueue
 
                         return this;
                     }
+                case StorageBlobGatewayType.AttachmentsMyReservationsAndHosting:
+                    {
+                        _connectionString = _configuration["AttachmentsStorageConnectionString"];
+                        _containerName = "attachments";
+
+                        return this;
+                    }
                 default: throw new ArgumentOutOfRangeException("StorageBlobGatewayType " + type.ToString() + " is not supported");
             }
+        }
+
+        public SasTokenResult GetSasToken(bool read, bool write, bool list)
+        {
+            var container = _blobClient.GetContainerReference(_containerName);
+            var permissions = (read ? SharedAccessBlobPermissions.Read : 0) | (write ? SharedAccessBlobPermissions.Write | SharedAccessBlobPermissions.Create : 0)
+                | (list ? SharedAccessBlobPermissions.List : 0);
+            var sas = container.GetSharedAccessSignature(new SharedAccessBlobPolicy { Permissions = permissions, SharedAccessExpiryTime = DateTime.UtcNow.AddHours(1) });
+            return new SasTokenResult { ContainerUri = container.Uri, SasToken = sas };
+        }
+
+        public SasBlobContainer GetCloudBlobContainer(SasTokenResult token, bool createIfNotExists)
+        {
+            var container = new CloudBlobContainer(token.ContainerUri, new StorageCredentials(token.SasToken));
+            if (createIfNotExists)
+            {
+                container.CreateIfNotExists();
+            }
+            return new SasBlobContainer(container);
         }
 
         /// <summary>

@@ -196,5 +196,6 @@ Namespace Controllers
         Sub WijzigVrijveld5(ByVal vrijveldwaarde As String)
         Function GetReportPlaceholder() As ReportPlaceholder
         Function GetReport(status As Garrofen.Data.Models.ReserveringStatus, layoutId As Integer, locale As String) As DevExpress.XtraReports.UI.XtraReport
+        Function GetBijlagen(id As Integer, businessType As BusinessType) As List(Of Bijlage)
     End Interface
 End Namespace

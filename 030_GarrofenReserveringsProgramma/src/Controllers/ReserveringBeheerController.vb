@@ -498,6 +498,13 @@ Namespace Controllers
 
 #End Region
 
+        ''' <summary>
+        ''' The attachments of one object of the given kind (e.g. a reservation), with their content.
+        ''' </summary>
+        Public Function GetBijlagen(id As Integer, businessType As BusinessType) As List(Of Bijlage) Implements IReserveringBeheerController.GetBijlagen
+            Return _UnitOfWork.Bijlage.FindWhere(Function(b) b.BusinessType = businessType AndAlso b.BusinessId = id).ToList()
+        End Function
+
     End Class
 
 End Namespace

@@ -10,6 +10,8 @@ namespace Garrofen.Business.Requests
     public class GetAttachments : IRespondWith<List<Attachment>>
     {
         public string ResGuid { get; set; }
+        /// <summary>The reservation guid (ResGuid) as the attachment handlers name it.</summary>
+        public string BnrGuid { get => ResGuid; set => ResGuid = value; }
         public string ResCheck { get; set; }
     }
 }

@@ -250,17 +250,20 @@ namespace Garrofen.Api.Services
     }
 
     /// <summary>
-    /// File is a string, so any binary content must be text-encoded by the sender. Date uses the
-    /// serializer's DateTime format.
+    /// File is a string, so any binary content must be text-encoded by the sender. DateCreated uses
+    /// the serializer's DateTime format. ID is the attachment's (Bijlage) record.
     /// </summary>
     [DataContract]
     public class Attachment
     {
         [DataMember]
-        public DateTime Date { get; set; }
+        public DateTime DateCreated { get; set; }
 
         [DataMember]
-        public string AttachmentName { get; set; }
+        public string Name { get; set; }
+
+        [DataMember]
+        public int ID { get; set; }
 
         [DataMember]
         public string File { get; set; }

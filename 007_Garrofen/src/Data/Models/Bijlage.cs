@@ -12,7 +12,11 @@ namespace Garrofen.Data.Models
         public BusinessType BusinessType { get; set; }
         public int BusinessId { get; set; }
         public string Naam { get; set; }
-        public System.DateTime Datum { get; set; }
+        public System.DateTime? Datum { get; set; }
         public byte[] Bestand { get; set; }
+        /// <summary>
+        /// Where the content lives in blob storage (AttachmentStorageRecord.GetStreamValue) once it is no longer held in Bestand.
+        /// </summary>
+        public string Stream { get; set; }
     }
 }

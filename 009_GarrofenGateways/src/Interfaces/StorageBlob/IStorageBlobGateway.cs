@@ -42,5 +42,13 @@ namespace Garrofen.Gateways.Interfaces.StorageBlob
         /// </summary>
         string CreateSASToken(string filename, SharedAccessBlobPermissions permissions, DateTime expiryTime, string containerName = null);
         Task<string> CreateContainerSASToken(string containerName, SharedAccessBlobPermissions permissions, DateTime expiryTime);
+        /// <summary>
+        /// A token on the gateway's own container, valid for an hour: read, write (and create), list as asked.
+        /// </summary>
+        SasTokenResult GetSasToken(bool read, bool write, bool list);
+        /// <summary>
+        /// The container the token is for, reached with the token only; created first when asked.
+        /// </summary>
+        SasBlobContainer GetCloudBlobContainer(SasTokenResult token, bool createIfNotExists);
     }
 }

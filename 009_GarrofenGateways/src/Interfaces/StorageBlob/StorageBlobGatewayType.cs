@@ -23,6 +23,10 @@ namespace Garrofen.Gateways.Interfaces.StorageBlob
         /// <summary>
         /// Other name of Documents, as 032's GenerateAndSendEmailRequestHandler writes it for the documents it attaches.
         /// </summary>
-        GeneratedDocuments = Documents
+        GeneratedDocuments = Documents,
+        /// <summary>
+        /// Attachments of reservations that guests add through My reservation (and hosting).
+        /// </summary>
+        AttachmentsMyReservationsAndHosting = 8
     }
 }
