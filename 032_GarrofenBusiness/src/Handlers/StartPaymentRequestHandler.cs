@@ -13,6 +13,7 @@ using Garrofen.Data.Models;
 using Garrofen.Gateways.Interfaces.Account;
 using Garrofen.Gateways.Interfaces.StorageBlob;
 using Garrofen.Messaging.Interfaces;
+using Garrofen.ReserveringsProgramma;
 using Garrofen.ReserveringsProgramma.Controllers;
 using Microsoft.Extensions.Configuration;
 using ServiceStack.Logging;

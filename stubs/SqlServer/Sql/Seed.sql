@@ -23,4 +23,4 @@ VALUES (1, 'Chalet 1', 1, 1, 1, 'Parkweg 1', '1234 AB', 'Garrofen')$$
 INSERT INTO Instelling (ID, Versie, Naam, Adres, PostcodePlaats, VolgendReserveringnummer, VolgendFactuurnummer,
   BtwPercentageAccommodaties, BtwPercentageEindafrekening, PrijzenInclusiefBtw, BtwPlichtig, RoundPricesTo)
 VALUES (1, 8.16, 'Park Garrofen', 'Parkweg 1', '1234 AB Garrofen', 1, 1, 1, 2, 1, 1, 0.01)$$
-INSERT INTO InstellingenOnline (ID) VALUES (1)$$
+INSERT INTO InstellingenOnline (ID, TijdZone) VALUES (1, 'Europe/Amsterdam')$$
