@@ -135,6 +135,7 @@ namespace Garrofen.Data.Interfaces
         void ExecuteNonQuery(string command, int commandTimeout = 30, params object[] args);
         void SetForBulkOperations();
         void DetectChanges();
+        ReservationRepository ReservationRepository { get; }
         /// <summary>
         /// The store attachment content moved out of the database goes to (AttachmentStorageRecord.Store).
         /// </summary>
