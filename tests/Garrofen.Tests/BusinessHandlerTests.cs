@@ -174,6 +174,42 @@ namespace Garrofen.Tests
         }
 
         [Fact]
+        public void FreePeriodsGoAroundABookingInTheAskedWindowAndNotOverIt()
+        {
+            var groep = SeedGroup(1, (0, KlantType.Klant, 2, new DateTime(2033, 1, 1), new DateTime(2033, 8, 10), new DateTime(2033, 8, 13), 300m, 0m));
+            int acc;
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                acc = uow.Accommodatie.FindWhere(a => a.ReserveringGroepID == groep).Single().ID;
+                var prijs = new Prijs { Naam = "Zomer", Vanaf = new DateTime(2033, 8, 1), Tot = new DateTime(2033, 9, 1) };
+                uow.Prijs.Add(prijs);
+                uow.Commit();
+                for (var day = 5; day <= 16; day++)
+                    uow.Boekingstabel.Add(new Boekingstabel { PrijsID = prijs.ID, AccommodatieID = acc, Datum = new DateTime(2033, 8, day), EindDatum = new DateTime(2033, 8, day + 2), AantalNachten = 2, PrijsWaarde = 100m, Beschikbaar = true });
+                uow.Commit();
+            }
+            var dispatcher = Dispatcher(c =>
+            {
+                c.RegisterType<IHandleAsync<GetFreePeriodsMelrevanRequest, List<BoekingsTabelWithCost>>, GetFreePeriodsMelrevanHandler>();
+                c.RegisterType<IHandleAsync<GetBookedPeriodsRequest, List<BookedPeriod>>, GetBookedPeriodsHander>();
+                c.RegisterType<IHandleAsync<GetCurrentActions, List<Actie>>, GetCurrentActionsHandler>();
+                c.RegisterType<IActionController, ActionController>();
+                c.RegisterType<IHandleAsync<GetSettingsOnlineRequest, InstellingenOnline>, GetSettingsOnlineRequestHandler>();
+                c.RegisterType<ISettingsController, SettingsController>();
+                c.RegisterType<Garrofen.Shared.Interfaces.IProvideCurrentTime, Garrofen.Shared.TimeProvider>();
+                c.RegisterInstance(new Moq.Mock<IFeatureFlagValidator>().Object);
+            });
+
+            var periods = dispatcher.DispatchWithResultAsync(new GetFreePeriodsMelrevanRequest
+            {
+                ObjectIds = new List<int> { acc }, From = new DateTime(2033, 8, 5), Until = new DateTime(2033, 8, 16), NumberOfNights = 2
+            }).Result;
+
+            // Two-night stays from the 9th to the 12th would overlap the booking of the 10th to the 13th.
+            Assert.Equal(new[] { 5, 6, 7, 8, 13, 14, 15, 16 }, periods.Select(p => p.Datum.Day).OrderBy(d => d));
+        }
+
+        [Fact]
         public void PaymentsChangedAfterADateComeWithTheirReservationsInvoiceNumber()
         {
             var before = DateTime.Now.AddMinutes(-1);

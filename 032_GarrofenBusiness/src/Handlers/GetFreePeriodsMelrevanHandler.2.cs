@@ -82,8 +82,8 @@ namespace Garrofen.Business.Handlers
             // Percentage costs last; otherwise costs that count as rent first
             extracosten.Sort((k1, k2) =>
             {
-                int compareVastOud = k1.PrijsSoort == PrijsSoort.Percentageprijs ? Int32.MaxValue : Int32.MinValue;
-                int compareVastOudVergelijk = k2.PrijsSoort == PrijsSoort.Percentageprijs ? Int32.MaxValue : Int32.MinValue;
+                int compareVastOud = k1.PrijsSoort == PrijsSoort.PercentageVanHuur ? Int32.MaxValue : Int32.MinValue;
+                int compareVastOudVergelijk = k2.PrijsSoort == PrijsSoort.PercentageVanHuur ? Int32.MaxValue : Int32.MinValue;
                 // Both sides map to MaxValue or MinValue, so CompareTo only returns -1, 0 or 1; no
                 // subtraction is done, which keeps the comparison free of overflow.
                 int first = compareVastOud.CompareTo(compareVastOudVergelijk);
@@ -105,7 +105,7 @@ namespace Garrofen.Business.Handlers
             {
                 // With a fixed price per arrangement, costs that belong to the arrangement are
                 // part of that fixed price and are not charged again.
-                if(arr != null && arr.PriceType == PriceType.FixedPerArrangement && arr.ArrangementExtraKosten.Any(a => a.ExtraKosten == extraKosten.ID)) // If the arrangement has the extra kosten, skip
+                if(arr != null && arr.PriceType == PriceType.FixedTotalPrice && arr.ArrangementExtraKosten.Any(a => a.ExtraKosten == extraKosten.ID)) // If the arrangement has the extra kosten, skip
                 {
                     continue;
                 }
@@ -144,14 +144,14 @@ namespace Garrofen.Business.Handlers
 
                         // Not included costs are added on top of the rent as separate lines; the
                         // informative and included kinds only change the included totals.
-                        if (extraKosten.IngebrepenBijHuur == InbegrepenBijHuur.Nee)
+                        if (extraKosten.IngebrepenBijHuur == InbegrepenBijHuur.NietInbegrepen)
                         {
                             // Add the price
                             var cost = new Cost() { CostId = extraKosten.ID, Price = price, IsRent = extraKosten.InHuurVoorPercentage };
                             record.Costs.Add(cost);
                             record.TotalCostPrice += cost.Price;
                         }
-                        else if (extraKosten.IngebrepenBijHuur == InbegrepenBijHuur.IngebrepenInformerend)
+                        else if (extraKosten.IngebrepenBijHuur == InbegrepenBijHuur.UitHuurHalen)
                         {
                             record.PrijsWaarde = record.PrijsWaarde;     // Already contained within prijswaarde
                             record.AmountIncludedCosts += price;
@@ -179,7 +179,7 @@ namespace Garrofen.Business.Handlers
             }
 
             // If an arrangement is set and the pricing type is on the arrangement, add the extracosts of the arrangement
-            if (arr != null && arr.PriceType == Data.Models.PriceType.OnTopOfPeriod)
+            if (arr != null && arr.PriceType == Data.Models.PriceType.Arrangement)
             {
                 decimal priceArr = 0;
 
@@ -326,7 +326,7 @@ namespace Garrofen.Business.Handlers
             }
 
             // If prijssoort is percentage, we must calculate the percentage of the base (which is normalwaarde)
-            if (kosten.PrijsSoort == PrijsSoort.Percentageprijs)
+            if (kosten.PrijsSoort == PrijsSoort.PercentageVanHuur)
             {
                 // Base is the rent value: PrijsWaarde minus included costs, plus included costs
                 // that count as rent, plus added costs marked IsRent. Example: PrijsWaarde 1000,

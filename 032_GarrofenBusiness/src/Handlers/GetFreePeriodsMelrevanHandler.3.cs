@@ -13,11 +13,10 @@ namespace Garrofen.Business.Handlers
     {
         private async Task<List<ExtraKosten>> GetExtraKostenAsync()
         {
-            // Filters run in SQL: only rows whose IsDeleted is null count as active, and the two
-            // price kinds LinkWithData and MelrevanCheapestPrices are excluded here. The anonymous
+            // Filters run in SQL: only rows whose IsDeleted is null count as active. The anonymous
             // projection lets the database return DataLength of the image column instead of its
             // bytes, so large images are never transferred.
-            List<ExtraKosten> projection = (await _UnitOfWork.ExtraKosten.AsNoTracking().Where(k => k.IsDeleted == null && k.PrijsSoort != PrijsSoort.LinkWithData && k.PrijsSoort != PrijsSoort.MelrevanCheapestPrices).Select(k =>
+            List<ExtraKosten> projection = (await _UnitOfWork.ExtraKosten.AsNoTracking().Where(k => k.IsDeleted == null).Select(k =>
           
             new {
                 ID = k.ID,

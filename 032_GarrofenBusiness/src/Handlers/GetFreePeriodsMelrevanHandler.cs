@@ -8,6 +8,7 @@ using Garrofen.Business.Interfaces;
 using Garrofen.Business.Requests;
 using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
+using Garrofen.Dto;
 using Garrofen.Gateways.Interfaces;
 using Garrofen.Messaging.Interfaces;
 using Garrofen.Shared.Interfaces;
@@ -70,53 +71,42 @@ namespace Garrofen.Business.Handlers
             var lastModified = (await _UnitOfWork.Actie.FindAll().Select(m => m.DatumtijdLaatstGewijzigd).OrderByDescending(m => m).FirstOrDefaultAsync()).GetValueOrDefault();
             // The key includes the unit-of-work hash, so each Hash value has its own cache entry.
             var cacheKey = $"_freeperiodsdiscounts_{_UnitOfWork.Hash}";
-            return await _CacheClient.GetOrAddWithDateChangedAsync(cacheKey, async (s, c) =>
+            return await _CacheClient.GetOrAddWithDateChangedAsync<Actie>(cacheKey, async (s, c) =>
             {
                 var discounts = await this._actionController.GetCurrentDiscountsAsync(null, null, _timeprovider.UtcNow);
                 return discounts;
             }, lastModified);
         }
         /// <summary>
-        /// Active actions whose Van/Tot window contains today, with related data loaded. A missing
-        /// bound counts as open.
+        /// Non-deleted actions whose ActieVanaf/ActieTotEnMet window contains today, with related data loaded.
         /// </summary>
         private async Task<List<Actie>> GetActions()
         {
             var dateTimeNow = _timeprovider.Now.Date;
             var lastModified = (await _UnitOfWork.Actie.FindAll().Select(m => m.DatumtijdLaatstGewijzigd).OrderByDescending(m => m).FirstOrDefaultAsync()).GetValueOrDefault();
             var cacheKey = $"_freeperiodsActions_{_UnitOfWork.Hash}";
-            return await _CacheClient.GetOrAddWithDateChangedAsync(cacheKey, async (s, c) =>
+            return await _CacheClient.GetOrAddWithDateChangedAsync<Actie>(cacheKey, async (s, c) =>
             {
-                return await this._UnitOfWork.Actie.FindAll(_ =>
-                    (!_.Van.HasValue || _.Van.Value.Date <= dateTimeNow) && 
-                    (!_.Tot.HasValue || _.Tot.Value.Date >= dateTimeNow) &&
-                    _.Actief)
-                        .Include(_ => _.ActieKosten)
-                        .Include(_ => _.ActieAccommodaties)
-                        .Include(_ => _.ActieArrangementGroepen)
-                        .Include(_ => _.ActieArrangementGroepen.Select(__ => __.ActieArrangementGroepRegels))
-                    .Include(_ => _.ActieObjecten)
-                    .Include(_ => _.ActiePeriodes)
+                return await this._UnitOfWork.Actie.FindWhere(_ =>
+                    _.ActieVanaf <= dateTimeNow && _.ActieTotEnMet >= dateTimeNow && _.IsDeleted == null)
+                        .Include(_ => _.ActiePrijzen)
+                        .Include(_ => _.ActieAccommodatie)
                     .ToListAsync();
             }, lastModified);
         }
 
         /// <summary>
-        /// Extra costs that are active, have at least one object expiring today or later, and are
-        /// available today.
+        /// Extra costs that are neither disabled nor deleted, with their price periods.
         /// </summary>
         private async Task<List<ExtraKosten>> GetAllCosts()
         {
             var dateTimeNow = _timeprovider.Now.Date;
             var lastModified = (await _UnitOfWork.ExtraKosten.FindAll().Select(m => m.DatumtijdLaatstGewijzigd).OrderByDescending(m => m).FirstOrDefaultAsync()).GetValueOrDefault();
             var cacheKey = $"_freeperiodsCost_20230712_{_UnitOfWork.Hash}";
-            return await _CacheClient.GetOrAddWithDateChangedAsync(cacheKey, async (s, c) =>
+            return await _CacheClient.GetOrAddWithDateChangedAsync<ExtraKosten>(cacheKey, async (s, c) =>
             {
-                var items = await this._UnitOfWork.ExtraKosten.FindAll(_ =>
-                        _.Actief && _.ExtraKostenObjecten.Any() && _.ExtraKostenObjecten.Any(o => o.Vervaldatum >= dateTimeNow) && 
-                        (!_.BeschikbaarVanaf.HasValue || _.BeschikbaarVanaf.Value.Date <= dateTimeNow) && 
-                        (!_.BeschikbaarTot.HasValue || _.BeschikbaarTot.Value.Date >= dateTimeNow))
-                        .Include(_ => _.ExtraKostenObjecten).ToListAsync();
+                var items = await this._UnitOfWork.ExtraKosten.FindWhere(_ => !_.Disabled && _.IsDeleted == null)
+                        .Include(_ => _.ExtraKostenPrijs).ToListAsync();
 
                 return items;
             }, lastModified);
@@ -132,66 +122,48 @@ namespace Garrofen.Business.Handlers
 
 
         /// <summary>
-        /// Non-deleted arrangements available today, read without change tracking.
+        /// Non-deleted arrangements bookable today, read without change tracking.
         /// </summary>
         private async Task<List<Arrangement>> GetArrangements()
         {
             var dateTimeNow = _timeprovider.Now.Date;
             var lastModified = (await _UnitOfWork.Arrangement.FindAll().Select(m => m.DatumtijdLaatstGewijzigd).OrderByDescending(m => m).FirstOrDefaultAsync()).GetValueOrDefault();
             var cacheKey = $"_freeperiodsArrangements_{_UnitOfWork.Hash}";
-            return await _CacheClient.GetOrAddWithDateChangedAsync(cacheKey, async (s, c) =>
+            return await _CacheClient.GetOrAddWithDateChangedAsync<Arrangement>(cacheKey, async (s, c) =>
             {
-                return await this._UnitOfWork.Arrangement.FindAll(_ =>
-                        !_.Verwijderd &&
-                        (!_.BeschikbaarVanaf.HasValue || _.BeschikbaarVanaf.Value.Date <= dateTimeNow) && (!_.BeschikbaarTot.HasValue || _.BeschikbaarTot.Value.Date >= dateTimeNow))
+                return await this._UnitOfWork.Arrangement.FindWhere(_ =>
+                        _.IsDeleted == null && _.BoekVanaf <= dateTimeNow && _.BoekTotEnMet >= dateTimeNow)
                         .AsNoTracking()
-                        .Include(_ => _.ArrangementGroepen.Select(__ => __.ArrangementGroepRegels))
-                        .Include(_ => _.Beschikbaarheiden.Select(__ => __.ArrangementBeschikbaarheidLijsten))
-                        .Include(_ => _.ArrangementObjecten)
+                        .Include(_ => _.ArrangementExtraKosten.Select(__ => __.ExtraKosten1))
+                        .Include(_ => _.ArrangementAccommodaties)
                         .ToListAsync();
             }, lastModified);
         }
 
         /// <summary>
-        /// Projects only the flags the party check needs, for accommodations with at least one
-        /// availability window covering today.
+        /// The flags the party check needs, for every sleeping place.
         /// </summary>
         private async Task<List<SleepPlaceWithBabyCountWithoutBed>> GetSleepplaces()
         {
             var dateTimeNow = _timeprovider.Now.Date;
             var lastModified = (await _UnitOfWork.Accommodatie.FindAll().Select(m => m.DatumtijdLaatstGewijzigd).OrderByDescending(m => m).FirstOrDefaultAsync()).GetValueOrDefault();
             var cacheKey = $"_freeperiodsSleepplaces_{_UnitOfWork.Hash}";
-            return await _CacheClient.GetOrAddWithDateChangedAsync(cacheKey, async (s, c) =>
+            return await _CacheClient.GetOrAddWithDateChangedAsync<SleepPlaceWithBabyCountWithoutBed>(cacheKey, async (s, c) =>
             {
-                var accommodaties = await this._UnitOfWork.Accommodatie.FindAll().Where(_ => _.Beschikbaarheiden.Any(__ => (!__.BeschikbaarVanaf.HasValue || __.BeschikbaarVanaf.Value.Date <= dateTimeNow) && (!__.BeschikbaarTot.HasValue || __.BeschikbaarTot.Value.Date >= dateTimeNow)))
-                    .Select(_ =>
-                        new SleepPlaceWithBabyCountWithoutBed
-                        {
-                            AccommodatieID = _.AccommodatieID,
-                            ID = _.ID,
-                            BabyCountWithoutBed = _.BabyCountWithoutBed,
-                            SuitedForBaby = _.SuitedForBaby,
-                            SuitedForAdult = _.SuitedForAdult,
-                            SuitedForChild = _.SuitedForChild,
-                            SuitedForSenior = _.SuitedForSenior,
-                            SuitedForYouth = _.SuitedForYouth
-                        })
-                .ToListAsync();
-
-                return accommodaties;
+                return await GetSleeplacesWithBabyCountWithoutQueryBinder();
             }, lastModified);
         }
 
         /// <summary>
-        /// Only requests with ObjectGuids are cached. The key holds every search input, so
+        /// Only requests with ObjectIds are cached. The key holds every search input, so
         /// different parties or special IDs never share an entry.
         /// </summary>
         public async Task<List<BoekingsTabelWithCost>> HandleNew(GetFreePeriodsMelrevanRequest message)
         {
-            var lastModified = (await _UnitOfWork.Boekingen.FindAll().Select(m => m.DatumtijdLaatstGewijzigd).OrderByDescending(m => m).FirstOrDefaultAsync()).GetValueOrDefault();
+            var lastModified = (await _UnitOfWork.Reservering.FindAll().Select(m => m.DatumtijdLaatstGewijzigd).OrderByDescending(m => m).FirstOrDefaultAsync()).GetValueOrDefault();
             string cacheKey = null;
-            if (!String.IsNullOrEmpty(message.ObjectGuids))
-                cacheKey = $"_FreePeriodsSearch_{_UnitOfWork.Hash}_{message.StartDate:yyyyMMdd}_{message.EndDate:yyyyMMdd}_{message.ObjectGuids}_{message.Seniors}_{message.Adults}_{message.Youths}_{message.Children}_{message.Babies}_{message.SeparateBedrooms}_{message.SpecialDiscountId ?? -1}_{message.SpecialArrangementId ?? -1}";
+            if (message.ObjectIds.Any())
+                cacheKey = $"_FreePeriodsSearch_{_UnitOfWork.Hash}_{message.From:yyyyMMdd}_{message.Until:yyyyMMdd}_{string.Join(",", message.ObjectIds)}_{message.Seniors}_{message.Adults}_{message.Youths}_{message.Childs}_{message.Babies}_{message.NumberOfNights}_{string.Join(",", message.Actions ?? new int[0])}_{string.Join(",", message.Arrangements ?? new int[0])}";
             else
                 return await Handle(message);
 
@@ -212,7 +184,7 @@ namespace Garrofen.Business.Handlers
             // default(DateTime).
             lastModified = new[] { lastModified, lastModifiedActions.Result, lastModifiedExtraKosten.Result, lastModifiedDiscounts.Result, lastModifiedArrangeennts.Result, lastModifiedAccommodaties.Result }.Max().GetValueOrDefault();
 
-            return await _CacheClient.GetOrAddWithDateChangedAsync(cacheKey, async (s, c) =>
+            return await _CacheClient.GetOrAddWithDateChangedAsync<BoekingsTabelWithCost>(cacheKey, async (s, c) =>
             {
                 var result = await Handle(message);
                 return result.ToList();
@@ -388,9 +360,10 @@ namespace Garrofen.Business.Handlers
         public async Task<List<BoekingsTabelWithCost>> Handle(GetFreePeriodsMelrevanRequest message)
         {
             // The search horizon eindatum is pushed to 13 months after the requested end date.
-            var startdatum = message.StartDate.Date;
-            var totaleindatum = message.EndDate.Date;
-            var eindatum = message.EndDate.Date;
+            var startdatum = message.From.Date;
+            var nights = message.NumberOfNights;
+            var totaleindatum = message.Until.Date;
+            var eindatum = message.Until.Date;
             if (eindatum < totaleindatum.AddMonths(13))
             {
                 eindatum = totaleindatum.AddMonths(13);
@@ -409,83 +382,68 @@ namespace Garrofen.Business.Handlers
             Task<List<Actie>> discountsTask = null;
             Task<List<Actie>> specialDiscountsTask = null;
             Task<List<SleepPlaceWithBabyCountWithoutBed>> sleepplacesTask = null;
-            Task<Dictionary<int, BoekingsTabel>> currentBookingsDictTask = null;
-            Task<AccoBeschikbaarheidResult> accoBeschikbaarheidTask = null;
+            Task<List<BookedPeriod>> currentBookingsDictTask = null;
+            Task<InstellingenOnline> accoBeschikbaarheidTask = null;
             Task<List<Arrangement>> arrangementenTask = null;
             Task<List<Arrangement>> specialArrangementsTask = null;
 
-            // The minimum stay is resolved in order: request value, then the
-            // "FreePeriodsSearchStaySettings" setting, then the special discount, then 2.
-            if (!message.MinDaysToStay.HasValue || message.MinDaysToStay.Value <= 0)
+            // The minimum stay is resolved in order: request value, then the special discount,
+            // then 2.
+            if ((!message.NumberOfNights.HasValue || message.NumberOfNights.Value <= 0) && message.Actions?.Any() == true)
             {
-                message.MinDaysToStay = await _settingsController.IntSettingGetValueAsync("FreePeriodsSearchStaySettings");
-            }
-
-            if ((!message.MinDaysToStay.HasValue || message.MinDaysToStay.Value <= 0) && message.SpecialDiscountId.HasValue)
-            {
-                using (var dateUnitOfWork = _UnitOfWork.NewDateUnitOfWork(startdatum, totaleindatum))
+                var dateUnitOfWork = _UnitOfWork;
                 {
-                    Actie sd = await dateUnitOfWork.Actie.FindAll(_ => _.ID == message.SpecialDiscountId)
-                        .Include(_ => _.ActieKosten)
-                        .Include(_ => _.ActieAccommodaties)
-                        .Include(_ => _.ActieArrangementGroepen)
-                        .Include(_ => _.ActieArrangementGroepen.Select(__ => __.ActieArrangementGroepRegels))
-                        .Include(_ => _.ActieObjecten)
-                        .Include(_ => _.ActiePeriodes).FirstOrDefaultAsync();
+                    Actie sd = await dateUnitOfWork.Actie.FindWhere(_ => message.Actions.Contains(_.ID))
+                        .Include(_ => _.ActiePrijzen)
+                        .Include(_ => _.ActieAccommodatie).FirstOrDefaultAsync();
 
                     if (sd != null)
                     {
-                        var verreMessage = new GetBoekingenVerreRequest(startdatum, totaleindatum);
-                        var boekingenVerre = (await _dispatcher.DispatchAsync(verreMessage)).ToList().AsParallel().AsOrdered();
+                        var verreMessage = new GetBookedPeriodsRequest { From = startdatum, Until = totaleindatum };
+                        var boekingenVerre = (await _dispatcher.DispatchWithResultAsync(verreMessage)).ToList().AsParallel().AsOrdered();
                         // Bookings are grouped by arrival date and counted. The count is used only
                         // when exactly one arrival date exists.
-                        var dagen = boekingenVerre.SelectMany(_ => _.Value).Where(_ => _.DatumTot >= startdatum).GroupBy(d => d.DatumVan).Select(_ => _.Count()).ToList();
+                        var dagen = boekingenVerre.Where(_ => _.Departure >= startdatum).GroupBy(d => d.Arrival).Select(_ => _.Count()).ToList();
                         if (dagen.Count == 1)
-                            message.MinDaysToStay = dagen.First();
+                            message.NumberOfNights = dagen.First();
                     }
                 }
             }
 
-            if (!message.MinDaysToStay.HasValue || message.MinDaysToStay.Value <= 0)
+            if (!message.NumberOfNights.HasValue || message.NumberOfNights.Value <= 0)
             {
-                message.MinDaysToStay = 2;
+                message.NumberOfNights = 2;
             }
 
-            // Runs the cached lookup on a pool thread, which blocks until it completes.
-            discountsTask = Task.Factory.StartNew<List<Actie>>(() => GetDiscounts().Result);
+            // The lookups share one database context, so each is awaited before the next starts.
+            discountsTask = Task.FromResult(await GetDiscounts());
             prefetchTasks.Add(discountsTask);
 
-            sleepplacesTask = Task.Factory.StartNew<List<SleepPlaceWithBabyCountWithoutBed>>(() => GetSleepplaces().Result);
+            sleepplacesTask = Task.FromResult(await GetSleepplaces());
             prefetchTasks.Add(sleepplacesTask);
 
-            // Only the first availability row is read. Its MaxBoekingsduurInDagen reshapes the
-            // minimum stay below.
-            accoBeschikbaarheidTask = _UnitOfWork.AccoBeschikbaarheid.FindAll().FirstOrDefaultAsync();
+            // The online settings' MaxBookNights reshapes the minimum stay below.
+            accoBeschikbaarheidTask = Task.FromResult(await _settingsController.GetSettingsOnlineAsync());
 
-            if (message.SpecialDiscountId.HasValue)
+            if (message.Actions?.Any() == true)
             {
-                using (var dateUnitOfWork = _UnitOfWork.NewDateUnitOfWork(startdatum, totaleindatum))
+                var dateUnitOfWork = _UnitOfWork;
                 {
-                    specialDiscountsTask = dateUnitOfWork.Actie.FindAll(_ => _.ID == message.SpecialDiscountId)
-                        .Include(_ => _.ActieKosten)
-                        .Include(_ => _.ActieAccommodaties)
-                        .Include(_ => _.ActieArrangementGroepen)
-                        .Include(_ => _.ActieArrangementGroepen.Select(__ => __.ActieArrangementGroepRegels))
-                        .Include(_ => _.ActieObjecten)
-                        .Include(_ => _.ActiePeriodes).ToListAsync();
+                    specialDiscountsTask = Task.FromResult(await dateUnitOfWork.Actie.FindWhere(_ => message.Actions.Contains(_.ID))
+                        .Include(_ => _.ActiePrijzen)
+                        .Include(_ => _.ActieAccommodatie).ToListAsync());
                     prefetchTasks.Add(specialDiscountsTask);
 
-                    arrangementenTask = Task.Factory.StartNew<List<Arrangement>>(() => GetArrangements().Result);
+                    arrangementenTask = Task.FromResult(await GetArrangements());
                     prefetchTasks.Add(arrangementenTask);
 
-                    if (message.SpecialArrangementId.HasValue)
+                    if (message.Arrangements?.Any() == true)
                     {
-                        specialArrangementsTask = dateUnitOfWork.Arrangement.FindAll(_ => _.ID == message.SpecialArrangementId)
+                        specialArrangementsTask = Task.FromResult(await dateUnitOfWork.Arrangement.FindWhere(_ => message.Arrangements.Contains(_.ID))
                             .AsNoTracking()
-                            .Include(_ => _.ArrangementGroepen.Select(__ => __.ArrangementGroepRegels))
-                            .Include(_ => _.Beschikbaarheiden.Select(__ => __.ArrangementBeschikbaarheidLijsten))
-                            .Include(_ => _.ArrangementObjecten)
-                            .ToListAsync();
+                            .Include(_ => _.ArrangementExtraKosten.Select(__ => __.ExtraKosten1))
+                            .Include(_ => _.ArrangementAccommodaties)
+                            .ToListAsync());
 
                         prefetchTasks.Add(specialArrangementsTask);
                     }
@@ -496,8 +454,7 @@ namespace Garrofen.Business.Handlers
 
             try
             {
-                // A timeout or any exception other than AggregateException is swallowed. Prefetch
-                // tasks may therefore still be running after this point.
+                // A timeout or any exception other than AggregateException is swallowed.
                 await Task.WhenAll(prefetchTasks).WithActivityTimeout(60*5000, 10 * 1000);
             }
             catch (TimeoutException) { }
@@ -512,18 +469,18 @@ namespace Garrofen.Business.Handlers
             // Doubles the maximum booking length while twice the current value stays below the
             // minimum stay. Doubling stops once the value passes 92. For example, max 7 and
             // minimum 30 go 7 to 14 to 28, and 28 becomes the minimum stay.
-            if (accoBeschikbaarheidTask.Result != null && accoBeschikbaarheidTask.Result.MaxBoekingsduurInDagen.HasValue && accoBeschikbaarheidTask.Result.MaxBoekingsduurInDagen.Value > 1)
+            if (accoBeschikbaarheidTask.Result != null && accoBeschikbaarheidTask.Result.MaxBookNights > 1)
             {
-                int? maxBoekingsduurInDagen = accoBeschikbaarheidTask.Result.MaxBoekingsduurInDagen.Value;
-                while (maxBoekingsduurInDagen * 2 < message.MinDaysToStay && maxBoekingsduurInDagen <= 92) {
+                int? maxBoekingsduurInDagen = accoBeschikbaarheidTask.Result.MaxBookNights;
+                while (maxBoekingsduurInDagen * 2 < message.NumberOfNights && maxBoekingsduurInDagen <= 92) {
                     maxBoekingsduurInDagen *= 2;
                 }
-                message.MinDaysToStay = maxBoekingsduurInDagen;
+                message.NumberOfNights = maxBoekingsduurInDagen;
             }
 
             // Non-zero only when EndDate has a time part, because totaleindatum is its midnight.
             // Only then is the end moved forward inside the loop.
-            int _totaleindatumOrig = totaleindatum.CompareTo(message.EndDate);
+            int _totaleindatumOrig = totaleindatum.CompareTo(message.Until);
             DateTime previousEndDate = totaleindatum;
 			
             do
@@ -532,86 +489,105 @@ namespace Garrofen.Business.Handlers
 
                 // Widens the step from the current end. For example, with the end at EndDate and a
                 // minimum of 2, 2 * 2 days is not before EndDate, so the minimum becomes 4.
-                if (totaleindatum.AddDays(message.MinDaysToStay.Value).Subtract(message.EndDate) > new TimeSpan(5000, 0, 0, 0))
+                if (totaleindatum.AddDays(message.NumberOfNights.Value).Subtract(message.Until) > new TimeSpan(5000, 0, 0, 0))
                 {
-                    message.MinDaysToStay = 5000;
-                    if (totaleindatum.AddDays(message.MinDaysToStay.Value).Subtract(message.EndDate) > new TimeSpan(1968, 0, 0, 0))
+                    message.NumberOfNights = 5000;
+                    if (totaleindatum.AddDays(message.NumberOfNights.Value).Subtract(message.Until) > new TimeSpan(1968, 0, 0, 0))
                     {
-                        message.MinDaysToStay = 1968;
+                        message.NumberOfNights = 1968;
                     }
-                    else if (totaleindatum.AddDays(message.MinDaysToStay.Value).Subtract(message.EndDate) <= new TimeSpan(0, 0, 0, 0))
+                    else if (totaleindatum.AddDays(message.NumberOfNights.Value).Subtract(message.Until) <= new TimeSpan(0, 0, 0, 0))
                     {
-                        message.MinDaysToStay = (int)message.EndDate.Subtract(message.StartDate).TotalDays;
+                        message.NumberOfNights = (int)message.Until.Subtract(message.From).TotalDays;
                     }
                     else
                     {
-                        message.MinDaysToStay = (int)message.EndDate.Subtract(message.StartDate).TotalDays;
+                        message.NumberOfNights = (int)message.Until.Subtract(message.From).TotalDays;
                     }
                 }
-                else if (totaleindatum.AddDays(2 * message.MinDaysToStay.Value).Subtract(message.EndDate) >= new TimeSpan(0, 0, 0, 0))
+                else if (totaleindatum.AddDays(2 * message.NumberOfNights.Value).Subtract(message.Until) >= new TimeSpan(0, 0, 0, 0))
                 {
-                    message.MinDaysToStay *= 2;
+                    message.NumberOfNights *= 2;
                 }
-                else if (totaleindatum.AddDays(message.MinDaysToStay.Value * 3).Subtract(message.EndDate) >= new TimeSpan(0, 0, 0, 0))
+                else if (totaleindatum.AddDays(message.NumberOfNights.Value * 3).Subtract(message.Until) >= new TimeSpan(0, 0, 0, 0))
                 {
-                    message.MinDaysToStay *= 3;
+                    message.NumberOfNights *= 3;
                 }
-                else if (totaleindatum.AddDays(message.MinDaysToStay.Value).Subtract(message.EndDate) > new TimeSpan(100, 0, 0, 0))
+                else if (totaleindatum.AddDays(message.NumberOfNights.Value).Subtract(message.Until) > new TimeSpan(100, 0, 0, 0))
                 {
-                    message.MinDaysToStay = 100;
+                    message.NumberOfNights = 100;
                 }
-                else if (totaleindatum.AddDays(message.MinDaysToStay.Value).Subtract(message.EndDate) < new TimeSpan(0, 0, 0, 0))
+                else if (totaleindatum.AddDays(message.NumberOfNights.Value).Subtract(message.Until) < new TimeSpan(0, 0, 0, 0))
                 {
-                    message.MinDaysToStay = (int)message.EndDate.Subtract(message.StartDate).TotalDays;
+                    message.NumberOfNights = (int)message.Until.Subtract(message.From).TotalDays;
                 }
                 else
                 {
-                    message.MinDaysToStay = (int)totaleindatum.AddDays(message.MinDaysToStay.Value).Subtract(message.EndDate).TotalDays;
+                    message.NumberOfNights = (int)totaleindatum.AddDays(message.NumberOfNights.Value).Subtract(message.Until).TotalDays;
                 }
 
                 if (_totaleindatumOrig != 0)
                 {
-                    totaleindatum = message.EndDate.AddDays(message.MinDaysToStay.Value);
+                    totaleindatum = message.Until.AddDays(message.NumberOfNights.Value);
                 }
 
                 // Bookings are read for the current startdatum to totaleindatum window.
-                using (var dateUnitOfWork = _UnitOfWork.NewDateUnitOfWork(startdatum, totaleindatum))
                 {
-                    sleepplacesTask = Task.Factory.StartNew<List<SleepPlaceWithBabyCountWithoutBed>>(() => GetSleepplaces().Result);
-                    var boekingenBinnen = new GetBoekingenBinnenRequest(startdatum, totaleindatum, message.ObjectGuids, CacheStableYears: true);
-                    currentBookingsDictTask = _dispatcher.DispatchAsync(boekingenBinnen);
+                    sleepplacesTask = Task.FromResult(await GetSleepplaces());
+                    var boekingenBinnen = new GetBookedPeriodsRequest { From = startdatum, Until = totaleindatum };
+                    currentBookingsDictTask = Task.FromResult(await _dispatcher.DispatchWithResultAsync(boekingenBinnen));
 
                     // Continues when either the prefetch group or the bookings finish first. The
                     // second await rethrows the failure of whichever task completed.
-                    await await Task.WhenAny(Task.WhenAll(discountsTask, specialDiscountsTask, arrangementenTask, specialArrangementsTask, sleepplacesTask), currentBookingsDictTask).WithActivityTimeout(300000, 120 * 1000);
+                    await await Task.WhenAny(Task.WhenAll(new Task[] { discountsTask, specialDiscountsTask, arrangementenTask, specialArrangementsTask, sleepplacesTask }.Where(t => t != null)), currentBookingsDictTask).WithActivityTimeout(300000, 120 * 1000);
                 }
+
+                // The booking table's rows arriving in the asked window and leaving inside the
+                // fetched one, of the asked objects or groups (all when none) and stay length,
+                // whose object has no booking or block overlapping the stay.
+                var objectIds = message.ObjectIds.Concat(message.ObjectId.HasValue ? new[] { message.ObjectId.Value } : new int[0]).ToList();
+                var groups = message.Group ?? new List<int>();
+                var all = !objectIds.Any() && !groups.Any();
+                var booked = await currentBookingsDictTask;
+                result = (await _UnitOfWork.Boekingstabel.AsNoTracking().Where(b => b.IsDeleted == null && !b.Uitgeschakeld && b.Datum >= startdatum && b.Datum <= message.Until && b.EindDatum <= totaleindatum
+                        && (!nights.HasValue || b.AantalNachten == nights) && (all || objectIds.Contains(b.AccommodatieID ?? 0) || groups.Contains(b.Accommodatie.ReserveringGroepID ?? 0)))
+                        .Select(b => new { b, b.Accommodatie.ReserveringGroepID }).ToListAsync())
+                    .Where(x => !booked.Any(p => p.ObjectId == x.b.AccommodatieID && p.Arrival < x.b.EindDatum && x.b.Datum < p.Departure))
+                    .Select(x => new BoekingsTabelWithCost
+                    {
+                        ID = x.b.ID, ParkID = x.b.ParkID, PrijsID = x.b.PrijsID, AccommodatieID = x.b.AccommodatieID, ArrangementID = x.b.ArrangementID, ReserveringsGroep = x.ReserveringGroepID,
+                        Datum = x.b.Datum, EindDatum = x.b.EindDatum, AantalNachten = x.b.AantalNachten, MinimumAantalNachten = x.b.MinimumAantalNachten, MaxStay = x.b.MaxStay,
+                        PrijsWaarde = x.b.PrijsWaarde, OriginalBasePrice = x.b.OriginalBasePrice, SingleStay = x.b.SingleStay, TripleStay = x.b.TripleStay, QuadStay = x.b.QuadStay,
+                        ExtraPerson = x.b.ExtraPerson, ExtraChild = x.b.ExtraChild, ExtraBaby = x.b.ExtraBaby, ExtraSenior = x.b.ExtraSenior, NoDiscounts = x.b.NoDiscounts,
+                        IsPrijsPerPersoon = x.b.IsPrijsPerPersoon, IsAankomstDag = x.b.IsAankomstDag, IsVertrekDag = x.b.IsVertrekDag, Beschikbaar = x.b.Beschikbaar, AmountAvailable = 1
+                    }).ToList();
 
                 List<Task> postFetchTask = new List<Task>() { Task.Delay(100) };
 
 
                 // Lookups still unfinished are restarted from the cached lists. The special ones
                 // are then filtered to the requested ID.
-                if (!specialDiscountsTask.IsCompleted)
+                if (specialDiscountsTask?.IsCompleted == false)
                 {
-                    specialDiscountsTask = Task.Factory.StartNew(() => { var d = GetDiscounts().Result.Where(_ => _.ID == message.SpecialDiscountId).ToList(); return d; });
+                    specialDiscountsTask = Task.FromResult((await GetDiscounts()).Where(_ => message.Actions.Contains(_.ID)).ToList());
                     postFetchTask.Add(specialDiscountsTask);
                 }
 
-                if(!specialDiscountsTask.IsCompleted)
+                if (specialArrangementsTask?.IsCompleted == false)
                 {
-                    specialArrangementsTask = Task.Factory.StartNew(() => { var d = GetArrangements().Result.Where(_ => _.ID == message.SpecialArrangementId).ToList(); return d; });
+                    specialArrangementsTask = Task.FromResult((await GetArrangements()).Where(_ => message.Arrangements.Contains(_.ID)).ToList());
                     postFetchTask.Add(specialArrangementsTask);
                 }
 
                 if (!discountsTask.IsCompleted)
                 {
-                    discountsTask = Task.Factory.StartNew<List<Actie>>(() => GetDiscounts().Result);
+                    discountsTask = Task.FromResult(await GetDiscounts());
                     postFetchTask.Add(discountsTask);
                 }
 
-                if (!arrangementenTask.IsCompleted)
+                if (arrangementenTask?.IsCompleted == false)
                 {
-                    arrangementenTask = Task.Factory.StartNew<List<Arrangement>>(() => GetArrangements().Result);
+                    arrangementenTask = Task.FromResult(await GetArrangements());
                     postFetchTask.Add(arrangementenTask);
                 }
 
@@ -628,8 +604,8 @@ namespace Garrofen.Business.Handlers
 
                 // The window restarts from the requested start, and the end moves to EndDate plus
                 // the widened minimum stay.
-                startdatum = message.StartDate.Date;
-                totaleindatum = message.EndDate.AddDays(message.MinDaysToStay.Value);
+                startdatum = message.From.Date;
+                totaleindatum = message.Until.AddDays(message.NumberOfNights.Value);
 
             } while (previousEndDate != totaleindatum && totaleindatum < eindatum && result.Count < 1000);
             return result;
