@@ -544,15 +544,18 @@ namespace Garrofen.Business.Handlers
 
                 // The booking table's rows arriving in the asked window and leaving inside the
                 // fetched one, of the asked objects or groups (all when none) and stay length,
-                // whose object has no booking or block overlapping the stay.
+                // whose object has no booking or block overlapping the stay and whose sleeping
+                // places (when it has any) seat the party.
                 var objectIds = message.ObjectIds.Concat(message.ObjectId.HasValue ? new[] { message.ObjectId.Value } : new int[0]).ToList();
                 var groups = message.Group ?? new List<int>();
                 var all = !objectIds.Any() && !groups.Any();
                 var booked = await currentBookingsDictTask;
+                var suited = GetSleepplacesSuitedForParty(sleepplacesTask.Result, message.Seniors ?? 0, message.Adults ?? 0, message.Youths ?? 0, message.Childs ?? 0, message.Babies ?? 0).ToList();
                 result = (await _UnitOfWork.Boekingstabel.AsNoTracking().Where(b => b.IsDeleted == null && !b.Uitgeschakeld && b.Datum >= startdatum && b.Datum <= message.Until && b.EindDatum <= totaleindatum
                         && (!nights.HasValue || b.AantalNachten == nights) && (all || objectIds.Contains(b.AccommodatieID ?? 0) || groups.Contains(b.Accommodatie.ReserveringGroepID ?? 0)))
                         .Select(b => new { b, b.Accommodatie.ReserveringGroepID }).ToListAsync())
-                    .Where(x => !booked.Any(p => p.ObjectId == x.b.AccommodatieID && p.Arrival < x.b.EindDatum && x.b.Datum < p.Departure))
+                    .Where(x => !booked.Any(p => p.ObjectId == x.b.AccommodatieID && p.Arrival < x.b.EindDatum && x.b.Datum < p.Departure)
+                        && (suited.Contains(x.b.AccommodatieID ?? 0) || !sleepplacesTask.Result.Any(sp => sp.AccommodatieID == x.b.AccommodatieID)))
                     .Select(x => new BoekingsTabelWithCost
                     {
                         ID = x.b.ID, ParkID = x.b.ParkID, PrijsID = x.b.PrijsID, AccommodatieID = x.b.AccommodatieID, ArrangementID = x.b.ArrangementID, ReserveringsGroep = x.ReserveringGroepID,
