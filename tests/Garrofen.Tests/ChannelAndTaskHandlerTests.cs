@@ -24,8 +24,11 @@ namespace Garrofen.Tests
             int due, later, option, definitie;
             using (var uow = new UnitOfWork(new BusinessHandlerTests.Connection().ConnectionString))
             {
-                if (!uow.InstellingenOnline.FindAll().Any())
-                    uow.InstellingenOnline.Add(new InstellingenOnline { TijdZone = "Europe/Amsterdam" });
+                // The park's zone by its IANA name: Mono knows no Windows zone names, the handler's fallback.
+                var online = uow.InstellingenOnline.FindAll().FirstOrDefault();
+                if (online == null)
+                    uow.InstellingenOnline.Add(online = new InstellingenOnline());
+                online.TijdZone = online.TijdZone ?? "Europe/Amsterdam";
                 var klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
                 uow.Klant.Add(klant);
                 Reservering Book(int days, ReserveringStatus status)
