@@ -136,5 +136,9 @@ namespace Garrofen.Data.Interfaces
         void SetForBulkOperations();
         void DetectChanges();
         ReservationRepository ReservationRepository { get; }
+        /// <summary>
+        /// The store attachment content moved out of the database goes to (AttachmentStorageRecord.Store).
+        /// </summary>
+        StorageType StorageType { get; }
     }
 }

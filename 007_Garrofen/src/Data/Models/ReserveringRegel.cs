@@ -116,5 +116,11 @@ namespace Garrofen.Data.Models
         /// <summary>Position of this line among the package lines of its reservation (set when the requested lines are read).</summary>
         [NotMapped]
         public int RolIndex { get; set; }
+        // The package the online check found best for the line (apart from the chosen ArrangementID), its
+        // cost and tax, and the babies in the line's unit (032 ArrangementHelper).
+        public int? ArrangementIDID { get; set; }
+        public decimal ArrangementKosten { get; set; }
+        public decimal ArrangementTax { get; set; }
+        public int Aantalbabies { get; set; }
     }
 }
