@@ -38,7 +38,7 @@ namespace Garrofen.Business.Handlers
                       .Where(u => u.Username.ToLower() == message.UserName.ToLower() && u.Password == pass)
                       .Select(u => u)
                       .SingleOrDefaultAsync();
-            if (user == null) return new LoginResult() { Result = -1 };
+            if (user == null) return new LoginResult() { Result = false };
 
             var dbs = user.UserDatabase.Select(ud => ud.DB).ToList();
 
@@ -48,21 +48,21 @@ namespace Garrofen.Business.Handlers
                 dbs = databases.Where(d => d.ID != 34).Except(dbs).Concat(dbs).ToList();
             }
 
-            var result = new LoginResult() { Result = 1 };
+            var result = new LoginResult() { Result = true };
 
             //Filter off databases without products
-            result.databases = dbs.Where(x => x.Product.Any()).Select(item =>
+            result.Databases = dbs.Where(x => x.Product.Any()).Select(item =>
             {
                 var products = item.Product.Select(p => p.ID).ToList();
 
                 var gmailkey = FeatureFlag.GetValue("gmail-api " + item.DatabaseName, "apikey");
 
-                return new DatabaseLoginDto
+                return new DatabaseDto
                 {
                     Name = item.DatabaseName,
                     Server = item.Server,
                     DisplayName = item.DisplayName,
-                    Features = FeatureFlag.FlagsFor(item.ID, FeatureFlag.FilterType.Server).Where(f => f.AllEnabled || f.fp.ProductID == item.Product.First().ID).Select(f =>
+                    Flags = FeatureFlag.FlagsFor(item.ID, FeatureFlag.FilterType.Server).Where(f => f.AllEnabled || f.fp.ProductID == item.Product.First().ID).Select(f =>
                     {
                         return f.Name == "gmail-api" ? "gmail-api:" + gmailkey : f.Name;
                     }).ToList()
