@@ -17,8 +17,8 @@ namespace Garrofen.Business.Handlers.Taken
     using Z.EntityFramework.Plus;
 
     /// <summary>
-    /// Runs open tasks that are in a start status, each reservation, template and standard-task
-    /// combination at most once per call.
+    /// Runs open tasks that are due (of the definition TaskId when given), each reservation,
+    /// definition and payment combination at most once per call, and records the outcome.
     /// </summary>
     public class ExecuteTasksRequestHandler : IHandleAsync<ExecuteTasksRequest>
     {
@@ -38,16 +38,13 @@ namespace Garrofen.Business.Handlers.Taken
 
         public async Task Handle(ExecuteTasksRequest message)
         {
-            // Executability checks are done in Amsterdam local time.
-            var timezone = System.TimeZoneInfo.FindSystemTimeZoneById("Europe/Amsterdam");
+            var items = new List<(int?, int, int?)>();
 
-            var items = new List<(int, int?, int?)>();
-
-            foreach (var taak in await _UnitOfWork.Taak.AsNoTracking().IncludeOptimizedByPath("Status1")
-                .Where(t => t.TaakStatusId == (int)Garrofen.Business.Interfaces.Models.TaakStatus.Open && t.Status1.IsBeginstatus)
+            foreach (var taak in await _UnitOfWork.Taak.AsNoTracking()
+                .Where(t => !t.Uitgevoerd && (message.TaskId == null || t.TaakDefinitieId == message.TaskId))
                 .ToListAsync())
             {
-                var currentItem = (taak.ReserveringsID, taak.ReserveringsDossierTemplateID, taak.StandaardTaakID);
+                var currentItem = (taak.ReservationId, taak.TaakDefinitieId, taak.PaymentId);
 
                 // Duplicates are skipped even when the first task of that combination turned out
                 // not to be executable.
@@ -55,18 +52,19 @@ namespace Garrofen.Business.Handlers.Taken
                 {
                     items.Add(currentItem);
 
-                    if (await _taskprovider.IsExecutableAsync(timezone, taak.StandaardTaakID, taak.ReserveringsID, taak.ID))
+                    if (taak.UitvoerDatum <= DateTime.UtcNow)
                     {
                         try {
-                            var taakResult = await _taskprovider.ExecuteAsync(taak.StandaardTaakID, taak.ReserveringsID.GetValueOrDefault(), message.CheckCondition, taak.ID);
+                            var taakResult = await _taskprovider.ExecuteTask(taak);
 
-                            // Only a failed result is written back, by appending the message to
-                            // the task description.
-                            if (taakResult != default && taakResult.Result == DossierCreateResults.Failed)
-                            {
-                                taak.Omschrijving += $"\n\n{taakResult.Message}\n --[Systeem]";
-                                await _UnitOfWork.Taak.UpdateAsync(taak);
-                            }
+                            // The outcome is recorded on the task (Resultaat holds 255 characters),
+                            // so it is not run again.
+                            var resultaat = taakResult?.Message ?? "";
+                            taak.Uitgevoerd = true;
+                            taak.Geslaagd = taakResult?.success == true;
+                            taak.Resultaat = resultaat.Length > 255 ? resultaat.Substring(0, 255) : resultaat;
+                            await _UnitOfWork.Taak.UpdateAsync(taak);
+                            await _UnitOfWork.CommitAsync();
                         }
                         catch (Exception e) {
                             // Not logging this because we do too many requests..
