@@ -19,6 +19,8 @@ using Garrofen.ReserveringsProgramma.Controllers;
 using ServiceStack.Logging;
 using Unity;
 using Z.EntityFramework.Plus;
+using ChannelType = Garrofen.Gateways.Interfaces.ChannelManagers.ChannelType;
+using Rateplan = Garrofen.Data.Models.Rateplan;
 
 namespace Garrofen.Business.Handlers
 {
@@ -66,16 +68,16 @@ namespace Garrofen.Business.Handlers
         {
             InstellingenOnline instelling = await _unitOfWork.InstellingenOnline.GetInstellingOnlineAsync();
             InstellingBase line = await _unitOfWork.Instelling.GetInstellingAsync();
-            _emailAddress = !string.IsNullOrWhiteSpace(instelling.EmailSuccesMelding) ? instelling.EmailSuccesMelding : line.Email;
+            _emailAddress = instelling.EmailAdres;
 
             foreach (ChannelReservation reservation in request.Reservations)
             {
                 // Both the channel id and our own reservation number are matched. Non-cancelled
-                // bookings sort first, then the highest ResNrInt, so a live booking wins over
+                // bookings sort first, then the highest Reserveringnummer, so a live booking wins over
                 // cancelled copies and the newest one wins among equals.
-                Reservering existingReservation = await _unitOfWork.Reservering.Where(x => x.ChannelReservationId == reservation.Id || x.Reserveringnummer == reservation.Id)
-                    .OrderByDescending(x => x.Annulering == null || x.Annulering == false)
-                    .ThenByDescending(x => x.ResNrInt).IncludeOptimized(x => x.ReserveringReiziger.Select(rr => rr.Reiziger)).FirstOrDefaultAsync();
+                Reservering existingReservation = await _unitOfWork.Reservering.Where(x => x.ExternReserveringnummer == reservation.Id || x.Reserveringnummer.ToString() == reservation.Id)
+                    .OrderByDescending(x => x.Annuleringdatum == null)
+                    .ThenByDescending(x => x.Reserveringnummer).IncludeOptimized(x => x.ReserveringReiziger).FirstOrDefaultAsync();
 
                 // With no stored booking there is nothing to modify, so the change is only logged
                 // and skipped. It is not imported as new.
@@ -108,14 +110,15 @@ namespace Garrofen.Business.Handlers
 
                 // This loads the booking into _reserveringController. From here on, all edits go
                 // through _reserveringController.Reservering rather than through the entity.
-                existingReservation = await _reserveringController.RefreshByReservation(existingReservation, accResId);
+                await _reserveringController.ReadAsync(accResId);
+                existingReservation = _reserveringController.Reservering;
 
                 // The arrival guard only applies when the assembly version string sorts above this
                 // one. CompareOrdinal compares character by character, not numerically, so "16.3"
                 // sorts above "16.25".
                 if (string.CompareOrdinal(AssemblyVersionHelper.GetVersionNumber(), "16.25.22.13") > 0)
                 {
-                    if (existingReservation.Status == (int) ReserveringStatus.Gearriveerd ||
+                    if (existingReservation.Status == (int) ReserveringStatus.Checkedin ||
                         existingReservation.Aankomstdatum.Date == DateTime.Now.Date)
                     {
                         string announceDate = DateTime.Now.ToString("yyyy-MM-dd");
@@ -140,18 +143,17 @@ namespace Garrofen.Business.Handlers
                 {
                     Reservering modifiedReservation =
                         await ModifyReservationAsync(oldReservation, reservation, line);
-                    // ModificationOfResNr links the saved result back to the booking it replaced.
-                    modifiedReservation.ExternSysteem = reservation.ChannelType.ToString();
-                    modifiedReservation.ModificationOfResNr = oldReservation.ResNrInt;
+                    // The channel log records the channel and the booking the change was applied to.
+                    await _importReservationsHelper.AddChannelReservationLog(reservation, oldReservation.ID);
 
                     _unitOfWork.Reservering.Update(modifiedReservation);
-                    await _unitOfWork.SaveChangesAsync();
+                    await _unitOfWork.CommitAsync();
 
                     // A failure in the permission check is logged only. The modified booking has
                     // already been saved above.
                     try
                     {
-                        await new CheckMutationPermissionController().CheckPermission(modifiedReservation.CheckInfo,
+                        await new CheckMutationPermissionController().CheckPermission(modifiedReservation,
                             "Reservering aangepast vanuit " + reservation.ChannelType.ToString(), _settingsController);
                     }
                     catch (Exception exc)
@@ -402,7 +404,7 @@ namespace Garrofen.Business.Handlers
                 throw new Exception(hasFailedWhileAddingAccommodationsMessage);
             }
 
-            return _reserveringController.UpdateFromChannel().Item1;
+            return _reserveringController.UpdateFromChannel(UpdateCheckAction.None).Item1;
         }
 
         private void AddReizigersForRoom(ChannelReservation modifiedReservation, Klant klant, ChannelRoom room, int? accommodationId,
@@ -456,7 +458,7 @@ namespace Garrofen.Business.Handlers
                     .Where(x => x.ChannelType == (int) reservation.ChannelType && roomCodes.Contains(x.ChannelAccommodatieIdentifier) && x.Accommodatie.IsDeleted == null)
                     .Select(x => x.Accommodatie.ID).ToList();
             }
-            else if (reservation.ChannelType == ChannelType.TourOperator)
+            else if (reservation.ChannelType == ChannelType.Tor)
             {
                 accIds = _unitOfWork.Accommodatie.AsNoTracking().Where(x => x.OnlineBeschikbaar == true && roomCodes.Contains(x.TorCode) && x.IsDeleted == null)
                     .Select(x => x.ID).ToList();
@@ -501,7 +503,7 @@ namespace Garrofen.Business.Handlers
                         if (accommodations.Any(a => a.ID == reserveringRegel.Accommodatie.Value && 
                             (((reservation.ChannelType == ChannelType.Cubilis || reservation.ChannelType == ChannelType.GoogleHotelAds) && roomsToAdd.ElementAt(i).RoomCode == a.AccommodatieChannelSettings.Where(x => x.ChannelType == (int)reservation.ChannelType).FirstOrDefault().ChannelAccommodatieIdentifier)
                             || (reservation.ChannelType != ChannelType.GoogleHotelAds && reservation.ChannelType != ChannelType.Cubilis 
-                            && roomsToAdd.ElementAt(i).RoomCode == a.CubilisId) || (reservation.ChannelType != ChannelType.TourOperator && roomsToAdd.ElementAt(i).RoomCode == a.TorCode))))
+                            && roomsToAdd.ElementAt(i).RoomCode == a.CubilisId) || (reservation.ChannelType != ChannelType.Tor && roomsToAdd.ElementAt(i).RoomCode == a.TorCode))))
                         {
                             // Each accommodation is linked to only one room. A second room with
                             // the same code stays in roomsToAdd and gets its own line.
@@ -685,7 +687,7 @@ namespace Garrofen.Business.Handlers
                     }
                 }
             }
-            else if (reservation.ChannelType == ChannelType.TourOperator)
+            else if (reservation.ChannelType == ChannelType.Tor)
             {
                 foreach (var roomcode in roomCodes)
                 {
@@ -827,7 +829,7 @@ namespace Garrofen.Business.Handlers
             try
             {
                 ExtraKosten extrakosten =
-                    _costController.GetByCodeOrDescription("Cancellation fee");
+                    _costController.GetByCodeOrDescription("Cancellation fee", null);
                 if (extrakosten != null)
                 {
                     _reserveringController.WijzigCode(regelIndex, extrakosten);
