@@ -11,7 +11,7 @@ Public Module StartContainer
         Dim container As New Unity.UnityContainer()
         container.AddExtension(New Unity.Diagnostic)
         Garrofen.Shared.Container.RootContainer = container
-        For Each part As IConfigureUnity In {New DIContainerConfiguration, New Garrofen.Data.DIContainerConfiguration, New Garrofen.Messaging.DIContainerConfiguration}
+        For Each part As IConfigureUnity In {New DIContainerConfiguration, New Garrofen.Data.DIContainerConfiguration, New Garrofen.Messaging.DIContainerConfiguration, New Garrofen.Business.DIContainerConfiguration, New Garrofen.Gateways.DIContainerConfiguration}
             part.Configure(container)
         Next
         Garrofen.Shared.AppDependencyResolver.Init(New UnityServiceProvider(container))

@@ -18,5 +18,10 @@ Namespace My
         Protected Overrides Sub OnCreateSplashScreen()
             Me.SplashScreen = Global.Reserveringsprogramma.SplashScreen1
         End Sub
+
+        <Global.System.Diagnostics.DebuggerStepThroughAttribute()>
+        Protected Overrides Sub OnCreateMainForm()
+            Me.MainForm = Global.Reserveringsprogramma.frmMain
+        End Sub
     End Class
 End Namespace
