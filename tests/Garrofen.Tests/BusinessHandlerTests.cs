@@ -1,13 +1,8 @@
 using System;
 using System.Collections.Generic;
 using System.Linq;
-using System.Threading.Tasks;
 using Garrofen.Business;
-using Garrofen.Business.Alerts.Parsers;
-using Garrofen.Business.Handlers;
-using Garrofen.Business.Handlers.Reports;
 using Garrofen.Business.Interfaces;
-using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
 using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Business.Interfaces.Models;
@@ -17,6 +12,7 @@ using Garrofen.Data.Interfaces;
 using Garrofen.Data.Models;
 using Garrofen.Dto;
 using Garrofen.Messaging.Interfaces;
+using Garrofen.Shared.Interfaces;
 using ServiceStack.Caching;
 using SqlServerStandIn;
 using Unity;
@@ -40,14 +36,15 @@ namespace Garrofen.Tests
             public string Database { get; set; }
         }
 
-        internal static IDispatcher Dispatcher(Action<IUnityContainer> register)
+        // The container as the programs configure it (016 frmSnelStartSync.New); register puts stand-ins over it.
+        internal static IDispatcher Dispatcher(Action<IUnityContainer> register = null)
         {
             var container = new UnityContainer();
             container.RegisterInstance<IHaveConnectionString>(new Connection());
-            new Data.DIContainerConfiguration().Configure(container);
-            new Messaging.DIContainerConfiguration().Configure(container);
             container.RegisterType<ICacheClient, MemoryCacheClient>(new ContainerControlledLifetimeManager());
-            register(container);
+            foreach (IConfigureUnity part in new IConfigureUnity[] { new Data.DIContainerConfiguration(), new Messaging.DIContainerConfiguration(), new Business.DIContainerConfiguration() })
+                part.Configure(container);
+            register?.Invoke(container);
             return container.Resolve<IDispatcher>();
         }
 
@@ -74,7 +71,7 @@ namespace Garrofen.Tests
                 uow.Commit();
             }
 
-            var costs = Dispatcher(c => c.RegisterType<IHandle<FetchAllCostsRequest, List<ExtraKosten>>, FetchAllCostsRequestHandler>())
+            var costs = Dispatcher()
                 .DispatchWithResult(new FetchAllCostsRequest { Touroperator = name.ToUpper() });
 
             Assert.False(costs.Single(k => k.ID == removed.ID).AltijdToevoegen);
@@ -111,12 +108,7 @@ namespace Garrofen.Tests
                 uow.AccommodatieBlokkering.Add(new AccommodatieBlokkering { Accommodatie = acc, Vanaf = new DateTime(2029, 7, 25), TotEnMet = new DateTime(2029, 7, 28) });
                 uow.Commit();
             }
-            // Registered as 032's DIContainerConfiguration registers both.
-            var dispatcher = Dispatcher(c =>
-            {
-                c.RegisterType<IHandleAsync<GetBookedPeriodsRequest, List<BookedPeriod>>, GetBookedPeriodsHander>();
-                c.RegisterType<IHandle<GetBookedPeriodsRequest, List<BookedPeriod>>, GetBookedPeriodsHanderNormal>();
-            });
+            var dispatcher = Dispatcher();
             GetBookedPeriodsRequest Request(bool concat) => new GetBookedPeriodsRequest
             {
                 ObjectIds = new[] { acc }, From = new DateTime(2029, 7, 1), Until = new DateTime(2029, 8, 1), GetOwnBookings = true, ConcatPeriods = concat
@@ -157,13 +149,7 @@ namespace Garrofen.Tests
                 uow.ReserveringRegel.Add(new ReserveringRegel { Reservering1 = r, Accommodatie = acc, Percentage = uow.BtwPercentage.FindAll().First().ID });
                 uow.Commit();
             }
-            var dispatcher = Dispatcher(c =>
-            {
-                c.RegisterType<IHandleAsync<GetBookedPeriodsRequest, List<BookedPeriod>>, GetBookedPeriodsHander>();
-                c.RegisterType<IHandleAsync<GetPossibleArrivalsRequest, List<DateTime>>, GetPossibleArrivalsRequestHandler>();
-                c.RegisterType<ISettingsController, SettingsController>();
-                c.RegisterType<Garrofen.Shared.Interfaces.IProvideCurrentTime, Garrofen.Shared.TimeProvider>();
-            });
+            var dispatcher = Dispatcher();
 
             var arrivals = dispatcher.DispatchWithResultAsync(new GetPossibleArrivalsRequest
             {
@@ -188,17 +174,7 @@ namespace Garrofen.Tests
                     uow.Boekingstabel.Add(new Boekingstabel { PrijsID = prijs.ID, AccommodatieID = acc, Datum = new DateTime(2033, 8, day), EindDatum = new DateTime(2033, 8, day + 2), AantalNachten = 2, PrijsWaarde = 100m, Beschikbaar = true });
                 uow.Commit();
             }
-            var dispatcher = Dispatcher(c =>
-            {
-                c.RegisterType<IHandleAsync<GetFreePeriodsMelrevanRequest, List<BoekingsTabelWithCost>>, GetFreePeriodsMelrevanHandler>();
-                c.RegisterType<IHandleAsync<GetBookedPeriodsRequest, List<BookedPeriod>>, GetBookedPeriodsHander>();
-                c.RegisterType<IHandleAsync<GetCurrentActions, List<Actie>>, GetCurrentActionsHandler>();
-                c.RegisterType<IActionController, ActionController>();
-                c.RegisterType<IHandleAsync<GetSettingsOnlineRequest, InstellingenOnline>, GetSettingsOnlineRequestHandler>();
-                c.RegisterType<ISettingsController, SettingsController>();
-                c.RegisterType<Garrofen.Shared.Interfaces.IProvideCurrentTime, Garrofen.Shared.TimeProvider>();
-                c.RegisterInstance(new Moq.Mock<IFeatureFlagValidator>().Object);
-            });
+            var dispatcher = Dispatcher();
 
             var periods = dispatcher.DispatchWithResultAsync(new GetFreePeriodsMelrevanRequest
             {
@@ -230,7 +206,7 @@ namespace Garrofen.Tests
                 uow.Betaling.Add(open);
                 uow.Commit();
             }
-            var dispatcher = Dispatcher(c => c.RegisterType<IHandleAsync<FetchPaymentsRequest, List<BetalingDto>>, FetchPaymentsRequestHandler>());
+            var dispatcher = Dispatcher();
 
             var payments = dispatcher.DispatchWithResultAsync(new FetchPaymentsRequest { ChangedSince = before }).Result;
             var later = dispatcher.DispatchWithResultAsync(new FetchPaymentsRequest { ChangedSince = DateTime.Now.AddMinutes(1) }).Result;
@@ -257,34 +233,12 @@ namespace Garrofen.Tests
                 uow.Commit();
                 id = alert.ID;
             }
-            var dispatcher = Dispatcher(c =>
-            {
-                // Registered as 032's DIContainerConfiguration does; the factory class is internal.
-                c.RegisterType(typeof(IMessageParserFactory), typeof(IMessageParserFactory).Assembly.GetType("Garrofen.Business.Alerts.Parsers.MessageParserFactory"));
-                c.RegisterType<IHandle<GetAllAlertsRequest, IEnumerable<Alert>>, GetAllAlertsRequestHandler>();
-            });
+            var dispatcher = Dispatcher();
 
             var shown = dispatcher.DispatchWithResult(new GetAllAlertsRequest()).Single(a => a.ID == id);
 
             Assert.Equal("Versturen prijzen naar Booking.com mislukt: Toegang geweigerd voor synchronisatie met hotelcode '" + hotel
                 + "'. Stel Garrofen in als Connectivity provider in het extranet van Booking.com.", shown.Description);
-        }
-
-        // CreateReserveringPlaceholders (032) does not compile yet; this one turns ids into
-        // placeholders carrying the reservation number and arrival date.
-        private class Placeholders : ICreateReserveringPlaceholders
-        {
-            public List<ReserveringPlaceholder> CreatePlaceholdersByIds(List<int> ids, bool onlyOptionalCosts = false,
-                bool includeBronReservering = true, bool checkHideOnPrint = true, bool checkParent = false, bool forInvoice = false)
-            {
-                using (var uow = new UnitOfWork(new Connection().ConnectionString))
-                    return uow.Reservering.FindAll().Where(r => ids.Contains(r.ID)).ToList()
-                        .Select(r => new ReserveringPlaceholder { Reserveringnummer = r.Reserveringnummer, Aankomstdatum = r.Aankomstdatum }).ToList();
-            }
-            public Task<List<ReserveringPlaceholder>> CreatePlaceholdersByIdsAsync(List<int> ids, bool onlyOptionalCosts = false,
-                bool includeBronReservering = true, bool checkHideOnPrint = true, bool checkParent = false, bool forInvoice = false)
-                => Task.FromResult(CreatePlaceholdersByIds(ids));
-            public void Dispose() { }
         }
 
         [Fact]
@@ -312,11 +266,7 @@ namespace Garrofen.Tests
                 later = Add(3, 20, 0m);
                 uow.Commit();
             }
-            var dispatcher = Dispatcher(c =>
-            {
-                c.RegisterType<ICreateReserveringPlaceholders, Placeholders>();
-                c.RegisterType<IHandle<GetReserveringenZonderBetalingRequest, List<ReserveringPlaceholder>>, GetReserveringenZonderBetalingRequestHandler>();
-            });
+            var dispatcher = Dispatcher();
 
             var list = dispatcher.DispatchWithResult(new GetReserveringenZonderBetalingRequest
             {
@@ -344,11 +294,7 @@ namespace Garrofen.Tests
                 Add(3, 6, 1, ReserveringStatus.Bevestiging);
                 uow.Commit();
             }
-            var dispatcher = Dispatcher(c =>
-            {
-                c.RegisterType<ICreateReserveringPlaceholders, Placeholders>();
-                c.RegisterType<IHandle<GetAankomendeKlantenRequest, List<ReserveringPlaceholder>>, GetAankomendeKlantenRequestHandler>();
-            });
+            var dispatcher = Dispatcher();
             IEnumerable<long?> Arriving(bool inclusiefReserveringen) => dispatcher.DispatchWithResult(new GetAankomendeKlantenRequest
             {
                 From = new DateTime(2031, 5, 1), Until = new DateTime(2031, 5, 31), InclusiefReserveringen = inclusiefReserveringen
@@ -375,12 +321,7 @@ namespace Garrofen.Tests
                 uow.Betaling.Add(new Betaling { Datum = day, Bedrag = 30m, Via = -1, Journaalpost = 7, BetalingVanReservering = r.ID });
                 uow.Commit();
             }
-            var dispatcher = Dispatcher(c =>
-            {
-                c.RegisterType<ICreateReserveringPlaceholders, Placeholders>();
-                c.RegisterType<ISettingsController, SettingsController>();
-                c.RegisterType<IHandle<BetalingenReportPlaceholderRequest, List<BetalingenReportPlaceholder>>, BetalingenReportPlaceholderRequestHandler>();
-            });
+            var dispatcher = Dispatcher();
             IEnumerable<decimal> Paid(bool ookImports) => dispatcher.DispatchWithResult(new BetalingenReportPlaceholderRequest
             {
                 From = day, Until = day, ArrivalFrom = new DateTime(2000, 1, 1), ArrivalUntil = new DateTime(2100, 12, 31), DepartureFrom = new DateTime(2000, 1, 1),
@@ -418,7 +359,7 @@ namespace Garrofen.Tests
                 }
                 uow.Commit();
             }
-            var dispatcher = Dispatcher(c => c.RegisterType<IHandleAsync<GetBijlagenForOwnerRequest, List<Bijlage>>, GetBijlagenForOwnerRequestHandler>());
+            var dispatcher = Dispatcher();
 
             var shown = dispatcher.DispatchWithResultAsync(new GetBijlagenForOwnerRequest { Id = ownerId }).Result;
 
@@ -434,7 +375,7 @@ namespace Garrofen.Tests
                 uow.Klant.Add(new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1, Email = email, Wachtwoord = "oud" });
                 uow.Commit();
             }
-            var dispatcher = Dispatcher(c => c.RegisterType<IHandle<ChangePasswordRequest, ChangePasswordResult>, Garrofen.Business.Handlers.MijnOmgeving.ChangePasswordRequestHandler>());
+            var dispatcher = Dispatcher();
             ChangePasswordResult Change(string original, string nieuw, string confirm) =>
                 dispatcher.DispatchWithResult(new ChangePasswordRequest { Email = email, OriginalPassword = original, NewPassword = nieuw, NewPasswordConfirm = confirm });
 
@@ -486,7 +427,7 @@ namespace Garrofen.Tests
                 (0, KlantType.Klant, 0, new DateTime(2030, 12, 1), new DateTime(2031, 3, 10), new DateTime(2031, 3, 12), 1000m, 0m),
                 (0, KlantType.Eigenaar, 2, new DateTime(2030, 1, 1), new DateTime(2030, 6, 10), new DateTime(2030, 6, 12), 300m, 0m));
 
-            var stand = Dispatcher(c => c.RegisterType<IHandle<GetBoekingStandRequest, List<Boekingsstand>>, GetBoekingsstandHandler>())
+            var stand = Dispatcher()
                 .DispatchWithResult(new GetBoekingStandRequest { Year = 2031, Groups = new List<int> { groep } }).Single(s => s.GroepID == groep);
 
             Assert.Equal(new[] { 200m, 200m, 0m }, new[] { stand.Jan.HuurOmzet, stand.Feb.HuurOmzet, stand.Mrt.HuurOmzet });
@@ -499,7 +440,7 @@ namespace Garrofen.Tests
         {
             var groep = SeedGroup(1, (0, KlantType.Klant, 2, new DateTime(2031, 1, 1), new DateTime(2031, 1, 15), new DateTime(2031, 1, 22), 500m, 50m));
 
-            var weken = Dispatcher(c => c.RegisterType<IHandle<GetOmzetverloopRequest, OmzetVerloop>, GetOmzetverloopHandler>())
+            var weken = Dispatcher()
                 .DispatchWithResult(new GetOmzetverloopRequest { Start = new DateTime(2031, 1, 6), Weeknummer = 4, DateType = DateType.ArrivalDate, Groups = new List<int> { groep } }).WeekOmzet;
 
             Assert.Equal(new[] { 2, 3, 4, 5 }, weken.Select(w => w.Weeknummer));
@@ -515,7 +456,7 @@ namespace Garrofen.Tests
                 (0, KlantType.Klant, 1, new DateTime(2031, 5, 10), new DateTime(2031, 7, 1), new DateTime(2031, 7, 3), 300m, 0m),
                 (1, KlantType.Klant, 2, new DateTime(2031, 3, 1), new DateTime(2031, 7, 2), new DateTime(2031, 7, 4), 200m, 0m));
 
-            var dagen = Dispatcher(c => c.RegisterType<IHandle<GetPickupReportRequest, List<Pickup>>, GetPickupReportHandler>())
+            var dagen = Dispatcher()
                 .DispatchWithResult(new GetPickupReportRequest { PeildatumVanaf = new DateTime(2031, 5, 1), PeildatumTotenMet = new DateTime(2031, 5, 31), From = new DateTime(2031, 7, 1), Until = new DateTime(2031, 7, 3) })
                 .Single(p => p.GroupID == groep).Pickups;
 

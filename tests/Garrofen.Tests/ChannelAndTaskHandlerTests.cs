@@ -71,12 +71,7 @@ namespace Garrofen.Tests
                 uow.Commit();
                 (due, later, option, definitie) = (d.ID, l.ID, o.ID, def.ID);
             }
-            var dispatcher = BusinessHandlerTests.Dispatcher(c =>
-            {
-                c.RegisterType<ISettingsController, SettingsController>();
-                c.RegisterType<IHandle<GetSettingsOnlineRequest, InstellingenOnline>, GetSettingsOnlineRequestHandler>();
-                c.RegisterType<IHandleAsync<GenerateTasksRequest, List<Taak>>, GenerateTasksRequestHandler>();
-            });
+            var dispatcher = BusinessHandlerTests.Dispatcher();
 
             var taken = dispatcher.DispatchWithResultAsync(new GenerateTasksRequest(definitie)).Result;
 
@@ -147,9 +142,6 @@ namespace Garrofen.Tests
                     M<IActionController>().Object, M<IVatController>().Object, costs.Object, customers.Object, M<IPriceController>().Object,
                     M<IBookkeepingController>().Object, settings.Object, M<IRateplanController>().Object, M<IUpdateChannelsHelper>().Object,
                     M<IArrangementController>().Object, M<ISleepPlaceService>().Object, M<IReservationController>().Object, M<ICalculatePrice>().Object));
-                c.RegisterType<IImportReservationsHelper, ImportReservationsHelper>();
-                c.RegisterType<IAuditHelper, AuditHelper>();
-                c.RegisterType<IHandleAsync<ImportNewReservationsRequest>, ImportNewReservationsRequestHandler>();
             });
             var id = "CUB-" + code;
 
