@@ -22,6 +22,7 @@ Public Class DIContainerConfiguration
         container.RegisterType(Of IProvideHttpContextEntry, NullProvideHttpContextEntry)(New Unity.Lifetime.TransientLifetimeManager)
 
         container.RegisterType(Of IHaveConnectionString, CurrentConnection)(New Unity.Lifetime.ContainerControlledLifetimeManager)
+        container.RegisterType(Of ServiceStack.Redis.IRedisClient, ServiceStack.Redis.RedisClient)(New Unity.Lifetime.TransientLifetimeManager)
 
         container.RegisterType(Of IReserveringBeheerController, ReserveringBeheerController)(New Unity.Lifetime.TransientLifetimeManager)
         ' Singleton lifetime keeps one queue for the whole program. A transient registration would
