@@ -16,5 +16,7 @@ Public Class StartContainerTests
         Assert.NotNull(container.Resolve(Of IFeatureFlagValidator)())
         Assert.NotNull(container.Resolve(Of IReserveringBeheerController)())
         Assert.NotNull(container.Resolve(Of IDispatcher)())
+        ' frmRefund completes a refund through this handler.
+        Assert.NotNull(container.Resolve(Of IHandleAsync(Of Garrofen.Business.Requests.CompletePaymentRequest, PaymentResult))())
     End Sub
 End Class
