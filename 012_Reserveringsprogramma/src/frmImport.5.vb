@@ -105,7 +105,7 @@ Partial Public Class frmImport
             ' Update leaves the loop and skips this line and the Notify.
             ctr.DisableNotify = False
         End Using
-        AccommodatieLijstController.InstanceGet.Notify(Nothing, CrudActie.Undefined)
+        AccommodatieLijstController.InstanceGet.Notify(Nothing, CrudActie.Alle)
     End Sub
 
     Private Sub ImportAccommodaties()
@@ -261,6 +261,6 @@ Partial Public Class frmImport
 
             ctr.DisableNotify = False
         End Using
-        AccommodatieLijstController.InstanceGet.Notify(Nothing, CrudActie.Undefined)
+        AccommodatieLijstController.InstanceGet.Notify(Nothing, CrudActie.Alle)
     End Sub
 End Class

@@ -109,7 +109,7 @@ Partial Public Class frmImport
                 ' The customer is matched on klantnummer. The type is only set when the customer
                 ' is created and is never changed on an existing customer.
                 If Not mgr.Read(klantnummer) Then
-                    mgr.Create(If(_bedrijf, KlantType.Bedrijf, KlantType.Particulier))
+                    mgr.Create(If(_bedrijf, KlantType.Bedrijf, KlantType.Klant))
                 End If
 
                 mgr.WijzigAanhef(aanhef)
@@ -240,7 +240,7 @@ Partial Public Class frmImport
         End Using
 
         'Notify
-        KlantLijstController.InstanceGet().Notify(Nothing, CrudActie.Alles)
+        KlantLijstController.InstanceGet().Notify(Nothing, CrudActie.Alle)
 
     End Sub
 

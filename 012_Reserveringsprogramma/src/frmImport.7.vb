@@ -368,7 +368,7 @@ Partial Public Class frmImport
             reservering.DisableNotify = False
         End Using
 
-        ReserveringLijstController.InstanceGet.Notify(Nothing, CrudActie.CreatedOrChanged)
+        ReserveringLijstController.InstanceGet.Notify(Nothing, CrudActie.Alle)
     End Sub
 
 #End Region

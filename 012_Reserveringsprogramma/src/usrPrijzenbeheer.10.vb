@@ -123,7 +123,7 @@ Partial Public Class usrPrijzenbeheer
                 ' A failed audit write is swallowed so that the channel push and the reload still
                 ' happen.
                 Try
-                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Boekingstabel, "", list.ToJsonString, 0, "Prijzen via overzicht opgeslagen door gebruiker", 0, Nothing)
+                    AuditBeheerController.AddAuditRecord(CrudActie.Update, BusinessType.Prijs, "", list.ToJsonString, 0, "Prijzen via overzicht opgeslagen door gebruiker", 0, Nothing)
                 Catch ex As Exception
                 End Try
 

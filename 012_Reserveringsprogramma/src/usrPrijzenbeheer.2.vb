@@ -64,7 +64,7 @@ Partial Public Class usrPrijzenbeheer
         ' The date editor starts on today's date with the time removed. This keeps it in line with
         ' _currentDate.
         BarEditItem1.EditValue = _currentDate
-        _prijsType = PrijsType.verblijfsprijsinformatie
+        _prijsType = PrijsType.Standaard
 
         ' The flag starts as True and is only cleared here, after the date editor has been given
         ' today's date, so until this point in the constructor any code that reads it sees the

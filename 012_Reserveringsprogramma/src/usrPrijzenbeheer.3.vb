@@ -387,19 +387,19 @@ Partial Public Class usrPrijzenbeheer
 
         'Color weekend
         Select Case _weekend
-            Case Weekend.FridaySaturday
+            Case Weekend.FriSat
 
                 If CType(e.Column.Tag, Date).DayOfWeek = DayOfWeek.Saturday Or CType(e.Column.Tag, Date).DayOfWeek = DayOfWeek.Friday Then
                     ' A factor of 0.1 maps to ControlPaint.Dark(color, -0.35).
                     e.Appearance.BackColor = Dark(e.Appearance.BackColor, 0.1)
                 End If
-            Case Weekend.Sunday
-                ' Weekend.Sunday shades Saturday and Sunday, FridaySaturday shades Friday and
-                ' Saturday, and Both shades Friday to Sunday.
+            Case Weekend.SatSun
+                ' Weekend.SatSun shades Saturday and Sunday, FriSat shades Friday and
+                ' Saturday, and FriSatSun shades Friday to Sunday.
                 If CType(e.Column.Tag, Date).DayOfWeek = DayOfWeek.Saturday Or CType(e.Column.Tag, Date).DayOfWeek = DayOfWeek.Sunday Then
                     e.Appearance.BackColor = Dark(e.Appearance.BackColor, 0.1)
                 End If
-            Case Weekend.Both
+            Case Weekend.FriSatSun
                 If CType(e.Column.Tag, Date).DayOfWeek = DayOfWeek.Saturday Or CType(e.Column.Tag, Date).DayOfWeek = DayOfWeek.Friday Or CType(e.Column.Tag, Date).DayOfWeek = DayOfWeek.Sunday Then
                     e.Appearance.BackColor = Dark(e.Appearance.BackColor, 0.1)
                 End If

@@ -153,7 +153,7 @@ Partial Public Class usrPrijzenbeheer
 
             ' A failed audit record does not stop the channels from being updated.
             Try
-                AuditBeheerController.AddAuditRecord(CrudActie.Update, Data.Models.BusinessType.Boekingen, "", selectedBookings.ToJsonString, 0, "Prijzen via overzicht opgeslagen door gebruiker")
+                AuditBeheerController.AddAuditRecord(CrudActie.Update, Data.Models.BusinessType.Prijs, "", selectedBookings.ToJsonString, 0, "Prijzen via overzicht opgeslagen door gebruiker")
             Catch ex As Exception
 
             End Try

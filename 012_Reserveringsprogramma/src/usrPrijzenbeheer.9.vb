@@ -146,15 +146,15 @@ Partial Public Class usrPrijzenbeheer
         ' previous price type but still reloads.
         Select Case CStr(BarEditItem2.EditValue)
             Case Garrofen.Dto.Resources.ResourceStrings.SingleUs
-                _prijsType = PrijsType.SingleUse
+                _prijsType = PrijsType.SingeStay
             Case Garrofen.Dto.Resources.ResourceStrings.StandardUse
-                _prijsType = PrijsType.StandardUse
+                _prijsType = PrijsType.Standaard
             Case Garrofen.Dto.Resources.ResourceStrings.TripleUse
-                _prijsType = PrijsType.TripleUse
+                _prijsType = PrijsType.TripleStay
             Case Garrofen.Dto.Resources.ResourceStrings.QuadUse
-                _prijsType = PrijsType.QuadUse
+                _prijsType = PrijsType.QuadStay
             Case Garrofen.Dto.Resources.ResourceStrings.ExtraCustomer
-                _prijsType = PrijsType.ExtraCustomer
+                _prijsType = PrijsType.ExtraPerson
             Case Garrofen.Dto.Resources.ResourceStrings.Baby
                 _prijsType = PrijsType.Baby
             Case Garrofen.Dto.Resources.ResourceStrings.Child

@@ -30,8 +30,4 @@ Public Enum CrudActie
 	Conceptwijzigingen = 8
 	' A reservation's status changed: the customer editor reloads its booking history.
 	Status = 9
-	' A bulk import (frmImport) changed the whole list: observers reload it.
-	Undefined = Alle
-	Alles = Alle
-	CreatedOrChanged = Alle
 End Enum

@@ -38,7 +38,5 @@ namespace Garrofen.Data.Models
 		Actie = Acties,
 		PaymentOption = Betaalwijze,
 		Prices = Prijs,
-		Boekingstabel = Prijs,
-		Boekingen = Prijs,
 	}
 }

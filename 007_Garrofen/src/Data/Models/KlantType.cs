@@ -24,10 +24,6 @@ namespace Garrofen.Data.Models
 		/// <summary>
 		/// Business customer, as 012's planning board tells it apart.
 		/// </summary>
-		Bedrijf = 3,
-		/// <summary>
-		/// Private customer, as 012's customer import names the non-business kind.
-		/// </summary>
-		Particulier = Klant
+		Bedrijf = 3
 	}
 }

@@ -34,14 +34,5 @@ namespace Garrofen.Data.Models
 		NightlyPrice = Standaard,
 		TriplePrice = TripleStay,
 		QuadPrice = QuadStay,
-		/// <summary>
-		/// As 012's price overview (usrPrijzenbeheer) names them.
-		/// </summary>
-		SingleUse = SingeStay,
-		StandardUse = Standaard,
-		TripleUse = TripleStay,
-		QuadUse = QuadStay,
-		ExtraCustomer = ExtraPerson,
-		verblijfsprijsinformatie = Standaard,
 	}
 }

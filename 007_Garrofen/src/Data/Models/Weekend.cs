@@ -23,12 +23,6 @@ namespace Garrofen.Data.Models
 		/// Option 1: Sat
 		/// Opiton 2: Sun
 		/// </summary>
-		FriSatSun = 2,
-		/// <summary>
-		/// As 012's price overview names them (Sunday: Saturday and Sunday).
-		/// </summary>
-		Sunday = SatSun,
-		FridaySaturday = FriSat,
-		Both = FriSatSun,
+		FriSatSun = 2
 	}
 }
