@@ -48,8 +48,8 @@ namespace Garrofen.Data
         public Task<List<TResult>> GetAsync<TResult>(Expression<Func<T, bool>> predicate, Expression<Func<T, TResult>> selector)
             => _query.Where(predicate).Select(selector).ToListAsync();
 
-        public IRepository<T> IncludeOptimized(params Expression<Func<T, object>>[] paths) => new SqlRepository<T>(_context, paths.Aggregate(_query, (q, p) => q.Include(p)));
-        public IRepository<T> IncludeOptimizedByPath(string path) => new SqlRepository<T>(_context, _query.Include(path));
+        public IRepository<T> IncludeOptimized(params Expression<Func<T, object>>[] paths) => new SqlRepository<T>(_context, paths.Aggregate(_query, (q, p) => q.IncludeOptimized(p)));
+        public IRepository<T> IncludeOptimizedByPath(string path) => new SqlRepository<T>(_context, _query.IncludeOptimizedByPath(path));
         public IQueryable<T> IncludeAsNoTracking(string path) => _query.Include(path).AsNoTracking();
 
         public void Add(T entity) => _set.Add(entity);

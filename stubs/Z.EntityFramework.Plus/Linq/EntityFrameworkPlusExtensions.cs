@@ -9,17 +9,18 @@ namespace System.Linq
 {
     public static class EntityFrameworkPlusExtensions
     {
-        /// <summary>Loads the navigation the lambda names with the rows (EF6 Include by path).</summary>
+        /// <summary>Loads the navigation the lambda names (and those before it on its path) for the rows, each by a query of its own.</summary>
         public static IQueryable<T> IncludeOptimized<T, TProperty>(this IQueryable<T> query, Expression<Func<T, TProperty>> navigation)
         {
             var path = PathOf(navigation.Body);
             if (path.Contains(".") && !QueryIncludeOptimizedManager.AllowIncludeSubPath)
                 throw new NotSupportedException("Include of the sub path '" + path + "' needs QueryIncludeOptimizedManager.AllowIncludeSubPath.");
-            return query.Include(path);
+            return QueryIncludeOptimizedParentQueryable<T>.With(query, path);
         }
 
-        /// <summary>Loads the navigations of a dotted path ("Klant.Land") with the rows.</summary>
-        public static IQueryable<T> IncludeOptimizedByPath<T>(this IQueryable<T> query, string navigationPath) => query.Include(navigationPath);
+        /// <summary>Loads the navigations of a dotted path ("Klant.Land") for the rows, each by a query of its own.</summary>
+        public static IQueryable<T> IncludeOptimizedByPath<T>(this IQueryable<T> query, string navigationPath) =>
+            QueryIncludeOptimizedParentQueryable<T>.With(query, navigationPath);
 
         /// <summary>Turns a => a.B.C or a => a.Bs.Select(b => b.C) into "B.C"; casts the compiler put in are skipped.</summary>
         private static string PathOf(Expression e)
