@@ -10,6 +10,8 @@ namespace SqlServerStandIn
     /// <summary>
     /// Connector/NET's provider manifest plus SQL Server's store type "rowversion", which the model's [Timestamp]/IsRowVersion
     /// properties name and MySql.Data.Entity lacks. The column itself becomes binary(8) kept by triggers (MariaDbProviderServices).
+    /// Also SQL Server's store functions that the code calls through SqlFunctions ([DbFunction("SqlServer", NAME)]), in the
+    /// forms it calls them; MySql.Data.Entity sends each as a call of the MariaDB function of Sql/Functions.sql.
     /// </summary>
     public class MariaDbProviderManifest : DbXmlEnabledProviderManifest
     {
@@ -42,7 +44,28 @@ namespace SqlServerStandIn
 
         public override ReadOnlyCollection<EdmFunction> GetStoreFunctions()
         {
-            return inner.GetStoreFunctions();
+            return inner.GetStoreFunctions().Concat(SqlServerFunctions).ToList().AsReadOnly();
+        }
+
+        static readonly EdmFunction[] SqlServerFunctions =
+        {
+            SqlServerFunction("DATALENGTH", "DATALENGTH", PrimitiveTypeKind.Int32, PrimitiveTypeKind.Binary),
+            SqlServerFunction("GETDATE", "GETDATE", PrimitiveTypeKind.DateTime),
+            // MariaDB's own DATEDIFF(end, start) takes the name; a stored function of that name is only reached qualified.
+            SqlServerFunction("DATEDIFF", "SQLSERVER_DATEDIFF", PrimitiveTypeKind.Int32, PrimitiveTypeKind.String, PrimitiveTypeKind.DateTime, PrimitiveTypeKind.DateTime),
+        };
+
+        static EdmFunction SqlServerFunction(string name, string storeName, PrimitiveTypeKind returns, params PrimitiveTypeKind[] arguments)
+        {
+            return EdmFunction.Create(name, "SqlServer", DataSpace.SSpace, new EdmFunctionPayload
+            {
+                StoreFunctionName = storeName,
+                IsComposable = true,
+                IsFromProviderManifest = true,
+                ParameterTypeSemantics = ParameterTypeSemantics.AllowImplicitConversion,
+                ReturnParameters = new[] { FunctionParameter.Create("ReturnValue", PrimitiveType.GetEdmPrimitiveType(returns), ParameterMode.ReturnValue) },
+                Parameters = arguments.Select((a, i) => FunctionParameter.Create("arg" + i, PrimitiveType.GetEdmPrimitiveType(a), ParameterMode.In)).ToArray(),
+            }, null);
         }
 
         public override TypeUsage GetEdmType(TypeUsage storeType)

@@ -13,7 +13,7 @@ namespace SqlServerStandIn
     /// <summary>
     /// Sets the stand-in databases up. As a program: SqlServer.StandIn.exe [--fresh NAME] NAME... creates each named database
     /// when it is missing or made from an older model (--fresh: always anew): a name ending in "_services" from GarrofenServicesContext's model, any other
-    /// from GarrofenContext's with the views, triggers and seed rows the program needs.
+    /// from GarrofenContext's with the views, triggers and seed rows the program needs; each gets the functions of Sql/Functions.sql.
     /// </summary>
     public static class MariaDbSetup
     {
@@ -131,6 +131,11 @@ namespace SqlServerStandIn
                         RunScripts(connection, "Triggers.sql");
                         Seed(connection);
                     }
+                using (var connection = new MySqlConnection(MariaDbConnectionFactory.ToMySql(connectionString)))
+                {
+                    connection.Open();
+                    RunScripts(connection, "Functions.sql"); // functions added since the database was made
+                }
                 fresh = false;
             }
         }
