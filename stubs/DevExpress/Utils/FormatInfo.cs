@@ -16,8 +16,12 @@ namespace DevExpress.Utils
             if (val == null || val == DBNull.Value) return "";
             if (FormatType == FormatType.None || string.IsNullOrEmpty(FormatString)) return Convert.ToString(val);
             var f = val as IFormattable;
-            if (f != null) return FormatString.Contains("{") ? string.Format(Format, FormatString, val) : f.ToString(FormatString, Format);
-            return FormatString.Contains("{") ? string.Format(FormatString, val) : Convert.ToString(val);
+            try
+            {
+                if (f != null) return FormatString.Contains("{") ? string.Format(Format, FormatString, val) : f.ToString(FormatString, Format);
+                return FormatString.Contains("{") ? string.Format(FormatString, val) : Convert.ToString(val);
+            }
+            catch (FormatException) { return Convert.ToString(val); } // a format that doesn't fit the value (a date format on a number): the value as it is
         }
     }
 }

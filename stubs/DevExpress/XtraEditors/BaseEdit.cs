@@ -114,7 +114,7 @@ namespace DevExpress.XtraEditors
 
         protected virtual void OnEditValueChanged()
         {
-            properties.RaiseEditValueChanged(this, EventArgs.Empty);
+            properties.RaiseEditValueChanged(this, new ChangingEventArgs(OldEditValue, editValue)); // an EventArgs that also tells old and new value
             Modified?.Invoke(this, EventArgs.Empty);
             OnTextChanged(EventArgs.Empty);
         }

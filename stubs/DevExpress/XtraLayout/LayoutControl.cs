@@ -9,7 +9,8 @@ namespace DevExpress.XtraLayout
 {
     // Holds controls at the places their designer gave them; after EndInit each visible captioned
     // item gets its caption label left of (or above) its control, and hidden items hide their control.
-    public class LayoutControl : Panel, ISupportInitialize
+    // Editors may name it as their StyleController (its Appearance).
+    public class LayoutControl : Panel, ISupportInitialize, DevExpress.XtraEditors.IStyleController
     {
         readonly List<Label> captions = new List<Label>();
         int initCount;

@@ -1,12 +1,16 @@
 using System;
+using System.ComponentModel;
 using System.Linq;
 
 namespace DevExpress.XtraLayout
 {
-    // Layout tabs: only the selected page's controls are shown.
-    public class TabbedControlGroup : BaseLayoutItem
+    // Layout tabs: only the selected page's controls are shown. No SelectedPageChanged while it is initialised.
+    public class TabbedControlGroup : BaseLayoutItem, ISupportInitialize
     {
         LayoutControlGroup selected;
+        int initCount;
+        public new void BeginInit() { initCount++; }
+        public new void EndInit() { if (initCount > 0) initCount--; }
         public TabbedControlGroup() { TabPages = new LayoutGroupItemCollection(null); }
         public event LayoutTabPageChangedEventHandler SelectedPageChanged;
         public LayoutGroupItemCollection TabPages { get; private set; }
@@ -18,7 +22,7 @@ namespace DevExpress.XtraLayout
             {
                 var prev = SelectedTabPage;
                 selected = value;
-                if (prev != value) { ShowPage(); SelectedPageChanged?.Invoke(this, new LayoutTabPageChangedEventArgs(prev as LayoutGroup, value as LayoutGroup)); }
+                if (prev != value) { ShowPage(); if (initCount == 0) SelectedPageChanged?.Invoke(this, new LayoutTabPageChangedEventArgs(prev as LayoutGroup, value as LayoutGroup)); }
             }
         }
         public int SelectedTabPageIndex

@@ -6,10 +6,11 @@ using DevExpress.Utils;
 
 namespace DevExpress.XtraTab
 {
-    // Tab control over XtraTabPages; raises SelectedPageChanging (cancelable) and SelectedPageChanged.
+    // Tab control over XtraTabPages; raises SelectedPageChanging (cancelable) and SelectedPageChanged,
+    // but not while it is initialised (BeginInit..EndInit: the designer adding its pages).
     public class XtraTabControl : TabControl, ISupportInitialize
     {
-        int updating;
+        int updating, initCount;
         XtraTabPage current;
         bool syncing;
 
@@ -59,8 +60,8 @@ namespace DevExpress.XtraTab
 
         public void BeginUpdate() { updating++; SuspendLayout(); }
         public void EndUpdate() { if (updating > 0) updating--; ResumeLayout(); }
-        public void BeginInit() { }
-        public void EndInit() { }
+        public void BeginInit() { initCount++; }
+        public void EndInit() { if (initCount > 0 && --initCount == 0) SyncPages(); }
         public void RaiseCustomHeaderButtonClick(DevExpress.XtraTab.Buttons.CustomHeaderButton button)
         {
             CustomHeaderButtonClick?.Invoke(this, new DevExpress.XtraTab.ViewInfo.CustomHeaderButtonEventArgs(button, SelectedTabPage));
@@ -91,13 +92,13 @@ namespace DevExpress.XtraTab
             }
             finally { syncing = false; }
             var now = SelectedTabPage;
-            if (now != current) { var prev = current; current = now; SelectedPageChanged?.Invoke(this, new TabPageChangedEventArgs(prev, now)); }
+            if (now != current) { var prev = current; current = now; if (initCount == 0) SelectedPageChanged?.Invoke(this, new TabPageChangedEventArgs(prev, now)); }
         }
 
         protected override void OnSelecting(TabControlCancelEventArgs e)
         {
             base.OnSelecting(e);
-            if (syncing || e.Cancel) return;
+            if (syncing || initCount > 0 || e.Cancel) return;
             var args = new TabPageChangingEventArgs(current, e.TabPage as XtraTabPage);
             SelectedPageChanging?.Invoke(this, args);
             e.Cancel = args.Cancel;
@@ -110,7 +111,7 @@ namespace DevExpress.XtraTab
             var now = SelectedTabPage;
             if (now == current) return;
             var prev = current; current = now;
-            SelectedPageChanged?.Invoke(this, new TabPageChangedEventArgs(prev, now));
+            if (initCount == 0) SelectedPageChanged?.Invoke(this, new TabPageChangedEventArgs(prev, now));
         }
     }
 }

@@ -9,7 +9,8 @@ namespace DevExpress.XtraEditors.Repository
         public Color AutomaticColor { get; set; } = Color.Black;
         public bool StoreColorAsInteger { get; set; }
         public bool ShowCustomColors { get; set; } = true;
-        public Color[] CustomColors { get; set; } = new Color[0];
+        // The 16 custom-colour slots of the dropdown, undefined until set.
+        public Color[] CustomColors { get; set; } = new Color[16];
         public override BaseEdit CreateEditor() { return new ColorEdit(); }
 
         public Color ToColor(object value)
