@@ -19,7 +19,9 @@ Public Class BeheerControllerTests
 
         Dim opgeslagen = KostenBeheerController.GetKosten(id)
         Assert.Equal(code, opgeslagen.Code)
-        Assert.Equal(1, opgeslagen.BtwPercentage) ' Instelling.BtwPercentageAccommodaties of the seed
+        Using uow As New Garrofen.Data.UnitOfWork(DatabaseController.ConnectionStringEF)
+            Assert.Equal(uow.Instelling.FindAll().First().BtwPercentageAccommodaties, opgeslagen.BtwPercentage)
+        End Using
     End Sub
 
     <Fact>
