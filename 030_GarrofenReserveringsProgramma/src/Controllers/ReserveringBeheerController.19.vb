@@ -198,8 +198,8 @@ Partial Public Class ReserveringBeheerController
             For Each ddj In costList
                 Dim ddjj = ddj
                 ' A cost is added only if no booking line and no informational line already
-                ' carries it.
-                If Reservering.ReserveringRegel.Where(Function(t) t.Extrakosten = ddjj.ID).Count <= 0 AndAlso Reservering.InformationalReservationLines.Where(Function(t) t.Extrakosten = ddjj.ID).Count <= 0 Then
+                ' carries it (Equals: a line without a cost is no match, where = gives Nothing).
+                If Reservering.ReserveringRegel.Where(Function(t) t.Extrakosten.Equals(ddjj.ID)).Count <= 0 AndAlso Reservering.InformationalReservationLines.Where(Function(t) t.Extrakosten.Equals(ddjj.ID)).Count <= 0 Then
                     Dim ddh = New ReserveringRegel
                     varReservering.ReserveringRegel.Add(ddh)
                     ddh.Regelnummer = varReservering.ReserveringRegel.Max(Function(r) r.Regelnummer) + 1

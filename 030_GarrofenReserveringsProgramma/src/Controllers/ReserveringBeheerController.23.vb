@@ -48,14 +48,15 @@ Partial Public Class ReserveringBeheerController
                                             chosenArrangement As Garrofen.Data.Models.Arrangement) As Garrofen.Data.Models.PrijsStatus Implements IReserveringBeheerController.BepaalAccommodatiePrijs
 
         Dim persons = GetPersons(regel.Accommodatie)
-        ' JSON of every input that changes the price. ID lists keep their order, so the same
-        ' actions in another order give another key, and Nothing gives a different key than an
-        ' empty list.
+        ' Every input that changes the price. ID lists keep their order, so the same actions in
+        ' another order give another key, and Nothing gives a different key than an empty list.
+        ' The tuple's text holds every element (ServiceStack.Text writes a tuple whose first
+        ' element holds quotes as that element alone).
         Dim cacheKey = (persons.ToJson, accommodatie.ID, aankomstdatum, vertrekdatum,
                         If(acties Is Nothing, Nothing, acties.Select(Function(a) a.ID).ToJson),
                         If(kortingen Is Nothing, Nothing, kortingen.Select(Function(a) a.ID).ToJson),
                         If(possibleRateplans Is Nothing, Nothing, possibleRateplans.Select(Function(a) a.ID).ToJson),
-                        (chosenRateplan?.ID, chosenArrangement?.ID)).ToJson
+                        (chosenRateplan?.ID, chosenArrangement?.ID)).ToString
         ' If this could be a multi peroid chosenrateplan chosenArrangement should not be part of the cachekey but must be taken into account when composing the boekingstable so no invalid rlans etc ar included
 
         If _accPrijsCache.ContainsKey(cacheKey) Then

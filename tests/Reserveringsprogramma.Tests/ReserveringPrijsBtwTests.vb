@@ -1,0 +1,71 @@
+Imports Garrofen.Data
+Imports Garrofen.Data.Models
+Imports Garrofen.ReserveringsProgramma
+Imports Garrofen.ReserveringsProgramma.Controllers
+Imports SqlServerStandIn
+Imports Xunit
+
+' A reservation priced, saved and read back through 030's controllers in the program's own
+' container on garrofen_test (its seed: a plain group, VAT code 5 = 9% for the rent).
+Public Class ReserveringPrijsBtwTests
+
+    <Fact>
+    Public Sub ARentOverTwoPricePeriodsIsSavedAndReadBackWithItsNinePercentVatInItsOwnTotal()
+        Global.Reserveringsprogramma.StartContainer.Configure()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim naam = "PB " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim accommodatie As New Accommodatie With {.Naam = naam, .ReserveringGroepID = 2, .OnlineBeschikbaar = True}
+        Dim klant As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1}
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Accommodatie.Add(accommodatie)
+            uow.Klant.Add(klant)
+            uow.Commit()
+        End Using
+        AccommodatieLijstController.InstanceGet().Notify(Nothing, CrudActie.None)
+
+        ' Night prices as the price screen enters them (its list read first, as the main window's price
+        ' list does): 80 from 1 to 8 July, 110 from 8 to 15 July.
+        PrijsLijstController.InstanceGet().FetchAll()
+        For Each periode In {(#7/1/2030#, #7/8/2030#, 80D), (#7/8/2030#, #7/15/2030#, 110D)}
+            Using prijzen As New PrijsBeheerController()
+                prijzen.Create()
+                prijzen.WijzigNaam(naam)
+                prijzen.WijzigAantalNachten(1)
+                For Each dag As DayOfWeek In [Enum].GetValues(GetType(DayOfWeek))
+                    prijzen.WijzigAccommodatie(accommodatie.ID, True, dag)
+                Next
+                Dim ids As New List(Of Integer) From {accommodatie.ID}
+                prijzen.WijzigPrijsMa(periode.Item3, True, ids) : prijzen.WijzigPrijsDi(periode.Item3, True, ids) : prijzen.WijzigPrijsWo(periode.Item3, True, ids)
+                prijzen.WijzigPrijsDo(periode.Item3, True, ids) : prijzen.WijzigPrijsVr(periode.Item3, True, ids) : prijzen.WijzigPrijsZa(periode.Item3, True, ids)
+                prijzen.WijzigPrijsZo(periode.Item3, True, ids)
+                prijzen.Prijs.PrijsPeriode = New List(Of PrijsPeriode) From {New PrijsPeriode With {.Vanaf = periode.Item1, .Tot = periode.Item2}}
+                prijzen.Update(True)
+            End Using
+        Next
+
+        ' As the reservation screen makes it: the unit on its line, then the stay and the customer.
+        Dim id As Integer
+        Using rbc As New ReserveringBeheerController()
+            rbc.Create()
+            rbc.WijzigAccommodatie(rbc.AddReserveringRegel(RegelSoort.Accommodatie), accommodatie.ID)
+            rbc.WijzigAankomstDatum(#7/5/2030#)
+            rbc.WijzigVertrekDatum(#7/11/2030#)
+            rbc.WijzigKlant(klant, False)
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+            id = rbc.Reservering.ID
+        End Using
+
+        Using rbc As New ReserveringBeheerController()
+            rbc.Read(id)
+            ' Three nights at 80 and three at 110, at 9%: 570 incl., 522.94 excl.
+            Dim huur = rbc.Reservering.ReserveringRegel.Single(Function(r) r.Accommodatie.Equals(accommodatie.ID))
+            Assert.Equal(570D, huur.PrijsInclusief)
+            Assert.Equal(5, huur.Percentage)
+            Assert.Equal(naam, rbc.Reservering.Klant.Contactpersoon)
+            Assert.Equal("nl", rbc.Reservering.Klant.Taal1.Code)
+            Assert.Equal(570D, rbc.Reservering.TotaalInclusiefBtw.Value)
+            Assert.Equal(47.06D, rbc.Reservering.TotaalbtwOverig.Value)
+            Assert.Equal(0D, rbc.Reservering.TotaalBtwNul.GetValueOrDefault() + rbc.Reservering.TotaalBtwHoog.GetValueOrDefault() + rbc.Reservering.TotaalBtwLaag.GetValueOrDefault())
+        End Using
+    End Sub
+End Class
