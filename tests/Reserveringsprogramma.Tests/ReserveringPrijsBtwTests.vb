@@ -8,6 +8,14 @@ Imports Xunit
 ' A reservation priced, saved and read back through 030's controllers in the program's own
 ' container on garrofen_test (its seed: a plain group, VAT code 5 = 9% for the rent).
 Public Class ReserveringPrijsBtwTests
+    Implements IDisposable
+
+    ' The unit and price lists read here are emptied again, so later tests read what they store.
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each lijst In {(GetType(AccommodatieLijstController), "varCache"), (GetType(AccommodatieLijstController), "varCacheObjects"), (GetType(PrijsLijstController), "varCache")}
+            lijst.Item1.GetField(lijst.Item2, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
+        Next
+    End Sub
 
     <Fact>
     Public Sub ARentOverTwoPricePeriodsIsSavedAndReadBackWithItsNinePercentVatInItsOwnTotal()
