@@ -8,6 +8,15 @@ namespace SmartHotelClasses.Classes.Dto
     /// </summary>
     public class SmartHOTELBase
     {
+        /// <summary>
+        /// Every request gets its POS here: GetClient writes the credentials into POS.Source of
+        /// whichever request it is handed.
+        /// </summary>
+        public SmartHOTELBase()
+        {
+            POS = new POS();
+        }
+
         [XmlElement(ElementName = "POS")]
         public POS POS { get; set; }
         [XmlAttribute(AttributeName = "TimeStamp")]
