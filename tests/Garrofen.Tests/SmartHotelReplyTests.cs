@@ -1,3 +1,8 @@
+using System.IO;
+using System.Linq;
+using System.Net;
+using System.Threading.Tasks;
+using System.Xml.Linq;
 using SmartHotelClasses.Classes;
 using SmartHotelClasses.Classes.Dto;
 using Xunit;
@@ -30,6 +35,41 @@ namespace Garrofen.Tests
             Assert.Equal("700.00", room.Total.AmountAfterTax);
             Assert.Equal(2, room.ResGuestRPHs.ResGuestRPH.Count);
             Assert.Equal("2026-07-01T10:00:00", rs.TimeStamp);
+        }
+    
+
+        [Fact]
+        public void GetServicesSendsTheCredentialsInPosAndReadsTheHotelServices()
+        {
+            var port = new System.Random().Next(20000, 30000);
+            var url = $"http://127.0.0.1:{port}/smarthotel/";
+            XElement received = null;
+            using (var listener = new HttpListener())
+            {
+                listener.Prefixes.Add(url);
+                listener.Start();
+                var answer = Task.Run(() =>
+                {
+                    var ctx = listener.GetContext();
+                    received = XElement.Parse(new StreamReader(ctx.Request.InputStream).ReadToEnd());
+                    var code = received.Descendants("HotelDescriptiveInfo").First().Attribute("HotelCode").Value;
+                    var reply = "<OTA_HotelDescriptiveInfoRS><Success /><HotelDescriptiveContents><HotelDescriptiveContent HotelCode=\"" + code + "\">" +
+                                "<TPA_Extensions><HotelInfo><HotelServices><Service ID=\"" + code + "-S1\" ServicePricingType=\"PerStay\">" +
+                                "<ServiceDetails><ServiceNames><ServiceName>Bedlinen</ServiceName></ServiceNames></ServiceDetails></Service>" +
+                                "</HotelServices></HotelInfo></TPA_Extensions></HotelDescriptiveContent></HotelDescriptiveContents></OTA_HotelDescriptiveInfoRS>";
+                    var bytes = System.Text.Encoding.UTF8.GetBytes(reply);
+                    ctx.Response.OutputStream.Write(bytes, 0, bytes.Length);
+                    ctx.Response.Close();
+                });
+
+                var services = SmartHotelController.GetServices("H7", "AGENT", "secret", url, "KEY-1");
+                answer.Wait();
+
+                var requestor = received.Element("POS").Element("Source").Element("RequestorID");
+                Assert.Equal("KEY-1", (string)requestor.Attribute("ID"));
+                Assert.Equal("secret", (string)requestor.Attribute("MessagePassword"));
+                Assert.Equal("H7-S1", Assert.Single(services.Service).ID);
+            }
         }
     }
 }

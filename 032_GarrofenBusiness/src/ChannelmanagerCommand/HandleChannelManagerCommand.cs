@@ -37,7 +37,7 @@ namespace Garrofen.Business.ChannelmanagerCommand
         {
             switch (channel)
             {
-                case Channel.TopHotelsOnline:
+                case Channel.Travelbase:
                     return _unityContainer.Resolve<IProcessChannelManager>("tor");
                 case Channel.Cubilis:
                     return _unityContainer.Resolve<IProcessChannelManager>("cubilis");

@@ -105,7 +105,7 @@ namespace Garrofen.Business.Helpers
 			if (cubilisSettingsExists.Value)
 				channels.Add(Channel.Cubilis);
 			if (top.Value)
-				channels.Add(Channel.TopHotelsOnline);
+				channels.Add(Channel.Travelbase);
 			if (webhotelierSettingsExists.Value)
 				channels.Add(Channel.Webhotelier);
 			if (atLeisure.Value)

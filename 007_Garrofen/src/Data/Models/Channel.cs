@@ -39,7 +39,7 @@ namespace Garrofen.Data.Models
 		/// <summary>
 		/// Channels 032's UpdateChannelsHelper queues and HandleChannelManagerCommand hands out
 		/// (Garrofen, above, is the company's booking platform, "bookzoplatform"): the own website,
-		/// the TOR, bookkeeping, lock and Legionella links, the OTA and REST API clients, and the
+		/// bookkeeping, lock and Legionella links, the OTA and REST API clients, and the
 		/// channels whose availability is corrected per channel (Nr...). One name each:
 		/// Enum.GetValues(Channel) makes one update record per member.
 		/// </summary>
