@@ -81,7 +81,7 @@ Namespace Controllers
                 ' accommodation and the same trip.
                 If varReservering.ReserveringReiziger.Any(Function(r)
                                                               Return r.Accommodatie.HasValue _
-                                                              AndAlso Not varReservering.ReserveringRegel.Any(Function(rr) rr.Accommodatie = r.Accommodatie)
+                                                              AndAlso Not varReservering.ReserveringRegel.Any(Function(rr) rr.Accommodatie.HasValue AndAlso rr.Accommodatie.Value = r.Accommodatie.Value)
                                                           End Function) Then
                     Throw New ReserveringNummerException(String.Format(My.Resources.ControllerStrings.InReserveringX0ZijnReizigersGekoppeldAanAc, varReservering.Reserveringnummer))
                 End If

@@ -282,6 +282,9 @@ Namespace Controllers
                 InstellingenBeheerController.Reset()
                 InstellingenBeheerController.InstanceGet().WijzigVolgendReserveringnummer(varReservering.Reserveringnummer.Value + 1)
                 InstellingenBeheerController.InstanceGet().Update()
+                ' The settings this controller read once hold the next number too: a second booking
+                ' made by the same controller (a channel import of several) takes the new one.
+                GetInstellingen.VolgendReserveringnummer = varReservering.Reserveringnummer.Value + 1
             End If
             If varFactuurnummerToekennen AndAlso varReservering.Factuurnummer >= GetInstellingen.VolgendFactuurnummer Then
                 InstellingenBeheerController.Reset()
