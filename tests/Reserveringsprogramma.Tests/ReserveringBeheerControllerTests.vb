@@ -123,6 +123,41 @@ Public Class ReserveringBeheerControllerTests
         End Using
     End Sub
 
+    ' As a channel import does: one controller books two stays one after the other, a cost line
+    ' (no unit) before the unit's line and a traveller placed in the unit.
+    <Fact>
+    Public Sub OneControllerSavesTwoBookingsWithTravellersInTheUnitUnderNumbersOfTheirOwn()
+        Dim kosten As New ExtraKosten With {.Code = "T" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerPesoonPerDag, .PrijsInclusiefBtw = 2.5D, .BtwPercentage = 3}
+        Dim nummers As New List(Of Integer?)
+        Using rbc = NieuweController()
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                uow.ExtraKosten.Add(kosten)
+                uow.Commit()
+            End Using
+            _kosten.Add(kosten)
+            Dim week = VrijeWeek()
+            For Each aankomst In {week, week.AddDays(14)}
+                rbc.Create()
+                rbc.WijzigAankomstDatum(aankomst)
+                rbc.WijzigVertrekDatum(aankomst.AddDays(3))
+                rbc.WijzigAantalVolwassen(2)
+                rbc.WijzigCode(rbc.AddReserveringRegel(RegelSoort.Kosten), kosten)
+                rbc.AddAccommodatie(1, True, Nothing, Nothing, False)
+                Dim klant As New Klant With {.Contactpersoon = "Test RBC import", .Land = 1, .Taal = 1}
+                Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                    uow.Klant.Add(klant)
+                    uow.Commit()
+                End Using
+                _klanten.Add(klant)
+                rbc.WijzigKlant(klant, False)
+                rbc.AddReiziger("Gast", Nothing, "", "", "", "", "", 1, "", "", 1)
+                rbc.Update(UpdateCheckAction.None, False, True, False)
+                nummers.Add(rbc.Reservering.Reserveringnummer)
+            Next
+        End Using
+        Assert.NotEqual(nummers(0), nummers(1))
+    End Sub
+
     <Fact>
     Public Sub ASecondStayInTheSameUnitOverlappingTheFirstIsRefused()
         Dim week As Date
