@@ -24,8 +24,9 @@ Public Enum CrudActie
 	Copy = 5
 	AlleRechtenStandaardAan = 6
 	Bijwerken = Update
-	' The whole list changed: observers reload it.
-	Alle = 7
+	' The whole list changed: callers pass it with Nothing (frmMain, frmImport), which the list
+	' controllers' Notify reads as None: clear the cache and reload.
+	Alle = None
 	' Unsaved changes of an accommodation (usrAccommodatieEditor).
 	Conceptwijzigingen = 8
 	' A reservation's status changed: the customer editor reloads its booking history.

@@ -1,5 +1,6 @@
 Imports Garrofen.Data
 Imports Garrofen.Data.Models
+Imports Garrofen.ReserveringsProgramma
 Imports Garrofen.ReserveringsProgramma.Controllers
 Imports SqlServerStandIn
 Imports Xunit
@@ -103,5 +104,49 @@ Public Class ReserveringLijstControllerTests
         Dim rijen = ReserveringLijstController.AangifteToeristenbelasting(2046, 365, "")
 
         Assert.Equal({accs(0).ID}, rijen.Where(Function(o) accs.Any(Function(a) a.ID = o.Acc)).Select(Function(o) o.Acc).ToArray())
+    End Sub
+
+    ' Re-allocation (frmReserveringenHerindelenSelectie) takes the stays of a group by arrival and
+    ' puts each on the first unit by name whose nights are all free: the first two overlap, so the
+    ' second goes to B (on the day the first left B); the third arrives on A the day the second
+    ' left it. Within two years: the availability stops there.
+    <Fact>
+    Public Sub ReallocationPutsEachStayOnTheFirstUnitWithItsNightsFree()
+        UseTestDatabase()
+        Dim nummer = New Random().Next(100000000, 900000000)
+        Dim dag = Date.Today.AddMonths(3)
+        Dim klant As New Klant With {.Contactpersoon = "Herindelen " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim groep As New ReserveringGroep With {.Naam = "Herindelen " & nummer}
+        Dim a As New Accommodatie With {.Naam = $"Herindelen A {nummer}", .OnlineBeschikbaar = True}
+        Dim b As New Accommodatie With {.Naam = $"Herindelen B {nummer}", .OnlineBeschikbaar = True}
+        Dim stays As Reservering()
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.ReserveringGroep.Add(groep)
+            uow.Commit()
+            a.ReserveringGroepID = groep.ID : b.ReserveringGroepID = groep.ID
+            uow.Accommodatie.Add(a) : uow.Accommodatie.Add(b)
+            uow.Commit()
+            stays = {NieuweReservering(klant, nummer, dag, dag.AddDays(4), b.ID), NieuweReservering(klant, nummer + 1, dag.AddDays(2), dag.AddDays(6), a.ID), NieuweReservering(klant, nummer + 2, dag.AddDays(6), dag.AddDays(9), b.ID)}
+            For Each r In stays
+                uow.Reservering.Add(r)
+            Next
+            uow.Commit()
+        End Using
+        AccommodatieLijstController.InstanceGet().Notify(Nothing, CrudActie.Alle)
+
+        ReserveringLijstController.InstanceGet().ReserveringenHerindelen(dag.AddDays(-1), dag.AddDays(30), groep.ID)
+
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim ids = stays.Select(Function(r) r.ID).ToList()
+            Dim units = uow.ReserveringRegel.FindAll().Where(Function(rr) ids.Contains(rr.Reservering)).ToList().OrderBy(Function(rr) ids.IndexOf(rr.Reservering)).Select(Function(rr) rr.Accommodatie.Value).ToArray()
+            Assert.Equal({a.ID, b.ID, a.ID}, units)
+        End Using
+    End Sub
+
+    ' frmMain and frmImport reload the whole list with Notify(Nothing, CrudActie.Alle).
+    <Fact>
+    Public Sub NotifyOfTheWholeListNeedsNoItem()
+        UseTestDatabase()
+        Assert.Null(Record.Exception(Sub() ReserveringLijstController.InstanceGet().Notify(Nothing, CrudActie.Alle)))
     End Sub
 End Class

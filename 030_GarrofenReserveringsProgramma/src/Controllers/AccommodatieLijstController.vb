@@ -147,7 +147,7 @@ Partial Public Class AccommodatieLijstController
 
     Public Function GetAccommodatiesWithReservationGroup(reservationGroup As Long) As List(Of Accommodatie)
         ' Accommodations without a reservation group never match a value.
-        Return FetchAll.Where(Function(a) a.ReserveringGroepID = reservationGroup).OrderBy(Function(mvrItem) mvrItem.Naam).ToList
+        Return FetchAll.Where(Function(a) a.ReserveringGroepID.HasValue AndAlso a.ReserveringGroepID.Value = reservationGroup).OrderBy(Function(mvrItem) mvrItem.Naam).ToList
     End Function
     Public Function GetAccommodatiesWithoutReservationGroup() As List(Of Accommodatie)
         Return FetchAll.Where(Function(mvrItem) Not mvrItem.ReserveringGroepID().HasValue).OrderBy(Function(mvrItem) mvrItem.Naam).ToList

@@ -120,7 +120,8 @@ Partial Public NotInheritable Class ReserveringLijstController
 
                     Dim Beschikbaarheidsdata As List(Of Beschikbaarheid) = beschikbaarheidslijst(a.ID)
                     'kan ik de ruimte aanbieden of ben ik gestopt met verschuiven
-                    If Not Beschikbaarheidsdata.Where(Function(b) b.Beschikbaar = [Shared].Enums.BeschikbaarheidEnum.Beschikbaar).Any Then
+                    ' The room is offered when every night of this reservation is free there.
+                    If Not Beschikbaarheidsdata.Where(Function(b) b.Datum.Date >= reservering.Aankomstdatum.Date AndAlso b.Datum.Date < reservering.Vertrekdatum.Date AndAlso b.Beschikbaar <> [Shared].Enums.BeschikbaarheidEnum.Beschikbaar).Any Then
                         'te verwijderen datum is gelijk aan vertrekdatum
                         verschuifdatum = reservering.Aankomstdatum.Date
                         vertrekdag = reservering.Vertrekdatum.Date
