@@ -51,7 +51,7 @@ Partial Public Class ReserveringBeheerController
         ' Undoing an invoice clears its number, date and flags, so the next MaakFactuur hands out
         ' a fresh number. Undoing a confirmation clears its date, so MaakBevestiging sets it again
         ' and recalculates payment dates.
-        If varReservering.Status = ReserveringStatus.FactuurInRekening OrElse varReservering.Status = ReserveringStatus.OptieBactief Then
+        If varReservering.Status = ReserveringStatus.Factuur OrElse varReservering.Status = ReserveringStatus.OptieBactief Then
             varReservering.Factuurnummer = Nothing
             varReservering.Factuurdatum = Nothing
             varFactuurnummerToekennen = False
@@ -65,7 +65,7 @@ Partial Public Class ReserveringBeheerController
     End Sub
 
     ''' <summary>
-    ''' Wijzigt de status naar FactuurInRekening. Deze methode kent een nieuw factuurnummer toe.
+    ''' Wijzigt de status naar Factuur. Deze methode kent een nieuw factuurnummer toe.
     ''' Wanneer MaakFactuur wordt uitgevoerd bij een reservering met status InUitvoering zal de status worden gewijzigd naar OptieBactief.
     ''' In dat geval zal een factuurnummer worden toegekend.
     ''' </summary>
@@ -89,7 +89,7 @@ Partial Public Class ReserveringBeheerController
             varReservering.Factuurnummer = GetInstellingen.VolgendFactuurnummer
         End If
         ' InUitvoering and OptieBactief both end as OptieBactief. Every other allowed status
-        ' becomes FactuurInRekening.
+        ' becomes Factuur.
         If varReservering.Status = ReserveringStatus.InUitvoering OrElse varReservering.Status = ReserveringStatus.OptieBactief Then
             varReservering.Status = ReserveringStatus.OptieBactief
             ' A reservation made from a source reservation takes its invoice date from the source,
@@ -116,7 +116,7 @@ Partial Public Class ReserveringBeheerController
             If varReservering.Factuurdatum Is Nothing Then
                 varReservering.Factuurdatum = GetFactuurDatum(varReservering)
             End If
-            varReservering.Status = ReserveringStatus.FactuurInRekening
+            varReservering.Status = ReserveringStatus.Factuur
         End If
         Notify(varReservering, New ViewUpdateArgs(True, CrudActie.None, "MaakFactuur()", datum))
     End Sub
