@@ -281,7 +281,9 @@ Partial Public Class frmMain
             End If
 
             REM Verzekeren dat de applicatie echt wordt afgesloten
-            Application.Exit()
+            ' Only when disposed: from the finalizer (the process is ending already) Exit would raise
+            ' the other windows' closing events on the finalizer thread.
+            If disposing Then Application.Exit()
         Finally
             MyBase.Dispose(disposing)
         End Try

@@ -25,5 +25,12 @@ namespace DevExpress.XtraEditors
         /// Designer-stored background image and its layout: the form's own ones.
         public Image BackgroundImageStore { get { return BackgroundImage; } set { BackgroundImage = value; } }
         public System.Windows.Forms.ImageLayout BackgroundImageLayoutStore { get { return BackgroundImageLayout; } set { BackgroundImageLayout = value; } }
+
+        /// A form that was never disposed (left hidden, or open at exit) reaches here from its finalizer.
+        /// Mono's Form.Dispose(false) then detaches it from its owner, which lays out the owner's controls
+        /// on the finalizer thread with fonts that may already be finalized (GDI+ InvalidParameter at
+        /// Font.Height ends the process); a finalized form has nothing left to release, so only
+        /// Dispose() goes on to the base.
+        protected override void Dispose(bool disposing) { if (disposing) base.Dispose(true); }
     }
 }
