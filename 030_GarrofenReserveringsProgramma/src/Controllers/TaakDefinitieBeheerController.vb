@@ -16,7 +16,12 @@ Namespace Controllers
 
         Private _UnitOfWork As UnitOfWork
         Private varTaakDefinitie As TaakDefinitie
-        Private _veldenZonderTijd As TaakVeld()
+        ' The fields 012's task editor offers without the Termijn and Aantal intervals.
+        Private _veldenZonderTijd As TaakVeld() = {TaakVeld.Aantal, TaakVeld.Termijn, TaakVeld.VoorNa, TaakVeld.Datum, TaakVeld.UitvoerDatum, TaakVeld.Bedrag, TaakVeld.OpmerkingIntern, TaakVeld.Betaaldatum, TaakVeld.Resterend}
+
+        Public Sub New()
+            _UnitOfWork = New UnitOfWork(DatabaseController.ConnectionStringEF)
+        End Sub
 
         Public Overrides Function GetObservableObject() As TaakDefinitie
             Return varTaakDefinitie
