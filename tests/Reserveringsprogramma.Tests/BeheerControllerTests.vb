@@ -69,4 +69,25 @@ Public Class BeheerControllerTests
         Assert.Equal(92D, prijs(PrijsType.AccommodatieTriple))
         Assert.Equal(85D, prijs(PrijsType.ExtraKind))
     End Sub
+
+    <Fact>
+    Public Sub ATaskDefinitionIsSavedThroughItsControllerAndListedInTheTasksTab()
+        UseTestDatabase()
+        Dim naam = "Taak " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim takenTab = TaakDefinitieLijstController.InstanceGet().FetchAll() ' the Taken tab's list, loaded when the tab opens
+        Using c As New TaakDefinitieBeheerController()
+            c.Create()
+            c.WijzigNaam(naam)
+            c.WijzigActiveringTermijn(TaakTermijn.Dagen)
+            c.WijzigActiveringVeld(TaakVeld.Bedrag)
+            Assert.Equal(TaakTermijn.Uren, c.TaakDefinitie.ActiefTermijn) ' Bedrag is offered without the Termijn/Aantal intervals
+            c.WijzigActiveringVeld(TaakVeld.Nu)
+            c.WijzigDoel("Bel de gast")
+            c.Update()
+            Assert.False(c.NeedsSave())
+        End Using
+
+        Dim opgeslagen = takenTab.Single(Function(t) t.Naam = naam)
+        Assert.Equal(TaakVeld.Nu, TaakDefinitieBeheerController.ReadTaakDefinitie(opgeslagen.ID).ActiefVeld)
+    End Sub
 End Class
