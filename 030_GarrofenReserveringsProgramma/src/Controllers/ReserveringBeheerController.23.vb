@@ -51,7 +51,7 @@ Partial Public Class ReserveringBeheerController
         ' JSON of every input that changes the price. ID lists keep their order, so the same
         ' actions in another order give another key, and Nothing gives a different key than an
         ' empty list.
-        Dim cacheKey = (persons.ToJson, accommodatie.ID, aankomstdatum, vertrekdatum,
+        Dim cacheKey = (Personen:=persons.ToJson, accommodatie.ID, aankomstdatum, vertrekdatum,
                         If(acties Is Nothing, Nothing, acties.Select(Function(a) a.ID).ToJson),
                         If(kortingen Is Nothing, Nothing, kortingen.Select(Function(a) a.ID).ToJson),
                         If(possibleRateplans Is Nothing, Nothing, possibleRateplans.Select(Function(a) a.ID).ToJson),
