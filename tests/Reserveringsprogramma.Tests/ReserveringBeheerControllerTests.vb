@@ -48,6 +48,11 @@ Public Class ReserveringBeheerControllerTests
                     Return uow.Accommodatie.FindWhere(Function(a) ids.Contains(a.ID)).ToList()
                 End Using
             End Function)
+        ' The units' prices as 032's handler reads them.
+        accommodaties.Setup(Function(a) a.GetBoekingTabel(It.IsAny(Of Date)(), It.IsAny(Of Date)(), It.IsAny(Of Integer)())).Returns(
+            Function(van As Date, tot As Date, id As Integer) As List(Of Boekingstabel)
+                Return New Garrofen.Business.Handlers.GetBoekingstabelRequestHandler(New UnitOfWork(DatabaseController.ConnectionStringEF), settings.Object).Handle(New Garrofen.Business.Interfaces.Requests.GetBoekingstabelRequest(van, tot, id))
+            End Function)
         Return New ReserveringBeheerController(New UnitOfWork(DatabaseController.ConnectionStringEF), accommodaties.Object,
             New Mock(Of IActionController)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of IVatController)() With {.DefaultValueProvider = LegeLijsten}.Object, costs.Object, customers.Object,
@@ -134,6 +139,48 @@ Public Class ReserveringBeheerControllerTests
         Using tweede = NieuweController()
             MaakReservering(tweede, week.AddDays(3), 7)
             Assert.Throws(Of ReserveringDatumRangeException)(Sub() tweede.Update(UpdateCheckAction.None, False, True, False))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PricesOfTwoPeriodsGiveANewReservationItsRentAndOtherDatesTheirOwn()
+        UseTestDatabase()
+        Unity.UnityContainerExtensions.RegisterInstance(Of IPriceController)(Garrofen.Shared.Container.RootContainer, New Mock(Of IPriceController)() With {.DefaultValueProvider = LegeLijsten}.Object)
+        Dim huis As New Accommodatie With {.Naam = "Prijzen " & Guid.NewGuid().ToString("N").Substring(0, 8), .MinAantalPersonen = 1}
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Accommodatie.Add(huis)
+            uow.Commit()
+        End Using
+        ' Two night prices as frmPrijs saves them: 80 in March, 120 in April (the price list the
+        ' program shows is loaded, as the list controller expects).
+        PrijsLijstController.InstanceGet().FetchAll()
+        For Each periode In {(#3/1/2034#, #4/1/2034#, 80D), (#4/1/2034#, #5/1/2034#, 120D)}
+            Using pc As New PrijsBeheerController()
+                pc.Create()
+                pc.WijzigNaam(huis.Naam & " " & periode.Item3)
+                pc.WijzigAantalNachten(1)
+                For Each dag In {DayOfWeek.Monday, DayOfWeek.Tuesday, DayOfWeek.Wednesday, DayOfWeek.Thursday, DayOfWeek.Friday, DayOfWeek.Saturday, DayOfWeek.Sunday}
+                    pc.WijzigAccommodatie(huis.ID, True, dag)
+                Next
+                For Each wijzig In New Action(Of Decimal?, Boolean, List(Of Integer))() {AddressOf pc.WijzigPrijsMa, AddressOf pc.WijzigPrijsDi, AddressOf pc.WijzigPrijsWo, AddressOf pc.WijzigPrijsDo, AddressOf pc.WijzigPrijsVr, AddressOf pc.WijzigPrijsZa, AddressOf pc.WijzigPrijsZo}
+                    wijzig(periode.Item3, True, Nothing)
+                Next
+                pc.Prijs.PrijsPeriode = New List(Of PrijsPeriode) From {New PrijsPeriode With {.Vanaf = periode.Item1, .Tot = periode.Item2}}
+                pc.Update(True)
+            End Using
+        Next
+        Dim huur = Function(rbc As ReserveringBeheerController) rbc.Reservering.ReserveringRegel.Where(Function(r) r.RegelSoort = RegelSoort.Accommodatie).Sum(Function(r) r.PrijsInclusief)
+
+        Using rbc = NieuweController()
+            rbc.Create()
+            rbc.WijzigAankomstDatum(#3/29/2034#)
+            rbc.WijzigVertrekDatum(#4/4/2034#)
+            rbc.AddAccommodatie(huis.ID, True, Nothing, Nothing, False)
+            Assert.Equal(3 * 80D + 3 * 120D, huur(rbc))
+
+            ' The same controller prices other dates anew (its price cache is keyed on them).
+            rbc.WijzigVertrekDatum(#4/10/2034#)
+            Assert.Equal(3 * 80D + 9 * 120D, huur(rbc))
         End Using
     End Sub
 End Class
