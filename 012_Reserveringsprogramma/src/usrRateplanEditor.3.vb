@@ -62,8 +62,8 @@ Partial Public Class usrRateplanEditor
             End If
 
             If viewUpdateArgs.IsCrudActie Then
-                ' Keeps only the price lists of this rate plan.
-                GridControlPrijzen.DataSource = PrijsLijstController.InstanceGet().FetchAll().Where(Function(p) p.RatePlanID = rateplan.ID).Select(Function(p) p).ToList
+                ' The price lists of this rate plan and of none (to be ticked for it).
+                GridControlPrijzen.DataSource = PrijsLijstController.InstanceGet().FetchAll().Where(Function(p) If(p.RatePlanID, rateplan.ID) = rateplan.ID).Select(Function(p) p).ToList
             Else
                 GridControlPrijzen.RefreshDataSource()
             End If
