@@ -12,7 +12,9 @@ namespace Garrofen.Data
     /// <summary>
     /// Repository over one DbSet of a shared context. The query it exposes carries the includes
     /// added through IncludeOptimized/IncludeOptimizedByPath (each returns a new repository on the
-    /// same set). Nothing is written until the context is saved.
+    /// same set). InsertAll, UpdateAll and DeleteAll write at once, as the bulk operations their
+    /// callers use them as (no Commit follows them in UpdateBookingPriceTable or SetMaxStays);
+    /// everything else is written when the context is saved.
     /// </summary>
     public class SqlRepository<T> : IRepository<T> where T : class
     {
@@ -53,7 +55,11 @@ namespace Garrofen.Data
         public IQueryable<T> IncludeAsNoTracking(string path) => _query.Include(path).AsNoTracking();
 
         public void Add(T entity) => _set.Add(entity);
-        public void InsertAll(IEnumerable<T> entities) => _set.AddRange(entities);
+        public void InsertAll(IEnumerable<T> entities)
+        {
+            _set.AddRange(entities);
+            _context.SaveChanges();
+        }
         public void Attach(T entity) => _set.Attach(entity);
 
         /// <summary>Marks the entity modified and stamps its change time.</summary>
@@ -90,6 +96,7 @@ namespace Garrofen.Data
         {
             foreach (var entity in entities.ToList())
                 Update(entity);
+            _context.SaveChanges();
         }
 
         public Task UpdateAllAsync(IEnumerable<T> entities)
@@ -120,6 +127,7 @@ namespace Garrofen.Data
         {
             foreach (var entity in entities.ToList())
                 Delete(entity);
+            _context.SaveChanges();
         }
 
         /// <summary>Removes the row for good (an entity not yet tracked is attached first; a detached

@@ -8,7 +8,8 @@ namespace Garrofen.Data.Interfaces
 {
     /// <summary>
     /// One entity set of a unit of work. It is itself a query over the set (tracked), so LINQ
-    /// runs on it directly; changes are written by the unit of work's Commit.
+    /// runs on it directly; changes are written by the unit of work's Commit, the bulk InsertAll,
+    /// UpdateAll and DeleteAll at once.
     /// </summary>
     public interface IRepository<T> : IQueryable<T>, IDisposable where T : class
     {
