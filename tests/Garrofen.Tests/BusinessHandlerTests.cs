@@ -465,5 +465,36 @@ namespace Garrofen.Tests
             Assert.Equal(125m, dagen[1].ADR);
             Assert.Equal(1m, dagen[1].Occupation);
         }
+
+        // btnOptimaliseren rebuilds each unit's booking price table (UpdateBookingPriceTable): the
+        // stays its night prices allow are stored.
+        [Fact]
+        public void TheBookingPriceTableOfAUnitStoresTheStaysItsNightPricesAllow()
+        {
+            var arrival = DateTime.Today.AddDays(40);
+            int acc;
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var unit = new Accommodatie { Naam = "Boekprijs " + Guid.NewGuid().ToString("N").Substring(0, 8), OnlineBeschikbaar = true };
+                var prijs = new Prijs { Naam = unit.Naam, Vanaf = arrival, Tot = arrival.AddDays(2), AantalNachten = 1 };
+                uow.Accommodatie.Add(unit);
+                uow.Prijs.Add(prijs);
+                uow.Commit();
+                acc = unit.ID;
+                for (var d = 0; d < 2; d++)
+                    uow.Boekingstabel.Add(new Boekingstabel { PrijsID = prijs.ID, AccommodatieID = acc, Datum = arrival.AddDays(d), EindDatum = arrival.AddDays(d + 1), AantalNachten = 1,
+                        PrijsWaarde = 80m, Beschikbaar = true, IsAankomstDag = true, IsVertrekDag = true });
+                uow.Commit();
+            }
+
+            Dispatcher().Dispatch(new UpdateBookingPriceTableRequest { From = arrival, Until = arrival.AddDays(2), AccommodationId = acc, IsFullSync = true });
+
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var stays = uow.BookingPrice.FindWhere(b => b.AccommodationID == acc && b.IsDeleted == null).ToList();
+                Assert.Contains(stays, b => b.ArrivalDate == arrival && b.DepartureDate == arrival.AddDays(1) && b.StandardStay == 80m);
+                Assert.Contains(stays, b => b.ArrivalDate == arrival && b.DepartureDate == arrival.AddDays(2) && b.StandardStay == 160m);
+            }
+        }
     }
 }
