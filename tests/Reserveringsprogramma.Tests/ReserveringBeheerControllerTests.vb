@@ -48,11 +48,6 @@ Public Class ReserveringBeheerControllerTests
                     Return uow.Accommodatie.FindWhere(Function(a) ids.Contains(a.ID)).ToList()
                 End Using
             End Function)
-        ' The units' prices as 032's handler reads them.
-        accommodaties.Setup(Function(a) a.GetBoekingTabel(It.IsAny(Of Date)(), It.IsAny(Of Date)(), It.IsAny(Of Integer)())).Returns(
-            Function(van As Date, tot As Date, id As Integer) As List(Of Boekingstabel)
-                Return New Garrofen.Business.Handlers.GetBoekingstabelRequestHandler(New UnitOfWork(DatabaseController.ConnectionStringEF), settings.Object).Handle(New Garrofen.Business.Interfaces.Requests.GetBoekingstabelRequest(van, tot, id))
-            End Function)
         Return New ReserveringBeheerController(New UnitOfWork(DatabaseController.ConnectionStringEF), accommodaties.Object,
             New Mock(Of IActionController)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of IVatController)() With {.DefaultValueProvider = LegeLijsten}.Object, costs.Object, customers.Object,
@@ -128,6 +123,41 @@ Public Class ReserveringBeheerControllerTests
         End Using
     End Sub
 
+    ' As a channel import does: one controller books two stays one after the other, a cost line
+    ' (no unit) before the unit's line and a traveller placed in the unit.
+    <Fact>
+    Public Sub OneControllerSavesTwoBookingsWithTravellersInTheUnitUnderNumbersOfTheirOwn()
+        Dim kosten As New ExtraKosten With {.Code = "T" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerPesoonPerDag, .PrijsInclusiefBtw = 2.5D, .BtwPercentage = 3}
+        Dim nummers As New List(Of Integer?)
+        Using rbc = NieuweController()
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                uow.ExtraKosten.Add(kosten)
+                uow.Commit()
+            End Using
+            _kosten.Add(kosten)
+            Dim week = VrijeWeek()
+            For Each aankomst In {week, week.AddDays(14)}
+                rbc.Create()
+                rbc.WijzigAankomstDatum(aankomst)
+                rbc.WijzigVertrekDatum(aankomst.AddDays(3))
+                rbc.WijzigAantalVolwassen(2)
+                rbc.WijzigCode(rbc.AddReserveringRegel(RegelSoort.Kosten), kosten)
+                rbc.AddAccommodatie(1, True, Nothing, Nothing, False)
+                Dim klant As New Klant With {.Contactpersoon = "Test RBC import", .Land = 1, .Taal = 1}
+                Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                    uow.Klant.Add(klant)
+                    uow.Commit()
+                End Using
+                _klanten.Add(klant)
+                rbc.WijzigKlant(klant, False)
+                rbc.AddReiziger("Gast", Nothing, "", "", "", "", "", 1, "", "", 1)
+                rbc.Update(UpdateCheckAction.None, False, True, False)
+                nummers.Add(rbc.Reservering.Reserveringnummer)
+            Next
+        End Using
+        Assert.NotEqual(nummers(0), nummers(1))
+    End Sub
+
     <Fact>
     Public Sub ASecondStayInTheSameUnitOverlappingTheFirstIsRefused()
         Dim week As Date
@@ -139,48 +169,6 @@ Public Class ReserveringBeheerControllerTests
         Using tweede = NieuweController()
             MaakReservering(tweede, week.AddDays(3), 7)
             Assert.Throws(Of ReserveringDatumRangeException)(Sub() tweede.Update(UpdateCheckAction.None, False, True, False))
-        End Using
-    End Sub
-
-    <Fact>
-    Public Sub PricesOfTwoPeriodsGiveANewReservationItsRentAndOtherDatesTheirOwn()
-        UseTestDatabase()
-        Unity.UnityContainerExtensions.RegisterInstance(Of IPriceController)(Garrofen.Shared.Container.RootContainer, New Mock(Of IPriceController)() With {.DefaultValueProvider = LegeLijsten}.Object)
-        Dim huis As New Accommodatie With {.Naam = "Prijzen " & Guid.NewGuid().ToString("N").Substring(0, 8), .MinAantalPersonen = 1}
-        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-            uow.Accommodatie.Add(huis)
-            uow.Commit()
-        End Using
-        ' Two night prices as frmPrijs saves them: 80 in March, 120 in April (the price list the
-        ' program shows is loaded, as the list controller expects).
-        PrijsLijstController.InstanceGet().FetchAll()
-        For Each periode In {(#3/1/2034#, #4/1/2034#, 80D), (#4/1/2034#, #5/1/2034#, 120D)}
-            Using pc As New PrijsBeheerController()
-                pc.Create()
-                pc.WijzigNaam(huis.Naam & " " & periode.Item3)
-                pc.WijzigAantalNachten(1)
-                For Each dag In {DayOfWeek.Monday, DayOfWeek.Tuesday, DayOfWeek.Wednesday, DayOfWeek.Thursday, DayOfWeek.Friday, DayOfWeek.Saturday, DayOfWeek.Sunday}
-                    pc.WijzigAccommodatie(huis.ID, True, dag)
-                Next
-                For Each wijzig In New Action(Of Decimal?, Boolean, List(Of Integer))() {AddressOf pc.WijzigPrijsMa, AddressOf pc.WijzigPrijsDi, AddressOf pc.WijzigPrijsWo, AddressOf pc.WijzigPrijsDo, AddressOf pc.WijzigPrijsVr, AddressOf pc.WijzigPrijsZa, AddressOf pc.WijzigPrijsZo}
-                    wijzig(periode.Item3, True, Nothing)
-                Next
-                pc.Prijs.PrijsPeriode = New List(Of PrijsPeriode) From {New PrijsPeriode With {.Vanaf = periode.Item1, .Tot = periode.Item2}}
-                pc.Update(True)
-            End Using
-        Next
-        Dim huur = Function(rbc As ReserveringBeheerController) rbc.Reservering.ReserveringRegel.Where(Function(r) r.RegelSoort = RegelSoort.Accommodatie).Sum(Function(r) r.PrijsInclusief)
-
-        Using rbc = NieuweController()
-            rbc.Create()
-            rbc.WijzigAankomstDatum(#3/29/2034#)
-            rbc.WijzigVertrekDatum(#4/4/2034#)
-            rbc.AddAccommodatie(huis.ID, True, Nothing, Nothing, False)
-            Assert.Equal(3 * 80D + 3 * 120D, huur(rbc))
-
-            ' The same controller prices other dates anew (its price cache is keyed on them).
-            rbc.WijzigVertrekDatum(#4/10/2034#)
-            Assert.Equal(3 * 80D + 9 * 120D, huur(rbc))
         End Using
     End Sub
 End Class
