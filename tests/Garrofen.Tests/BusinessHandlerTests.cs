@@ -496,5 +496,45 @@ namespace Garrofen.Tests
                 Assert.Contains(stays, b => b.ArrivalDate == arrival && b.DepartureDate == arrival.AddDays(2) && b.StandardStay == 160m);
             }
         }
+
+        // btnSetMaxstays (SetMaxStays, with booking per group and nightly max stays on): a free
+        // night before a booking may be booked up to that booking's arrival.
+        [Fact]
+        public void AFreeNightBeforeABookingGetsTheNightsUpToItsArrivalAsMaxStay()
+        {
+            var day = new DateTime(2038, 3, 1);
+            int acc;
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var groep = new ReserveringGroep { Naam = "Maxstay " + Guid.NewGuid().ToString("N").Substring(0, 8) };
+                uow.ReserveringGroep.Add(groep);
+                uow.Commit();
+                var unit = new Accommodatie { Naam = groep.Naam, ReserveringGroepID = groep.ID, OnlineBeschikbaar = true };
+                var prijs = new Prijs { Naam = groep.Naam, Vanaf = day, Tot = day.AddDays(10), AantalNachten = 1 };
+                uow.Accommodatie.Add(unit);
+                uow.Prijs.Add(prijs);
+                uow.Commit();
+                acc = unit.ID;
+                for (var d = 0; d < 10; d++)
+                    uow.Boekingstabel.Add(new Boekingstabel { PrijsID = prijs.ID, AccommodatieID = acc, Datum = day.AddDays(d), EindDatum = day.AddDays(d + 1), AantalNachten = 1, PrijsWaarde = 80m, Beschikbaar = true });
+                uow.Commit();
+            }
+            var settings = new Moq.Mock<ISettingsController>();
+            settings.Setup(s => s.GetSettings()).Returns(new Instelling { BoekenPerGroep = true });
+            settings.Setup(s => s.GetSettingsOnline()).Returns(new InstellingenOnline { SetMaxstaysNightly = true, MaxBookNights = 21 });
+            var booked = new Moq.Mock<IBookingPeriodController>();
+            booked.Setup(b => b.GetBookedPeriodsSynced(Moq.It.IsAny<int[]>(), Moq.It.IsAny<DateTime>(), Moq.It.IsAny<DateTime>(), false, true, false))
+                .Returns(new List<BookedPeriod> { new BookedPeriod { ObjectId = acc, Arrival = day.AddDays(6), Departure = day.AddDays(9) } });
+
+            Dispatcher(c => { c.RegisterInstance(settings.Object); c.RegisterInstance(booked.Object); c.RegisterInstance(new Moq.Mock<Garrofen.Business.Interfaces.Helpers.IUpdateChannelsHelper>().Object); })
+                .Dispatch(new SetMaxstaysRequest { From = day, Until = day.AddDays(10) });
+
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                var maxStays = uow.Boekingstabel.FindWhere(b => b.AccommodatieID == acc).OrderBy(b => b.Datum).Select(b => b.MaxStayOverride).ToList();
+                // Six to one nights before the arrival on the 7th; none on the booked and later nights.
+                Assert.Equal(new int?[] { 6, 5, 4, 3, 2, 1, null, null, null, null }, maxStays);
+            }
+        }
     }
 }
