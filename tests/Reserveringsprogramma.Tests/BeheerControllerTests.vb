@@ -92,4 +92,88 @@ Public Class BeheerControllerTests
         Dim opgeslagen = takenTab.Single(Function(t) t.Naam = naam)
         Assert.Equal(TaakVeld.Nu, TaakDefinitieBeheerController.ReadTaakDefinitie(opgeslagen.ID).ActiefVeld)
     End Sub
+
+    <Fact>
+    Public Sub AHolidaySavedThroughItsControllerIsTheHolidayOfItsCountryOnItsDays()
+        UseTestDatabase()
+        Dim naam = "Vakantie " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim lijst = VakantieLijstController.InstanceGet()
+        lijst.FetchAll() ' the holidays list, as the planning board loads it
+        Using c As New VakantieBeheerController()
+            c.Create()
+            c.WijzigOmschrijving(naam)
+            c.WijzigVanaf(#2/17/2036#)
+            c.WijzigTotEnMet(#2/25/2036#)
+            c.WijzigLand(3)
+            c.Update()
+
+            Assert.Equal(naam, lijst.GetVakantie(#2/25/2036#, 3))
+            Assert.Equal("", lijst.GetVakantie(#2/25/2036#, 1))
+            Assert.Equal("", lijst.GetVakantie(#2/26/2036#, 3))
+            c.Delete() ' the next run finds its own holiday on these days
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AnAccommodationCanBeLinkedToOneReviewOnly()
+        UseTestDatabase()
+        Dim huis As New Accommodatie With {.Naam = "Review " & Guid.NewGuid().ToString("N").Substring(0, 8)}
+        Using uow As New Garrofen.Data.UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Accommodatie.Add(huis)
+            uow.Commit()
+        End Using
+        ReviewLijstController.InstanceGet().FetchAll()
+        For Each naam In {huis.Naam & " 1", huis.Naam & " 2"}
+            Using c As New ReviewBeheerController()
+                c.Create()
+                c.WijzigName(naam)
+                c.WijzigAccommodatie(huis, True)
+                If naam.EndsWith("1") Then
+                    c.Update()
+                Else
+                    Dim ex = Assert.Throws(Of Exception)(Sub() c.Update())
+                    Assert.Equal("Een accommodatie mag maar aan 1 review gekoppeld zijn.", ex.Message)
+                End If
+            End Using
+        Next
+    End Sub
+
+    <Fact>
+    Public Sub ThePriceCheckFindsAPriceWithAnActiveDayWithoutAPrice()
+        UseTestDatabase()
+        Unity.UnityContainerExtensions.RegisterInstance(Of Garrofen.Business.Interfaces.IPriceController)(Garrofen.Shared.Container.RootContainer,
+            New Moq.Mock(Of Garrofen.Business.Interfaces.IPriceController)() With {.DefaultValue = Moq.DefaultValue.Mock}.Object)
+        Dim huis As New Accommodatie With {.Naam = "Prijscontrole " & Guid.NewGuid().ToString("N").Substring(0, 8)}
+        Using uow As New Garrofen.Data.UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Accommodatie.Add(huis)
+            uow.Commit()
+        End Using
+        AccommodatieLijstController.InstanceGet().Notify(Nothing, CrudActie.None)
+        PrijsLijstController.InstanceGet().FetchAll()
+        Dim ids As New Dictionary(Of Boolean, Integer)
+        ' A price for every day, and one that leaves Sunday without a price (PrijzenControleren reads each back).
+        For Each zondagLeeg In {False, True}
+            Using c As New PrijsBeheerController()
+                c.Create()
+                c.WijzigNaam(huis.Naam)
+                c.WijzigAantalNachten(1)
+                For Each dag As DayOfWeek In [Enum].GetValues(GetType(DayOfWeek))
+                    c.WijzigAccommodatie(huis.ID, True, dag)
+                Next
+                Dim acc As New List(Of Integer) From {huis.ID}
+                c.WijzigPrijsMa(95D, True, acc) : c.WijzigPrijsDi(95D, True, acc) : c.WijzigPrijsWo(95D, True, acc) : c.WijzigPrijsDo(95D, True, acc)
+                c.WijzigPrijsVr(95D, True, acc) : c.WijzigPrijsZa(95D, True, acc) : c.WijzigPrijsZo(If(zondagLeeg, CType(Nothing, Decimal?), 95D), True, acc)
+                c.Prijs.PrijsPeriode = New List(Of PrijsPeriode) From {New PrijsPeriode With {.Vanaf = #6/1/2037#, .Tot = #6/15/2037#}}
+                c.Update(True)
+                ids(zondagLeeg) = c.Prijs.ID
+            End Using
+        Next
+
+        For Each zondagLeeg In {False, True}
+            Using c As New PrijsBeheerController()
+                c.Read(ids(zondagLeeg))
+                Assert.Equal(zondagLeeg, c.NietAllePrijzenGevuld())
+            End Using
+        Next
+    End Sub
 End Class
