@@ -749,7 +749,7 @@ Public Class ReserveringenLijstMetMemo
         ' The totals subreport gets its own data source at print time, built from the placeholder
         ' already loaded in DataSourceDemanded. It uses the same AlleenOptioneleKosten flag as the
         ' controller call, so the totals match the listed cost lines.
-        CType(Me.XrSubreport1.ReportSource, XtraReport).DataSource = CType(Me.DataSource, ReserveringlijstPlaceholder).KostenTotalen(alleenOptioneleKosten)
+        CType(Me.XrSubreport1.ReportSource, XtraReport).DataSource = CType(Me.DataSource, Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder).KostenTotalen(alleenOptioneleKosten)
 
 
     End Sub
@@ -834,7 +834,7 @@ Public Class ReserveringenLijstMetMemo
 
         ' This cast assumes one of the cases above has assigned a ReserveringlijstPlaceholder to
         ' DataSource.
-        Dim reserveringResultaat As ReserveringlijstPlaceholder = Me.DataSource
+        Dim reserveringResultaat As Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder = Me.DataSource
 
         ' With no reservations, the extra-costs band is hidden even if the Details parameter is
         ' on. XrSubreport1 keeps the visibility set from Details.

@@ -244,7 +244,7 @@ Public Class ReserveringenLijstOpenstaand
 
         ' A loaded list with no rows hides both sub-reports, whatever the user chose for details
         ' and travellers.
-        If CType(DataSource, ReserveringlijstPlaceholder).Count = 0 Then
+        If CType(DataSource, Garrofen.Business.Interfaces.Models.Reports.ReserveringlijstPlaceholder).Count = 0 Then
             Me.DetailReport.Visible = False
             Me.DetailReportReizigers.Visible = False
         End If

@@ -114,9 +114,9 @@ namespace Garrofen.Business.Helpers
             baseAccommodatiePlaceHolder.Slaapplaatsen = accomodatieToApply.Slaapplaatsen;
             baseAccommodatiePlaceHolder.UrlWebsite = accomodatieToApply.UrlWebsite;
             baseAccommodatiePlaceHolder.Memo = richEditDocumentServer.ConvertRTFToReadableText(accomodatieToApply.Memo);
-            // Counts the non-blank entries of the comma-separated list, so "3,,7," gives 2. A null
-            // LinkedAccommodations throws here.
-            baseAccommodatiePlaceHolder.AantalGekoppeld = (accomodatieToApply.LinkedAccommodations.Split(',').Where(r => !string.IsNullOrWhiteSpace(r)).Count());
+            // Counts the non-blank entries of the comma-separated list, so "3,,7," gives 2; a unit
+            // saved without links (null) gives 0.
+            baseAccommodatiePlaceHolder.AantalGekoppeld = ((accomodatieToApply.LinkedAccommodations ?? "").Split(',').Where(r => !string.IsNullOrWhiteSpace(r)).Count());
             baseAccommodatiePlaceHolder.Vrijveld1 = accomodatieToApply.VrijVeld1;
             baseAccommodatiePlaceHolder.HControlEmail = accomodatieToApply.HcontrolEmail;
             baseAccommodatiePlaceHolder.Vrijveld2 = accomodatieToApply.VrijVeld2;

@@ -7,6 +7,7 @@ namespace DevExpress.XtraReports.Parameters
     public class Parameter : Component
     {
         object value;
+        bool assigned;
         public string Name { get; set; }
         public string Description { get; set; }
         public Type Type { get; set; } = typeof(string);
@@ -16,14 +17,15 @@ namespace DevExpress.XtraReports.Parameters
         public LookUpSettings LookUpSettings { get; set; }
         public object Value
         {
-            get { return value; }
-            set { this.value = value is string s && Type != null && Type != typeof(string) && Type != typeof(object) ? Convert(s) : value; }
+            // A string parameter never given a value holds string.Empty.
+            get { return !assigned && Type == typeof(string) ? "" : value; }
+            set { assigned = true; this.value = value is string s && Type != null && Type != typeof(string) && Type != typeof(object) ? Convert(s) : value; }
         }
         // The designer's stored value text.
         public string ValueInfo
         {
             get { return System.Convert.ToString(value, System.Globalization.CultureInfo.InvariantCulture); }
-            set { this.value = Convert(value); }
+            set { assigned = true; this.value = Convert(value); }
         }
         object Convert(string s)
         {
