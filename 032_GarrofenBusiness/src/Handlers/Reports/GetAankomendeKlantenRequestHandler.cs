@@ -1,4 +1,5 @@
 using System.Collections.Generic;
+using System.Data.Entity;
 using System.Linq;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
@@ -9,7 +10,7 @@ using Garrofen.Messaging.Interfaces;
 namespace Garrofen.Business.Handlers.Reports
 {
     /// <summary>
-    /// The guests arriving from From up to Until (the bounds as given), in that order.
+    /// The guests arriving from From up to and including the day Until, in that order.
     /// </summary>
     public class GetAankomendeKlantenRequestHandler : IHandle<GetAankomendeKlantenRequest, List<ReserveringPlaceholder>>
     {
@@ -25,7 +26,7 @@ namespace Garrofen.Business.Handlers.Reports
         public List<ReserveringPlaceholder> Handle(GetAankomendeKlantenRequest message)
         {
             var ids = ReserveringLijst.Stays(_unitOfWork, message.InclusiefReserveringen, message.AangepastVanaf)
-                .Where(r => r.Aankomstdatum >= message.From && r.Aankomstdatum <= message.Until)
+                .Where(r => r.Aankomstdatum >= message.From && DbFunctions.TruncateTime(r.Aankomstdatum) <= message.Until.Date)
                 .Select(r => r.ID).ToList();
             return _reserveringPlaceholders.CreatePlaceholdersByIds(ids, message.OnlyOptionalCosts).OrderBy(p => p.Aankomstdatum).ToList();
         }

@@ -128,7 +128,7 @@ namespace Garrofen.Business.Handlers.Reports
         {
             int[] status = inclusiefReserveringen ? new[] { 0, 1, 2, 16 } : new[] { 1, 2, 16 };
             DateTime begin = vanaf.Date, eind = totEnMet.Date.AddDays(1);
-            return _unitOfWork.ReserveringRegel.Include(r => r.Reservering1.Klant)
+            return _unitOfWork.ReserveringRegel.AsNoTracking().Include(r => r.Reservering1.Klant)
                 .Where(r => r.Accommodatie == accommodatieId && r.Reservering1.IsDeleted == null && status.Contains(r.Reservering1.Status)
                     && r.Reservering1.Aankomstdatum < eind && r.Reservering1.Vertrekdatum > begin)
                 .OrderBy(r => r.Reservering1.Aankomstdatum).ToList();

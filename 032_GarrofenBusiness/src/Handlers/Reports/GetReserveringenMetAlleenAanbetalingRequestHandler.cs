@@ -25,11 +25,10 @@ namespace Garrofen.Business.Handlers.Reports
 		{
 			// TruncateTime drops the time of day, so an arrival on the Until date still counts.
 			var reserveringIdsMetAanbetaling = this._unitOfWork.ReserveringenMetAlleenAanbetaling.FindAll().Where(r => r.Reserveringnummer >= message.FromdId && r.Reserveringnummer <= message.UntilId && DbFunctions.TruncateTime(r.Aankomstdatum) >= message.From && DbFunctions.TruncateTime(r.Aankomstdatum) <= message.Until).Select(r => r.ID);
-			// The range filters apply only to the excluded set, so this returns every undeleted,
-			// not fully paid booking outside that set, whatever its number or arrival date. The id
-			// query is not materialized, so Contains becomes a NOT IN subquery in one SQL
-			// statement.
-			var reserveringIds = this._unitOfWork.Reservering.FindAll().Where(r => r.IsDeleted == null && !reserveringIdsMetAanbetaling.Contains(r.ID) && r.TotaalInclusiefBtw != r.Betaald).OrderBy(r => r.Aankomstdatum).Select(r => r.ID).ToList();
+			// Only bookings in that set (a deposit paid, the rest still open, number and arrival in the
+			// ranges asked for). The id query is not materialized, so Contains becomes an IN subquery in
+			// one SQL statement.
+			var reserveringIds = this._unitOfWork.Reservering.FindAll().Where(r => r.IsDeleted == null && reserveringIdsMetAanbetaling.Contains(r.ID) && r.TotaalInclusiefBtw != r.Betaald).OrderBy(r => r.Aankomstdatum).Select(r => r.ID).ToList();
 			// Ids stay in arrival-date order.
 			return this._reserveringPlaceholders.CreatePlaceholdersByIds(reserveringIds).ToList();
 		}

@@ -1,4 +1,5 @@
 using System.Collections.Generic;
+using System.Data.Entity;
 using System.Linq;
 using Garrofen.Business.Interfaces.Helpers;
 using Garrofen.Business.Interfaces.Models.Reports;
@@ -9,7 +10,7 @@ using Garrofen.Messaging.Interfaces;
 namespace Garrofen.Business.Handlers.Reports
 {
     /// <summary>
-    /// The guests departing from From up to Until (the bounds as given), in that order.
+    /// The guests departing from From up to and including the day Until, in that order.
     /// </summary>
     public class GetVertrekkendeKlantenRequestHandler : IHandle<GetVertrekkendeKlantenRequest, List<ReserveringPlaceholder>>
     {
@@ -25,7 +26,7 @@ namespace Garrofen.Business.Handlers.Reports
         public List<ReserveringPlaceholder> Handle(GetVertrekkendeKlantenRequest message)
         {
             var ids = ReserveringLijst.Stays(_unitOfWork, message.InclusiefReserveringen, message.AangepastVanaf)
-                .Where(r => r.Vertrekdatum >= message.From && r.Vertrekdatum <= message.Until)
+                .Where(r => r.Vertrekdatum >= message.From && DbFunctions.TruncateTime(r.Vertrekdatum) <= message.Until.Date)
                 .Select(r => r.ID).ToList();
             return _reserveringPlaceholders.CreatePlaceholdersByIds(ids, message.OnlyOptionalCosts).OrderBy(p => p.Vertrekdatum).ToList();
         }

@@ -148,7 +148,10 @@ namespace DevExpress.XtraReports.UI
         IList RowsFor(DetailReportBand band, Frame parent)
         {
             var member = band.DataMember ?? "";
-            if (band.DataSource != null && band.DataSource != parent.Level.DataSource && band.DataSource != RootSource(parent))
+            // A binding source over a type only (the designer's schema) holds no rows: the band reads its DataMember
+            // from the master's rows, as one without a data source does.
+            var schemaOnly = band.DataSource is System.Windows.Forms.BindingSource bs && bs.DataSource is Type;
+            if (band.DataSource != null && !schemaOnly && band.DataSource != parent.Level.DataSource && band.DataSource != RootSource(parent))
                 return RowsOf(band.DataSource, member, false);
             for (var f = parent; f != null; f = f.Parent)
             {
