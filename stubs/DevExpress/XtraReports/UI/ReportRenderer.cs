@@ -206,6 +206,13 @@ namespace DevExpress.XtraReports.UI
                 }
                 if (obj is IDictionary dict) { if (!dict.Contains(part)) return Missing; obj = dict[part]; continue; }
                 var pd = TypeDescriptor.GetProperties(obj).Find(part, true);
+                // A field of a related list, read outside that list's band, is its current (first) row's.
+                if (pd == null && obj is IList related && !(obj is string))
+                {
+                    if (related.Count == 0) return null;
+                    obj = related[0];
+                    pd = TypeDescriptor.GetProperties(obj).Find(part, true);
+                }
                 if (pd != null) { obj = pd.GetValue(obj); continue; }
                 var fi = obj.GetType().GetField(part, BindingFlags.Public | BindingFlags.Instance | BindingFlags.IgnoreCase);
                 if (fi != null) { obj = fi.GetValue(obj); continue; }
