@@ -30,9 +30,27 @@ Public Class AccommodatieLijstControllerTests
             uow.Accommodatie.Add(andermans)
             uow.Commit()
         End Using
+        AccommodatieLijstController.InstanceGet().Notify(Nothing, Garrofen.ReserveringsProgramma.CrudActie.Alle)
 
         Dim lijst = AccommodatieLijstController.InstanceGet().GetFromOwner(eigenaar.ID)
 
         Assert.Equal({huis.ID}, lijst.Select(Function(a) a.ID).ToArray())
+    End Sub
+
+    ' frmMain's change check hands each changed unit to Notify; an object changed elsewhere is taken
+    ' into the object list though no screen has loaded that list yet.
+    <Fact>
+    Public Sub AnObjectChangedElsewhereReachesTheObjectListBeforeItIsLoaded()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim object1 As New Accommodatie With {.Naam = "Object " & Guid.NewGuid().ToString(), .IsObject = True}
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Accommodatie.Add(object1)
+            uow.Commit()
+        End Using
+        AccommodatieLijstController.InstanceGet().Notify(Nothing, Garrofen.ReserveringsProgramma.CrudActie.Alle)
+
+        AccommodatieLijstController.InstanceGet().Notify(object1, Garrofen.ReserveringsProgramma.CrudActie.Bijwerken)
+
+        Assert.Contains(object1.ID, AccommodatieLijstController.InstanceGet().FetchAllOjects().Select(Function(a) a.ID))
     End Sub
 End Class

@@ -89,10 +89,11 @@ Partial Public Class AccommodatieLijstController
       varCache = Nothing
       varCacheObjects = Nothing
     Else
-      ' Items go to one of two caches according to IsObject, and only that cache is searched.
+      ' Items go to one of two caches according to IsObject, and only that cache is searched; one
+      ' not loaded yet (objects, until a screen lists them) is loaded first, change included.
       If Not item.IsObject Then
         Dim found = False
-        For ctr As Integer = 0 To varCache.Count - 1
+        For ctr As Integer = 0 To FetchAll().Count - 1
 
           If varCache(ctr).ID = item.ID Then
             If action = CrudActie.Update Then
@@ -116,7 +117,7 @@ Partial Public Class AccommodatieLijstController
         End If
       Else
         Dim found = False
-        For ctr As Integer = 0 To varCacheObjects.Count - 1
+        For ctr As Integer = 0 To FetchAllOjects().Count - 1
 
           If varCacheObjects(ctr).ID = item.ID Then
             If action = CrudActie.Update Then
