@@ -247,10 +247,9 @@ Partial Public Class frmImport
                                 KostenTotEnMet = New Date(KostenTotEnMet.Value.Year, KostenTotEnMet.Value.Month, KostenTotEnMet.Value.Day, VertrekTijd.GetValueOrDefault().Hour, VertrekTijd.GetValueOrDefault().Minute, 0)
                                 reservering.WijzigKostenTotEnMet(regeladded, KostenTotEnMet)
                             End If
-                            ' The description and price go on the first Kosten line for this
-                            ' accommodation, so such a line must exist for the accesses below to
-                            ' succeed.
-                            regeladded = reservering.Reservering.ReserveringRegel.IndexOf(reservering.Reservering.ReserveringRegel.Where(Function(rr) rr.Accommodatie.HasValue AndAlso rr.Accommodatie.Value = accommodatie.ID AndAlso rr.RegelSoort = RegelSoort.Kosten).FirstOrDefault)
+                            ' The description and price go on the accommodation's own line (the
+                            ' line whose PrijsInclusief the Vrijveld5 check above compares).
+                            regeladded = reservering.Reservering.ReserveringRegel.IndexOf(reservering.Reservering.ReserveringRegel.Where(Function(rr) rr.Accommodatie.HasValue AndAlso rr.Accommodatie.Value = accommodatie.ID AndAlso rr.RegelSoort = RegelSoort.Accommodatie).FirstOrDefault)
 
                             ' With 4 adults and the description "Chalet" this gives "4 pers.
                             ' Chalet". With a remark it becomes "4 pers. Chalet : remark".

@@ -274,7 +274,8 @@ Namespace Controllers
 
         ''' <summary>
         ''' After a save: a reservation or invoice number taken from the settings is used up, so the
-        ''' settings move past it (Delete hands the last one back); the change flags are cleared, the
+        ''' settings move past it, the stored ones and this controller's own copy that its next Create
+        ''' reads (Delete hands the last one back); the change flags are cleared, the
         ''' audit record written unless ignoreHistory, and the views and lists told.
         ''' </summary>
         Private Sub NaOpslaan(isNieuw As Boolean, oud As Reservering, ignoreHistory As Boolean)
@@ -282,11 +283,13 @@ Namespace Controllers
                 InstellingenBeheerController.Reset()
                 InstellingenBeheerController.InstanceGet().WijzigVolgendReserveringnummer(varReservering.Reserveringnummer.Value + 1)
                 InstellingenBeheerController.InstanceGet().Update()
+                GetInstellingen.VolgendReserveringnummer = varReservering.Reserveringnummer.Value + 1
             End If
             If varFactuurnummerToekennen AndAlso varReservering.Factuurnummer >= GetInstellingen.VolgendFactuurnummer Then
                 InstellingenBeheerController.Reset()
                 InstellingenBeheerController.InstanceGet().WijzigVolgendFactuurnummer(varReservering.Factuurnummer.Value + 1)
                 InstellingenBeheerController.InstanceGet().Update()
+                GetInstellingen.VolgendFactuurnummer = varReservering.Factuurnummer.Value + 1
             End If
             varReserveringNummerGewijzigd = False
             varFactuurnummerGewijzigd = False
