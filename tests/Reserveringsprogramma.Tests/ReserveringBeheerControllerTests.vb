@@ -136,4 +136,20 @@ Public Class ReserveringBeheerControllerTests
             Assert.Throws(Of ReserveringDatumRangeException)(Sub() tweede.Update(UpdateCheckAction.None, False, True, False))
         End Using
     End Sub
+
+    ' 012's reservation import saves reservation after reservation through one controller: each
+    ' new one takes the number after the one saved before it.
+    <Fact>
+    Public Sub ReservationsSavedInTurnByOneControllerAreNumberedInTurn()
+        Using rbc = NieuweController()
+            Dim week = VrijeWeek()
+            MaakReservering(rbc, week, 3)
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+            Dim eerste = rbc.Reservering.Reserveringnummer.Value
+            MaakReservering(rbc, week.AddDays(7), 3)
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+
+            Assert.Equal(eerste + 1, rbc.Reservering.Reserveringnummer.Value)
+        End Using
+    End Sub
 End Class
