@@ -14,8 +14,10 @@ namespace DevExpress.XtraScheduler
         public string Description { get; set; } = "";
         public string Location { get; set; } = "";
         public bool AllDay { get; set; }
-        public object ResourceId { get; set; } = EmptyResourceId.Id;
-        public AppointmentResourceIdCollection ResourceIds { get { var c = new AppointmentResourceIdCollection(); c.Add(ResourceId); return c; } }
+        /// <summary>The first of ResourceIds; setting it leaves it the only one.</summary>
+        public object ResourceId { get { return ResourceIds.Count > 0 ? ResourceIds[0] : EmptyResourceId.Id; } set { ResourceIds.Clear(); ResourceIds.Add(value); } }
+        /// <summary>The resources the appointment is shown on (several when the storage shares resources).</summary>
+        public AppointmentResourceIdCollection ResourceIds { get; private set; } = new AppointmentResourceIdCollection();
         public object LabelKey { get; set; }
         public object StatusKey { get; set; }
         public int LabelId { get { return LabelKey == null ? 0 : Convert.ToInt32(LabelKey); } set { LabelKey = value; } }
@@ -28,7 +30,7 @@ namespace DevExpress.XtraScheduler
     public object GetProperty(string name) { object v; return CustomFields.TryGetValue(name, out v) ? v : DevExpress.Data.DataValues.Get(Row, name); }
         public object GetRow(ISchedulerStorageBase storage) { return Row; }
         public object GetSourceObject(ISchedulerStorageBase storage) { return Row; }
-        public Appointment Copy() { var a = (Appointment)MemberwiseClone(); return a; }
+        public Appointment Copy() { var a = (Appointment)MemberwiseClone(); a.ResourceIds = new AppointmentResourceIdCollection(); foreach (var id in ResourceIds) a.ResourceIds.Add(id); return a; }
         public bool IsRecurring { get { return Type == AppointmentType.Pattern || Type == AppointmentType.Occurrence; } }
     }
 }

@@ -1,24 +1,23 @@
 using System;
-using System.ComponentModel;
 
 namespace DevExpress.XtraScheduler
 {
     /// <summary>Which data fields hold the appointment values.</summary>
-    public class AppointmentMappingInfo
+    public class AppointmentMappingInfo : MappingInfoBase
     {
-        public string AppointmentId { get; set; }
-        public string Start { get; set; }
-        public string End { get; set; }
-        public string Subject { get; set; }
-        public string Description { get; set; }
-        public string Location { get; set; }
-        public string AllDay { get; set; }
-        public string ResourceId { get; set; }
-        public string Label { get; set; }
-        public string Status { get; set; }
-        public string Type { get; set; }
-        public string RecurrenceInfo { get; set; }
-        public string ReminderInfo { get; set; }
-        public string PercentComplete { get; set; }
+        public string AppointmentId { get { return Get(); } set { Set(value); } }
+        public string Start { get { return Get(); } set { Set(value); } }
+        public string End { get { return Get(); } set { Set(value); } }
+        public string Subject { get { return Get(); } set { Set(value); } }
+        public string Description { get { return Get(); } set { Set(value); } }
+        public string Location { get { return Get(); } set { Set(value); } }
+        public string AllDay { get { return Get(); } set { Set(value); } }
+        public string ResourceId { get { return Get(); } set { Set(value); } }
+        public string Label { get { return Get(); } set { Set(value); } }
+        public string Status { get { return Get(); } set { Set(value); } }
+        public string Type { get { return Get(); } set { Set(value); } }
+        public string RecurrenceInfo { get { return Get(); } set { Set(value); } }
+        public string ReminderInfo { get { return Get(); } set { Set(value); } }
+        public string PercentComplete { get { return Get(); } set { Set(value); } }
     }
 }

@@ -1,5 +1,8 @@
 using System;
 using System.Collections.Generic;
+using System.ComponentModel;
+using System.Globalization;
+using System.Xml.Linq;
 using DevExpress.Data;
 
 namespace DevExpress.XtraScheduler
@@ -9,7 +12,7 @@ namespace DevExpress.XtraScheduler
     {
         readonly SchedulerDataStorage owner;
         object dataSource;
-        internal AppointmentStorage(SchedulerDataStorage owner) { this.owner = owner; }
+        internal AppointmentStorage(SchedulerDataStorage owner) { this.owner = owner; Mappings.Changed += owner.RefreshData; }
 
         public AppointmentMappingInfo Mappings { get; } = new AppointmentMappingInfo();
         public AppointmentCustomFieldMappingCollection CustomFieldMappings { get; } = new AppointmentCustomFieldMappingCollection();
@@ -21,7 +24,19 @@ namespace DevExpress.XtraScheduler
         public bool ResourceSharing { get; set; }
         public int Count { get { return Items.Count; } }
         public Appointment this[int index] { get { return Items[index]; } }
-        public object DataSource { get { return dataSource; } set { dataSource = value; owner.RefreshData(); } }
+        /// <summary>With AutoReload the appointments are read again whenever a bound list reports a change.</summary>
+        public object DataSource
+        {
+            get { return dataSource; }
+            set
+            {
+                if (dataSource is IBindingList old) old.ListChanged -= OnListChanged;
+                dataSource = value;
+                if (value is IBindingList list) list.ListChanged += OnListChanged;
+                owner.RefreshData();
+            }
+        }
+        void OnListChanged(object sender, ListChangedEventArgs e) { if (AutoReload) owner.RefreshData(); }
 
         internal void Load()
         {
@@ -37,7 +52,9 @@ namespace DevExpress.XtraScheduler
                 a.Description = Convert.ToString(Get(row, m.Description));
                 a.Location = Convert.ToString(Get(row, m.Location));
                 a.AllDay = Convert.ToBoolean(Get(row, m.AllDay) ?? false);
-                a.ResourceId = Get(row, m.ResourceId) ?? EmptyResourceId.Id;
+                var resource = Get(row, m.ResourceId);
+                if (ResourceSharing && resource is string markup) { a.ResourceIds.Clear(); foreach (var id in ParseResourceIds(markup)) a.ResourceIds.Add(id); }
+                else a.ResourceId = resource ?? EmptyResourceId.Id;
                 a.LabelKey = Get(row, m.Label);
                 a.StatusKey = Get(row, m.Status);
                 a.Id = Get(row, m.AppointmentId);
@@ -53,6 +70,14 @@ namespace DevExpress.XtraScheduler
             if (!string.IsNullOrEmpty(Mappings.End)) DataValues.Set(a.Row, Mappings.End, a.End);
             if (!string.IsNullOrEmpty(Mappings.ResourceId) && a.ResourceId != EmptyResourceId.Id) DataValues.Set(a.Row, Mappings.ResourceId, a.ResourceId);
             owner.RaiseAppointmentsChanged(a);
+        }
+
+        /// <summary>The ids of a shared appointment's resource list, written as &lt;ResourceIds&gt;&lt;ResourceId Type="System.Int32" Value="3"/&gt;...&lt;/ResourceIds&gt;.</summary>
+        static IEnumerable<object> ParseResourceIds(string markup)
+        {
+            if (string.IsNullOrWhiteSpace(markup)) yield break;
+            foreach (var x in XElement.Parse(markup).Elements("ResourceId"))
+                yield return Convert.ChangeType((string)x.Attribute("Value"), Type.GetType((string)x.Attribute("Type") ?? "System.String") ?? typeof(string), CultureInfo.InvariantCulture);
         }
 
         static object Get(object row, string member) { return string.IsNullOrEmpty(member) ? null : DataValues.Get(row, member); }

@@ -8,7 +8,7 @@ namespace DevExpress.XtraScheduler
     {
         readonly SchedulerDataStorage owner;
         object dataSource;
-        internal ResourceStorage(SchedulerDataStorage owner) { this.owner = owner; }
+        internal ResourceStorage(SchedulerDataStorage owner) { this.owner = owner; Mappings.Changed += owner.RefreshData; }
 
         public ResourceMappingInfo Mappings { get; } = new ResourceMappingInfo();
         public ResourceCollection Items { get; } = new ResourceCollection();

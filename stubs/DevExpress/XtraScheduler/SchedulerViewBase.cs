@@ -11,13 +11,15 @@ namespace DevExpress.XtraScheduler
         public bool Enabled { get; set; } = true;
         public string DisplayName { get; set; }
         public bool ShowMoreButtons { get; set; } = true;
-        public int ResourcesPerPage { get; set; }
+        int resourcesPerPage;
+        public int ResourcesPerPage { get { return resourcesPerPage; } set { resourcesPerPage = value; Control?.Invalidate(); } }
         public NavigationButtonVisibility NavigationButtonVisibility { get; set; }
         public AppointmentDisplayOptions AppointmentDisplayOptions { get; } = new AppointmentDisplayOptions();
         public SchedulerViewAppearance Appearance { get; } = new SchedulerViewAppearance();
         public SchedulerViewInfoBase ViewInfo { get; private set; }
         public abstract SchedulerViewType Type { get; }
-        internal ResourceBaseCollection VisibleResources { get { return GetFilteredResources(); } }
+        /// <summary>The resources on the page now shown.</summary>
+        internal ResourceBaseCollection VisibleResources { get { var c = new ResourceBaseCollection(); if (Control != null) c.AddRange(Control.PageResources()); return c; } }
         /// <summary>The storage's resources the filter handlers keep.</summary>
         public ResourceBaseCollection GetFilteredResources()
         {
@@ -27,6 +29,6 @@ namespace DevExpress.XtraScheduler
         }
         public ResourceBaseCollection GetResources() { return GetFilteredResources(); }
         public void LayoutChanged() { Control?.Invalidate(); }
-        public TimeInterval GetVisibleIntervals() { return new TimeInterval(Control.Start, Control.Start.AddDays(VisibleDays)); }
+        public TimeInterval GetVisibleIntervals() { return Control.VisibleInterval; }
     }
 }

@@ -11,7 +11,8 @@ namespace DevExpress.XtraScheduler
         public SchedulerCellsAutoHeightOptions CellsAutoHeightOptions { get; } = new SchedulerCellsAutoHeightOptions();
         public bool TimelineScrollBarVisible { get; set; } = true;
         public int GroupSeparatorWidth { get; set; }
-    public int FirstVisibleResourceIndex { get; set; }
+    int firstVisibleResourceIndex;
+    public int FirstVisibleResourceIndex { get { return firstVisibleResourceIndex; } set { firstVisibleResourceIndex = value; Control?.Invalidate(); } }
     public override SchedulerViewType Type { get { return this is GanttView ? SchedulerViewType.Gantt : SchedulerViewType.Timeline; } }
         public SelectionBarOptions SelectionBar { get; } = new SelectionBarOptions();
         public TimeIndicatorDisplayOptions TimeIndicatorDisplayOptions { get; } = new TimeIndicatorDisplayOptions();

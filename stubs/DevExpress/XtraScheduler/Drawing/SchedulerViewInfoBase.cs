@@ -11,11 +11,7 @@ namespace DevExpress.XtraScheduler.Drawing
         public SchedulerViewInfoBase(SchedulerViewBase view) { this.view = view; }
         public AppointmentDisplayOptions AppointmentDisplayOptions { get { return view.AppointmentDisplayOptions; } }
         public bool AppointmentAutoHeight { get { return view.AppointmentDisplayOptions.AppointmentAutoHeight; } set { view.AppointmentDisplayOptions.AppointmentAutoHeight = value; } }
-        /// <summary>What lies at a point (screen coordinates when screen is true, else client).</summary>
-        public SchedulerHitInfo CalcHitInfo(Point pt, bool layoutOnly)
-        {
-            var c = view.Control;
-            return c.HitTest(c.PointToClient(pt));
-        }
+        /// <summary>What lies at a point relative to the scheduler's top-left corner; layoutOnly leaves the appointments out.</summary>
+        public SchedulerHitInfo CalcHitInfo(Point pt, bool layoutOnly) { return view.Control.HitTest(pt, layoutOnly); }
     }
 }

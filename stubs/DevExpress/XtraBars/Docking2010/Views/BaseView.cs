@@ -38,7 +38,7 @@ namespace DevExpress.XtraBars.Docking2010.Views
             if (tabs.Parent == container) return;
             container.Controls.Add(tabs);
             tabs.BringToFront();
-            Build();
+            if (updating == 0) Build(); // while initialised, EndInit builds the tabs once the designer has placed the controls
         }
 
         public void BeginUpdate() { updating++; }
