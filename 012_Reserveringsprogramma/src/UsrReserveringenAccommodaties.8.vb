@@ -348,10 +348,16 @@ Partial Public Class usrReserveringenAccommodaties
             End If
 
             Dim dest As Resource = hitInfo.ViewInfo.Resource
+            ' Taken before the drop moves the appointment: the accommodation and days it came from.
+            Dim bronId = CInt(data.PrimaryAppointment.ResourceId)
+            Dim periode = New DateRange(item.Aankomstdatum, item.Vertrekdatum, True)
 
-            ' Posted so the lookup runs after the drop event has returned.
+            ' Posted so the lookup runs after the drop event has returned; the reservation then
+            ' moves to the accommodation it was dropped on through the reservation form, as a
+            ' resize does.
             Me.BeginInvoke(Sub()
                                Dim acc = BekijkAanpassenKamerController.TryGetAccommodatie(dest.Id)
+                               If acc IsNot Nothing Then EditAppointment(periode, periode, bronId, acc.ID, item)
                            End Sub)
 
         End If

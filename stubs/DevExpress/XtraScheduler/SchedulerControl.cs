@@ -226,7 +226,7 @@ namespace DevExpress.XtraScheduler
         protected override void OnMouseUp(MouseEventArgs e) { base.OnMouseUp(e); MouseService?.OnMouseUp(new DevExpress.Portable.Input.PortableMouseEventArgs(e)); }
 
         enum Gesture { None, Drag, Resize }
-        Appointment pressed; Point pressPoint; ResizedSide? pressedEdge; Gesture gesture; DataObject dragData;
+        Appointment pressed, preview; Point pressPoint; ResizedSide? pressedEdge; Gesture gesture; DataObject dragData;
 
         /// <summary>Selects what was pressed; a left press on an appointment may start a drag (on its body) or a resize (on an edge).</summary>
         internal void HandleMouseDown(DevExpress.Portable.Input.PortableMouseEventArgs e)
@@ -275,9 +275,12 @@ namespace DevExpress.XtraScheduler
                 OnDragOver(DragArgs(p));
                 SchedulerHitInfo hit;
                 var edited = DragTarget(pressed, p, out hit);
-                AppointmentDrag?.Invoke(this, new AppointmentDragEventArgs(pressed, edited, hit.Interval, hit.Resource));
+                var args = new AppointmentDragEventArgs(pressed, edited, hit.Interval, hit.Resource);
+                AppointmentDrag?.Invoke(this, args);
+                preview = args.Allow ? edited : null;
             }
-            else ResizeTarget(pressed, p);
+            else preview = ResizeTarget(pressed, p);
+            Invalidate(); Update();
         }
 
         /// <summary>
@@ -289,6 +292,7 @@ namespace DevExpress.XtraScheduler
         {
             var source = pressed; var done = gesture; pressed = null; gesture = Gesture.None;
             if (source == null || done == Gesture.None) return;
+            preview = null;
             var p = new Point(e.X, e.Y);
             if (done == Gesture.Drag)
             {
@@ -396,6 +400,8 @@ namespace DevExpress.XtraScheduler
             var resources = PageResources();
             var interval = VisibleInterval;
             var appointments = storage == null ? new AppointmentBaseCollection() : storage.GetAppointments(interval);
+            // while dragged or resized, an appointment shows (and is hit) where it would be dropped
+            var shown = appointments.Select(x => x == pressed && preview != null ? preview : x).ToList();
             for (int i = 0; i < resources.Length; i++)
             {
                 var rr = new Rectangle(0, HeaderHeight + i * RowHeight, ResourceWidth, RowHeight);
@@ -413,7 +419,7 @@ namespace DevExpress.XtraScheduler
                     if (cell.Selected) g.FillRectangle(SystemBrushes.Highlight, cell.Bounds);
                     g.DrawRectangle(Pens.Gainsboro, cell.Bounds);
                 }
-                foreach (var a in appointments.Where(x => SameResource(x, resources[i])))
+                foreach (var a in shown.Where(x => SameResource(x, resources[i])))
                 {
                     var vi = new AppointmentViewInfo(a) { Bounds = AppointmentBounds(a, i), Resource = resources[i] };
                     paintedAppointments.Add(vi);
