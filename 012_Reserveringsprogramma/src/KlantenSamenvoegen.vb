@@ -19,20 +19,7 @@ Public Class KlantenSamenvoegen
         ' ToList runs the query before the unit of work is disposed. Only customers with KlantType
         ' 0 and IsDeleted still Nothing are loaded.
         Using u As New UnitOfWork(DatabaseController.ConnectionStringEF)
-            Me.gridRelaties.DataSource = u.Klant.FindWhere(Function(k) k.KlantType.HasValue AndAlso k.KlantType.Value = 0 AndAlso k.IsDeleted Is Nothing).Select(Function(k) New KlantDTO() With {
-                        .Contactpersoon = k.Contactpersoon,
-                        .Adres = k.Adres,
-                        .Postcode = k.Postcode,
-                        .Woonplaats = k.Woonplaats,
-                        .Land = k.Land,
-                        .TelefoonThuis = k.TelefoonThuis,
-                        .TelefoonMobiel = k.TelefoonMobiel,
-                        .Fax = k.Fax,
-                        .Email = k.Email,
-                        .NaamRekeninghouder = k.NaamRekeninghouder,
-                        .Bankrekeningnummer = k.Bankrekeningnummer,
-                        .Btwnr = k.Btwnr
-                }).ToList()
+            Me.gridRelaties.DataSource = u.Klant.FindWhere(Function(k) k.KlantType.HasValue AndAlso k.KlantType.Value = 0 AndAlso k.IsDeleted Is Nothing).ToList()
         End Using
 
         ' The designer texts are overwritten here with the localized resource strings.
@@ -60,7 +47,7 @@ Public Class KlantenSamenvoegen
         ' DataSourceChanged is computed here.
         If e.Column.FieldName = "GroupByRelatieColumn" Then
             If e.IsGetData Then
-                Dim k = CType(e.Row, KlantenSamenvoegen.KlantDTO)
+                Dim k = CType(e.Row, Garrofen.Data.Models.Klant)
                 ' Each checked field is appended with a trailing space. For example, Naam "Jansen"
                 ' plus Postcode "1234AB" gives "Jansen 1234AB ". With nothing checked every row
                 ' gets "", so all rows fall into one group.

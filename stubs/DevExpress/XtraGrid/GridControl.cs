@@ -30,18 +30,24 @@ namespace DevExpress.XtraGrid
             table.SelectionMode = DataGridViewSelectionMode.FullRowSelect;
             table.AutoGenerateColumns = false;
             table.VirtualMode = true;
-            table.CellValueNeeded += (s, e) => e.Value = CellText(e.RowIndex, e.ColumnIndex);
+            table.CellValueNeeded += (s, e) => e.Value = CellText(HandleAt(e.RowIndex), e.ColumnIndex);
             table.CurrentCellChanged += (s, e) =>
             {
                 if (filling || table.CurrentCell == null || View == null) return;
                 // the table moves its current cell by itself when shown or refilled: keep the view's focused row then
                 if (!table.Focused) { if (table.IsHandleCreated) table.BeginInvoke((Action)(() => ShowFocus(View))); return; }
-                View.FocusedRowHandle = table.CurrentCell.RowIndex;
+                View.FocusedRowHandle = HandleAt(table.CurrentCell.RowIndex);
                 FocusColumn(table.CurrentCell.ColumnIndex);
             };
-            table.SelectionChanged += (s, e) => { if (!filling && View != null && table.SelectedRows.Count > 1) View.SetSelection(table.SelectedRows.Cast<DataGridViewRow>().Select(r => r.Index)); };
-            table.CellClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(e.RowIndex, 1); };
-            table.CellDoubleClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(e.RowIndex, 2); };
+            table.SelectionChanged += (s, e) => { if (!filling && View != null && table.SelectedRows.Count > 1) View.SetSelection(table.SelectedRows.Cast<DataGridViewRow>().Select(r => HandleAt(r.Index)).Where(h => h >= 0)); };
+            table.CellClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(HandleAt(e.RowIndex), 1); };
+            table.CellDoubleClick += (s, e) =>
+            {
+                if (e.RowIndex < 0) return;
+                int h = HandleAt(e.RowIndex);
+                if (View is Views.Grid.GridView g && g.IsGroupRow(h)) g.SetRowExpanded(h, !g.GetRowExpanded(h)); // a double-clicked group row opens or closes
+                else RowClicked(h, 2);
+            };
             table.KeyDown += (s, e) => { ProcessGridKey?.Invoke(this, e); if (e.Handled) return; OnKeyDown(e); mainView?.RaiseKeyDown(e); };
             table.KeyUp += (s, e) => { OnKeyUp(e); mainView?.RaiseKeyUp(e); };
             table.KeyPress += (s, e) => { OnKeyPress(e); mainView?.RaiseKeyPress(e); };
@@ -50,27 +56,39 @@ namespace DevExpress.XtraGrid
             table.MouseMove += (s, e) => { mainView?.RaiseMouse(2, e); };
             table.CellBeginEdit += (s, e) => { if (View != null && !View.RaiseShowingEditor()) e.Cancel = true; };
             table.CellBeginEdit += (s, e) => { if (!e.Cancel) View?.RaiseShownEditor(); };
-            table.CellValuePushed += (s, e) => { var c = ColumnAt(e.ColumnIndex); if (c != null) View.SetRowCellValue(e.RowIndex, c, Parse(c, e.Value)); };
-            table.RowValidated += (s, e) => { if (!filling && View != null && View.FocusedRowHandle == e.RowIndex && table.IsCurrentRowDirty) View.UpdateCurrentRow(); };
+            table.CellValuePushed += (s, e) => { var c = ColumnAt(e.ColumnIndex); if (c != null) View.SetRowCellValue(HandleAt(e.RowIndex), c, Parse(c, e.Value)); };
+            table.RowValidated += (s, e) => { if (!filling && View != null && View.FocusedRowHandle == HandleAt(e.RowIndex) && table.IsCurrentRowDirty) View.UpdateCurrentRow(); };
             table.CellFormatting += (s, e) =>
             {
                 var c = ColumnAt(e.ColumnIndex);
                 if (c == null || !(View is Views.Grid.GridView gv)) return;
-                var a = gv.CellAppearance(e.RowIndex, c);
+                var a = gv.CellAppearance(HandleAt(e.RowIndex), c);
                 if (!a.BackColor.IsEmpty) e.CellStyle.BackColor = a.BackColor;
                 if (!a.ForeColor.IsEmpty) e.CellStyle.ForeColor = a.ForeColor;
                 if (a.Font != null) e.CellStyle.Font = a.Font;
+            };
+            table.RowPostPaint += (s, e) =>
+            {
+                int h = HandleAt(e.RowIndex);
+                if (!(View is Views.Grid.GridView gv) || !gv.IsGroupRow(h) || ColumnAt(0) == null) return;
+                // a group row is one band across the table: open/closed mark, group text and row count
+                var a = gv.CellAppearance(h, ColumnAt(0));
+                var band = new System.Drawing.Rectangle(e.RowBounds.X, e.RowBounds.Y, table.Columns.GetColumnsWidth(DataGridViewElementStates.Visible), e.RowBounds.Height - 1);
+                using (var b = new System.Drawing.SolidBrush(a.BackColor.IsEmpty ? System.Drawing.SystemColors.Control : a.BackColor)) e.Graphics.FillRectangle(b, band);
+                var text = (gv.GetRowExpanded(h) ? "[-] " : "[+] ") + new string(' ', 4 * gv.GetRowLevel(h)) + gv.GetGroupRowDisplayText(h) + " (" + gv.GetChildRowCount(h) + ")";
+                TextRenderer.DrawText(e.Graphics, text, a.Font ?? table.Font, band, a.ForeColor.IsEmpty ? table.ForeColor : a.ForeColor, TextFormatFlags.Left | TextFormatFlags.VerticalCenter);
             };
             table.MouseClick += (s, e) => { if (e.Button == MouseButtons.Right && View is Views.Grid.GridView gv) gv.RaisePopupMenu(e.Location); };
             table.CellPainting += (s, e) =>
             {
                 var c = ColumnAt(e.ColumnIndex);
-                if (c == null || e.RowIndex < 0 || !(View is Views.Grid.GridView gv)) return;
-                var a = gv.CellAppearance(e.RowIndex, c);
+                if (c == null || e.RowIndex < 0 || !(View is Views.Grid.GridView gv) || gv.IsGroupRow(HandleAt(e.RowIndex))) return;
+                int h = HandleAt(e.RowIndex);
+                var a = gv.CellAppearance(h, c);
                 if (a.Font == null) a.Font = e.CellStyle.Font;
                 if (a.ForeColor.IsEmpty) a.ForeColor = e.CellStyle.ForeColor;
                 if (a.BackColor.IsEmpty) a.BackColor = e.CellStyle.BackColor;
-                e.Handled = gv.RaiseCustomDrawCell(new RowCellCustomDrawEventArgs(e.RowIndex, c, gv.GetRowCellValue(e.RowIndex, c), Convert.ToString(e.FormattedValue), e.CellBounds, e.Graphics, a, () => e.Paint(e.ClipBounds, DataGridViewPaintParts.All)));
+                e.Handled = gv.RaiseCustomDrawCell(new RowCellCustomDrawEventArgs(h, c, gv.GetRowCellValue(h, c), Convert.ToString(e.FormattedValue), e.CellBounds, e.Graphics, a, () => e.Paint(e.ClipBounds, DataGridViewPaintParts.All)));
             };
             Controls.Add(table);
             Controls.Add(new Scrolling.VCrkScrollBar(table));
@@ -90,7 +108,13 @@ namespace DevExpress.XtraGrid
         public object DataSource
         {
             get { return dataSource; }
-            set { dataSource = value; RefreshDataSource(); mainView?.RaiseDataSourceChanged(); DataSourceChanged?.Invoke(this, EventArgs.Empty); }
+            set
+            {
+                dataSource = value;
+                // a view without columns gets one per field of the rows, as its designer did not give any
+                if (View != null && View.Columns.Count == 0 && View.OptionsBehavior.AutoPopulateColumns) View.PopulateColumns();
+                RefreshDataSource(); mainView?.RaiseDataSourceChanged(); DataSourceChanged?.Invoke(this, EventArgs.Empty);
+            }
         }
         public string DataMember { get { return dataMember; } set { dataMember = value; RefreshDataSource(); } }
         public event EventHandler DataSourceChanged;
@@ -143,7 +167,7 @@ namespace DevExpress.XtraGrid
         internal Views.Grid.ViewInfo.GridHitInfo HitTest(ColumnView view, System.Drawing.Point pt)
         {
             var hit = table.HitTest(pt.X, pt.Y);
-            return new Views.Grid.ViewInfo.GridHitInfo { View = view, HitPoint = pt, RowHandle = hit.RowIndex >= 0 ? hit.RowIndex : InvalidRowHandle, Column = ColumnAt(hit.ColumnIndex) };
+            return new Views.Grid.ViewInfo.GridHitInfo { View = view, HitPoint = pt, RowHandle = hit.RowIndex >= 0 ? HandleAt(hit.RowIndex) : InvalidRowHandle, Column = ColumnAt(hit.ColumnIndex) };
         }
         public bool ShowOnlyPredefinedDetails { get; set; }
 
@@ -177,16 +201,34 @@ namespace DevExpress.XtraGrid
                 }
                 table.ReadOnly = !view.Editable;
                 table.MultiSelect = view.MultiSelect;
-                table.RowCount = cols.Length == 0 ? 0 : view.RowCount;
+                shownRows = ShownRows(view);
+                table.RowCount = cols.Length == 0 ? 0 : shownRows.Count;
                 table.Invalidate();
             }
             finally { filling = false; }
         }
 
+        // the table's rows: the row handles shown, top to bottom (group rows, and the rows of expanded groups)
+        List<int> shownRows = new List<int>();
+        int HandleAt(int index) { return index >= 0 && index < shownRows.Count ? shownRows[index] : InvalidRowHandle; }
+        static List<int> ShownRows(ColumnView view)
+        {
+            var rows = new List<int>();
+            if (view.RootGroups.Count == 0) rows.AddRange(Enumerable.Range(0, view.RowCount));
+            else foreach (var g in view.RootGroups) AddGroup(view, g, rows);
+            return rows;
+        }
+        static void AddGroup(ColumnView view, int handle, List<int> rows)
+        {
+            rows.Add(handle);
+            var g = view.GroupOf(handle);
+            if (g.Expanded) foreach (var child in g.Children) { if (child < 0) AddGroup(view, child, rows); else rows.Add(child); }
+        }
+
         internal void ShowFocus(ColumnView view)
         {
             if (view != View || filling || table.ColumnCount == 0) return;
-            int h = view.FocusedRowHandle;
+            int h = shownRows.IndexOf(view.FocusedRowHandle);
             if (h < 0 || h >= table.RowCount) return;
             filling = true;
             try { table.CurrentCell = table.Rows[h].Cells[Math.Max(0, table.CurrentCell?.ColumnIndex ?? 0)]; table.Invalidate(); }
@@ -194,10 +236,11 @@ namespace DevExpress.XtraGrid
             finally { filling = false; }
         }
 
-        object CellText(int row, int col)
+        /// <summary>A cell's text (group rows paint their text across the row instead).</summary>
+        object CellText(int handle, int col)
         {
             var c = ColumnAt(col);
-            return c == null ? null : View.GetRowCellDisplayText(row, c);
+            return c == null || View.IsGroupRow(handle) ? null : View.GetRowCellDisplayText(handle, c);
         }
         GridColumn ColumnAt(int index) { return index >= 0 && index < shown.Length ? shown[index] : null; }
         void FocusColumn(int index)

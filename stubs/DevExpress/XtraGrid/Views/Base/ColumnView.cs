@@ -96,15 +96,20 @@ namespace DevExpress.XtraGrid.Views.Base
             for (int i = 0; i < source.Count; i++) if (Fits(i)) rows.Add(i);
             var sorted = Columns.Where(c => c.GroupIndex >= 0).OrderBy(c => c.GroupIndex)
                 .Concat(Columns.Where(c => c.GroupIndex < 0 && c.SortOrder != ColumnSortOrder.None).OrderBy(c => c.SortIndex < 0 ? int.MaxValue : c.SortIndex)).ToList();
-            if (sorted.Count > 0) rows.Sort((a, b) => CompareRows(a, b, sorted));
+            // each row's value of a sorted or grouped column is read once (unbound handlers may give a new value on each call)
+            var keys = sorted.ToDictionary(c => c, c => new Dictionary<int, object>());
+            Func<int, GridColumn, object> key = (i, c) => { object v; if (!keys[c].TryGetValue(i, out v)) keys[c][i] = v = GetListSourceRowCellValue(i, c); return v; };
+            if (sorted.Count > 0) rows.Sort((a, b) => CompareRows(a, b, sorted, key));
             bool countChanged = rows.Count != handles.Count;
             handles = rows;
+            BuildGroups(sorted.Where(c => c.GroupIndex >= 0).ToList(), key);
             selected.RemoveWhere(h => h >= handles.Count);
             int newFocus = focusedRow == null ? (handles.Count > 0 ? 0 : GridControl.InvalidRowHandle) : GetRowHandleOf(focusedRow);
             if (newFocus == GridControl.InvalidRowHandle && handles.Count > 0) newFocus = Math.Min(Math.Max(focused, 0), handles.Count - 1);
             if (GridControl != null) GridControl.RefreshView();
             SetFocus(newFocus, focusedRow);
             EndSorting?.Invoke(this, EventArgs.Empty);
+            if (RootGroups.Count > 0) (this as Views.Grid.GridView)?.RaiseEndGrouping();
             if (countChanged) RowCountChanged?.Invoke(this, EventArgs.Empty);
             AsyncCompleted?.Invoke(this, EventArgs.Empty);
         }
@@ -133,11 +138,11 @@ namespace DevExpress.XtraGrid.Views.Base
             return col != null ? GetListSourceRowCellValue(index, col) : DataValues.Get(source[index], name);
         }
 
-        int CompareRows(int a, int b, List<GridColumn> cols)
+        int CompareRows(int a, int b, List<GridColumn> cols, Func<int, GridColumn, object> key)
         {
             foreach (var c in cols)
             {
-                object va = GetListSourceRowCellValue(a, c), vb = GetListSourceRowCellValue(b, c);
+                object va = key(a, c), vb = key(b, c);
                 int r;
                 if (c.SortMode == ColumnSortMode.Custom && CustomColumnSort != null)
                 {
@@ -156,14 +161,45 @@ namespace DevExpress.XtraGrid.Views.Base
         // ---- rows and handles ----
         public override int RowCount { get { return handles.Count; } }
         public override int DataRowCount { get { return handles.Count; } }
-        public bool IsValidRowHandle(int rowHandle) { return rowHandle >= 0 && rowHandle < handles.Count; }
-        public bool IsDataRow(int rowHandle) { return IsValidRowHandle(rowHandle); }
-        public bool IsGroupRow(int rowHandle) { return false; }
+        public bool IsValidRowHandle(int rowHandle) { return IsDataRow(rowHandle) || IsGroupRow(rowHandle); }
+        public bool IsDataRow(int rowHandle) { return rowHandle >= 0 && rowHandle < handles.Count; }
+        public bool IsGroupRow(int rowHandle) { return GroupOf(rowHandle) != null; }
+
+        // ---- groups: the rows sorted by the grouped columns fall into nested groups of equal values; group handles run -1, -2, ... top to bottom ----
+        internal class GroupRow { public int Level, Parent; public GridColumn Column; public object Value; public bool Expanded; public readonly List<int> Children = new List<int>(); }
+        internal readonly List<GroupRow> Groups = new List<GroupRow>();
+        internal readonly List<int> RootGroups = new List<int>();
+        readonly List<int> dataParents = new List<int>();
+        internal GroupRow GroupOf(int rowHandle) { return rowHandle < 0 && rowHandle >= -Groups.Count ? Groups[-rowHandle - 1] : null; }
+        internal int ParentOf(int rowHandle) { return IsDataRow(rowHandle) && rowHandle < dataParents.Count ? dataParents[rowHandle] : GroupOf(rowHandle)?.Parent ?? GridControl.InvalidRowHandle; }
+
+        void BuildGroups(List<GridColumn> grouped, Func<int, GridColumn, object> key)
+        {
+            Groups.Clear(); RootGroups.Clear(); dataParents.Clear();
+            for (int h = 0; h < handles.Count; h++) dataParents.Add(GridControl.InvalidRowHandle);
+            if (grouped.Count > 0) Split(0, handles.Count, 0, grouped, key, GridControl.InvalidRowHandle, RootGroups);
+        }
+        void Split(int from, int to, int level, List<GridColumn> grouped, Func<int, GridColumn, object> key, int parent, List<int> into)
+        {
+            for (int h = from; h < to;)
+            {
+                var value = key(handles[h], grouped[level]);
+                int end = h + 1;
+                while (end < to && CriteriaOperator.Cmp(key(handles[end], grouped[level]), value) == 0) end++;
+                var g = new GroupRow { Level = level, Parent = parent, Column = grouped[level], Value = value };
+                Groups.Add(g);
+                int gh = -Groups.Count;
+                into.Add(gh);
+                if (level + 1 < grouped.Count) Split(h, end, level + 1, grouped, key, gh, g.Children);
+                else for (int d = h; d < end; d++) { g.Children.Add(d); dataParents[d] = gh; }
+                h = end;
+            }
+        }
         public bool IsNewItemRow(int rowHandle) { return rowHandle == GridControl.NewItemRowHandle; }
-        public int GetDataSourceRowIndex(int rowHandle) { return IsValidRowHandle(rowHandle) ? handles[rowHandle] : -1; }
+        public int GetDataSourceRowIndex(int rowHandle) { return IsDataRow(rowHandle) ? handles[rowHandle] : -1; }
         public int GetRowHandle(int dataSourceIndex) { int h = handles.IndexOf(dataSourceIndex); return h < 0 ? GridControl.InvalidRowHandle : h; }
-        public int GetVisibleRowHandle(int visibleIndex) { return IsValidRowHandle(visibleIndex) ? visibleIndex : GridControl.InvalidRowHandle; }
-        public int GetVisibleIndex(int rowHandle) { return IsValidRowHandle(rowHandle) ? rowHandle : -1; }
+        public int GetVisibleRowHandle(int visibleIndex) { return IsDataRow(visibleIndex) ? visibleIndex : GridControl.InvalidRowHandle; }
+        public int GetVisibleIndex(int rowHandle) { return IsDataRow(rowHandle) ? rowHandle : -1; }
         public int LocateByValue(int startRowHandle, DevExpress.XtraGrid.Columns.GridColumn column, object value)
         {
             for (int h = Math.Max(0, startRowHandle); h < handles.Count; h++) if (CriteriaOperator.Cmp(FieldValue(handles[h], column.FieldName), value) == 0) return h;
@@ -175,7 +211,7 @@ namespace DevExpress.XtraGrid.Views.Base
             return GridControl.InvalidRowHandle;
         }
 
-        public override object GetRow(int rowHandle) { return IsValidRowHandle(rowHandle) ? source[handles[rowHandle]] : null; }
+        public override object GetRow(int rowHandle) { return IsDataRow(rowHandle) ? source[handles[rowHandle]] : null; }
         public System.Data.DataRow GetDataRow(int rowHandle) { return (GetRow(rowHandle) as System.Data.DataRowView)?.Row; }
         public object GetFocusedRow() { return GetRow(focused); }
         public System.Data.DataRow GetFocusedDataRow() { return GetDataRow(focused); }
@@ -202,7 +238,7 @@ namespace DevExpress.XtraGrid.Views.Base
         public void MoveNext() { if (focused + 1 < handles.Count) FocusedRowHandle = focused + 1; }
         public void MovePrev() { if (focused > 0) FocusedRowHandle = focused - 1; }
         public void MoveBy(int delta) { FocusedRowHandle = Math.Max(0, Math.Min(handles.Count - 1, focused + delta)); }
-        public void SelectRow(int rowHandle) { if (IsValidRowHandle(rowHandle) && selected.Add(rowHandle)) RaiseSelection(rowHandle); }
+        public void SelectRow(int rowHandle) { if (IsDataRow(rowHandle) && selected.Add(rowHandle)) RaiseSelection(rowHandle); }
         public void UnselectRow(int rowHandle) { if (selected.Remove(rowHandle)) RaiseSelection(rowHandle); }
         public void SelectAll() { for (int h = 0; h < handles.Count; h++) selected.Add(h); RaiseSelection(GridControl.InvalidRowHandle); }
         public void ClearSelection() { selected.Clear(); RaiseSelection(GridControl.InvalidRowHandle); }
@@ -218,7 +254,7 @@ namespace DevExpress.XtraGrid.Views.Base
         public int[] GetSelectedRows()
         {
             if (selected.Count > 0) return selected.OrderBy(h => h).ToArray();
-            return IsValidRowHandle(focused) ? new[] { focused } : new int[0];
+            return IsDataRow(focused) ? new[] { focused } : new int[0];
         }
 
         internal void SetSelection(IEnumerable<int> rows)
@@ -231,11 +267,11 @@ namespace DevExpress.XtraGrid.Views.Base
         // ---- values ----
         public override object GetRowCellValue(int rowHandle, GridColumn column)
         {
-            return column == null || !IsValidRowHandle(rowHandle) ? null : GetListSourceRowCellValue(handles[rowHandle], column);
+            return column == null || !IsDataRow(rowHandle) ? null : GetListSourceRowCellValue(handles[rowHandle], column);
         }
         public object GetRowCellValue(int rowHandle, string fieldName)
         {
-            if (!IsValidRowHandle(rowHandle)) return null;
+            if (!IsDataRow(rowHandle)) return null;
             return FieldValue(handles[rowHandle], fieldName);
         }
         public object GetFocusedRowCellValue(GridColumn column) { return GetRowCellValue(focused, column); }
@@ -261,7 +297,7 @@ namespace DevExpress.XtraGrid.Views.Base
 
         public void SetRowCellValue(int rowHandle, GridColumn column, object value)
         {
-            if (column == null || !IsValidRowHandle(rowHandle)) return;
+            if (column == null || !IsDataRow(rowHandle)) return;
             int index = handles[rowHandle];
             CellValueChanging?.Invoke(this, new CellValueChangedEventArgs(rowHandle, column, value));
             if (column.UnboundType == UnboundColumnType.Bound) DataValues.Set(source[index], column.FieldName, value);
@@ -294,7 +330,7 @@ namespace DevExpress.XtraGrid.Views.Base
         /// <summary>Raises RowUpdated for the focused row after an edit.</summary>
         public override bool UpdateCurrentRow()
         {
-            if (IsValidRowHandle(focused)) RowUpdated?.Invoke(this, new RowObjectEventArgs(focused, GetRow(focused)));
+            if (IsDataRow(focused)) RowUpdated?.Invoke(this, new RowObjectEventArgs(focused, GetRow(focused)));
             return true;
         }
         public override bool PostEditor() { return true; }
@@ -307,7 +343,7 @@ namespace DevExpress.XtraGrid.Views.Base
 
         public void DeleteRow(int rowHandle)
         {
-            if (!IsValidRowHandle(rowHandle)) return;
+            if (!IsDataRow(rowHandle)) return;
             var row = source[handles[rowHandle]];
             var deleting = new RowDeletingEventArgs(rowHandle, row);
             RowDeleting?.Invoke(this, deleting);
@@ -334,7 +370,8 @@ namespace DevExpress.XtraGrid.Views.Base
                 Columns.Add(new GridColumn { FieldName = name, Caption = name, Name = "col" + name, Visible = true, VisibleIndex = i++ });
         }
 
-        public GridColumn[] VisibleColumnsInOrder { get { return Columns.Where(c => c.Visible).OrderBy(c => c.VisibleIndex).ToArray(); } }
+        /// <summary>Visible columns by position; grouped columns show in their group rows instead.</summary>
+        public GridColumn[] VisibleColumnsInOrder { get { return Columns.Where(c => c.Visible && c.GroupIndex < 0).OrderBy(c => c.VisibleIndex).ToArray(); } }
         public GridColumnReadOnlyCollection VisibleColumns { get { return new GridColumnReadOnlyCollection(VisibleColumnsInOrder); } }
         public void ClearSorting() { foreach (var c in Columns) c.SortOrder = ColumnSortOrder.None; }
 

@@ -106,17 +106,26 @@ namespace DevExpress.XtraGrid.Views.Grid
         public int GetNextVisibleRow(int rowVisibleIndex) { return rowVisibleIndex + 1 < RowCount ? rowVisibleIndex + 1 : GridControl.InvalidRowHandle; }
         public int GetPrevVisibleRow(int rowVisibleIndex) { return rowVisibleIndex > 0 ? rowVisibleIndex - 1 : GridControl.InvalidRowHandle; }
 
-        // groups: rows are shown flat (sorted by the grouped columns), so there are no group rows
-        public void ExpandAllGroups() { }
-        public void CollapseAllGroups() { }
-        public void ExpandGroupRow(int rowHandle) { }
-        public void CollapseGroupRow(int rowHandle) { }
-        public int GetChildRowCount(int rowHandle) { return 0; }
-        public int GetChildRowHandle(int rowHandle, int childIndex) { return GridControl.InvalidRowHandle; }
-        public int GetParentRowHandle(int rowHandle) { return GridControl.InvalidRowHandle; }
-        public string GetGroupRowDisplayText(int rowHandle) { return ""; }
-        public object GetGroupRowValue(int rowHandle) { return null; }
-        public int GetRowLevel(int rowHandle) { return 0; }
+        // groups: a group row holds the rows (or the subgroups) with one value of its grouped column; rows of collapsed groups are not shown
+        public void ExpandAllGroups() { foreach (var g in Groups) g.Expanded = true; LayoutChanged(); }
+        public void CollapseAllGroups() { foreach (var g in Groups) g.Expanded = false; LayoutChanged(); }
+        public void ExpandGroupRow(int rowHandle) { SetRowExpanded(rowHandle, true); }
+        public void CollapseGroupRow(int rowHandle) { SetRowExpanded(rowHandle, false); }
+        public void SetRowExpanded(int rowHandle, bool expanded) { var g = GroupOf(rowHandle); if (g != null) { g.Expanded = expanded; LayoutChanged(); } }
+        public bool GetRowExpanded(int rowHandle) { return GroupOf(rowHandle)?.Expanded ?? false; }
+        public int GetChildRowCount(int rowHandle) { return GroupOf(rowHandle)?.Children.Count ?? 0; }
+        public int GetChildRowHandle(int rowHandle, int childIndex) { var g = GroupOf(rowHandle); return g != null && childIndex >= 0 && childIndex < g.Children.Count ? g.Children[childIndex] : GridControl.InvalidRowHandle; }
+        public int GetParentRowHandle(int rowHandle) { return ParentOf(rowHandle); }
+        public object GetGroupRowValue(int rowHandle) { return GroupOf(rowHandle)?.Value; }
+        /// <summary>"Caption: value" of a group row, or the value alone when its column shows no caption.</summary>
+        public string GetGroupRowDisplayText(int rowHandle)
+        {
+            var g = GroupOf(rowHandle);
+            if (g == null) return "";
+            var text = GetColumnDisplayText(g.Value, g.Column);
+            return g.Column.OptionsColumn.ShowCaption && !string.IsNullOrEmpty(g.Column.GetCaption()) ? g.Column.GetCaption() + ": " + text : text;
+        }
+        public int GetRowLevel(int rowHandle) { return GroupOf(rowHandle)?.Level ?? GroupCount; }
 
         // master-detail: relations are the grid's level nodes
         IList<GridLevelNode> Levels { get { return GridControl == null ? new GridLevelNode[0] : (IList<GridLevelNode>)GridControl.LevelTree.Nodes; } }
