@@ -24,8 +24,9 @@ Public Enum CrudActie
 	Copy = 5
 	AlleRechtenStandaardAan = 6
 	Bijwerken = Update
-	' The whole list changed: observers reload it.
-	Alle = 7
+	' The whole list changed: observers reload it. The list controllers reload on None (with no
+	' item), so Alle is that value: frmMain's change check passes Notify(Nothing, Alle).
+	Alle = None
 	' Unsaved changes of an accommodation (usrAccommodatieEditor).
 	Conceptwijzigingen = 8
 	' A reservation's status changed: the customer editor reloads its booking history.
