@@ -64,11 +64,11 @@ Public Class ReserveringBeheerControllerTests
     ''' <summary>
     ''' A new reservation for Chalet 1 and a stored customer, as 012's reservation screen makes it.
     ''' </summary>
-    Private Sub MaakReservering(rbc As ReserveringBeheerController, aankomst As Date, nachten As Integer)
+    Private Sub MaakReservering(rbc As ReserveringBeheerController, aankomst As Date, nachten As Integer, Optional accommodatie As Integer = 1)
         rbc.Create()
         rbc.WijzigAankomstDatum(aankomst)
         rbc.WijzigVertrekDatum(aankomst.AddDays(nachten))
-        rbc.AddAccommodatie(1, True, Nothing, Nothing, False)
+        rbc.AddAccommodatie(accommodatie, True, Nothing, Nothing, False)
         rbc.WijzigAantalVolwassen(2)
         Dim klant As New Klant With {.Contactpersoon = "Test RBC", .Land = 1, .Taal = 1}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
@@ -134,6 +134,38 @@ Public Class ReserveringBeheerControllerTests
         Using tweede = NieuweController()
             MaakReservering(tweede, week.AddDays(3), 7)
             Assert.Throws(Of ReserveringDatumRangeException)(Sub() tweede.Update(UpdateCheckAction.None, False, True, False))
+        End Using
+    End Sub
+    ' The planning board's drop on another unit: the stored reservation is read again and moved
+    ' on its own days (frmReservering.ChangeAccommodatie), then saved.
+    <Fact>
+    Public Sub AStayDroppedOnAnotherUnitIsSavedOnThatUnitOnItsOwnDays()
+        Dim week As Date
+        Dim id As Integer
+        Dim units = Enumerable.Range(0, 2).Select(Function(i) New Accommodatie With {.Naam = "Test verplaatsen " & Guid.NewGuid().ToString("N").Substring(0, 6), .Adres = "", .Postcode = "", .Plaats = "", .ParkID = 1}).ToList()
+        Using eerste = NieuweController()
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                uow.Accommodatie.InsertAll(units)
+                uow.Commit()
+            End Using
+            week = VrijeWeek()
+            MaakReservering(eerste, week, 5, units(0).ID)
+            eerste.Update(UpdateCheckAction.None, False, True, False)
+            id = eerste.Reservering.ID
+        End Using
+        Dim ander = units(1)
+        Using rbc = NieuweController()
+            rbc.Read(id)
+            rbc.MoveToAccommodation(units(0).ID, ander.ID, week, week.AddDays(5))
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+        End Using
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim regels = uow.ReserveringRegel.FindWhere(Function(r) r.Reservering = id AndAlso r.Accommodatie.HasValue).ToList()
+            Assert.NotEmpty(regels)
+            Assert.All(regels, Sub(r) Assert.Equal(ander.ID, r.Accommodatie.Value))
+            Dim opgeslagen = uow.Reservering.FindById(id)
+            Assert.Equal(week, opgeslagen.Aankomstdatum)
+            Assert.Equal(week.AddDays(5), opgeslagen.Vertrekdatum)
         End Using
     End Sub
 End Class

@@ -23,6 +23,7 @@ namespace DevExpress.XtraGrid
             ViewCollection = new ViewRepositoryCollection(this);
             LevelTree = new GridLevelNode();
             table.Dock = DockStyle.Fill;
+            table.BackgroundColor = System.Drawing.SystemColors.Window;
             table.ReadOnly = true;
             table.AllowUserToAddRows = false;
             table.AllowUserToDeleteRows = false;
