@@ -68,23 +68,13 @@ namespace DevExpress.XtraGrid
                 if (!a.ForeColor.IsEmpty) e.CellStyle.ForeColor = a.ForeColor;
                 if (a.Font != null) e.CellStyle.Font = a.Font;
             };
-            table.RowPostPaint += (s, e) =>
-            {
-                int h = HandleAt(e.RowIndex);
-                if (!(View is Views.Grid.GridView gv) || !gv.IsGroupRow(h) || ColumnAt(0) == null) return;
-                // a group row is one band across the table: open/closed mark, group text and row count
-                var a = gv.CellAppearance(h, ColumnAt(0));
-                var band = new System.Drawing.Rectangle(e.RowBounds.X, e.RowBounds.Y, table.Columns.GetColumnsWidth(DataGridViewElementStates.Visible), e.RowBounds.Height - 1);
-                using (var b = new System.Drawing.SolidBrush(a.BackColor.IsEmpty ? System.Drawing.SystemColors.Control : a.BackColor)) e.Graphics.FillRectangle(b, band);
-                var text = (gv.GetRowExpanded(h) ? "[-] " : "[+] ") + new string(' ', 4 * gv.GetRowLevel(h)) + gv.GetGroupRowDisplayText(h) + " (" + gv.GetChildRowCount(h) + ")";
-                TextRenderer.DrawText(e.Graphics, text, a.Font ?? table.Font, band, a.ForeColor.IsEmpty ? table.ForeColor : a.ForeColor, TextFormatFlags.Left | TextFormatFlags.VerticalCenter);
-            };
             table.MouseClick += (s, e) => { if (e.Button == MouseButtons.Right && View is Views.Grid.GridView gv) gv.RaisePopupMenu(e.Location); };
             table.CellPainting += (s, e) =>
             {
                 var c = ColumnAt(e.ColumnIndex);
-                if (c == null || e.RowIndex < 0 || !(View is Views.Grid.GridView gv) || gv.IsGroupRow(HandleAt(e.RowIndex))) return;
+                if (c == null || e.RowIndex < 0 || !(View is Views.Grid.GridView gv)) return;
                 int h = HandleAt(e.RowIndex);
+                if (gv.IsGroupRow(h)) { PaintGroupCell(gv, h, e); return; }
                 var a = gv.CellAppearance(h, c);
                 if (a.Font == null) a.Font = e.CellStyle.Font;
                 if (a.ForeColor.IsEmpty) a.ForeColor = e.CellStyle.ForeColor;
@@ -235,6 +225,21 @@ namespace DevExpress.XtraGrid
             try { table.CurrentCell = table.Rows[h].Cells[Math.Max(0, table.CurrentCell?.ColumnIndex ?? 0)]; table.Invalidate(); }
             catch (InvalidOperationException) { }
             finally { filling = false; }
+        }
+
+        /// <summary>A group row is one band across the table (open/closed mark, group text, row count): each cell paints its part of it.</summary>
+        void PaintGroupCell(Views.Grid.GridView gv, int h, DataGridViewCellPaintingEventArgs e)
+        {
+            var a = gv.CellAppearance(h, ColumnAt(e.ColumnIndex));
+            int left = e.CellBounds.X - table.Columns.Cast<DataGridViewColumn>().Where(k => k.Visible && k.DisplayIndex < table.Columns[e.ColumnIndex].DisplayIndex).Sum(k => k.Width);
+            var band = new System.Drawing.Rectangle(left, e.CellBounds.Y, table.Columns.GetColumnsWidth(DataGridViewElementStates.Visible), e.CellBounds.Height - 1);
+            var text = (gv.GetRowExpanded(h) ? "[-] " : "[+] ") + new string(' ', 4 * gv.GetRowLevel(h)) + gv.GetGroupRowDisplayText(h) + " (" + gv.GetChildRowCount(h) + ")";
+            var state = e.Graphics.Save();
+            e.Graphics.SetClip(e.CellBounds);
+            using (var b = new System.Drawing.SolidBrush(a.BackColor.IsEmpty ? System.Drawing.SystemColors.Control : a.BackColor)) e.Graphics.FillRectangle(b, e.CellBounds);
+            TextRenderer.DrawText(e.Graphics, text, table.Font, band, a.ForeColor.IsEmpty ? table.ForeColor : a.ForeColor, TextFormatFlags.Left | TextFormatFlags.VerticalCenter | TextFormatFlags.NoClipping);
+            e.Graphics.Restore(state);
+            e.Handled = true;
         }
 
         /// <summary>A cell's text (group rows paint their text across the row instead).</summary>
