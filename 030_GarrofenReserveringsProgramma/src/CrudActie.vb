@@ -24,8 +24,8 @@ Public Enum CrudActie
 	Copy = 5
 	AlleRechtenStandaardAan = 6
 	Bijwerken = Update
-	' The whole list changed: observers reload it. The list controllers reload on None (with no
-	' item), so Alle is that value: frmMain's change check passes Notify(Nothing, Alle).
+	' The whole list changed: callers pass it with Nothing (frmMain, frmImport), which the list
+	' controllers' Notify reads as None: clear the cache and reload.
 	Alle = None
 	' Unsaved changes of an accommodation (usrAccommodatieEditor).
 	Conceptwijzigingen = 8
