@@ -194,7 +194,7 @@ Public Class ReserveringBeheerControllerTests
     Public Sub AStayDroppedOnAnotherUnitIsSavedOnThatUnitOnItsOwnDays()
         Dim week As Date
         Dim id As Integer
-        Dim units = Enumerable.Range(0, 2).Select(Function(i) New Accommodatie With {.Naam = "Test verplaatsen " & Guid.NewGuid().ToString("N").Substring(0, 6), .Adres = "", .Postcode = "", .Plaats = "", .ParkID = 1}).ToList()
+        Dim units = Enumerable.Range(0, 2).Select(Function(i) New Accommodatie With {.Naam = "Test verplaatsen " & Guid.NewGuid().ToString("N").Substring(0, 6), .Adres = "", .Postcode = "", .Plaats = "", .ParkID = 1, .LinkedAccommodations = ""}).ToList()
         Using eerste = NieuweController()
             Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
                 uow.Accommodatie.InsertAll(units)
