@@ -1,6 +1,7 @@
 using System.Collections.ObjectModel;
 using System.IO;
 using System.Linq;
+using System.Text.RegularExpressions;
 using System.Xml;
 using System.Data.Entity.Core.Common;
 using System.Data.Entity.Core.Metadata.Edm;
@@ -85,14 +86,18 @@ namespace SqlServerStandIn
             return inner.GetInformation(informationType);
         }
 
+        /// <summary>As SQL Server's provider: LINQ's string.Contains/StartsWith/EndsWith of a variable become LIKE @p ESCAPE '~' with the
+        /// pattern built from the value. Without it EF sends them as canonical functions, which MySql.Data.Entity 6.9 writes with the
+        /// parameter's name inside the string literal (LIKE '%p__linq__0%'), so a search on a variable found nothing.</summary>
         public override bool SupportsEscapingLikeArgument(out char escapeCharacter)
         {
-            return inner.SupportsEscapingLikeArgument(out escapeCharacter);
+            escapeCharacter = '~';
+            return true;
         }
 
         public override string EscapeLikeArgument(string argument)
         {
-            return inner.EscapeLikeArgument(argument);
+            return Regex.Replace(argument, "[~%_]", "~$0");
         }
     }
 }

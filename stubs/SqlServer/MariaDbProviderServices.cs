@@ -65,6 +65,9 @@ namespace SqlServerStandIn
             var script = Regex.Replace(Inner.CreateDatabaseScript(providerManifestToken, storeItemCollection), @"\bn(varchar|char)\b", "$1");
             // Long strings as text, so wide rows stay under MariaDB's 65535-byte row limit (SQL Server keeps them off-row).
             script = Regex.Replace(script, @"\bvarchar\s*\((\d+)\)", m => int.Parse(m.Groups[1].Value) > 768 ? "longtext" : m.Value);
+            // SQL Server's datetime keeps about 3 ms, as getdate() gives it: UnitOfWork stamps DatumtijdLaatstGewijzigd with getdate()
+            // and the program's change check compares the stamp it holds with the stored one, so the column keeps milliseconds too.
+            script = Regex.Replace(script, @"\bdatetime\b(?!\s*\()", "datetime(3)");
             script = Regex.Replace(script, @"\b" + MariaDbProviderManifest.RowVersion + @"\b", "binary(8)");
             foreach (var set in storeItemCollection.GetItems<EntityContainer>().SelectMany(c => c.BaseEntitySets.OfType<EntitySet>()))
                 foreach (var column in set.ElementType.Properties.Where(p => p.TypeName == MariaDbProviderManifest.RowVersion))

@@ -23,7 +23,8 @@ namespace SqlServerStandIn
         }
 
         /// <summary>Creates the database from the context's model unless it exists with that model (EF keeps the model it was
-        /// created from); one made from an older model is dropped first. True when it was created.</summary>
+        /// created from); one made from an older model, or by an older stand-in (datetime columns without the milliseconds
+        /// that SQL Server's datetime keeps), is dropped first. True when it was created.</summary>
         static bool Create(DbContext context, bool fresh)
         {
             using (context)
@@ -31,7 +32,11 @@ namespace SqlServerStandIn
                 if (context.Database.Exists())
                 {
                     bool same;
-                    try { same = !fresh && context.Database.CompatibleWithModel(true); }
+                    try
+                    {
+                        same = !fresh && context.Database.CompatibleWithModel(true) && context.Database.SqlQuery<long>("SELECT COUNT(*) FROM information_schema.COLUMNS " +
+                            "WHERE TABLE_SCHEMA = DATABASE() AND DATA_TYPE = 'datetime' AND DATETIME_PRECISION = 0").First() == 0;
+                    }
                     catch (NotSupportedException) { same = false; } // no model stored: not made by this setup
                     if (same) return false;
                     context.Database.Delete();

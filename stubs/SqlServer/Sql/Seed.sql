@@ -10,11 +10,12 @@ INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (
 INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (2, 'BEL', 'BE', 'België', 1)$$
 INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (3, 'DEU', 'DE', 'Duitsland', 3)$$
 -- VAT codes as ReserveringBeheerController.BerekenTotalen books them: 3 = 21% (TotaalBtwHoog), 2 = 6% (TotaalBtwLaag),
--- 5 = 9% (TotaalbtwOverig), any other = 0% (TotaalBtwNul).
-INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (1, '0%', 0)$$
-INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (2, '6%', 6)$$
-INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (3, '21%', 21)$$
-INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (5, '9%', 9)$$
+-- 5 = 9% (TotaalbtwOverig), any other = 0% (TotaalBtwNul); named as EindafrekeningController (the owner settlement)
+-- looks them up: Hoog, Laag, Overig, Nul.
+INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (1, 'Nul', 0)$$
+INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (2, 'Laag', 6)$$
+INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (3, 'Hoog', 21)$$
+INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (5, 'Overig', 9)$$
 -- Column defaults of the upgrade steps that are not 0: Betaalwijze.ReferenceRequired 1 (5.72), Accommodatie's
 -- TorToeslagIsPercentage/ATLToeslagIsPercentage 1 (5.50), InstellingenOnline.MaxBookNights 21 (5.40) and
 -- SendMailAfterBooking 1 (5.41).
