@@ -29,13 +29,14 @@ INSERT INTO Gebruiker (ID, Naam, GarrofenAccountName, IsV2, NieuweRechtenStandaa
 INSERT INTO Recht (Gebruiker, Pad, Toegestaan) VALUES (1, '_Reservations_Check', 1)$$
 INSERT INTO Recht (Gebruiker, Pad, Toegestaan) VALUES (1, '_Accommodations_ChangeRequest', 1)$$
 INSERT INTO Recht (Gebruiker, Pad, Toegestaan) VALUES (1, '_Settings_Connections', 1)$$
--- An object group and a plain one (the planning board's object and accommodation views), with a unit each.
+-- An object group and a plain one (the planning board's object and accommodation views), with a unit each; no linked
+-- units is '', as the accommodation editor saves it (moving a reservation splits it).
 INSERT INTO ReserveringGroep (ID, ParkID, Naam, IsObject, SortNumber) VALUES (1, 1, 'Chalets', 1, 1)$$
 INSERT INTO ReserveringGroep (ID, ParkID, Naam, IsObject, SortNumber) VALUES (2, 1, 'Bungalows', 0, 2)$$
-INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage)
-VALUES (1, 'Chalet 1', 1, 1, 1, 'Parkweg 1', '1234 AB', 'Garrofen', 1, 1)$$
-INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage)
-VALUES (2, 'Bungalow 1', 2, 1, 0, 'Parkweg 2', '1234 AB', 'Garrofen', 1, 1)$$
+INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage, LinkedAccommodations)
+VALUES (1, 'Chalet 1', 1, 1, 1, 'Parkweg 1', '1234 AB', 'Garrofen', 1, 1, '')$$
+INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage, LinkedAccommodations)
+VALUES (2, 'Bungalow 1', 2, 1, 0, 'Parkweg 2', '1234 AB', 'Garrofen', 1, 1, '')$$
 -- Rent at 9% (code 5), the final settlement at 21% (code 3); no online payment provider (PaymentProvider.None); the age
 -- limits of babies, children, youths and seniors (the reservation screen reads each as set: usrReserveringEditor
 -- UpdateView fails on a new reservation while one is empty).
