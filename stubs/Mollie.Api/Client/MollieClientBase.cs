@@ -9,7 +9,8 @@ using Newtonsoft.Json.Serialization;
 
 namespace Mollie.Api.Client
 {
-    /// <summary>Sends JSON with the API key as bearer token to {baseUrl}{path}; a non-2xx reply throws MollieApiException.</summary>
+    /// <summary>Sends JSON with the API key as bearer token to {baseUrl}{path}; a non-2xx reply throws MollieApiException.
+    /// The default address is the appSetting Mollie.ApiUrl of the program's config when it holds one.</summary>
     public abstract class MollieClientBase
     {
         public const string DefaultBaseUrl = "https://api.mollie.com/v2/";
@@ -27,6 +28,7 @@ namespace Mollie.Api.Client
         {
             _apiKey = apiKey;
             _http = httpClient ?? SharedHttp;
+            if (baseUrl == DefaultBaseUrl) baseUrl = System.Configuration.ConfigurationManager.AppSettings["Mollie.ApiUrl"] ?? baseUrl;
             _baseUrl = baseUrl.EndsWith("/") ? baseUrl : baseUrl + "/";
         }
 
