@@ -62,9 +62,9 @@ rr.RegelSoort = 3 THEN rr.PrijsInclusief ELSE 0 END) AS TotaalInclusiefOverig, S
 rr.PrijsInclusief ELSE 0 END) AS HuurInclusief, SUM(CASE WHEN rr.RegelSoort = 1 THEN rr.PrijsExclusief ELSE 0 END) AS
 HuurExclusief, GROUP_CONCAT(e.Code SEPARATOR ',') AS ExtraKostenCodes, GROUP_CONCAT(rr.ToegepasteRateplan SEPARATOR
 ',') AS ToegepasteRateplans, GROUP_CONCAT(rr.ToegepasteActie SEPARATOR ',') AS ToegepasteActies,
-GROUP_CONCAT(rr.ArrangementID SEPARATOR ',') AS ToegepasteArrangementen, k.contactpersoon, k.klanttype,
-r.bronaccommodatieid, r.bronreserveringid, r.reserveringnummer, k.adres, k.postcode, k.woonplaats, r.factuurdatum,
-r.bevestigingdatum, r.annuleringdatum, r.vervaldatum, r.datum, r.factuurnummer, r.betaald,
+GROUP_CONCAT(rr.ArrangementID SEPARATOR ',') AS ToegepasteArrangementen, k.contactpersoon, IFNULL(k.klanttype, 0) AS klanttype,
+r.bronaccommodatieid, r.bronreserveringid, IFNULL(r.reserveringnummer, 0) AS reserveringnummer, k.adres, k.postcode, k.woonplaats, r.factuurdatum,
+r.bevestigingdatum, r.annuleringdatum, r.vervaldatum, r.datum, r.factuurnummer, IFNULL(r.betaald, 0) AS betaald,
 (IFNULL(r.TotaalInclusiefBtw, 0) - IFNULL(r.Betaald, 0)) AS Openstaand, r.eigenkenmerk, r.vlag, r.kleur, k.id AS
 KlantID, r.onlinebetalenid, IFNULL(r.onlinebetalenbedrag, 0) AS onlinebetalenbedrag, r.guid, k.email, r.ingechecked,
 r.gevondenvia, k.land, k.taal, r.volwassen, IFNULL(r.kind, 0) AS Kind, IFNULL(r.baby, 0) AS Baby, r.vrijveld1,
