@@ -399,7 +399,7 @@ Public Class GanttViewerPerJaar
 
                     ' SelectedRange is only updated here, during painting, to the range that
                     ' contains the selected date.
-                    If rng.Contains(If(varSelectedDate, Nothing)) Then
+                    If rng.Contains(If(varSelectedDate, Date.MinValue)) Then
                         varSelectedRange = rng
                     End If
 
@@ -569,7 +569,7 @@ Public Class GanttViewerPerJaar
                         End If
                     End If
 
-                    If rng.Contains(If(varSelectedDate, Nothing)) AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
+                    If rng.Contains(If(varSelectedDate, Date.MinValue)) AndAlso e.Button = Windows.Forms.MouseButtons.Left Then
                         varSelectedDate = Nothing
                     Else
                         If Me.ContextMenuStrip Is Nothing OrElse Me.ContextMenuStrip.GetItemAt(e.Location) Is Nothing Then
