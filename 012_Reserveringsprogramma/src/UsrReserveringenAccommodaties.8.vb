@@ -45,7 +45,7 @@ Partial Public Class usrReserveringenAccommodaties
                     OrElse (item.Vertrekdatum >= lastFetchedInterval.Start AndAlso item.Vertrekdatum <= lastFetchedInterval.End) _
                     OrElse (item.Aankomstdatum < lastFetchedInterval.End AndAlso item.Vertrekdatum > lastFetchedInterval.End) Then
                                 Select Case item.Status
-                                    Case ReserveringStatus.Geannuleerd
+                                    Case ReserveringStatus.Annulering
                                         _cancellations.Add(item)
                                 End Select
                             End If
@@ -83,7 +83,7 @@ Partial Public Class usrReserveringenAccommodaties
                     e.Cancel = True
                 Case ReserveringStatus.Gefactureerd
                     e.Cancel = False
-                Case ReserveringStatus.Geannuleerd, ReserveringStatus.GeannuleerdLaatste
+                Case ReserveringStatus.Annulering, ReserveringStatus.GeannuleerdLaatste
                     e.Cancel = True
                 Case ReserveringStatus.AanbetalingFactuur
                     e.Cancel = True

@@ -338,7 +338,7 @@ Public Class frmKosten
                             lijstStatussen.Add(ReserveringStatus.Annulering)
                         End If
                         If frm.chkGeannuleerdeFactuur.Checked Then
-                            lijstStatussen.Add(ReserveringStatus.Geannuleerd)
+                            lijstStatussen.Add(ReserveringStatus.GeannuleerdeFactuur)
                         End If
                         If frm.chkAanvullendeOrder.Checked Then
                             lijstStatussen.Add(ReserveringStatus.AanvullendeOrder)
@@ -395,7 +395,7 @@ Public Class frmKosten
                             lijstStatussen.Add(ReserveringStatus.Annulering)
                         End If
                         If frm.chkGeannuleerdeFactuur.Checked Then
-                            lijstStatussen.Add(ReserveringStatus.Geannuleerd)
+                            lijstStatussen.Add(ReserveringStatus.GeannuleerdeFactuur)
                         End If
                         If frm.chkAanvullendeOrder.Checked Then
                             lijstStatussen.Add(ReserveringStatus.AanvullendeOrder)

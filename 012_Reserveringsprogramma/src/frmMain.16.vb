@@ -49,7 +49,7 @@ Partial Public Class frmMain
                     toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.Factuur)
                 End If
                 If frmProvisies.chkAnnulering.Checked Then
-                    toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.Geannuleerd)
+                    toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.Annulering)
                 End If
                 If frmProvisies.chkGeannuleerdeFactuur.Checked Then
                     toeTeVoegenStatussen.Add(Garrofen.Data.Models.ReserveringStatus.GeannuleerdeFactuur)

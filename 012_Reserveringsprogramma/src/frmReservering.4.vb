@@ -126,7 +126,7 @@ Partial Public Class frmReservering
 
             ' Cancelling needs a saved booking (ID <> 0) that is not already cancelled and is not
             ' a request.
-            btnAnnulering.Enabled = varController.Reservering.ID <> 0 AndAlso varController.Reservering.Status <> ReserveringStatus.Geannuleerd AndAlso varController.Reservering.Status <> ReserveringStatus.Aanvraag
+            btnAnnulering.Enabled = varController.Reservering.ID <> 0 AndAlso varController.Reservering.Status <> ReserveringStatus.GeannuleerdeFactuur AndAlso varController.Reservering.Status <> ReserveringStatus.Aanvraag
 
             ' This runs after the line above, so a missing invoice number disables cancelling
             ' whatever the status.

@@ -55,7 +55,7 @@ Partial Public Class frmReservering
             btnSplitsen.Enabled = Not varController.NeedsSave
 
 
-            If status = ReserveringStatus.Geannuleerd OrElse status = ReserveringStatus.Annulering Then
+            If status = ReserveringStatus.GeannuleerdeFactuur OrElse status = ReserveringStatus.Annulering Then
                 btnAnnuleringHerberekenen.Visibility = BarItemVisibility.Always
             Else
                 btnAnnuleringHerberekenen.Visibility = BarItemVisibility.Never
@@ -139,7 +139,7 @@ Partial Public Class frmReservering
             FillAfdrukButtons()
 
 
-            If status = ReserveringStatus.DefinitieveFactuur OrElse status = ReserveringStatus.Definitief OrElse status = ReserveringStatus.Creditering OrElse status = ReserveringStatus.Vertrokken Then
+            If status = ReserveringStatus.AanvullendeFactuur OrElse status = ReserveringStatus.AanvullendeOrder OrElse status = ReserveringStatus.Creditering OrElse status = ReserveringStatus.GecrediteerdeFactuur Then
                 btnBevestiging.Visibility = BarItemVisibility.Never
                 btnAnnulering.Caption = My.Resources.UIStrings.Creditering
                 btnReservering.Caption = My.Resources.UIStrings.Order
@@ -423,28 +423,28 @@ Partial Public Class frmReservering
     End Sub
 
     ''' <summary>
-    ''' A definitive reservation or definitive invoice produces the definitive variant, or a credit
+    ''' An additional order or additional invoice produces the order variant, or a credit
     ''' invoice instead of a cancellation. Any other status gets the regular document.
     ''' </summary>
     Private Sub DetermineItemToCreate(sender As BarButtonItem)
         If sender Is btnReservering Then
-            If varController.Reservering.Status = ReserveringStatus.Definitief OrElse varController.Reservering.Status = ReserveringStatus.DefinitieveFactuur Then
-                _itemToCreate = ReserveringStatus.Definitief
+            If varController.Reservering.Status = ReserveringStatus.AanvullendeOrder OrElse varController.Reservering.Status = ReserveringStatus.AanvullendeFactuur Then
+                _itemToCreate = ReserveringStatus.AanvullendeOrder
             Else
                 _itemToCreate = ReserveringStatus.Reservering
             End If
         End If
         If sender Is btnFactuur Then
 
-            If varController.Reservering.Status = ReserveringStatus.Definitief OrElse varController.Reservering.Status = ReserveringStatus.DefinitieveFactuur Then
-                _itemToCreate = ReserveringStatus.DefinitieveFactuur
+            If varController.Reservering.Status = ReserveringStatus.AanvullendeOrder OrElse varController.Reservering.Status = ReserveringStatus.AanvullendeFactuur Then
+                _itemToCreate = ReserveringStatus.AanvullendeFactuur
             Else
                 _itemToCreate = ReserveringStatus.Factuur
             End If
 
         End If
         If sender Is btnAnnulering Then
-            If varController.Reservering.Status = ReserveringStatus.Definitief OrElse varController.Reservering.Status = ReserveringStatus.DefinitieveFactuur Then
+            If varController.Reservering.Status = ReserveringStatus.AanvullendeOrder OrElse varController.Reservering.Status = ReserveringStatus.AanvullendeFactuur Then
                 _itemToCreate = ReserveringStatus.Creditering
             Else
                 _itemToCreate = ReserveringStatus.Annulering

@@ -167,10 +167,10 @@ Partial Public Class frmReservering
 		Dim neadsSaving As Boolean
 
 		Select Case _itemToCreate
-			Case ReserveringStatus.Definitief
-				' Definitief makes no status change here.
+			Case ReserveringStatus.AanvullendeOrder
+				' AanvullendeOrder makes no status change here.
 				neadsSaving = False
-			Case ReserveringStatus.Optie
+			Case ReserveringStatus.Bevestiging
 				' A confirmation is only made when the current status is none of 3, 12, 8 or 13. A
 				' status message is logged only if the result is status 1.
 				If Not varController.Reservering.Status = 3 AndAlso Not varController.Reservering.Status = 12 AndAlso Not varController.Reservering.Status = 8 AndAlso Not varController.Reservering.Status = 13 Then
@@ -203,7 +203,7 @@ Partial Public Class frmReservering
 					neadsSaving = True
 					varController.MaakCreditering(Date.Now)
 				End If
-			Case ReserveringStatus.GereserveerdEnFactuur, ReserveringStatus.Factuur
+			Case ReserveringStatus.AanvullendeFactuur, ReserveringStatus.Factuur
 				' An invoice is only made from status 0, 1 or 9.
 				If varController.Reservering.Status = 0 OrElse varController.Reservering.Status = 1 OrElse varController.Reservering.Status = 9 Then
 					neadsSaving = True

@@ -439,17 +439,17 @@ Partial Public Class usrReserveringEditor
             End If
 
             Select Case CType(observable.Status, ReserveringStatus)
-                Case ReserveringStatus.Gereserveerd
+                Case ReserveringStatus.Reservering
                     gpStatus.Text = My.Resources.UIStrings.HuidigeStatusGereserveerd
 
-                Case ReserveringStatus.Bevestigd
+                Case ReserveringStatus.Bevestiging
                     gpStatus.Text = My.Resources.UIStrings.HuidigeStatusBevestigd
 
-                Case ReserveringStatus.Gefactureerd, ReserveringStatus.BetaalLink
+                Case ReserveringStatus.Factuur, ReserveringStatus.BetaalLink
                     gpStatus.Text =
                         My.Resources.UIStrings.HuidigeStatusGefactureerd
 
-                Case ReserveringStatus.Geannuleerd, ReserveringStatus.Vervallen
+                Case ReserveringStatus.GeannuleerdeFactuur, ReserveringStatus.Vervallen
                     gpStatus.Text = My.Resources.UIStrings.HuidigeStatusGeannuleerd
                 Case Else
                     gpStatus.Text =

@@ -190,7 +190,7 @@ Partial Public Class usrReserveringEditor
                     e.DisplayText = My.Resources.UIStrings.Order
                 Case ReserveringStatus.Factuur
                     e.DisplayText = My.Resources.UIStrings.Factuur
-                Case ReserveringStatus.Geannuleerd
+                Case ReserveringStatus.GeannuleerdeFactuur
                     e.DisplayText = "Geannuleerde factuur"
                 Case ReserveringStatus.GecrediteerdeFactuur
                     e.DisplayText = "Gecrediteerd"

@@ -120,7 +120,7 @@ Public Class PluginGarrofenProlongatie
                         Dim reports As Integer() = ReserveringLayoutLijstController.GetReserveringLayoutIdsByType(LayoutType.Factuur)
                         ' The first invoice layout is always used, in Dutch. If no invoice
                         ' layout exists, First throws and the booking lands in the error list.
-                        Dim factuurReport As XtraReport = controller.GetReport(ReserveringStatus.Gefactureerd, reports.First, "nl")
+                        Dim factuurReport As XtraReport = controller.GetReport(ReserveringStatus.Factuur, reports.First, "nl")
                         factuurReport.ExportToPdf(memStream)
                         If definitief Then
 
@@ -172,7 +172,7 @@ Public Class PluginGarrofenProlongatie
                                 MailController.Send(mailMessage)
                             End Using
                         End If
-                        With controller.GetReport(ReserveringStatus.Gefactureerd, reports.First, "nl")
+                        With controller.GetReport(ReserveringStatus.Factuur, reports.First, "nl")
                             Dim locatiePdf As String = My.Settings.LocatiePdfnieuw
                             ' The folder is asked for only when the stored one does not exist.
                             ' Cancelling the dialog keeps the stored path.

@@ -88,7 +88,7 @@ Public Class PluginGarrofenReserveringLongStay
             varController.Update(UpdateCheckAction.Allowed, True, True, False)
 
             Dim reports As Integer() = ReserveringLayoutLijstController.GetReserveringLayoutIdsByType(LayoutType.Factuur)
-            Dim factuurReport As XtraReport = varController.GetReport(ReserveringStatus.Gefactureerd, reports.First, "nl")
+            Dim factuurReport As XtraReport = varController.GetReport(ReserveringStatus.Factuur, reports.First, "nl")
             ' The preview is modal, with the quick access toolbar hidden, a blank 32x32 icon
             ' and no glass.
             Using pt = New ReportPrintTool(factuurReport)

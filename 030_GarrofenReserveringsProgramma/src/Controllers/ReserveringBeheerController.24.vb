@@ -51,12 +51,12 @@ Partial Public Class ReserveringBeheerController
         ' Undoing an invoice clears its number, date and flags, so the next MaakFactuur hands out
         ' a fresh number. Undoing a confirmation clears its date, so MaakBevestiging sets it again
         ' and recalculates payment dates.
-        If varReservering.Status = ReserveringStatus.FactuurInRekening OrElse varReservering.Status = ReserveringStatus.OptieBactief Then
+        If varReservering.Status = ReserveringStatus.Factuur OrElse varReservering.Status = ReserveringStatus.AanvullendeFactuur Then
             varReservering.Factuurnummer = Nothing
             varReservering.Factuurdatum = Nothing
             varFactuurnummerToekennen = False
             varFactuurnummerGewijzigd = False
-        ElseIf varReservering.Status = ReserveringStatus.Bevestigd Then
+        ElseIf varReservering.Status = ReserveringStatus.Bevestiging Then
             varReservering.Bevestigingdatum = Nothing
         End If
         varReservering.Status = oudeStatus
@@ -65,17 +65,17 @@ Partial Public Class ReserveringBeheerController
     End Sub
 
     ''' <summary>
-    ''' Wijzigt de status naar FactuurInRekening. Deze methode kent een nieuw factuurnummer toe.
-    ''' Wanneer MaakFactuur wordt uitgevoerd bij een reservering met status InUitvoering zal de status worden gewijzigd naar OptieBactief.
+    ''' Wijzigt de status naar Factuur. Deze methode kent een nieuw factuurnummer toe.
+    ''' Wanneer MaakFactuur wordt uitgevoerd bij een reservering met status AanvullendeOrder zal de status worden gewijzigd naar AanvullendeFactuur.
     ''' In dat geval zal een factuurnummer worden toegekend.
     ''' </summary>
     ''' <param name="datum"></param>
     Public Sub MaakFactuur(datum As Date) Implements IReserveringBeheerController.MaakFactuur
         ' Cancelled and credit reservations cannot be invoiced.
-        If varReservering.Status = ReserveringStatus.Geannuleerd OrElse
+        If varReservering.Status = ReserveringStatus.Annulering OrElse
            varReservering.Status = ReserveringStatus.Creditering OrElse
-           varReservering.Status = ReserveringStatus.Credit OrElse
-           varReservering.Status = ReserveringStatus.GeboekteCredit Then
+           varReservering.Status = ReserveringStatus.GeannuleerdeFactuur OrElse
+           varReservering.Status = ReserveringStatus.GecrediteerdeFactuur Then
             Throw New AnnuleringException(My.Resources.ControllerStrings.UKuntEenAnnuleringNietFactureren)
         ElseIf varReservering.VerzamelFactuurID IsNot Nothing Then
             Throw New AnnuleringException(My.Resources.ControllerStrings.ReserveringIsAlVerwerktInEenVerzamelfactuu)
@@ -88,10 +88,10 @@ Partial Public Class ReserveringBeheerController
             varFactuurnummerGewijzigd = False
             varReservering.Factuurnummer = GetInstellingen.VolgendFactuurnummer
         End If
-        ' InUitvoering and OptieBactief both end as OptieBactief. Every other allowed status
-        ' becomes FactuurInRekening.
-        If varReservering.Status = ReserveringStatus.InUitvoering OrElse varReservering.Status = ReserveringStatus.OptieBactief Then
-            varReservering.Status = ReserveringStatus.OptieBactief
+        ' AanvullendeOrder and AanvullendeFactuur both end as AanvullendeFactuur. Every other allowed status
+        ' becomes Factuur.
+        If varReservering.Status = ReserveringStatus.AanvullendeOrder OrElse varReservering.Status = ReserveringStatus.AanvullendeFactuur Then
+            varReservering.Status = ReserveringStatus.AanvullendeFactuur
             ' A reservation made from a source reservation takes its invoice date from the source,
             ' as the setting says.
             If varReservering.Factuurdatum Is Nothing AndAlso varReservering.BronReserveringID IsNot Nothing Then
@@ -116,7 +116,7 @@ Partial Public Class ReserveringBeheerController
             If varReservering.Factuurdatum Is Nothing Then
                 varReservering.Factuurdatum = GetFactuurDatum(varReservering)
             End If
-            varReservering.Status = ReserveringStatus.FactuurInRekening
+            varReservering.Status = ReserveringStatus.Factuur
         End If
         Notify(varReservering, New ViewUpdateArgs(True, CrudActie.None, "MaakFactuur()", datum))
     End Sub
@@ -249,16 +249,16 @@ Partial Public Class ReserveringBeheerController
     End Sub
 
     Public Sub MaakBevestiging(datum As Date) Implements IReserveringBeheerController.MaakBevestiging
-        If varReservering.Status = ReserveringStatus.Geannuleerd OrElse
+        If varReservering.Status = ReserveringStatus.Annulering OrElse
            varReservering.Status = ReserveringStatus.Creditering OrElse
-           varReservering.Status = ReserveringStatus.Credit OrElse
-           varReservering.Status = ReserveringStatus.GeboekteCredit Then
+           varReservering.Status = ReserveringStatus.GeannuleerdeFactuur OrElse
+           varReservering.Status = ReserveringStatus.GecrediteerdeFactuur Then
             Throw New AnnuleringException(My.Resources.ControllerStrings.UKuntEenAnnuleringNietFactureren)
         End If
 
-        ' Only Reservering moves to Bevestigd. Other allowed statuses are kept.
+        ' Only Reservering moves to Bevestiging. Other allowed statuses are kept.
         If varReservering.Status = ReserveringStatus.Reservering Then
-            varReservering.Status = ReserveringStatus.Bevestigd
+            varReservering.Status = ReserveringStatus.Bevestiging
         End If
         ' The confirmation date and payment dates are set only on the first confirmation. Later
         ' calls keep the first date.

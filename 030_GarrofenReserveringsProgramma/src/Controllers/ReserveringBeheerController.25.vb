@@ -99,7 +99,7 @@ Namespace Controllers
             If varReservering.VerzamelFactuurID IsNot Nothing Then Throw New AnnuleringException(My.Resources.ControllerStrings.ReserveringIsAlVerwerktInEenVerzamelfactuu1)
             ' An already cancelled reservation is left unchanged, and the passed fee settings are
             ' ignored.
-            If varReservering.Status = ReserveringStatus.GEANNULEERD Or varReservering.Status = ReserveringStatus.GEANNULEERD_MET_KOSTEN Then Return
+            If varReservering.Status = ReserveringStatus.GeannuleerdeFactuur Or varReservering.Status = ReserveringStatus.GecrediteerdeFactuur Then Return
             _percentageAnnuleren = percentageHuurAnnuleren
             _AnnuleringBedrag = cancellationFee
             _AnnuleringExtraKosten = extraKosten
@@ -108,14 +108,14 @@ Namespace Controllers
             _VerwerkAnnulering = True
             _cancellationreason = reason
             varReservering.Annuleringdatum = datum
-            ' DEFINITIEF becomes cancelled with costs and INFORMATIEF becomes
-            ' GEANNULEERD_GEANNULEERD. Any other status becomes plain GEANNULEERD.
-            If varReservering.Status = ReserveringStatus.DEFINITIEF Then
-                varReservering.Status = ReserveringStatus.GEANNULEERD_MET_KOSTEN
+            ' AanvullendeFactuur becomes GecrediteerdeFactuur and INFORMATIEF becomes
+            ' GEANNULEERD_GEANNULEERD. Any other status becomes GeannuleerdeFactuur.
+            If varReservering.Status = ReserveringStatus.AanvullendeFactuur Then
+                varReservering.Status = ReserveringStatus.GecrediteerdeFactuur
             ElseIf varReservering.Status = ReserveringStatus.INFORMATIEF Then
                 varReservering.Status = ReserveringStatus.GEANNULEERD_GEANNULEERD
             Else
-                varReservering.Status = ReserveringStatus.GEANNULEERD
+                varReservering.Status = ReserveringStatus.GeannuleerdeFactuur
             End If
 
             Notify(varReservering, New ViewUpdateArgs(True, CrudActie.None, "MaakAnnulering()", datum))

@@ -35,7 +35,7 @@ Namespace Controllers
             Dim dig = reservationId
             ' Returns 0 when the booking has no cancelled copy.
             Return _UnitOfWork.Reservering.AsNoTracking _
-                .Where(Function(r) r.BronReserveringID = dig And r.Status = ReserveringStatus.Geannuleerd) _
+                .Where(Function(r) r.BronReserveringID = dig And r.Status = ReserveringStatus.Annulering) _
                 .Select(Function(r) r.ID) _
                 .FirstOrDefault()
         End Function

@@ -85,7 +85,7 @@ Partial Public Class ReserveringBeheerController
 
     ''' <summary>
     ''' The booking status picks both the report class and the default layout type. Verzamelfactuur
-    ''' and Definitief share FactuurOrder, and unlisted statuses fall back to Reservering.
+    ''' and AanvullendeFactuur share FactuurOrder, and unlisted statuses fall back to Reservering.
     ''' </summary>
     Public Function GetReport(status As Garrofen.Data.Models.ReserveringStatus, layoutId As Integer, locale As String) As DevExpress.XtraReports.UI.XtraReport Implements IReserveringBeheerController.GetReport
         Dim myReportPlaceholder = GetReportPlaceholder()
@@ -101,7 +101,7 @@ Partial Public Class ReserveringBeheerController
                 ' not to the placeholder.
                 report = New Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport() : CType(report, Garrofen.Reserveringsprogramma.Controllers.EindafrekeningReport).BindingSource1.DataSource = EindafrekeningController.GetEindafrekeningFromReservering(Me.Reservering, _UnitOfWork, _UpdateChannels, _settingsController, _customerController, _bookkeepingConroller)
                 reportLayoutType = LayoutType.Eindafrekening
-            Case Garrofen.Data.Models.ReserveringStatus.Geannuleerd
+            Case Garrofen.Data.Models.ReserveringStatus.Annulering
                 report = New AnnuleringReport() : CType(report, AnnuleringReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Annulering
             Case Garrofen.Data.Models.ReserveringStatus.Factuur
@@ -110,7 +110,7 @@ Partial Public Class ReserveringBeheerController
             Case Garrofen.Data.Models.ReserveringStatus.AanvullendeOrder
                 report = New OrderReport() : CType(report, OrderReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.Order
-            Case Garrofen.Data.Models.ReserveringStatus.Verzamelfactuur, Garrofen.Data.Models.ReserveringStatus.Definitief
+            Case Garrofen.Data.Models.ReserveringStatus.Verzamelfactuur, Garrofen.Data.Models.ReserveringStatus.AanvullendeFactuur
                 report = New FactuurOrderReport() : CType(report, FactuurOrderReport).BindingSource1.DataSource = myReportPlaceholder
                 reportLayoutType = LayoutType.FactuurOrder
             Case Else

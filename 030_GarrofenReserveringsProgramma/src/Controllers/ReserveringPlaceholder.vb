@@ -633,11 +633,11 @@ Namespace Controllers
         Select Case reservering.Status
           Case ReserveringStatus.Optie
             Datum = .Datum
-          Case ReserveringStatus.Bevestigd
+          Case ReserveringStatus.Bevestiging
             Datum = .Bevestigingdatum
-          Case ReserveringStatus.Gefactureerd
+          Case ReserveringStatus.Factuur
             Datum = .Factuurdatum
-          Case ReserveringStatus.Geannuleerd
+          Case ReserveringStatus.GeannuleerdeFactuur
             Datum = .Annuleringdatum
           Case Else
             Datum = .Datum

@@ -66,15 +66,15 @@ Namespace Controllers
             End With
             Using db As New UnitOfWork(DatabaseController.ConnectionStringEF)
                 ' Reservations still linked to this invoice but no longer in the list are
-                ' released. They go back to Bevestigd if they have a confirmation date, otherwise
-                ' to Optie.
+                ' released. They go back to Bevestiging if they have a confirmation date, otherwise
+                ' to Reservering.
                 Dim huidigeVerzamelfactuurReserveringen = From r In db.Reservering.IncludeOptimizedByPath("ReserveringRegel") Where r.VerzamelFactuurID = factuurID AndAlso Not geselecteerdeReserveringIds.Contains(r.ID)
                 For Each res In huidigeVerzamelfactuurReserveringen
                     res.VerzamelFactuurID = Nothing
                     If res.Bevestigingdatum IsNot Nothing Then
-                        res.Status = ReserveringStatus.Bevestigd
+                        res.Status = ReserveringStatus.Bevestiging
                     Else
-                        res.Status = ReserveringStatus.Optie
+                        res.Status = ReserveringStatus.Reservering
                     End If
                     db.Reservering.Update(res)
                     bewerkteReserveringen.Add(res)

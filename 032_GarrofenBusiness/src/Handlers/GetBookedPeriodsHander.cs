@@ -36,7 +36,7 @@ namespace Garrofen.Business.Handlers
         {
             (int)ReserveringStatus.Annulering, (int)ReserveringStatus.GeannuleerdMetAlles, (int)ReserveringStatus.PreReservationCancelled,
             (int)ReserveringStatus.PreReservationIgnored, (int)ReserveringStatus.DeclinedByOwner, (int)ReserveringStatus.Cancelled,
-            (int)ReserveringStatus.DTB_Deleted, (int)ReserveringStatus.Geannuleerd
+            (int)ReserveringStatus.DTB_Deleted, (int)ReserveringStatus.GeannuleerdeFactuur
         };
 
         /// <summary>

@@ -359,7 +359,7 @@ namespace Garrofen.Business.Handlers
                 _reserveringController.Bereken();
                 _reserveringController.BerekenBetaaldatums();
 
-                _reserveringController.Reservering.Status = (short)ReserveringStatus.Optie;
+                _reserveringController.Reservering.Status = (short)ReserveringStatus.Gedownload;
 
                 // Thrown only after the reservation is fully calculated. The catch below then
                 // saves it with status 5 and the collected messages end up in the log.
@@ -384,7 +384,7 @@ namespace Garrofen.Business.Handlers
                 SendImportIncompleteMail(channelReservation, naam);
                 _logger.Info("Probeer op te slaan wat er wel is gelukt...");
                 // Status 5 marks a reservation saved after a failed import, so it is not left as
-                // an option.
+                // downloaded.
                 _reserveringController.Reservering.Status = 5; // Import foutmelding
                 return _reserveringController.UpdateFromChannel(UpdateCheckAction.None).Item1;
             }

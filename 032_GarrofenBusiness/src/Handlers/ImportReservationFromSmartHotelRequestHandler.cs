@@ -268,7 +268,7 @@ namespace Garrofen.Business.Handlers
                     _reserveringController.DisableBereken = true;
                     _reserveringController.DisableBerekenRegel = true;
                     _reserveringController.WijzigKlant(klant, true);
-                    _reserveringController.Reservering.Status = (int)ReserveringStatus.Optie;
+                    _reserveringController.Reservering.Status = (int)ReserveringStatus.Gedownload;
                     _reserveringController.WijzigAankomstDatum(aankomst);
                     _reserveringController.WijzigVertrekDatum(vertrek);
                     _reserveringController.WijzigBron(boekingTOR);
@@ -352,9 +352,9 @@ namespace Garrofen.Business.Handlers
                     _reserveringController.Bereken();
                     _reserveringController.BerekenBetaaldatums();
 
-                    // The status is set to Option again after calculation, so the saved
-                    // reservation is always an option.
-                    _reserveringController.Reservering.Status = (int)ReserveringStatus.Optie;
+                    // The status is set to Gedownload again after calculation, so the saved
+                    // reservation is always downloaded.
+                    _reserveringController.Reservering.Status = (int)ReserveringStatus.Gedownload;
                     _reserveringController.Update(UpdateCheckAction.Conflicts, false, true);
                     var settingsOnline = _settingsController.GetSettingsOnline();
                     if (settingsOnline.SendMailAfterChannelBooking)

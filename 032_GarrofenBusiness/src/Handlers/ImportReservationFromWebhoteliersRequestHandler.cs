@@ -114,7 +114,7 @@ namespace Garrofen.Business.Handlers
 
             if ((message.Reservation.syncType ?? "").ToLower().Contains("cancel") || !string.IsNullOrWhiteSpace(data.cancellation_reason))
             {
-                if (existing != null && (existing.Status == (int)ReserveringStatus.Optie || existing.Status == (int)ReserveringStatus.Reservering))
+                if (existing != null && (existing.Status == (int)ReserveringStatus.Gedownload || existing.Status == (int)ReserveringStatus.Reservering))
                 {
                     _reserveringController.Read(existing.ID);
                     _reserveringController.Delete();
@@ -195,7 +195,7 @@ namespace Garrofen.Business.Handlers
                 _reserveringController.Bereken();
                 _reserveringController.BerekenBetaaldatums();
                 bool placed = free.Count >= rooms;
-                _reserveringController.Reservering.Status = placed ? (int)ReserveringStatus.Optie : (int)ReserveringStatus.Fout;
+                _reserveringController.Reservering.Status = placed ? (int)ReserveringStatus.Gedownload : (int)ReserveringStatus.Fout;
                 _reserveringController.Update(UpdateCheckAction.Conflicts, false, true);
                 if (!placed)
                     SendMail(boekingid);

@@ -218,7 +218,7 @@ namespace Garrofen.Business.Handlers
                 _controller.DisableBereken = true;
                 _controller.DisableBerekenRegel = true;
                 _controller.WijzigKlant(customer, true);
-                _controller.Reservering.Status = (int)ReserveringStatus.Optie;
+                _controller.Reservering.Status = (int)ReserveringStatus.Gedownload;
                 _controller.WijzigAankomstDatum(DateTime.ParseExact(message.ArrivalDate, "yyyy-MM-dd", CultureInfo.InvariantCulture));
                 _controller.WijzigVertrekDatum(DateTime.ParseExact(message.DepartureDate, "yyyy-MM-dd", CultureInfo.InvariantCulture));
                 _controller.WijzigAantalVolwassen((message.NumberOfAdults), false);

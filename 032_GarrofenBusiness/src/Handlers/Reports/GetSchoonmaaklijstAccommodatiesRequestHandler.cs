@@ -41,10 +41,10 @@ namespace Garrofen.Business.Handlers.Reports
             // ones always count.
             var lstStatus = new List<int>();
             if (message.InclusiefReserveringen)
-                lstStatus.Add((int)ReserveringStatus.Open);
-            lstStatus.Add((int)ReserveringStatus.Bevestigd);
-            lstStatus.Add((int)ReserveringStatus.GedeeltelijkBetaald);
-            lstStatus.Add((int)ReserveringStatus.Betaald);
+                lstStatus.Add((int)ReserveringStatus.Reservering);
+            lstStatus.Add((int)ReserveringStatus.Bevestiging);
+            lstStatus.Add((int)ReserveringStatus.DeelFactuur);
+            lstStatus.Add((int)ReserveringStatus.Factuur);
 
             var accommodaties = _unitOfWork.Accommodatie.AsNoTracking().Where(a => a.IsDeleted == null).ToList();
             // Reservation IDs per accommodation; 0 means no matching reservation, because

@@ -66,7 +66,7 @@ namespace Garrofen.Business.Handlers.Reports
 
             // The range runs from 1 January to 31 December of Jaar. The status filter keeps only
             // bookings that count for the declaration.
-            var ids         = query(new DateTime(message.Jaar, 1, 1), new DateTime(message.Jaar, 12, 31)).Where(r => new[] { ReserveringStatus.Checkedin, ReserveringStatus.Afgemeld, ReserveringStatus.Checkedout }.Contains((ReserveringStatus)r.Status)).Select(r => r.ID).ToList();
+            var ids         = query(new DateTime(message.Jaar, 1, 1), new DateTime(message.Jaar, 12, 31)).Where(r => new[] { ReserveringStatus.Bevestiging, ReserveringStatus.Factuur, ReserveringStatus.DeelFactuur }.Contains((ReserveringStatus)r.Status)).Select(r => r.ID).ToList();
             // The codes are split on commas without trimming, so "A, B" gives " B", which only
             // matches a code stored with that leading space.
             var corCodes    = message.Correctiecodes.Split(',');
