@@ -160,7 +160,7 @@ namespace Garrofen.Tests
                 var stored = uow.Reservering.FindWhere(r => r.ExternReserveringnummer == id).Single();
                 var log = uow.ChannelReservationLog.FindWhere(l => l.InternalReservationId == stored.ID).Single();
                 Assert.Equal(new[] { arrival, arrival.AddDays(4) }, new[] { stored.Aankomstdatum.Date, stored.Vertrekdatum.Date });
-                Assert.Equal((int)ReserveringStatus.Optie, stored.Status);
+                Assert.Equal((int)ReserveringStatus.Gedownload, stored.Status);
                 Assert.Equal(acc, uow.ReserveringRegel.FindWhere(r => r.Reservering == stored.ID && r.Accommodatie != null).Single().Accommodatie);
                 Assert.Equal((int)ChannelType.Cubilis, log.ChannelType);
             }

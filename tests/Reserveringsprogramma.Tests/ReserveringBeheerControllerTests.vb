@@ -27,15 +27,19 @@ Public Class ReserveringBeheerControllerTests
 
     Private Function NieuweController() As ReserveringBeheerController
         UseTestDatabase()
-        Dim volgendNummer As Integer
+        Dim volgendNummer, volgendFactuur As Integer
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             volgendNummer = uow.Instelling.FindAll().First().VolgendReserveringnummer
             While uow.Reservering.FindWhere(Function(r) r.Reserveringnummer = volgendNummer).Any()
                 volgendNummer += 1
             End While
+            volgendFactuur = uow.Instelling.FindAll().First().VolgendFactuurnummer
+            While uow.Reservering.FindWhere(Function(r) r.Factuurnummer = volgendFactuur).Any()
+                volgendFactuur += 1
+            End While
         End Using
         Dim settings As New Mock(Of ISettingsController)()
-        settings.Setup(Function(s) s.GetSettings()).Returns(New Instelling With {.PrijzenInclusiefBtw = True, .BtwPercentageAccommodaties = 1, .VolgendReserveringnummer = volgendNummer, .BtwPlichtig = True})
+        settings.Setup(Function(s) s.GetSettings()).Returns(New Instelling With {.PrijzenInclusiefBtw = True, .BtwPercentageAccommodaties = 1, .VolgendReserveringnummer = volgendNummer, .VolgendFactuurnummer = volgendFactuur, .BtwPlichtig = True})
         settings.Setup(Function(s) s.GetSettingsOnline()).Returns(New InstellingenOnline With {.TijdZone = "Europe/Amsterdam"})
         Dim costs As New Mock(Of ICostsController)() With {.DefaultValueProvider = LegeLijsten}
         costs.Setup(Function(c) c.FetchAll()).Returns(_kosten)
@@ -218,6 +222,58 @@ Public Class ReserveringBeheerControllerTests
             Dim opgeslagen = uow.Reservering.FindById(id)
             Assert.Equal(week, opgeslagen.Aankomstdatum)
             Assert.Equal(week.AddDays(5), opgeslagen.Vertrekdatum)
+        End Using
+    End Sub
+
+    ' frmReservering's confirmation and invoice buttons (MaakBevestiging, MaakFactuur, each saved):
+    ' the statuses stored are the ones the invoice list of the report tree reads.
+    <Fact>
+    Public Sub AConfirmedAndInvoicedReservationIsListedAmongTheInvoices()
+        Dim id As Integer
+        Using rbc = NieuweController()
+            MaakReservering(rbc, VrijeWeek(), 3)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+            rbc.MaakBevestiging(Date.Now)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+            id = rbc.Reservering.ID
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Assert.Equal(CInt(ReserveringStatus.Bevestiging), uow.Reservering.FindById(id).Status)
+            End Using
+            rbc.MaakFactuur(Date.Now)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+        End Using
+        Dim lijst As New List(Of Integer)
+        Dim placeholders As New Mock(Of ICreateReserveringPlaceholders)()
+        placeholders.Setup(Function(p) p.CreatePlaceholdersByIds(It.IsAny(Of List(Of Integer))(), It.IsAny(Of Boolean)(), It.IsAny(Of Boolean)(), It.IsAny(Of Boolean)(), It.IsAny(Of Boolean)(), It.IsAny(Of Boolean)())).Returns(
+            Function(ids As List(Of Integer), a As Boolean, b As Boolean, c As Boolean, d As Boolean, e As Boolean)
+                lijst.AddRange(ids)
+                Return New List(Of Garrofen.Business.Interfaces.Models.Reports.ReserveringPlaceholder)
+            End Function)
+        Dim handler As New Garrofen.Business.Handlers.Reports.GetAlleFacturenEnAnnuleringenRequestHandler(New UnitOfWork(DatabaseController.ConnectionStringEF), placeholders.Object)
+        handler.Handle(New Garrofen.Business.Interfaces.Requests.GetAlleFacturenEnAnnuleringenRequest With {.FromdId = 0, .UntilId = Integer.MaxValue, .From = Date.Today.AddDays(-1), .Until = Date.Today.AddDays(1)})
+        Assert.Contains(id, lijst)
+    End Sub
+
+    ' frmReservering's cancellation of an invoice (MaakAnnulering, saved): the invoice is stored as
+    ' cancelled and the save makes the cancellation invoice the screen finds again to recalculate.
+    <Fact>
+    Public Sub ACancelledInvoiceGetsTheCancellationInvoiceItIsFoundBy()
+        Using rbc = NieuweController()
+            MaakReservering(rbc, VrijeWeek(), 3)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+            rbc.MaakFactuur(Date.Now)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+            Dim id = rbc.Reservering.ID
+            rbc.MaakAnnulering(Date.Now, 100D, New List(Of CancellationLine), Nothing, Nothing, "Test annulering")
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+
+            Dim annuleringId = rbc.GetCancellationId(id)
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Assert.Equal(CInt(ReserveringStatus.GeannuleerdeFactuur), uow.Reservering.FindById(id).Status)
+                Dim annulering = uow.Reservering.FindById(annuleringId)
+                Assert.Equal(CInt(ReserveringStatus.Annulering), annulering.Status)
+                Assert.Equal(id, annulering.BronReserveringID.Value)
+            End Using
         End Using
     End Sub
 End Class
