@@ -14,7 +14,7 @@ Partial Public Class ursReserveringenMining
         ' exists.
         If disposing AndAlso components IsNot Nothing Then
             components.Dispose()
-            controller.Dispose()
+            If controller IsNot Nothing Then controller.Dispose()
         End If
         MyBase.Dispose(disposing)
     End Sub
