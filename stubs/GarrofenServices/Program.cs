@@ -10,6 +10,7 @@ using System.Text;
 using System.Threading;
 using System.Web;
 using Garrofen.Api.Services;
+using Garrofen.Dto;
 using Garrofen.Dto.Responses;
 using Garrofen.Shared;
 using ServiceStack;
@@ -21,6 +22,7 @@ namespace GarrofenServicesStandIn
     {
         private static readonly System.Collections.Specialized.NameValueCollection Config = ConfigurationManager.AppSettings;
         private static readonly HashSet<int> SupportAccess = new HashSet<int>();
+        private static readonly DateTime Started = DateTime.Now;
 
         public static void Main()
         {
@@ -86,6 +88,12 @@ namespace GarrofenServicesStandIn
             }).ToList()
         };
 
+        // The Tapkey locks bound to a database's lock owner account, from TapkeyLocks: "database=id|title,id|title;...".
+        private static List<BoundLock> BoundLocks(string database) =>
+            (Config["TapkeyLocks"] ?? "").Split(';').Select(d => d.Split('=')).Where(d => d.Length == 2 && d[0].Trim() == database)
+                .SelectMany(d => d[1].Split(',')).Select(l => l.Split('|')).Where(l => l[0].Trim().Length > 0)
+                .Select(l => new BoundLock { Id = l[0].Trim(), Title = l.Length > 1 ? l[1].Trim() : l[0].Trim(), Description = database, BindDate = Started }).ToList();
+
         private static (int, object) SupportAnswer(int databaseId, bool change)
         {
             lock (SupportAccess)
@@ -136,6 +144,8 @@ namespace GarrofenServicesStandIn
                 case "updatesupportaccess":
                     var change = JsonObject.Parse(body);
                     return SupportAnswer(change.Get<int>("DatabaseId"), change.Get<bool>("ChangeAccess"));
+                case "gettapkeyboundlocks":
+                    return (200, new GetTapKeyBoundLocksResponse { BoundLocks = BoundLocks(body.FromJson<GetTapKeyBoundLocks>().Database) });
                 case "channelmanagerupdateidsauth":
                     var updateAuth = body.FromJson<ChannelManagerUpdateIdsAuth>();
                     Log("channel manager update " + updateAuth.CommandType + " database " + updateAuth.DatabaseId + " channels " + string.Join(",", updateAuth.UpdateChannelIds ?? new int[0]));

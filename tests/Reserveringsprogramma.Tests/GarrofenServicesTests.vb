@@ -23,4 +23,19 @@ Public Class GarrofenServicesTests
         Assert.False(response.Result)
         Assert.Empty(response.Databases)
     End Sub
+
+    ' The accommodation editor's TapKey tab accepts only the locks bound to the open database's
+    ' lock owner (TKApiHelper); another database has its own.
+    <Fact>
+    Public Sub TheTapkeyLocksAreThoseBoundToTheNamedDatabase()
+        GarrofenServices.SetToLocal()
+        GarrofenServices.AccessToken = "garrofen-local-token"
+        Try
+            Dim locks = GarrofenServices.GetTapKeyBoundLocks("garrofen").Result.BoundLocks
+            Assert.Contains(locks, Function(l) l.Id = "TK-0003" AndAlso l.Title = "Chalet voordeur")
+            Assert.DoesNotContain(GarrofenServices.GetTapKeyBoundLocks("garrofen_test").Result.BoundLocks, Function(l) l.Id = "TK-0003")
+        Finally
+            GarrofenServices.AccessToken = Nothing
+        End Try
+    End Sub
 End Class
