@@ -88,8 +88,6 @@ Partial Public Class AccommodatieLijstController
     If item Is Nothing Then
       varCache = Nothing
       varCacheObjects = Nothing
-    ElseIf If(item.IsObject, varCacheObjects, varCache) Is Nothing Then
-      ' That cache is not loaded yet; its first read loads the item as stored.
     Else
       ' Items go to one of two caches according to IsObject, and only that cache is searched.
       If Not item.IsObject Then
