@@ -148,7 +148,10 @@ namespace DevExpress.XtraReports.UI
         IList RowsFor(DetailReportBand band, Frame parent)
         {
             var member = band.DataMember ?? "";
-            if (band.DataSource != null && band.DataSource != parent.Level.DataSource && band.DataSource != RootSource(parent))
+            // A binding source over a type only (the designer's schema) holds no rows: the band reads its DataMember
+            // from the master's rows, as one without a data source does.
+            var schemaOnly = band.DataSource is System.Windows.Forms.BindingSource bs && bs.DataSource is Type;
+            if (band.DataSource != null && !schemaOnly && band.DataSource != parent.Level.DataSource && band.DataSource != RootSource(parent))
                 return RowsOf(band.DataSource, member, false);
             for (var f = parent; f != null; f = f.Parent)
             {
@@ -203,6 +206,13 @@ namespace DevExpress.XtraReports.UI
                 }
                 if (obj is IDictionary dict) { if (!dict.Contains(part)) return Missing; obj = dict[part]; continue; }
                 var pd = TypeDescriptor.GetProperties(obj).Find(part, true);
+                // A field of a related list, read outside that list's band, is its current (first) row's.
+                if (pd == null && obj is IList related && !(obj is string))
+                {
+                    if (related.Count == 0) return null;
+                    obj = related[0];
+                    pd = TypeDescriptor.GetProperties(obj).Find(part, true);
+                }
                 if (pd != null) { obj = pd.GetValue(obj); continue; }
                 var fi = obj.GetType().GetField(part, BindingFlags.Public | BindingFlags.Instance | BindingFlags.IgnoreCase);
                 if (fi != null) { obj = fi.GetValue(obj); continue; }
