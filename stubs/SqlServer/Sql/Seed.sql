@@ -10,11 +10,12 @@ INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (
 INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (2, 'BEL', 'BE', 'België', 1)$$
 INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (3, 'DEU', 'DE', 'Duitsland', 3)$$
 -- VAT codes as ReserveringBeheerController.BerekenTotalen books them: 3 = 21% (TotaalBtwHoog), 2 = 6% (TotaalBtwLaag),
--- 5 = 9% (TotaalbtwOverig), any other = 0% (TotaalBtwNul).
-INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (1, '0%', 0)$$
-INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (2, '6%', 6)$$
-INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (3, '21%', 21)$$
-INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (5, '9%', 9)$$
+-- 5 = 9% (TotaalbtwOverig), any other = 0% (TotaalBtwNul); named as EindafrekeningController (the owner settlement)
+-- looks them up: Hoog, Laag, Overig, Nul.
+INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (1, 'Nul', 0)$$
+INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (2, 'Laag', 6)$$
+INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (3, 'Hoog', 21)$$
+INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (5, 'Overig', 9)$$
 -- Column defaults of the upgrade steps that are not 0: Betaalwijze.ReferenceRequired 1 (5.72), Accommodatie's
 -- TorToeslagIsPercentage/ATLToeslagIsPercentage 1 (5.50), InstellingenOnline.MaxBookNights 21 (5.40) and
 -- SendMailAfterBooking 1 (5.41).
@@ -28,13 +29,14 @@ INSERT INTO Gebruiker (ID, Naam, GarrofenAccountName, IsV2, NieuweRechtenStandaa
 INSERT INTO Recht (Gebruiker, Pad, Toegestaan) VALUES (1, '_Reservations_Check', 1)$$
 INSERT INTO Recht (Gebruiker, Pad, Toegestaan) VALUES (1, '_Accommodations_ChangeRequest', 1)$$
 INSERT INTO Recht (Gebruiker, Pad, Toegestaan) VALUES (1, '_Settings_Connections', 1)$$
--- An object group and a plain one (the planning board's object and accommodation views), with a unit each.
+-- An object group and a plain one (the planning board's object and accommodation views), with a unit each; no linked
+-- units is '', as the accommodation editor saves it (moving a reservation splits it).
 INSERT INTO ReserveringGroep (ID, ParkID, Naam, IsObject, SortNumber) VALUES (1, 1, 'Chalets', 1, 1)$$
 INSERT INTO ReserveringGroep (ID, ParkID, Naam, IsObject, SortNumber) VALUES (2, 1, 'Bungalows', 0, 2)$$
-INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage)
-VALUES (1, 'Chalet 1', 1, 1, 1, 'Parkweg 1', '1234 AB', 'Garrofen', 1, 1)$$
-INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage)
-VALUES (2, 'Bungalow 1', 2, 1, 0, 'Parkweg 2', '1234 AB', 'Garrofen', 1, 1)$$
+INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage, LinkedAccommodations)
+VALUES (1, 'Chalet 1', 1, 1, 1, 'Parkweg 1', '1234 AB', 'Garrofen', 1, 1, '')$$
+INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage, LinkedAccommodations)
+VALUES (2, 'Bungalow 1', 2, 1, 0, 'Parkweg 2', '1234 AB', 'Garrofen', 1, 1, '')$$
 -- Rent at 9% (code 5), the final settlement at 21% (code 3); no online payment provider (PaymentProvider.None); the age
 -- limits of babies, children, youths and seniors (the reservation screen reads each as set: usrReserveringEditor
 -- UpdateView fails on a new reservation while one is empty).
