@@ -461,7 +461,7 @@ Namespace Controllers
         ''' belongs on it.
         ''' </summary>
         Public Function HeeftExtraKosten(accommodatieId As Integer) As Boolean
-            Return varReservering.ReserveringRegel.Any(Function(r) r.Accommodatie = accommodatieId)
+            Return varReservering.ReserveringRegel.Any(Function(r) r.Accommodatie.HasValue AndAlso r.Accommodatie.Value = accommodatieId)
         End Function
 
         Private Shared Function ConvertActionStaffel(staffel As ActieStaffel) As Garrofen.Shared.QuantityDiscount
