@@ -149,4 +149,25 @@ Public Class ReserveringLijstControllerTests
         UseTestDatabase()
         Assert.Null(Record.Exception(Sub() ReserveringLijstController.InstanceGet().Notify(Nothing, CrudActie.Alle)))
     End Sub
+
+    ' SnelStartSync, the Exact and Cash exports take the invoices to book from here: a new invoice
+    ' not booked yet is listed, a reservation that is no invoice is not.
+    <Fact>
+    Public Sub AnInvoiceNotBookedYetIsListedForTheBookkeepingExport()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim nummer = New Random().Next(100000000, 900000000)
+        Dim klant As New Klant With {.Contactpersoon = "Boekhouding " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim factuur = NieuweReservering(klant, nummer, Dag, Dag.AddDays(7), Nothing)
+        factuur.Status = ReserveringStatus.Factuur : factuur.Factuurnummer = nummer : factuur.Factuurdatum = Dag
+        Dim reservering = NieuweReservering(klant, nummer + 1, Dag, Dag.AddDays(7), Nothing)
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Reservering.Add(factuur) : uow.Reservering.Add(reservering)
+            uow.Commit()
+        End Using
+
+        Dim ids = ReserveringLijstController.AlleFacturenEnAnnuleringen(Date.Now, Nothing).Select(Function(r) r.ID).ToList()
+
+        Assert.Contains(factuur.ID, ids)
+        Assert.DoesNotContain(reservering.ID, ids)
+    End Sub
 End Class

@@ -82,4 +82,21 @@ Public Class SnelStartControllerTests
             InstellingenBeheerController.Reset()
         End Try
     End Sub
+
+    ' The payment import from SnelStart skips the posts of a journal that is a payment method's
+    ' ledger; methods without a ledger (the seed's) are passed over.
+    <Fact>
+    Public Sub APaymentMethodIsFoundByItsLedgerBesideMethodsWithoutOne()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim grootboek = New Random().Next(100000, 900000)
+        Dim pin As New Betaalwijze With {.Naam = "Pin " & grootboek, .Grootboekrekening = grootboek}
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Betaalwijze.Add(New Betaalwijze With {.Naam = "Kas " & grootboek})
+            uow.Betaalwijze.Add(pin)
+            uow.Commit()
+        End Using
+        BetaalwijzeLijstController.InstanceGet().Notify(Nothing, Garrofen.ReserveringsProgramma.CrudActie.None)
+
+        Assert.Equal(pin.ID, BetaalwijzeLijstController.InstanceGet().FindByGrootboek(grootboek))
+    End Sub
 End Class

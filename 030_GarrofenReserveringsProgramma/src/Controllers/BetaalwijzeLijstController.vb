@@ -36,9 +36,9 @@ Namespace Controllers
         End Function
 
         Public Function FindByGrootboek(grootboek As Integer) As Integer?
-            ' The IsDeleted test also covers entries added later through Notify. A Nothing ledger
-            ' account compares as Nothing and never matches; no match returns Nothing through ?.
-            Return FetchAll().Where(Function(g) g.Grootboekrekening = grootboek And g.IsDeleted Is Nothing).Select(Function(g) g).FirstOrDefault?.ID
+            ' The IsDeleted test also covers entries added later through Notify. A method without a
+            ' ledger account never matches; no match returns Nothing through ?.
+            Return FetchAll().Where(Function(g) g.Grootboekrekening.HasValue AndAlso g.Grootboekrekening.Value = grootboek AndAlso g.IsDeleted Is Nothing).Select(Function(g) g).FirstOrDefault?.ID
         End Function
 
         Function GetById(id As Integer) As Data.Models.Betaalwijze

@@ -31,7 +31,9 @@ Namespace Controllers
             ' The context is disposed at End Using, so the query must be materialised inside it
             ' and every navigation used later must be in the includes.
             Using uow As New Data.UnitOfWork(DatabaseController.ConnectionStringEF)
-                Dim benodigdeStatussen As Integer() = New Integer() {ReserveringStatus.Gereserveerd, ReserveringStatus.InJournaalGeboekt, ReserveringStatus.Afgemeld, ReserveringStatus.Betaald, ReserveringStatus.GedeeltelijkBetaald, ReserveringStatus.GecrediteerdeFactuur, ReserveringStatus.DefinitiefAnnulering, ReserveringStatus.VoorVertrekAnnulering}
+                ' The stored invoice and cancellation statuses: those whose payments
+                ' SnelStartController exports, and the credit note its invoice export offsets.
+                Dim benodigdeStatussen As Integer() = New Integer() {ReserveringStatus.Factuur, ReserveringStatus.Annulering, ReserveringStatus.GeannuleerdeFactuur, ReserveringStatus.AanvullendeFactuur, ReserveringStatus.EindAfrekening, ReserveringStatus.Creditering, ReserveringStatus.GecrediteerdeFactuur, ReserveringStatus.VerzamelFactuur, ReserveringStatus.CreditVerzamelFactuur}
 
                 ' VB gives And/AndAlso precedence over Or, so this selects rows never journalled,
                 ' or changed since gewijzigdSinds and never exported, or changed after their last
@@ -93,7 +95,7 @@ Namespace Controllers
                 Dim ruimeDatumLaatEersteVertrekdatum As DateTime = DateTime.Now.AddDays(-10)
                 ' Same status list as AlleFacturenEnAnnuleringen; the two are separate arrays and
                 ' must be changed together.
-                Dim benodigdeStatussen As Integer() = New Integer() {ReserveringStatus.Gereserveerd, ReserveringStatus.InJournaalGeboekt, ReserveringStatus.Afgemeld, ReserveringStatus.Betaald, ReserveringStatus.GedeeltelijkBetaald, ReserveringStatus.GecrediteerdeFactuur, ReserveringStatus.DefinitiefAnnulering, ReserveringStatus.VoorVertrekAnnulering}
+                Dim benodigdeStatussen As Integer() = New Integer() {ReserveringStatus.Factuur, ReserveringStatus.Annulering, ReserveringStatus.GeannuleerdeFactuur, ReserveringStatus.AanvullendeFactuur, ReserveringStatus.EindAfrekening, ReserveringStatus.Creditering, ReserveringStatus.GecrediteerdeFactuur, ReserveringStatus.VerzamelFactuur, ReserveringStatus.CreditVerzamelFactuur}
 
                 ' The number range is inclusive at both ends: 1000 to 1005 loads six invoice
                 ' numbers. A fully paid invoice is skipped only when its departure is also before
