@@ -17,7 +17,8 @@ namespace nl.cashweb.www
         public const string Namespace = "https://www.cashweb.nl/?api/3.0";
         const string Soap = "http://schemas.xmlsoap.org/soap/envelope/";
 
-        public CASHWebPortClient() : this(Namespace) { }
+        /// <summary>At the address of the setting CASHWebPort.Address (appSettings), else CASHWeb's own.</summary>
+        public CASHWebPortClient() : this(System.Configuration.ConfigurationManager.AppSettings["CASHWebPort.Address"] ?? Namespace) { }
 
         public CASHWebPortClient(string address)
         {

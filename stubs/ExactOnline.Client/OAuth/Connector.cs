@@ -31,15 +31,17 @@ namespace ExactOnline.Client.OAuth
             _callbackUrl = callbackUrl;
         }
 
-        public string EndPoint { get; set; } = "https://start.exactonline.nl";
+        /// <summary>Exact Online's address; the setting ExactOnline.EndPoint (appSettings) points it elsewhere, e.g. at this machine.</summary>
+        public string EndPoint { get; set; } = System.Configuration.ConfigurationManager.AppSettings["ExactOnline.EndPoint"] ?? "https://start.exactonline.nl";
 
         public string GetAccessToken()
         {
             if (_accessToken != null && DateTime.UtcNow < _verloopt) return _accessToken;
             if (_refreshToken != null) return Token("refresh_token", "refresh_token", _refreshToken);
             var adres = $"{EndPoint}/api/oauth2/auth?client_id={Uri.EscapeDataString(_clientId ?? "")}&redirect_uri={Uri.EscapeDataString(_callbackUrl.ToString())}&response_type=code&force_login=0";
-            Process.Start(adres);
-            var antwoord = Microsoft.VisualBasic.Interaction.InputBox("Meld u aan bij Exact Online in de browser en plak hier de code (of het adres waarnaar Exact u stuurde).", "Exact Online aanmelden");
+            try { Process.Start(adres); }
+            catch (System.ComponentModel.Win32Exception) { } // no browser here: the address is in the prompt
+            var antwoord = Microsoft.VisualBasic.Interaction.InputBox("Meld u aan bij Exact Online in de browser (" + adres + ") en plak hier de code (of het adres waarnaar Exact u stuurde).", "Exact Online aanmelden");
             if (string.IsNullOrWhiteSpace(antwoord)) throw new InvalidOperationException("Aanmelden bij Exact Online afgebroken.");
             var code = Regex.Match(antwoord, @"[?&]code=([^&]+)");
             return Token("authorization_code", "code", code.Success ? Uri.UnescapeDataString(code.Groups[1].Value) : antwoord.Trim());
