@@ -508,7 +508,7 @@ Gevonden:
             GridControl1.RefreshDataSource()
 
 
-            txtMemo.Rtf = observable.Memo
+            txtMemo.Rtf = If(observable.Memo, "")
 
         Finally
             varInViewUpdate = wasInViewUpdate

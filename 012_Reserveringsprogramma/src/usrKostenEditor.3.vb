@@ -53,7 +53,7 @@ Partial Public Class usrKostenEditor
             Me.txtVoorraad.EditValue = observable.Voorraad
             Me.txtCode.Text = observable.Code
             Me.txtEenheid.Text = observable.Eenheid
-            Me.txtMemo.Rtf = observable.Memo
+            Me.txtMemo.Rtf = If(observable.Memo, "")
 
             Me.txtPrijsInclusief.EditValue = observable.PrijsInclusiefBtw
             Me.chkAltijdToevoegen.Checked = observable.AltijdToevoegen

@@ -22,8 +22,12 @@ Public Class VoorbeeldReservering
         Kind = 1
         TotaalInclusiefBtw = 725D
         Memo = "Voorbeeld"
-        Klant = New Klant With {.Code = "1001", .Contactpersoon = "J. Jansen", .Voornaam = "Jan", .Achternaam = "Jansen", .Adres = "Dorpsstraat 1",
-                                .Postcode = "1234 AB", .Woonplaats = "Voorbeeld", .TelefoonThuis = "012-3456789", .Email = "jan@voorbeeld.nl"}
+        ' ReserveringPlaceholder reads the customer by KlantID: the sample's customer is the first
+        ' stored one, the made-up one only while none is stored.
+        KlantID = Controllers.KlantLijstController.GetKlantenIds().FirstOrDefault()
+        Klant = If(Controllers.KlantLijstController.GetById(KlantID),
+                   New Klant With {.Code = "1001", .Contactpersoon = "J. Jansen", .Voornaam = "Jan", .Achternaam = "Jansen", .Adres = "Dorpsstraat 1",
+                                .Postcode = "1234 AB", .Woonplaats = "Voorbeeld", .TelefoonThuis = "012-3456789", .Email = "jan@voorbeeld.nl"})
         FactuurKlant = Klant
         Dim accommodatie As New Accommodatie With {.Naam = "Chalet 1"}
         ReserveringRegel.Add(New ReserveringRegel With {.Regelnummer = 1, .RegelSoort = RegelSoort.Accommodatie, .Omschrijving = "Chalet 1, 7 nachten",

@@ -116,8 +116,9 @@ Namespace Controllers
 
 
       ' All related data the screen needs is loaded here in one go. An unknown id yields Nothing,
-      ' and that Nothing is still passed on to SetAccommodatie.
-      _Accommomodatie = _UnitOfWork.Accommodatie _
+      ' and that Nothing is still passed on to SetAccommodatie, which takes and shows only an
+      ' instance it does not hold yet.
+      Dim gelezen = _UnitOfWork.Accommodatie _
         .IncludeOptimized(Function(a) a.AccommodationCommisionAgreement) _
         .IncludeOptimized(Function(a) a.SleepPlaces) _
         .IncludeOptimizedByPath("AccommodatieBlokkering") _
@@ -131,7 +132,7 @@ Namespace Controllers
         .Where(Function(a) a.ID = id) _
         .Select(Function(a) a) _
         .FirstOrDefault()
-      SetAccommodatie(_Accommomodatie, True)
+      SetAccommodatie(gelezen, True)
     End Sub
 
     Public Shared Function GetAccommodatieVoorExtraKosten(id As Integer) As Accommodatie

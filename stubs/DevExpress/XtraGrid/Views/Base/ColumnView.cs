@@ -91,6 +91,7 @@ namespace DevExpress.XtraGrid.Views.Base
         {
             object focusedRow = GetRow(focused);
             source = DataValues.Rows(DataSource ?? GridControl?.DataSource, GridControl?.DataMember);
+            if (Columns.Count == 0 && OptionsBehavior.AutoPopulateColumns && (DataSource ?? GridControl?.DataSource) != null) { PopulateColumns(); }
             if (updating > 0) return;
             var rows = new List<int>();
             for (int i = 0; i < source.Count; i++) if (Fits(i)) rows.Add(i);
