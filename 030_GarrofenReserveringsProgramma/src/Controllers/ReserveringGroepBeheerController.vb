@@ -136,13 +136,15 @@ Namespace Controllers
 
         Public Sub UpdateGroep(ByVal groep As ReserveringGroep)
             Using unitOfWork As New UnitOfWork(DatabaseController.ConnectionStringEF)
-                unitOfWork.ReserveringGroep.Update(groep)
                 For Each g In groep.Omschrijvingen
                     ' Setting the key on every description ties newly added ones, which have no
-                    ' group ID yet, to this group before they are saved.
+                    ' group ID yet, to this group before they are saved. They are handed to the unit
+                    ' of work before the group: attaching the group first would attach a new
+                    ' description with key 0 under a group with another key.
                     g.ReserveringGroepID = groep.ID
                     unitOfWork.ReserveringGroepOmschrijving.Update(g)
                 Next
+                unitOfWork.ReserveringGroep.Update(groep)
                 unitOfWork.Commit()
             End Using
         End Sub
