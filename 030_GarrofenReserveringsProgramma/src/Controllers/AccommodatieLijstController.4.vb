@@ -89,8 +89,9 @@ Partial Public Class AccommodatieLijstController
       varCache = Nothing
       varCacheObjects = Nothing
     Else
-      ' Items go to one of two caches according to IsObject, and only that cache is searched.
-      If Not item.IsObject Then
+      ' Items go to one of two caches according to IsObject, and only that cache is searched. A
+      ' cache not read yet is left alone: it reads the current rows when first fetched.
+      If Not item.IsObject AndAlso varCache IsNot Nothing Then
         Dim found = False
         For ctr As Integer = 0 To varCache.Count - 1
 
@@ -114,7 +115,7 @@ Partial Public Class AccommodatieLijstController
         If found = False AndAlso action <> CrudActie.Delete Then
           varCache.Add(item)
         End If
-      Else
+      ElseIf item.IsObject AndAlso varCacheObjects IsNot Nothing Then
         Dim found = False
         For ctr As Integer = 0 To varCacheObjects.Count - 1
 
