@@ -32,7 +32,8 @@ namespace Garrofen.Business.Handlers
                                             .Select(k => k.Code)
                                             .FirstOrDefault();
             
-            if(string.IsNullOrWhiteSpace(highestKlantId)) return "1";
+            // The newest customer may have no number: counting then starts at 1, past the numbers in use.
+            if(string.IsNullOrWhiteSpace(highestKlantId)) highestKlantId = "";
 
             highestKlantId = highestKlantId.Increment();
 
