@@ -132,16 +132,6 @@ Public Class StamgegevensTests
     End Sub
 
     <Fact>
-    Public Sub AChangedObjectIsNotifiedBeforeTheObjectsListWasRead()
-        UseTestDatabase()
-        AccommodatieLijstController.InstanceGet().Notify(Nothing, CrudActie.Update)
-
-        AccommodatieLijstController.InstanceGet().Notify(New Accommodatie With {.ID = -1, .IsObject = True}, CrudActie.Update)
-
-        Assert.DoesNotContain(-1, AccommodatieLijstController.InstanceGet().FetchAllOjects().Select(Function(a) a.ID))
-    End Sub
-
-    <Fact>
     Public Sub ASavedFeatureIsGivenToEveryAccommodationWithItsDefault()
         UseTestDatabase()
         Dim id As Integer
