@@ -72,6 +72,25 @@ Public Class StamgegevensTests
     End Sub
 
     <Fact>
+    Public Sub MergingDuplicatesKeepsTheFirstCustomerAndRemovesTheOther()
+        UseTestDatabase()
+        Dim naam = Uniek("Dubbel")
+        Dim eerste As New Klant With {.Contactpersoon = naam, .Code = Uniek("A"), .Land = 1, .Taal = 1}
+        Dim tweede As New Klant With {.Contactpersoon = naam, .Code = Uniek("B"), .Land = 1, .Taal = 1}
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Klant.Add(eerste)
+            uow.Klant.Add(tweede)
+            uow.Commit()
+        End Using
+
+        Dim acties = KlantLijstController.MergeKlanten(New List(Of Klant) From {tweede, eerste})
+
+        Assert.Contains(tweede.Code, acties.Single().Actie)
+        Assert.Null(KlantLijstController.GetById(eerste.ID).IsDeleted)
+        Assert.NotNull(KlantLijstController.GetById(tweede.ID).IsDeleted)
+    End Sub
+
+    <Fact>
     Public Sub ALetterLayoutIsPrintedInTheCustomersLanguage()
         ProgramContainer()
         ' The letters menu of frmMain's customer list has read the letters when a layout is made.
