@@ -30,21 +30,24 @@ INSERT INTO Recht (Gebruiker, Pad, Toegestaan) VALUES (1, '_Reservations_Check',
 INSERT INTO Recht (Gebruiker, Pad, Toegestaan) VALUES (1, '_Accommodations_ChangeRequest', 1)$$
 INSERT INTO Recht (Gebruiker, Pad, Toegestaan) VALUES (1, '_Settings_Connections', 1)$$
 -- An object group and a plain one (the planning board's object and accommodation views), with a unit each; no linked
--- units is '', as the accommodation editor saves it (moving a reservation splits it).
-INSERT INTO ReserveringGroep (ID, ParkID, Naam, IsObject, SortNumber) VALUES (1, 1, 'Chalets', 1, 1)$$
-INSERT INTO ReserveringGroep (ID, ParkID, Naam, IsObject, SortNumber) VALUES (2, 1, 'Bungalows', 0, 2)$$
-INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage, LinkedAccommodations)
-VALUES (1, 'Chalet 1', 1, 1, 1, 'Parkweg 1', '1234 AB', 'Garrofen', 1, 1, '')$$
-INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage, LinkedAccommodations)
-VALUES (2, 'Bungalow 1', 2, 1, 0, 'Parkweg 2', '1234 AB', 'Garrofen', 1, 1, '')$$
+-- units is '', as the accommodation editor saves it (moving a reservation splits it). The text columns that the upgrade
+-- steps add as NOT NULL DEFAULT '' are '' in the seeded rows too.
+INSERT INTO ReserveringGroep (ID, ParkID, Naam, IsObject, SortNumber, ConnectedGroupsForMyEnvironment) VALUES (1, 1, 'Chalets', 1, 1, '')$$
+INSERT INTO ReserveringGroep (ID, ParkID, Naam, IsObject, SortNumber, ConnectedGroupsForMyEnvironment) VALUES (2, 1, 'Bungalows', 0, 2, '')$$
+INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage, LinkedAccommodations, ATLPriceCode)
+VALUES (1, 'Chalet 1', 1, 1, 1, 'Parkweg 1', '1234 AB', 'Garrofen', 1, 1, '', '')$$
+INSERT INTO Accommodatie (ID, Naam, ReserveringGroep, OnlineBeschikbaar, IsObject, Adres, Postcode, Plaats, TorToeslagIsPercentage, ATLToeslagIsPercentage, LinkedAccommodations, ATLPriceCode)
+VALUES (2, 'Bungalow 1', 2, 1, 0, 'Parkweg 2', '1234 AB', 'Garrofen', 1, 1, '', '')$$
 -- Rent at 9% (code 5), the final settlement at 21% (code 3); no online payment provider (PaymentProvider.None); the age
 -- limits of babies, children, youths and seniors (the reservation screen reads each as set: usrReserveringEditor
 -- UpdateView fails on a new reservation while one is empty).
 INSERT INTO Instelling (ID, Versie, Naam, Adres, PostcodePlaats, VolgendReserveringnummer, VolgendFactuurnummer,
   BtwPercentageAccommodaties, BtwPercentageEindafrekening, PrijzenInclusiefBtw, BtwPlichtig, RoundPricesTo, OnlineBetalenProvider,
-  Baby, Kind, Jongeren, Senior)
-VALUES (1, 8.16, 'Park Garrofen', 'Parkweg 1', '1234 AB Garrofen', 1, 1, 5, 3, 1, 1, 0.01, 0, 2, 12, 17, 65)$$
-INSERT INTO InstellingenOnline (ID, TijdZone, MaxBookNights, SendMailAfterBooking) VALUES (1, 'Europe/Amsterdam', 21, 1)$$
+  Baby, Kind, Jongeren, Senior, AirbnbRefreshtoken, AirbnbAccesstoken, Colors, InvoicePrefix, Iban, Bic)
+VALUES (1, 8.16, 'Park Garrofen', 'Parkweg 1', '1234 AB Garrofen', 1, 1, 5, 3, 1, 1, 0.01, 0, 2, 12, 17, 65, '', '', '', '', '', '')$$
+INSERT INTO InstellingenOnline (ID, TijdZone, MaxBookNights, SendMailAfterBooking, GarrofenLayerUrl, MailChimpAPIKey,
+  MailChimpTransactionalKey, MailChimpAudience)
+VALUES (1, 'Europe/Amsterdam', 21, 1, '', '', '', '')$$
 -- A layout of each kind the reservation screen makes (LayoutType: 0 reservation, 1 confirmation, 2 invoice,
 -- 3 cancellation); its print definition per language (ReserveringLayoutTaal) is made in the layout editor.
 INSERT INTO ReserveringLayout (ID, Naam, LayoutType) VALUES (1, 'Reservering', 0)$$
