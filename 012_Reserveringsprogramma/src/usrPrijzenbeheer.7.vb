@@ -22,7 +22,7 @@ Partial Public Class usrPrijzenbeheer
     End Function
 
     Private Async Function AddAccommodations(item As PrijzenTreeItem, datum As Date, groep As ReserveringGroep, boekingstabelList As List(Of Boekingstabel), boekingstabeldict As Dictionary(Of String, Boekingstabel)) As Task
-        Dim accommodatieList = AccommodatieLijstController.InstanceGet.FetchAll.Where(Function(a) a.ReserveringGroepID = groep.ID)
+        Dim accommodatieList = AccommodatieLijstController.InstanceGet.GetAccommodatiesWithReservationGroup(groep.ID)
 
         ' This sets the price type on the caller's rows before they are read below and passed on
         ' for rate plans.

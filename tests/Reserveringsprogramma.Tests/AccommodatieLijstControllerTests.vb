@@ -53,4 +53,25 @@ Public Class AccommodatieLijstControllerTests
 
         Assert.Contains(object1.ID, AccommodatieLijstController.InstanceGet().FetchAllOjects().Select(Function(a) a.ID))
     End Sub
+
+    ' The price overview (usrPrijzenbeheer) lists each group with its own units; a unit without a
+    ' group stands in no group and stops no group's list.
+    <Fact>
+    Public Sub AGroupListsItsOwnUnitsWhileAUnitHasNoGroup()
+        DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
+        Dim naam = "Groep " & Guid.NewGuid().ToString()
+        Dim inGroep As New Accommodatie With {.Naam = naam, .ReserveringGroepID = 2}
+        Dim zonderGroep As New Accommodatie With {.Naam = "Zonder " & naam}
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Accommodatie.Add(inGroep)
+            uow.Accommodatie.Add(zonderGroep)
+            uow.Commit()
+        End Using
+        AccommodatieLijstController.InstanceGet().Notify(Nothing, Garrofen.ReserveringsProgramma.CrudActie.Alle)
+
+        Dim lijst = AccommodatieLijstController.InstanceGet().GetAccommodatiesWithReservationGroup(2).Select(Function(a) a.ID).ToList()
+
+        Assert.Contains(inGroep.ID, lijst)
+        Assert.DoesNotContain(zonderGroep.ID, lijst)
+    End Sub
 End Class

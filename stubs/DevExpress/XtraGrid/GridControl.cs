@@ -31,23 +31,31 @@ namespace DevExpress.XtraGrid
             table.SelectionMode = DataGridViewSelectionMode.FullRowSelect;
             table.AutoGenerateColumns = false;
             table.VirtualMode = true;
-            table.CellValueNeeded += (s, e) => e.Value = CellText(HandleAt(e.RowIndex), e.ColumnIndex);
+            table.CellValueNeeded += (s, e) => e.Value = CellText(e.RowIndex, e.ColumnIndex);
             table.CurrentCellChanged += (s, e) =>
             {
                 if (filling || table.CurrentCell == null || View == null) return;
                 // the table moves its current cell by itself when shown or refilled: keep the view's focused row then
-                if (!table.Focused) { if (table.IsHandleCreated) table.BeginInvoke((Action)(() => ShowFocus(View))); return; }
-                View.FocusedRowHandle = HandleAt(table.CurrentCell.RowIndex);
-                FocusColumn(table.CurrentCell.ColumnIndex);
+                if (!table.Focused) { if (table.IsHandleCreated) table.BeginInvoke((Action)(() => ShowFocus(FocusedView as ColumnView))); return; }
+                var v = ViewAt(table.CurrentCell.RowIndex);
+                focusedView = v;
+                v.FocusedRowHandle = HandleAt(table.CurrentCell.RowIndex);
+                FocusColumn(v, table.CurrentCell.ColumnIndex);
             };
-            table.SelectionChanged += (s, e) => { if (!filling && View != null && table.SelectedRows.Count > 1) View.SetSelection(table.SelectedRows.Cast<DataGridViewRow>().Select(r => HandleAt(r.Index)).Where(h => h >= 0)); };
-            table.CellClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(HandleAt(e.RowIndex), 1); };
+            table.SelectionChanged += (s, e) => { if (!filling && View != null && table.SelectedRows.Count > 1) View.SetSelection(table.SelectedRows.Cast<DataGridViewRow>().Where(r => ViewAt(r.Index) == View).Select(r => HandleAt(r.Index)).Where(h => h >= 0)); };
+            table.CellClick += (s, e) => { if (e.RowIndex >= 0) RowClicked(ViewAt(e.RowIndex), HandleAt(e.RowIndex), 1); };
+            // the mark before a master row's first cell opens or closes its detail
+            table.CellMouseClick += (s, e) =>
+            {
+                int h = HandleAt(e.RowIndex);
+                if (e.ColumnIndex == 0 && e.X < 24 && ViewAt(e.RowIndex) is Views.Grid.GridView g && g.CanExpandMasterRow(h)) g.SetMasterRowExpanded(h, !g.GetMasterRowExpanded(h));
+            };
             table.CellDoubleClick += (s, e) =>
             {
                 if (e.RowIndex < 0) return;
                 int h = HandleAt(e.RowIndex);
-                if (View is Views.Grid.GridView g && g.IsGroupRow(h)) g.SetRowExpanded(h, !g.GetRowExpanded(h)); // a double-clicked group row opens or closes
-                else RowClicked(h, 2);
+                if (ViewAt(e.RowIndex) is Views.Grid.GridView g && g.IsGroupRow(h)) g.SetRowExpanded(h, !g.GetRowExpanded(h)); // a double-clicked group row opens or closes
+                else RowClicked(ViewAt(e.RowIndex), h, 2);
             };
             table.KeyDown += (s, e) => { ProcessGridKey?.Invoke(this, e); if (e.Handled) return; OnKeyDown(e); mainView?.RaiseKeyDown(e); };
             table.KeyUp += (s, e) => { OnKeyUp(e); mainView?.RaiseKeyUp(e); };
@@ -55,24 +63,27 @@ namespace DevExpress.XtraGrid
             table.MouseDown += (s, e) => { OnMouseDown(e); mainView?.RaiseMouse(0, e); };
             table.MouseUp += (s, e) => { OnMouseUp(e); mainView?.RaiseMouse(1, e); };
             table.MouseMove += (s, e) => { mainView?.RaiseMouse(2, e); };
-            table.CellBeginEdit += (s, e) => { if (View != null && !View.RaiseShowingEditor()) e.Cancel = true; };
-            table.CellBeginEdit += (s, e) => { if (!e.Cancel) View?.RaiseShownEditor(); };
-            table.CellValuePushed += (s, e) => { var c = ColumnAt(e.ColumnIndex); if (c != null) View.SetRowCellValue(HandleAt(e.RowIndex), c, Parse(c, e.Value)); };
-            table.RowValidated += (s, e) => { if (!filling && View != null && View.FocusedRowHandle == HandleAt(e.RowIndex) && table.IsCurrentRowDirty) View.UpdateCurrentRow(); };
+            table.CellBeginEdit += (s, e) => { var v = ViewAt(e.RowIndex); if (v != null && !v.RaiseShowingEditor()) e.Cancel = true; };
+            table.CellBeginEdit += (s, e) => { if (!e.Cancel) ViewAt(e.RowIndex)?.RaiseShownEditor(); };
+            table.CellValuePushed += (s, e) => { var v = ViewAt(e.RowIndex); var c = ColumnOf(v, e.ColumnIndex); if (c != null) v.SetRowCellValue(HandleAt(e.RowIndex), c, Parse(c, e.Value)); };
+            table.RowValidated += (s, e) => { var v = ViewAt(e.RowIndex); if (!filling && v != null && v.FocusedRowHandle == HandleAt(e.RowIndex) && table.IsCurrentRowDirty) v.UpdateCurrentRow(); };
             table.CellFormatting += (s, e) =>
             {
-                var c = ColumnAt(e.ColumnIndex);
-                if (c == null || !(View is Views.Grid.GridView gv)) return;
+                if (e.ColumnIndex == 0 && e.RowIndex >= 0 && e.RowIndex < shownRows.Count && shownRows[e.RowIndex].Level > 0) e.CellStyle.Padding = new Padding(16 * shownRows[e.RowIndex].Level, 0, 0, 0); // detail rows stand indented under their master row
+                var gv = ViewAt(e.RowIndex) as Views.Grid.GridView;
+                var c = ColumnOf(gv, e.ColumnIndex);
+                if (c == null) return;
                 var a = gv.CellAppearance(HandleAt(e.RowIndex), c);
                 if (!a.BackColor.IsEmpty) e.CellStyle.BackColor = a.BackColor;
                 if (!a.ForeColor.IsEmpty) e.CellStyle.ForeColor = a.ForeColor;
                 if (a.Font != null) e.CellStyle.Font = a.Font;
             };
-            table.MouseClick += (s, e) => { if (e.Button == MouseButtons.Right && View is Views.Grid.GridView gv) gv.RaisePopupMenu(e.Location); };
+            table.MouseClick += (s, e) => { if (e.Button == MouseButtons.Right && ViewAt(table.HitTest(e.X, e.Y).RowIndex) is Views.Grid.GridView gv) gv.RaisePopupMenu(e.Location); };
             table.CellPainting += (s, e) =>
             {
-                var c = ColumnAt(e.ColumnIndex);
-                if (c == null || e.RowIndex < 0 || !(View is Views.Grid.GridView gv)) return;
+                var gv = ViewAt(e.RowIndex) as Views.Grid.GridView;
+                var c = ColumnOf(gv, e.ColumnIndex);
+                if (c == null || e.RowIndex < 0) return;
                 int h = HandleAt(e.RowIndex);
                 if (gv.IsGroupRow(h)) { PaintGroupCell(gv, h, e); return; }
                 var a = gv.CellAppearance(h, c);
@@ -102,6 +113,7 @@ namespace DevExpress.XtraGrid
             set
             {
                 dataSource = value;
+                if (View is Views.Grid.GridView master && !master.Updating) master.CollapseAllDetails(); // a new data source closes the details
                 // a view without columns gets one per field of the rows, as its designer did not give any
                 if (View != null && View.Columns.Count == 0 && View.OptionsBehavior.AutoPopulateColumns) View.PopulateColumns();
                 RefreshDataSource(); mainView?.RaiseDataSourceChanged(); DataSourceChanged?.Invoke(this, EventArgs.Empty);
@@ -119,7 +131,11 @@ namespace DevExpress.XtraGrid
             set { mainView = value; if (value != null) { value.GridControl = this; if (!ViewCollection.Contains(value)) ViewCollection.Add(value); RefreshDataSource(); } }
         }
         public BaseView DefaultView { get { return mainView; } }
-        public BaseView FocusedView { get { return mainView; } set { } }
+        BaseView focusedView;
+        /// <summary>The view of the current row: the main view or a detail clone.</summary>
+        public BaseView FocusedView { get { return focusedView ?? mainView; } set { focusedView = value; } }
+        internal void RaiseViewRegistered(BaseView view) { ViewRegistered?.Invoke(this, new ViewOperationEventArgs(view)); }
+        internal void RaiseViewRemoved(BaseView view) { if (focusedView == view) focusedView = null; ViewRemoved?.Invoke(this, new ViewOperationEventArgs(view)); }
         public ViewRepositoryCollection ViewCollection { get; private set; }
         public ViewRepositoryCollection Views { get { return ViewCollection; } }
         public GridLevelNode LevelTree { get; private set; }
@@ -158,7 +174,8 @@ namespace DevExpress.XtraGrid
         internal Views.Grid.ViewInfo.GridHitInfo HitTest(ColumnView view, System.Drawing.Point pt)
         {
             var hit = table.HitTest(pt.X, pt.Y);
-            return new Views.Grid.ViewInfo.GridHitInfo { View = view, HitPoint = pt, RowHandle = hit.RowIndex >= 0 ? HandleAt(hit.RowIndex) : InvalidRowHandle, Column = ColumnAt(hit.ColumnIndex) };
+            var v = hit.RowIndex >= 0 ? ViewAt(hit.RowIndex) : view;
+            return new Views.Grid.ViewInfo.GridHitInfo { View = v, HitPoint = pt, RowHandle = hit.RowIndex >= 0 ? HandleAt(hit.RowIndex) : InvalidRowHandle, Column = ColumnOf(v, hit.ColumnIndex) };
         }
         public bool ShowOnlyPredefinedDetails { get; set; }
 
@@ -192,34 +209,41 @@ namespace DevExpress.XtraGrid
                 }
                 table.ReadOnly = !view.Editable;
                 table.MultiSelect = view.MultiSelect;
-                shownRows = ShownRows(view);
+                shownRows = ShownRows(view, 0, new List<ShownRow>());
                 table.RowCount = cols.Length == 0 ? 0 : shownRows.Count;
                 table.Invalidate();
             }
             finally { filling = false; }
         }
 
-        // the table's rows: the row handles shown, top to bottom (group rows, and the rows of expanded groups)
-        List<int> shownRows = new List<int>();
-        int HandleAt(int index) { return index >= 0 && index < shownRows.Count ? shownRows[index] : InvalidRowHandle; }
-        static List<int> ShownRows(ColumnView view)
+        // the table's rows, top to bottom: the row handles shown of the main view (group rows, and the rows of expanded groups),
+        // each expanded master row followed by the rows of its detail view, one level deeper
+        struct ShownRow { public ColumnView View; public int Handle, Level; }
+        List<ShownRow> shownRows = new List<ShownRow>();
+        int HandleAt(int index) { return index >= 0 && index < shownRows.Count ? shownRows[index].Handle : InvalidRowHandle; }
+        ColumnView ViewAt(int index) { return index >= 0 && index < shownRows.Count ? shownRows[index].View : View; }
+        static List<ShownRow> ShownRows(ColumnView view, int level, List<ShownRow> rows)
         {
-            var rows = new List<int>();
-            if (view.RootGroups.Count == 0) rows.AddRange(Enumerable.Range(0, view.RowCount));
-            else foreach (var g in view.RootGroups) AddGroup(view, g, rows);
+            if (view.RootGroups.Count == 0) for (int h = 0; h < view.RowCount; h++) AddRow(view, h, level, rows);
+            else foreach (var g in view.RootGroups) AddGroup(view, g, level, rows);
             return rows;
         }
-        static void AddGroup(ColumnView view, int handle, List<int> rows)
+        static void AddGroup(ColumnView view, int handle, int level, List<ShownRow> rows)
         {
-            rows.Add(handle);
+            rows.Add(new ShownRow { View = view, Handle = handle, Level = level });
             var g = view.GroupOf(handle);
-            if (g.Expanded) foreach (var child in g.Children) { if (child < 0) AddGroup(view, child, rows); else rows.Add(child); }
+            if (g.Expanded) foreach (var child in g.Children) { if (child < 0) AddGroup(view, child, level, rows); else AddRow(view, child, level, rows); }
+        }
+        static void AddRow(ColumnView view, int handle, int level, List<ShownRow> rows)
+        {
+            rows.Add(new ShownRow { View = view, Handle = handle, Level = level });
+            if ((view as Views.Grid.GridView)?.GetDetailView(handle, 0) is ColumnView detail) ShownRows(detail, level + 1, rows);
         }
 
         internal void ShowFocus(ColumnView view)
         {
-            if (view != View || filling || table.ColumnCount == 0) return;
-            int h = shownRows.IndexOf(view.FocusedRowHandle);
+            if (view != FocusedView || filling || table.ColumnCount == 0) return;
+            int h = shownRows.FindIndex(r => r.View == view && r.Handle == view.FocusedRowHandle);
             if (h < 0 || h >= table.RowCount) return;
             filling = true;
             try { table.CurrentCell = table.Rows[h].Cells[Math.Max(0, table.CurrentCell?.ColumnIndex ?? 0)]; table.Invalidate(); }
@@ -230,7 +254,7 @@ namespace DevExpress.XtraGrid
         /// <summary>A group row is one band across the table (open/closed mark, group text, row count): each cell paints its part of it.</summary>
         void PaintGroupCell(Views.Grid.GridView gv, int h, DataGridViewCellPaintingEventArgs e)
         {
-            var a = gv.CellAppearance(h, ColumnAt(e.ColumnIndex));
+            var a = gv.CellAppearance(h, ColumnOf(gv, e.ColumnIndex));
             int left = e.CellBounds.X - table.Columns.Cast<DataGridViewColumn>().Where(k => k.Visible && k.DisplayIndex < table.Columns[e.ColumnIndex].DisplayIndex).Sum(k => k.Width);
             var band = new System.Drawing.Rectangle(left, e.CellBounds.Y, table.Columns.GetColumnsWidth(DataGridViewElementStates.Visible), e.CellBounds.Height - 1);
             var text = (gv.GetRowExpanded(h) ? "[-] " : "[+] ") + new string(' ', 4 * gv.GetRowLevel(h)) + gv.GetGroupRowDisplayText(h) + " (" + gv.GetChildRowCount(h) + ")";
@@ -242,18 +266,30 @@ namespace DevExpress.XtraGrid
             e.Handled = true;
         }
 
-        /// <summary>A cell's text (group rows paint their text across the row instead).</summary>
-        object CellText(int handle, int col)
+        /// <summary>A cell's text (group rows paint their text across the row instead); a master row's first cell begins with its open/closed mark.</summary>
+        object CellText(int index, int col)
         {
-            var c = ColumnAt(col);
-            return c == null || View.IsGroupRow(handle) ? null : View.GetRowCellDisplayText(handle, c);
+            var view = ViewAt(index); int handle = HandleAt(index);
+            var c = ColumnOf(view, col);
+            if (c == null || view.IsGroupRow(handle)) return null;
+            var text = view.GetRowCellDisplayText(handle, c);
+            var gv = view as Views.Grid.GridView;
+            return col == 0 && gv != null && gv.CanExpandMasterRow(handle) ? (gv.GetMasterRowExpanded(handle) ? "[-] " : "[+] ") + text : text;
         }
         GridColumn ColumnAt(int index) { return index >= 0 && index < shown.Length ? shown[index] : null; }
-        void FocusColumn(int index)
+        /// <summary>The column of a view that a table column shows: the main view's, or the detail view's column of the same field.</summary>
+        GridColumn ColumnOf(ColumnView view, int index)
         {
             var c = ColumnAt(index);
-            if (c == null || c == View.FocusedColumn) return;
-            var old = View.FocusedColumn; View.FocusedColumn = c; View.RaiseFocusedColumnChanged(old);
+            if (c == null || view == null || view == View) return view == null ? null : c;
+            var d = view.Columns.ColumnByFieldName(c.FieldName);
+            return d != null && d.Visible ? d : null;
+        }
+        void FocusColumn(ColumnView view, int index)
+        {
+            var c = ColumnOf(view, index);
+            if (c == null || c == view.FocusedColumn) return;
+            var old = view.FocusedColumn; view.FocusedColumn = c; view.RaiseFocusedColumnChanged(old);
         }
 
         static object Parse(GridColumn c, object text)
@@ -263,9 +299,8 @@ namespace DevExpress.XtraGrid
             try { return Convert.ChangeType(text, old.GetType(), System.Globalization.CultureInfo.CurrentCulture); } catch (FormatException) { return old; }
         }
 
-        void RowClicked(int row, int clicks)
+        void RowClicked(ColumnView view, int row, int clicks)
         {
-            var view = View;
             if (view == null) return;
             var pos = table.PointToClient(Cursor.Position);
             var me = new MouseEventArgs(MouseButtons.Left, clicks, pos.X, pos.Y, 0);

@@ -20,6 +20,8 @@ namespace DevExpress.XtraGrid.Views.Base
             get { return grid; }
             set { if (grid == value) return; grid = value; if (value != null) value.AttachView(this); }
         }
+        /// <summary>A detail clone belongs to the grid without being one of its pattern views.</summary>
+        internal void AttachDetail(GridControl grid) { this.grid = grid; }
 
         public event EventHandler Click;
         public event EventHandler DoubleClick;

@@ -85,6 +85,33 @@ namespace DevExpress.XtraGrid.Views.Base
         public override void EndInit() { if (updating > 0) updating--; }
 
         internal IList SourceRows { get { return source; } }
+        internal bool Updating { get { return updating > 0; } }
+
+        /// <summary>Takes a pattern view's name, settings, columns and event handlers (a detail clone does).</summary>
+        internal void CopyFrom(ColumnView pattern)
+        {
+            Name = pattern.Name;
+            CopySettings(pattern, this);
+            foreach (var c in pattern.Columns)
+            {
+                var copy = new GridColumn { ColumnEdit = c.ColumnEdit, Tag = c.Tag };
+                Columns.Add(copy);
+                CopySettings(c, copy);
+            }
+            for (var t = pattern.GetType(); t != typeof(Component); t = t.BaseType)
+                foreach (var f in t.GetFields(System.Reflection.BindingFlags.Instance | System.Reflection.BindingFlags.NonPublic | System.Reflection.BindingFlags.DeclaredOnly))
+                    if (typeof(Delegate).IsAssignableFrom(f.FieldType)) f.SetValue(this, f.GetValue(pattern));
+        }
+        // plain values, and those of the Options... and DisplayFormat objects
+        static void CopySettings(object from, object to)
+        {
+            foreach (var p in from.GetType().GetProperties())
+            {
+                if (p.GetIndexParameters().Length > 0 || !p.CanRead) continue;
+                if (p.CanWrite && (p.PropertyType.IsValueType || p.PropertyType == typeof(string)) && p.DeclaringType != typeof(ColumnView) && p.DeclaringType != typeof(BaseView)) p.SetValue(to, p.GetValue(from));
+                else if (!p.CanWrite && (p.Name.StartsWith("Options") || p.Name == "DisplayFormat")) CopySettings(p.GetValue(from), p.GetValue(to));
+            }
+        }
 
         /// <summary>Reloads the rows from the data source, then filters, sorts and shows them; the focused row stays on the same data row.</summary>
         public override void RefreshData()
@@ -92,6 +119,9 @@ namespace DevExpress.XtraGrid.Views.Base
             object focusedRow = GetRow(focused);
             source = DataValues.Rows(DataSource ?? GridControl?.DataSource, GridControl?.DataMember);
             if (updating > 0) return;
+            int oldCount = handles.Count;
+            // while the rows are filtered, each data source row is its own row handle (CustomRowFilter handlers read GetRow(GetRowHandle(e.ListSourceRow)))
+            handles = Enumerable.Range(0, source.Count).ToList();
             var rows = new List<int>();
             for (int i = 0; i < source.Count; i++) if (Fits(i)) rows.Add(i);
             var sorted = Columns.Where(c => c.GroupIndex >= 0).OrderBy(c => c.GroupIndex)
@@ -100,7 +130,7 @@ namespace DevExpress.XtraGrid.Views.Base
             var keys = sorted.ToDictionary(c => c, c => new Dictionary<int, object>());
             Func<int, GridColumn, object> key = (i, c) => { object v; if (!keys[c].TryGetValue(i, out v)) keys[c][i] = v = GetListSourceRowCellValue(i, c); return v; };
             if (sorted.Count > 0) rows.Sort((a, b) => CompareRows(a, b, sorted, key));
-            bool countChanged = rows.Count != handles.Count;
+            bool countChanged = rows.Count != oldCount;
             handles = rows;
             BuildGroups(sorted.Where(c => c.GroupIndex >= 0).ToList(), key);
             selected.RemoveWhere(h => h >= handles.Count);

@@ -1,8 +1,10 @@
 using System;
 using System.Collections;
 using System.Collections.Generic;
+using System.ComponentModel;
 using System.Drawing;
 using System.Linq;
+using DevExpress.Data;
 using DevExpress.Utils;
 using DevExpress.XtraGrid.Columns;
 using DevExpress.XtraGrid.Views.Base;
@@ -13,8 +15,6 @@ namespace DevExpress.XtraGrid.Views.Grid
     /// <summary>A table view of the grid's rows: styling events, master-detail relations, group helpers.</summary>
     public class GridView : ColumnView
     {
-        readonly HashSet<int> expanded = new HashSet<int>();
-
         public GridView() { }
         public GridView(GridControl ownerGrid) { GridControl = ownerGrid; }
 
@@ -127,22 +127,86 @@ namespace DevExpress.XtraGrid.Views.Grid
         }
         public int GetRowLevel(int rowHandle) { return GroupOf(rowHandle)?.Level ?? GroupCount; }
 
-        // master-detail: relations are the grid's level nodes
-        IList<GridLevelNode> Levels { get { return GridControl == null ? new GridLevelNode[0] : (IList<GridLevelNode>)GridControl.LevelTree.Nodes; } }
-        public int GetRelationCount(int rowHandle) { return Levels.Count; }
-        public string GetRelationName(int rowHandle, int relationIndex) { return relationIndex < Levels.Count ? Levels[relationIndex].RelationName : null; }
+        // master-detail: a row's relations are the level nodes under this view's level (their LevelTemplate is the pattern of
+        // the detail), then, unless the grid shows only those, the row's list properties; an expanded master row has a detail
+        // clone of the pattern (or a new view with a column per field) that shows the relation's rows under it
+        readonly Dictionary<int, GridView> details = new Dictionary<int, GridView>();
+        internal GridLevelNode Level;
+        public int SourceRowHandle { get; private set; } = GridControl.InvalidRowHandle;
+        GridLevelNode LevelNode { get { return Level ?? (ParentView == null ? GridControl?.LevelTree : null); } }
+        static readonly Dictionary<Type, string[]> listFields = new Dictionary<Type, string[]>();
+
+        List<string> Relations(int rowHandle)
+        {
+            var names = new List<string>();
+            if (!OptionsDetail.EnableMasterViewMode || GridControl == null) return names;
+            if (LevelNode != null) names.AddRange(LevelNode.Nodes.Select(n => n.RelationName).Where(n => !string.IsNullOrEmpty(n)));
+            var row = GetRow(rowHandle);
+            if (row == null || GridControl.ShowOnlyPredefinedDetails) return names;
+            string[] fields;
+            if (!listFields.TryGetValue(row.GetType(), out fields))
+                listFields[row.GetType()] = fields = TypeDescriptor.GetProperties(row).Cast<PropertyDescriptor>()
+                    .Where(p => p.PropertyType != typeof(string) && p.PropertyType != typeof(byte[]) && (typeof(IList).IsAssignableFrom(p.PropertyType) || DataController.AllowIEnumerableDetails && typeof(IEnumerable).IsAssignableFrom(p.PropertyType)))
+                    .Select(p => p.Name).ToArray();
+            names.AddRange(fields.Where(f => !names.Contains(f)));
+            return names;
+        }
+        public int GetRelationCount(int rowHandle) { return Relations(rowHandle).Count; }
+        public string GetRelationName(int rowHandle, int relationIndex) { var r = Relations(rowHandle); return relationIndex >= 0 && relationIndex < r.Count ? r[relationIndex] : null; }
+        IEnumerable DetailRows(int rowHandle, int relationIndex) { var name = GetRelationName(rowHandle, relationIndex); return name == null ? null : DataValues.Get(GetRow(rowHandle), name) as IEnumerable; }
         public bool IsMasterRowEmptyEx(int rowHandle, int relationIndex)
         {
-            var name = GetRelationName(rowHandle, relationIndex);
-            var child = name == null ? null : GetRowCellValue(rowHandle, name) as IEnumerable;
+            var child = DetailRows(rowHandle, relationIndex);
             return child == null || !child.GetEnumerator().MoveNext();
         }
-        public bool IsMasterRowEmpty(int rowHandle) { return Enumerable.Range(0, Levels.Count).All(i => IsMasterRowEmptyEx(rowHandle, i)); }
-        public void SetMasterRowExpanded(int rowHandle, bool expand) { if (expand) expanded.Add(rowHandle); else expanded.Remove(rowHandle); }
-        public void SetMasterRowExpanded(int rowHandle, bool expand, int relationIndex) { SetMasterRowExpanded(rowHandle, expand); }
-        public bool GetMasterRowExpanded(int rowHandle) { return expanded.Contains(rowHandle); }
-        public void CollapseAllDetails() { expanded.Clear(); }
-        public void ExpandAllDetails() { for (int h = 0; h < RowCount; h++) expanded.Add(h); }
+        public bool IsMasterRowEmpty(int rowHandle) { return Enumerable.Range(0, GetRelationCount(rowHandle)).All(i => IsMasterRowEmptyEx(rowHandle, i)); }
+        internal bool CanExpandMasterRow(int rowHandle) { return IsDataRow(rowHandle) && GetRelationCount(rowHandle) > 0 && (OptionsDetail.AllowExpandEmptyDetails || !IsMasterRowEmpty(rowHandle)); }
+        public void SetMasterRowExpanded(int rowHandle, bool expand) { SetMasterRowExpanded(rowHandle, expand, 0); }
+        public void SetMasterRowExpanded(int rowHandle, bool expand, int relationIndex)
+        {
+            if (!expand) { CollapseDetail(rowHandle); GridControl?.RefreshView(); return; }
+            if (details.ContainsKey(rowHandle) || !CanExpandMasterRow(rowHandle)) return;
+            var relation = GetRelationName(rowHandle, relationIndex);
+            var node = LevelNode?.Nodes.FirstOrDefault(n => n.RelationName == relation);
+            var pattern = node?.LevelTemplate as GridView;
+            var detail = pattern == null ? new GridView() : (GridView)Activator.CreateInstance(pattern.GetType());
+            if (pattern != null) detail.CopyFrom(pattern);
+            detail.Level = node ?? new GridLevelNode { RelationName = relation };
+            detail.ParentView = this;
+            detail.SourceRowHandle = rowHandle;
+            detail.DataSource = DetailRows(rowHandle, relationIndex) ?? new object[0];
+            detail.AttachDetail(GridControl);
+            if (pattern == null) detail.PopulateColumns();
+            details[rowHandle] = detail;
+            GridControl.RaiseViewRegistered(detail);
+            detail.RefreshData();
+        }
+        void CollapseDetail(int rowHandle)
+        {
+            GridView detail;
+            if (!details.TryGetValue(rowHandle, out detail)) return;
+            detail.CollapseAllDetails();
+            details.Remove(rowHandle);
+            GridControl?.RaiseViewRemoved(detail);
+        }
+        public bool GetMasterRowExpanded(int rowHandle) { return details.ContainsKey(rowHandle); }
+        public BaseView GetDetailView(int rowHandle, int relationIndex) { GridView detail; return details.TryGetValue(rowHandle, out detail) ? detail : null; }
+        public void CollapseAllDetails() { foreach (var h in details.Keys.ToList()) CollapseDetail(h); GridControl?.RefreshView(); }
+        public void ExpandAllDetails() { for (int h = 0; h < RowCount; h++) SetMasterRowExpanded(h, true); }
+
+        /// <summary>After the rows are read again, each open detail shows its master row's rows again (or closes with its row).</summary>
+        public override void RefreshData()
+        {
+            base.RefreshData();
+            if (Updating) return;
+            foreach (var h in details.Keys.ToList())
+            {
+                var rows = IsDataRow(h) ? DataValues.Get(GetRow(h), details[h].Level.RelationName) as IEnumerable : null;
+                if (rows == null) { CollapseDetail(h); continue; }
+                details[h].DataSource = rows;
+                details[h].RefreshData();
+            }
+        }
 
         /// <summary>Loads the row (rows are always loaded here) and hands it to the callback.</summary>
         public void EnsureRowLoaded(int rowHandle, Action<object> rowLoaded) { rowLoaded?.Invoke(GetRow(rowHandle)); }
