@@ -24,6 +24,7 @@ Public Class ReserveringBeheerControllerTests
 
     Private ReadOnly _kosten As New List(Of ExtraKosten)
     Private ReadOnly _klanten As New List(Of Klant)
+    Private ReadOnly _arrangementen As New List(Of Arrangement)
 
     Private Function NieuweController() As ReserveringBeheerController
         UseTestDatabase()
@@ -48,6 +49,8 @@ Public Class ReserveringBeheerControllerTests
                     Return uow.Accommodatie.FindWhere(Function(a) ids.Contains(a.ID)).ToList()
                 End Using
             End Function)
+        Dim arrangementen As New Mock(Of IArrangementController)() With {.DefaultValueProvider = LegeLijsten}
+        arrangementen.Setup(Function(a) a.GetArrangementByID(It.IsAny(Of Integer)())).Returns(Function(id As Integer) _arrangementen.FirstOrDefault(Function(x) x.ID = id))
         Return New ReserveringBeheerController(New UnitOfWork(DatabaseController.ConnectionStringEF), accommodaties.Object,
             New Mock(Of IActionController)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of IVatController)() With {.DefaultValueProvider = LegeLijsten}.Object, costs.Object, customers.Object,
@@ -55,7 +58,7 @@ Public Class ReserveringBeheerControllerTests
             New Mock(Of IBookkeepingController)() With {.DefaultValueProvider = LegeLijsten}.Object, settings.Object,
             New Mock(Of IRateplanController)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of IUpdateChannelsHelper)() With {.DefaultValueProvider = LegeLijsten}.Object,
-            New Mock(Of IArrangementController)() With {.DefaultValueProvider = LegeLijsten}.Object,
+            arrangementen.Object,
             New Mock(Of ISleepPlaceService)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of IReservationController)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of ICalculatePrice)() With {.DefaultValueProvider = LegeLijsten}.Object)
@@ -218,6 +221,34 @@ Public Class ReserveringBeheerControllerTests
             Dim opgeslagen = uow.Reservering.FindById(id)
             Assert.Equal(week, opgeslagen.Aankomstdatum)
             Assert.Equal(week.AddDays(5), opgeslagen.Vertrekdatum)
+        End Using
+    End Sub
+    ' An arrangement with a cost applied to a unit of the reservation (AddArrangment, as the
+    ' rate plan chooser and the arrangement list of the reservation screen apply it): its line
+    ' is added beside the rent line with the cost as its sub line.
+    <Fact>
+    Public Sub AnArrangementWithACostIsAddedBesideTheRentLineWithItsCostAsSubLine()
+        Dim kosten As New ExtraKosten With {.Code = "A" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerReservering, .PrijsInclusiefBtw = 10D, .BtwPercentage = 3}
+        Using rbc = NieuweController()
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                uow.ExtraKosten.Add(kosten)
+                uow.Commit()
+            End Using
+            _kosten.Add(kosten)
+            Dim arrangement As New Arrangement With {.ID = 9026, .Naam = "Paasweek"}
+            arrangement.ArrangementAccommodaties.Add(New ArrangementAccommodaties With {.Arrangement = 9026, .Accommodatie = 1})
+            arrangement.ArrangementExtraKosten.Add(New ArrangementExtraKosten With {.Arrangement = 9026, .ExtraKosten = kosten.ID, .Prijs = 12.5D})
+            arrangement.ArrangementLand.Add(New ArrangementLand With {.Arrangement = 9026, .Taal = 1, .Omschrijving = "Paasweek met ontbijt"})
+            _arrangementen.Add(arrangement)
+            MaakReservering(rbc, VrijeWeek(), 7)
+
+            rbc.AddArrangment(New ArrangementAccommodatie(9026, 1))
+
+            Dim regel = rbc.Reservering.ReserveringRegel.Single(Function(r) r.RegelSoort = RegelSoort.Arrangement AndAlso r.ArrangementID.GetValueOrDefault = 9026)
+            Assert.Equal(1, regel.ArrangementAccommodatieID)
+            Assert.Equal("Paasweek met ontbijt", regel.Omschrijving)
+            Assert.Equal(kosten.ID, regel.SubRegels.Single().Extrakosten)
+            Assert.Contains(rbc.Reservering.ReserveringRegel, Function(r) r.Accommodatie.GetValueOrDefault = 1 AndAlso r.Parent Is Nothing)
         End Using
     End Sub
 End Class

@@ -166,7 +166,7 @@ Partial Public Class ReserveringBeheerController
                     ' The package line is looked up again by its IDs on every pass, because
                     ' deleting the rent line above can shift positions and leave the earlier index
                     ' stale.
-                    Nr = varReservering.ReserveringRegel.FindIndex(Function(r) r.ArrangementAccommodatieID = FixedAccommodations.Accommodatie AndAlso r.ArrangementID = FixedAccommodations.Arrangement)
+                    Nr = varReservering.ReserveringRegel.FindIndex(Function(r) r.ArrangementAccommodatieID.GetValueOrDefault = FixedAccommodations.Accommodatie AndAlso r.ArrangementID.GetValueOrDefault = FixedAccommodations.Arrangement)
                     If idx < 0 Then
                         If varReservering.ReserveringRegel(Nr).SubRegels.Any(Function(sr) sr.Extrakosten = ArrKosten.ExtraKosten AndAlso sr.RegelSoort = RegelSoort.Arrangement) Then Continue For
                         idx = AddReserveringRegel(RegelSoort.Arrangement)

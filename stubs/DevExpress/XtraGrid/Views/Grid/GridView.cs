@@ -129,7 +129,7 @@ namespace DevExpress.XtraGrid.Views.Grid
 
         // master-detail: a row's relations are the level nodes under this view's level (their LevelTemplate is the pattern of
         // the detail), then, unless the grid shows only those, the row's list properties; an expanded master row has a detail
-        // clone of the pattern (or a new view with a column per field) that shows the relation's rows under it
+        // clone of the pattern (a column per field when it has none) that shows the relation's rows under it
         readonly Dictionary<int, GridView> details = new Dictionary<int, GridView>();
         internal GridLevelNode Level;
         public int SourceRowHandle { get; private set; } = GridControl.InvalidRowHandle;
@@ -176,7 +176,7 @@ namespace DevExpress.XtraGrid.Views.Grid
             detail.SourceRowHandle = rowHandle;
             detail.DataSource = DetailRows(rowHandle, relationIndex) ?? new object[0];
             detail.AttachDetail(GridControl);
-            if (pattern == null) detail.PopulateColumns();
+            if (detail.Columns.Count == 0 && detail.OptionsBehavior.AutoPopulateColumns) detail.PopulateColumns();
             details[rowHandle] = detail;
             GridControl.RaiseViewRegistered(detail);
             detail.RefreshData();
