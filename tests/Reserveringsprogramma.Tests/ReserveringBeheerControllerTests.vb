@@ -82,6 +82,15 @@ Public Class ReserveringBeheerControllerTests
         rbc.WijzigKlant(klant, False)
     End Sub
 
+    ' A cost stored, as the costs screen saves it, and offered by the mocked costs controller.
+    Private Sub BewaarKosten(kosten As ExtraKosten)
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.ExtraKosten.Add(kosten)
+            uow.Commit()
+        End Using
+        _kosten.Add(kosten)
+    End Sub
+
     ' Every run books weeks of its own, two weeks after the last departure stored so far.
     Private Function VrijeWeek() As Date
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
@@ -102,11 +111,7 @@ Public Class ReserveringBeheerControllerTests
     Public Sub ACostPerPersonPerNightIsCountedOverTheStayTotalledAndSaved()
         Dim kosten As New ExtraKosten With {.Code = "T" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerPesoonPerDag, .PrijsInclusiefBtw = 2.5D, .BtwPercentage = 3}
         Using rbc = NieuweController()
-            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-                uow.ExtraKosten.Add(kosten)
-                uow.Commit()
-            End Using
-            _kosten.Add(kosten)
+            BewaarKosten(kosten)
             MaakReservering(rbc, VrijeWeek(), 3)
             Dim regel = rbc.AddReserveringRegel(RegelSoort.Kosten)
             rbc.WijzigCode(regel, kosten)
@@ -133,11 +138,7 @@ Public Class ReserveringBeheerControllerTests
         Dim kosten As New ExtraKosten With {.Code = "T" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerPesoonPerDag, .PrijsInclusiefBtw = 2.5D, .BtwPercentage = 3}
         Dim nummers As New List(Of Integer?)
         Using rbc = NieuweController()
-            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-                uow.ExtraKosten.Add(kosten)
-                uow.Commit()
-            End Using
-            _kosten.Add(kosten)
+            BewaarKosten(kosten)
             Dim week = VrijeWeek()
             For Each aankomst In {week, week.AddDays(14)}
                 rbc.Create()
@@ -230,11 +231,7 @@ Public Class ReserveringBeheerControllerTests
     Public Sub AnArrangementWithACostIsAddedBesideTheRentLineWithItsCostAsSubLine()
         Dim kosten As New ExtraKosten With {.Code = "A" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerReservering, .PrijsInclusiefBtw = 10D, .BtwPercentage = 3}
         Using rbc = NieuweController()
-            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-                uow.ExtraKosten.Add(kosten)
-                uow.Commit()
-            End Using
-            _kosten.Add(kosten)
+            BewaarKosten(kosten)
             Dim arrangement As New Arrangement With {.ID = 9026, .Naam = "Paasweek"}
             arrangement.ArrangementAccommodaties.Add(New ArrangementAccommodaties With {.Arrangement = 9026, .Accommodatie = 1})
             arrangement.ArrangementExtraKosten.Add(New ArrangementExtraKosten With {.Arrangement = 9026, .ExtraKosten = kosten.ID, .Prijs = 12.5D})
