@@ -248,4 +248,30 @@ Public Class ReserveringBeheerControllerTests
             Assert.Contains(rbc.Reservering.ReserveringRegel, Function(r) r.Accommodatie.GetValueOrDefault = 1 AndAlso r.Parent Is Nothing)
         End Using
     End Sub
+
+    ' A unit whose linked unit (LinkedAccommodations, the accommodation editor's ticks) must be
+    ' booked with it: the reservation gets the linked unit once, as a hidden line, also when it
+    ' holds lines without a unit.
+    <Fact>
+    Public Sub ALinkedUnitIsBookedOnceBesideLinesWithoutAUnit()
+        Using rbc = NieuweController()
+            Dim naam = "L" & Guid.NewGuid().ToString("N").Substring(0, 8)
+            Dim gekoppeld As New Accommodatie With {.Naam = naam & " B", .ReserveringGroepID = 2, .LinkedAccommodations = ""}
+            Dim hoofd As New Accommodatie With {.Naam = naam & " A", .ReserveringGroepID = 2}
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                uow.Accommodatie.Add(gekoppeld)
+                uow.Commit()
+                hoofd.LinkedAccommodations = gekoppeld.ID.ToString()
+                uow.Accommodatie.Add(hoofd)
+                uow.Commit()
+            End Using
+            MaakReservering(rbc, VrijeWeek(), 3, hoofd.ID)
+            rbc.AddReserveringRegel(RegelSoort.Tekst)
+
+            rbc.WijzigAantalVolwassen(3)
+
+            Dim regel = rbc.Reservering.ReserveringRegel.Single(Function(r) r.Accommodatie.GetValueOrDefault = gekoppeld.ID)
+            Assert.True(regel.HideOnPrint)
+        End Using
+    End Sub
 End Class

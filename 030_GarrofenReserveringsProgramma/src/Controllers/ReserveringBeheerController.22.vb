@@ -264,7 +264,7 @@ Partial Public Class ReserveringBeheerController
             For Each c In extraColumns
                 If c = "" Then Continue For
                 ' A linked accommodation already present on any line is not added again.
-                If varReservering.ReserveringRegel.Any(Function(r) r.Accommodatie = c) Then Continue For
+                If varReservering.ReserveringRegel.Any(Function(r) r.Accommodatie.GetValueOrDefault = CInt(c)) Then Continue For
 
                 Try
                     ' Suppresses calculation while the row is built; reset in Finally even if CInt
