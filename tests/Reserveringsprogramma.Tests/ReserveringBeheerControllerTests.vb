@@ -274,4 +274,32 @@ Public Class ReserveringBeheerControllerTests
             Assert.True(regel.HideOnPrint)
         End Using
     End Sub
+
+    ' Extra sales (frmExtraVerkoop, the reservation screen's new order): an order made from a
+    ' saved reservation takes its unit at price 0 and a cost of its own, and is saved as an
+    ' additional order beside the reservation it came from.
+    <Fact>
+    Public Sub AnOrderOfAReservationIsSavedAsAdditionalOrderBesideIt()
+        Dim kosten As New ExtraKosten With {.Code = "O" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerReservering, .PrijsInclusiefBtw = 7.5D, .BtwPercentage = 3}
+        Dim bron As Integer
+        Using rbc = NieuweController()
+            BewaarKosten(kosten)
+            MaakReservering(rbc, VrijeWeek(), 3)
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+            bron = rbc.Reservering.ID
+        End Using
+        Using rbc = NieuweController()
+            rbc.CreateOrderReservering(bron)
+            rbc.WijzigCode(rbc.AddReserveringRegel(RegelSoort.Kosten), kosten)
+
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Dim order = uow.Reservering.FindById(rbc.Reservering.ID)
+                Assert.Equal(bron, order.BronReserveringID)
+                Assert.Equal(ReserveringStatus.AanvullendeOrder, CType(order.Status, ReserveringStatus))
+                Assert.Equal(7.5D, order.TotaalInclusiefBtw.Value)
+            End Using
+        End Using
+    End Sub
 End Class

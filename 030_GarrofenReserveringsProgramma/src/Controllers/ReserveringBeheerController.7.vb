@@ -433,7 +433,7 @@ Partial Public Class ReserveringBeheerController
         varReservering.KlantID = templateReservering.KlantID
         varReservering.FactuurNaar = templateReservering.FactuurNaar
         varReservering.FactuurKlantID = templateReservering.FactuurKlantID
-        varReservering.Status = ReserveringStatus.Reservering
+        varReservering.Status = ReserveringStatus.AanvullendeOrder
 
         ' A past arrival moves to today, or to the day before departure if departure has also
         ' passed, keeping the template's time of day with seconds set to 0. For example, arrival
