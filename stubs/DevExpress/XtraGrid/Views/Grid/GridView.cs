@@ -153,7 +153,13 @@ namespace DevExpress.XtraGrid.Views.Grid
         }
         public int GetRelationCount(int rowHandle) { return Relations(rowHandle).Count; }
         public string GetRelationName(int rowHandle, int relationIndex) { var r = Relations(rowHandle); return relationIndex >= 0 && relationIndex < r.Count ? r[relationIndex] : null; }
-        IEnumerable DetailRows(int rowHandle, int relationIndex) { var name = GetRelationName(rowHandle, relationIndex); return name == null ? null : DataValues.Get(GetRow(rowHandle), name) as IEnumerable; }
+        /// <summary>A relation's rows; a list that cannot be read (an entity's lazy list after its context closed) has none.</summary>
+        IEnumerable DetailRows(int rowHandle, int relationIndex)
+        {
+            var name = GetRelationName(rowHandle, relationIndex);
+            try { return name == null ? null : DataValues.Get(GetRow(rowHandle), name) as IEnumerable; }
+            catch (System.Reflection.TargetInvocationException) { return null; }
+        }
         public bool IsMasterRowEmptyEx(int rowHandle, int relationIndex)
         {
             var child = DetailRows(rowHandle, relationIndex);
