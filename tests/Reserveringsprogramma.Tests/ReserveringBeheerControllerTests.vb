@@ -231,7 +231,7 @@ Public Class ReserveringBeheerControllerTests
 
     ' An arrangement with a cost applied to a unit of the reservation (AddArrangment, as the
     ' rate plan chooser and the arrangement list of the reservation screen apply it): its line
-    ' is added beside the rent line with the cost as its sub line.
+    ' is added beside the rent line with the cost as its sub line; a unit it does not include is refused.
     <Fact>
     Public Sub AnArrangementWithACostIsAddedBesideTheRentLineWithItsCostAsSubLine()
         Dim kosten As New ExtraKosten With {.Code = "A" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerReservering, .PrijsInclusiefBtw = 10D, .BtwPercentage = 3}
@@ -251,6 +251,11 @@ Public Class ReserveringBeheerControllerTests
             Assert.Equal("Paasweek met ontbijt", regel.Omschrijving)
             Assert.Equal(kosten.ID, regel.SubRegels.Single().Extrakosten)
             Assert.Contains(rbc.Reservering.ReserveringRegel, Function(r) r.Accommodatie.GetValueOrDefault = 1 AndAlso r.Parent Is Nothing)
+
+            ' Asked again for a unit it does not include, the arrangement is refused and stays.
+            Dim fout = Assert.Throws(Of Exception)(Sub() rbc.AddArrangment(New ArrangementAccommodatie(9026, 2)))
+            Assert.StartsWith("Geen arrangement gevonden", fout.Message)
+            Assert.Single(rbc.Reservering.ReserveringRegel, Function(r) r.ArrangementID.GetValueOrDefault = 9026)
         End Using
     End Sub
 

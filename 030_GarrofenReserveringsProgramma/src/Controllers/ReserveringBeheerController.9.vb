@@ -96,7 +96,7 @@ Partial Public Class ReserveringBeheerController
                         ' An Arrangement line whose entry is still in the requested list is kept,
                         ' and that entry is set aside so it is not added a second time.
                         ' Arrangement lines with no matching entry are removed.
-                        Dim arr = arrangementen.FirstOrDefault(Function(a) a.ReserveringRegel?.Regelnummer = Regel.Regelnummer)
+                        Dim arr = arrangementen.FirstOrDefault(Function(a) a.ReserveringRegel IsNot Nothing AndAlso a.ReserveringRegel.Regelnummer = Regel.Regelnummer)
                         If arr.Accommodatie <> Nothing Then
                             RemovableArrangements.Add(arr)
                         Else
