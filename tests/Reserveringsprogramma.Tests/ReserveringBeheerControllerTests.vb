@@ -24,18 +24,23 @@ Public Class ReserveringBeheerControllerTests
 
     Private ReadOnly _kosten As New List(Of ExtraKosten)
     Private ReadOnly _klanten As New List(Of Klant)
+    Private ReadOnly _arrangementen As New List(Of Arrangement)
 
     Private Function NieuweController() As ReserveringBeheerController
         UseTestDatabase()
-        Dim volgendNummer As Integer
+        Dim volgendNummer, volgendFactuur As Integer
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             volgendNummer = uow.Instelling.FindAll().First().VolgendReserveringnummer
             While uow.Reservering.FindWhere(Function(r) r.Reserveringnummer = volgendNummer).Any()
                 volgendNummer += 1
             End While
+            volgendFactuur = uow.Instelling.FindAll().First().VolgendFactuurnummer
+            While uow.Reservering.FindWhere(Function(r) r.Factuurnummer = volgendFactuur).Any()
+                volgendFactuur += 1
+            End While
         End Using
         Dim settings As New Mock(Of ISettingsController)()
-        settings.Setup(Function(s) s.GetSettings()).Returns(New Instelling With {.PrijzenInclusiefBtw = True, .BtwPercentageAccommodaties = 1, .VolgendReserveringnummer = volgendNummer, .BtwPlichtig = True})
+        settings.Setup(Function(s) s.GetSettings()).Returns(New Instelling With {.PrijzenInclusiefBtw = True, .BtwPercentageAccommodaties = 1, .VolgendReserveringnummer = volgendNummer, .VolgendFactuurnummer = volgendFactuur, .BtwPlichtig = True})
         settings.Setup(Function(s) s.GetSettingsOnline()).Returns(New InstellingenOnline With {.TijdZone = "Europe/Amsterdam"})
         Dim costs As New Mock(Of ICostsController)() With {.DefaultValueProvider = LegeLijsten}
         costs.Setup(Function(c) c.FetchAll()).Returns(_kosten)
@@ -48,6 +53,8 @@ Public Class ReserveringBeheerControllerTests
                     Return uow.Accommodatie.FindWhere(Function(a) ids.Contains(a.ID)).ToList()
                 End Using
             End Function)
+        Dim arrangementen As New Mock(Of IArrangementController)() With {.DefaultValueProvider = LegeLijsten}
+        arrangementen.Setup(Function(a) a.GetArrangementByID(It.IsAny(Of Integer)())).Returns(Function(id As Integer) _arrangementen.FirstOrDefault(Function(x) x.ID = id))
         Return New ReserveringBeheerController(New UnitOfWork(DatabaseController.ConnectionStringEF), accommodaties.Object,
             New Mock(Of IActionController)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of IVatController)() With {.DefaultValueProvider = LegeLijsten}.Object, costs.Object, customers.Object,
@@ -55,7 +62,7 @@ Public Class ReserveringBeheerControllerTests
             New Mock(Of IBookkeepingController)() With {.DefaultValueProvider = LegeLijsten}.Object, settings.Object,
             New Mock(Of IRateplanController)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of IUpdateChannelsHelper)() With {.DefaultValueProvider = LegeLijsten}.Object,
-            New Mock(Of IArrangementController)() With {.DefaultValueProvider = LegeLijsten}.Object,
+            arrangementen.Object,
             New Mock(Of ISleepPlaceService)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of IReservationController)() With {.DefaultValueProvider = LegeLijsten}.Object,
             New Mock(Of ICalculatePrice)() With {.DefaultValueProvider = LegeLijsten}.Object)
@@ -79,6 +86,15 @@ Public Class ReserveringBeheerControllerTests
         rbc.WijzigKlant(klant, False)
     End Sub
 
+    ' A cost stored, as the costs screen saves it, and offered by the mocked costs controller.
+    Private Sub BewaarKosten(kosten As ExtraKosten)
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.ExtraKosten.Add(kosten)
+            uow.Commit()
+        End Using
+        _kosten.Add(kosten)
+    End Sub
+
     ' Every run books weeks of its own, two weeks after the last departure stored so far.
     Private Function VrijeWeek() As Date
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
@@ -99,11 +115,7 @@ Public Class ReserveringBeheerControllerTests
     Public Sub ACostPerPersonPerNightIsCountedOverTheStayTotalledAndSaved()
         Dim kosten As New ExtraKosten With {.Code = "T" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerPesoonPerDag, .PrijsInclusiefBtw = 2.5D, .BtwPercentage = 3}
         Using rbc = NieuweController()
-            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-                uow.ExtraKosten.Add(kosten)
-                uow.Commit()
-            End Using
-            _kosten.Add(kosten)
+            BewaarKosten(kosten)
             MaakReservering(rbc, VrijeWeek(), 3)
             Dim regel = rbc.AddReserveringRegel(RegelSoort.Kosten)
             rbc.WijzigCode(regel, kosten)
@@ -130,11 +142,7 @@ Public Class ReserveringBeheerControllerTests
         Dim kosten As New ExtraKosten With {.Code = "T" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerPesoonPerDag, .PrijsInclusiefBtw = 2.5D, .BtwPercentage = 3}
         Dim nummers As New List(Of Integer?)
         Using rbc = NieuweController()
-            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-                uow.ExtraKosten.Add(kosten)
-                uow.Commit()
-            End Using
-            _kosten.Add(kosten)
+            BewaarKosten(kosten)
             Dim week = VrijeWeek()
             For Each aankomst In {week, week.AddDays(14)}
                 rbc.Create()
@@ -218,6 +226,142 @@ Public Class ReserveringBeheerControllerTests
             Dim opgeslagen = uow.Reservering.FindById(id)
             Assert.Equal(week, opgeslagen.Aankomstdatum)
             Assert.Equal(week.AddDays(5), opgeslagen.Vertrekdatum)
+        End Using
+    End Sub
+
+    ' An arrangement with a cost applied to a unit of the reservation (AddArrangment, as the
+    ' rate plan chooser and the arrangement list of the reservation screen apply it): its line
+    ' is added beside the rent line with the cost as its sub line; a unit it does not include is refused.
+    <Fact>
+    Public Sub AnArrangementWithACostIsAddedBesideTheRentLineWithItsCostAsSubLine()
+        Dim kosten As New ExtraKosten With {.Code = "A" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerReservering, .PrijsInclusiefBtw = 10D, .BtwPercentage = 3}
+        Using rbc = NieuweController()
+            BewaarKosten(kosten)
+            Dim arrangement As New Arrangement With {.ID = 9026, .Naam = "Paasweek"}
+            arrangement.ArrangementAccommodaties.Add(New ArrangementAccommodaties With {.Arrangement = 9026, .Accommodatie = 1})
+            arrangement.ArrangementExtraKosten.Add(New ArrangementExtraKosten With {.Arrangement = 9026, .ExtraKosten = kosten.ID, .Prijs = 12.5D})
+            arrangement.ArrangementLand.Add(New ArrangementLand With {.Arrangement = 9026, .Taal = 1, .Omschrijving = "Paasweek met ontbijt"})
+            _arrangementen.Add(arrangement)
+            MaakReservering(rbc, VrijeWeek(), 7)
+
+            rbc.AddArrangment(New ArrangementAccommodatie(9026, 1))
+
+            Dim regel = rbc.Reservering.ReserveringRegel.Single(Function(r) r.RegelSoort = RegelSoort.Arrangement AndAlso r.ArrangementID.GetValueOrDefault = 9026)
+            Assert.Equal(1, regel.ArrangementAccommodatieID)
+            Assert.Equal("Paasweek met ontbijt", regel.Omschrijving)
+            Assert.Equal(kosten.ID, regel.SubRegels.Single().Extrakosten)
+            Assert.Contains(rbc.Reservering.ReserveringRegel, Function(r) r.Accommodatie.GetValueOrDefault = 1 AndAlso r.Parent Is Nothing)
+
+            ' Asked again for a unit it does not include, the arrangement is refused and stays.
+            Dim fout = Assert.Throws(Of Exception)(Sub() rbc.AddArrangment(New ArrangementAccommodatie(9026, 2)))
+            Assert.StartsWith("Geen arrangement gevonden", fout.Message)
+            Assert.Single(rbc.Reservering.ReserveringRegel, Function(r) r.ArrangementID.GetValueOrDefault = 9026)
+        End Using
+    End Sub
+
+    ' A unit whose linked unit (LinkedAccommodations, the accommodation editor's ticks) must be
+    ' booked with it: the reservation gets the linked unit once, as a hidden line, also when it
+    ' holds lines without a unit.
+    <Fact>
+    Public Sub ALinkedUnitIsBookedOnceBesideLinesWithoutAUnit()
+        Using rbc = NieuweController()
+            Dim naam = "L" & Guid.NewGuid().ToString("N").Substring(0, 8)
+            Dim gekoppeld As New Accommodatie With {.Naam = naam & " B", .ReserveringGroepID = 2, .LinkedAccommodations = ""}
+            Dim hoofd As New Accommodatie With {.Naam = naam & " A", .ReserveringGroepID = 2}
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                uow.Accommodatie.Add(gekoppeld)
+                uow.Commit()
+                hoofd.LinkedAccommodations = gekoppeld.ID.ToString()
+                uow.Accommodatie.Add(hoofd)
+                uow.Commit()
+            End Using
+            MaakReservering(rbc, VrijeWeek(), 3, hoofd.ID)
+            rbc.AddReserveringRegel(RegelSoort.Tekst)
+
+            rbc.WijzigAantalVolwassen(3)
+
+            Dim regel = rbc.Reservering.ReserveringRegel.Single(Function(r) r.Accommodatie.GetValueOrDefault = gekoppeld.ID)
+            Assert.True(regel.HideOnPrint)
+        End Using
+    End Sub
+
+    ' Extra sales (frmExtraVerkoop, the reservation screen's new order): an order made from a
+    ' saved reservation takes its unit at price 0 and a cost of its own, and is saved as an
+    ' additional order beside the reservation it came from.
+    <Fact>
+    Public Sub AnOrderOfAReservationIsSavedAsAdditionalOrderBesideIt()
+        Dim kosten As New ExtraKosten With {.Code = "O" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerReservering, .PrijsInclusiefBtw = 7.5D, .BtwPercentage = 3}
+        Dim bron As Integer
+        Using rbc = NieuweController()
+            BewaarKosten(kosten)
+            MaakReservering(rbc, VrijeWeek(), 3)
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+            bron = rbc.Reservering.ID
+        End Using
+        Using rbc = NieuweController()
+            rbc.CreateOrderReservering(bron)
+            rbc.WijzigCode(rbc.AddReserveringRegel(RegelSoort.Kosten), kosten)
+
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Dim order = uow.Reservering.FindById(rbc.Reservering.ID)
+                Assert.Equal(bron, order.BronReserveringID)
+                Assert.Equal(ReserveringStatus.AanvullendeOrder, CType(order.Status, ReserveringStatus))
+                Assert.Equal(7.5D, order.TotaalInclusiefBtw.Value)
+            End Using
+        End Using
+    End Sub
+
+    ' frmReservering's confirmation and invoice buttons (MaakBevestiging, MaakFactuur, each saved):
+    ' the statuses stored are the ones the invoice list of the report tree reads.
+    <Fact>
+    Public Sub AConfirmedAndInvoicedReservationIsListedAmongTheInvoices()
+        Dim id As Integer
+        Using rbc = NieuweController()
+            MaakReservering(rbc, VrijeWeek(), 3)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+            rbc.MaakBevestiging(Date.Now)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+            id = rbc.Reservering.ID
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Assert.Equal(CInt(ReserveringStatus.Bevestiging), uow.Reservering.FindById(id).Status)
+            End Using
+            rbc.MaakFactuur(Date.Now)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+        End Using
+        Dim lijst As New List(Of Integer)
+        Dim placeholders As New Mock(Of ICreateReserveringPlaceholders)()
+        placeholders.Setup(Function(p) p.CreatePlaceholdersByIds(It.IsAny(Of List(Of Integer))(), It.IsAny(Of Boolean)(), It.IsAny(Of Boolean)(), It.IsAny(Of Boolean)(), It.IsAny(Of Boolean)(), It.IsAny(Of Boolean)())).Returns(
+            Function(ids As List(Of Integer), a As Boolean, b As Boolean, c As Boolean, d As Boolean, e As Boolean)
+                lijst.AddRange(ids)
+                Return New List(Of Garrofen.Business.Interfaces.Models.Reports.ReserveringPlaceholder)
+            End Function)
+        Dim handler As New Garrofen.Business.Handlers.Reports.GetAlleFacturenEnAnnuleringenRequestHandler(New UnitOfWork(DatabaseController.ConnectionStringEF), placeholders.Object)
+        handler.Handle(New Garrofen.Business.Interfaces.Requests.GetAlleFacturenEnAnnuleringenRequest With {.FromdId = 0, .UntilId = Integer.MaxValue, .From = Date.Today.AddDays(-1), .Until = Date.Today.AddDays(1)})
+        Assert.Contains(id, lijst)
+    End Sub
+
+    ' frmReservering's cancellation of an invoice (MaakAnnulering, saved): the invoice is stored as
+    ' cancelled and the save makes the cancellation invoice the screen finds again to recalculate.
+    <Fact>
+    Public Sub ACancelledInvoiceGetsTheCancellationInvoiceItIsFoundBy()
+        Using rbc = NieuweController()
+            MaakReservering(rbc, VrijeWeek(), 3)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+            rbc.MaakFactuur(Date.Now)
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+            Dim id = rbc.Reservering.ID
+            rbc.MaakAnnulering(Date.Now, 100D, New List(Of CancellationLine), Nothing, Nothing, "Test annulering")
+            rbc.Update(UpdateCheckAction.None, True, True, False)
+
+            Dim annuleringId = rbc.GetCancellationId(id)
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Assert.Equal(CInt(ReserveringStatus.GeannuleerdeFactuur), uow.Reservering.FindById(id).Status)
+                Dim annulering = uow.Reservering.FindById(annuleringId)
+                Assert.Equal(CInt(ReserveringStatus.Annulering), annulering.Status)
+                Assert.Equal(id, annulering.BronReserveringID.Value)
+            End Using
         End Using
     End Sub
 End Class

@@ -96,7 +96,7 @@ Partial Public Class ReserveringBeheerController
                         ' An Arrangement line whose entry is still in the requested list is kept,
                         ' and that entry is set aside so it is not added a second time.
                         ' Arrangement lines with no matching entry are removed.
-                        Dim arr = arrangementen.FirstOrDefault(Function(a) a.ReserveringRegel?.Regelnummer = Regel.Regelnummer)
+                        Dim arr = arrangementen.FirstOrDefault(Function(a) a.ReserveringRegel IsNot Nothing AndAlso a.ReserveringRegel.Regelnummer = Regel.Regelnummer)
                         If arr.Accommodatie <> Nothing Then
                             RemovableArrangements.Add(arr)
                         Else
@@ -166,7 +166,7 @@ Partial Public Class ReserveringBeheerController
                     ' The package line is looked up again by its IDs on every pass, because
                     ' deleting the rent line above can shift positions and leave the earlier index
                     ' stale.
-                    Nr = varReservering.ReserveringRegel.FindIndex(Function(r) r.ArrangementAccommodatieID = FixedAccommodations.Accommodatie AndAlso r.ArrangementID = FixedAccommodations.Arrangement)
+                    Nr = varReservering.ReserveringRegel.FindIndex(Function(r) r.ArrangementAccommodatieID.GetValueOrDefault = FixedAccommodations.Accommodatie AndAlso r.ArrangementID.GetValueOrDefault = FixedAccommodations.Arrangement)
                     If idx < 0 Then
                         If varReservering.ReserveringRegel(Nr).SubRegels.Any(Function(sr) sr.Extrakosten = ArrKosten.ExtraKosten AndAlso sr.RegelSoort = RegelSoort.Arrangement) Then Continue For
                         idx = AddReserveringRegel(RegelSoort.Arrangement)
