@@ -35,7 +35,7 @@ Partial Public Class EindafrekeningController
             ' unsettled lines on this owner's accommodations adds its Betaald once per line.
             Dim reserveringen = From r In unit.Reservering.FindAll
                                 Join rr In unit.ReserveringRegel.FindAll On r.ID Equals rr.Reservering
-                                Where (r.Status = ReserveringStatus.Bevestigd Or r.Status = ReserveringStatus.Checkedout) And rr.VerwerktInEindafrekening Is Nothing And r.IsDeleted Is Nothing And accoIDs.Contains(rr.Accommodatie.Value)
+                                Where (r.Status = ReserveringStatus.Bevestiging Or r.Status = ReserveringStatus.Factuur) And rr.VerwerktInEindafrekening Is Nothing And r.IsDeleted Is Nothing And accoIDs.Contains(rr.Accommodatie.Value)
                                 Select r
 
             'Aanbetaling

@@ -28,9 +28,9 @@ namespace Garrofen.Business.Handlers.Reports
             
             var statussen = new[]
             {
-                (int)ReserveringStatus.Bevestigd,
-                (int)ReserveringStatus.Checkedin,
-                (int)ReserveringStatus.Checkedout
+                (int)ReserveringStatus.Bevestiging,
+                (int)ReserveringStatus.Factuur,
+                (int)ReserveringStatus.DeelFactuur
             };
             
             // Arrival and departure are both inclusive at From and Until, so a stay that only

@@ -42,7 +42,7 @@ namespace Garrofen.Business.Handlers.Reports
                .Where(r => r.IsDeleted == null &&
                             idsInUserSelection.Contains(r.ID) &&
                             (r.TotaalInclusiefBtw ?? 0) != r.Betaald &&
-                            (r.Betaald < r.Aanbetalingbedrag) &&
+                            ((r.Betaald ?? 0) < r.Aanbetalingbedrag) &&
                             (r.Aanbetalingsdatum < DateTime.Now))
                .Select(r => r.ID);
 
