@@ -123,13 +123,15 @@ namespace Garrofen.Business.Handlers.Reports
                 extraKostenIds.AddRange(_unitOfWork.ExtraKosten.FindWhere(k => k.Group == message.ExtraKostenGroup && k.IsDeleted == null).Select(k => k.ID));
             }
 
+            // Invoice dates carry the time they were made, so the last day counts whole.
+            var tot = message.Until.Date.AddDays(1);
             // Only status 15 collective invoices with an invoice date in the range count.
             var verzamelids = _unitOfWork.Reservering.FindAll().Where(res => res.Status == 15 && //Alleen betaalde verzamelfacturen mogen worden meegenomen:
-                                                                                    res.Factuurdatum >= message.From.Date && res.Factuurdatum <= message.Until.Date).Select(res => res.ID).ToList();
+                                                                                    res.Factuurdatum >= message.From.Date && res.Factuurdatum < tot).Select(res => res.ID).ToList();
 
             var reserveringRegelIds = _unitOfWork.ReserveringRegel.AsNoTracking().Join(_unitOfWork.Reservering.AsNoTracking(), reserveringRegel => reserveringRegel.Reservering, reservering => reservering.ID, (rr, r) => new { rr, r })
                 .Where(r => ((r.r.VerzamelFactuurID != null && verzamelids.Contains((int)r.r.VerzamelFactuurID)) || //Verzamelfacturen
-                             (r.r.Factuurdatum >= message.From.Date && r.r.Factuurdatum <= message.Until.Date)) && //Of de facturen welke aangemaakt zijn tussen de gekozen data
+                             (r.r.Factuurdatum >= message.From.Date && r.r.Factuurdatum < tot)) && //Of de facturen welke aangemaakt zijn tussen de gekozen data
                             statussen.Contains(r.r.Status) && //Afgerond, moet nog betalen en/of gecheckout
                             (r.r.IsDeleted == null) &&
                             (r.rr.Extrakosten != (int?)null && (!extraKostenIds.Any() || extraKostenIds.Contains((int)r.rr.Extrakosten)))) //Wel extra kosten, en zo ja deze extra kosten wel in de te meenemen lijst staan

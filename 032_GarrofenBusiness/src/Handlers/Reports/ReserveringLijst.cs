@@ -11,16 +11,13 @@ namespace Garrofen.Business.Handlers.Reports
     internal static class ReserveringLijst
     {
         /// <summary>
-        /// Bookings that take place: not deleted, not cancelled, no block; those still in status
-        /// Reservering only when asked for.
+        /// Bookings that take place, not deleted: statuses as 030's lists, 1, 2 and 16, and 0 only
+        /// when asked for (an owner's settlement or a collective invoice is no stay).
         /// </summary>
         internal static IQueryable<Reservering> Stays(IUnitOfWork unitOfWork, bool inclusiefReserveringen, DateTime? aangepastVanaf)
         {
-            var excluded = GetBookedPeriodsHander.Released
-                .Concat(new[] { (int)ReserveringStatus.Blokkering, (int)ReserveringStatus.BlockingReservation })
-                .Concat(inclusiefReserveringen ? new int[0] : new[] { (int)ReserveringStatus.Reservering })
-                .ToList();
-            return unitOfWork.Reservering.AsNoTracking().Where(r => r.IsDeleted == null && !excluded.Contains(r.Status)).ChangedSince(aangepastVanaf);
+            var statussen = inclusiefReserveringen ? new[] { 0, 1, 2, 16 } : new[] { 1, 2, 16 };
+            return unitOfWork.Reservering.AsNoTracking().Where(r => r.IsDeleted == null && statussen.Contains(r.Status)).ChangedSince(aangepastVanaf);
         }
 
         /// <summary>

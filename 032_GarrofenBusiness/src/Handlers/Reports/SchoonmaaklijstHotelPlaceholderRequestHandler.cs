@@ -30,7 +30,7 @@ namespace Garrofen.Business.Handlers.Reports
         {
             // Only reservations in these statuses are listed, and deleted ones (IsDeleted set)
             // never are.
-            var statussesToFilter = new int[] { (int)ReserveringStatus.Definitief, (int)ReserveringStatus.Optie, (int)ReserveringStatus.VerzondenVanHandmatigNaarOptie_Refund, (int)ReserveringStatus.NiewBeschikbaarAccommodatie };
+            var statussesToFilter = new int[] { (int)ReserveringStatus.Bevestiging, (int)ReserveringStatus.Reservering, (int)ReserveringStatus.Factuur, (int)ReserveringStatus.DeelFactuur };
 
             // Load reservering id's
             var reserveringIds = new List<int>();
