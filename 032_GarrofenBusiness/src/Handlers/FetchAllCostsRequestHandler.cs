@@ -224,6 +224,10 @@ namespace Garrofen.Business.Handlers
                         ExcludeFromInvoice = k.ExcludeFromInvoice,
                         Disabled = k.Disabled,
                     }).ToList();
+                // Each cost's descriptions per language, as the async path loads them (a line
+                // takes its description from them).
+                var ids = changed.Select(k => k.ID).ToList();
+                LoadLanden(changed, _UnitOfWork.ExtraKostenLand.FindAll().Where(l => ids.Contains(l.ExtraKosten)).ToList());
                 // On refresh, cached rows whose ID reappears in the changed set are dropped and
                 // the fresh copies appended, so an edited cost appears once, at the end. Rows
                 // removed from the table stay in the cache, since only rows newer than the cached
