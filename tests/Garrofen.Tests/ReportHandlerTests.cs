@@ -114,5 +114,55 @@ namespace Garrofen.Tests
 
             Assert.Contains(lijst, w => w.Accommodatie == name);
         }
+        [Fact]
+        public void TheOverdueDepositsListHoldsABookingWithoutPaymentsWhoseDepositDatePassed()
+        {
+            var nr = new Random().Next(1000000, 9000000);
+            using (var uow = new UnitOfWork(ConnectionString))
+            {
+                var (_, unit, klant) = Unit(uow, "Vervallen " + nr);
+                // as the reservation screen saves a booking without payments: Betaald stays empty
+                var r = Booking(uow, klant, unit, nr, new DateTime(2029, 9, 3), new DateTime(2029, 9, 10), 1, 800m, null);
+                r.Aanbetalingbedrag = 250m; r.Aanbetalingsdatum = DateTime.Today.AddDays(-10);
+                var paid = Booking(uow, klant, unit, nr + 1, new DateTime(2029, 9, 11), new DateTime(2029, 9, 18), 1, 800m, 250m);
+                paid.Aanbetalingbedrag = 250m; paid.Aanbetalingsdatum = DateTime.Today.AddDays(-10);
+                uow.Commit();
+            }
+
+            var list = BusinessHandlerTests.Dispatcher().DispatchWithResult(new GetReserveringenVerstrekenBetalingsTermijnRequest
+            {
+                FromdId = nr, UntilId = nr + 1, From = new DateTime(2029, 9, 1), Until = new DateTime(2029, 9, 30)
+            });
+
+            Assert.Equal(new long?[] { nr }, list.Select(p => p.Reserveringnummer));
+        }
+
+        [Fact]
+        public void TheIssueListCountsTheCostsOfTheGroupOnAConfirmedStayArrivingInItsPeriod()
+        {
+            var nr = new Random().Next(1000000, 9000000);
+            var groep = "Uitgifte " + nr;
+            using (var uow = new UnitOfWork(ConnectionString))
+            {
+                var (_, unit, klant) = Unit(uow, groep);
+                var kosten = new ExtraKosten { Code = groep, Group = groep, Eenheid = "st", PrijsInclusiefBtw = 10m, BtwPercentage = 3 };
+                uow.ExtraKosten.Add(kosten);
+                uow.Commit();
+                foreach (var (nummer, status) in new[] { (nr, (int)ReserveringStatus.Bevestiging), (nr + 1, (int)ReserveringStatus.Annulering) })
+                {
+                    var r = Booking(uow, klant, unit, nummer, new DateTime(2029, 10, 3), new DateTime(2029, 10, 10), status, 700m, 0m);
+                    r.ReserveringRegel.Add(new ReserveringRegel { Omschrijving = groep, RegelSoort = RegelSoort.Kosten, Extrakosten = kosten.ID, Aantal = 2, Percentage = uow.BtwPercentage.FindAll().First().ID });
+                }
+                uow.Commit();
+            }
+
+            var list = BusinessHandlerTests.Dispatcher().DispatchWithResult(new GetAankomstKostenRequest
+            {
+                From = new DateTime(2029, 10, 1), Until = new DateTime(2029, 10, 31), ExtraKosten = groep
+            }).Where(p => p.Reserveringnummer >= nr && p.Reserveringnummer <= nr + 1).ToList();
+
+            Assert.Equal(new long?[] { nr }, list.Select(p => p.Reserveringnummer));
+            Assert.Equal(2m, list.Single().ReserveringRegels.Single().Aantal);
+        }
     }
 }

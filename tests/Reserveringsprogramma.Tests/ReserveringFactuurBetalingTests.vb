@@ -168,4 +168,33 @@ Public Class ReserveringFactuurBetalingTests
             End Using
         End Using
     End Sub
+
+    ' The booking's own lines as the screen fills them: a unit of an owner brings that owner's
+    ' commission, a cost brings its description in the customer's language.
+    <Fact>
+    Public Sub AUnitOfAnOwnerAndACostGiveTheBookingTheOwnersCommissionAndTheCostsDescription()
+        Dim naam = "FB " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim eigenaar As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1, .KlantType = KlantType.Eigenaar, .Provisie = 17.5D}
+        Dim kosten As New ExtraKosten With {.Code = naam, .PrijsInclusiefBtw = 75D, .BtwPercentage = 3}
+        Dim accommodatie As Accommodatie
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            uow.Klant.Add(eigenaar)
+            uow.ExtraKosten.Add(kosten)
+            uow.Commit()
+            accommodatie = New Accommodatie With {.Naam = naam, .ReserveringGroepID = 2, .OnlineBeschikbaar = True, .Eigenaar = eigenaar.ID}
+            uow.Accommodatie.Add(accommodatie)
+            uow.ExtraKostenLand.Add(New ExtraKostenLand With {.ExtraKosten = kosten.ID, .Land = 1, .Omschrijving = "Schoonmaak " & naam})
+            uow.Commit()
+        End Using
+        AccommodatieLijstController.InstanceGet().Notify(Nothing, CrudActie.None)
+        Using rbc As New ReserveringBeheerController()
+            rbc.Create()
+            rbc.WijzigAccommodatie(rbc.AddReserveringRegel(RegelSoort.Accommodatie), accommodatie.ID)
+            Assert.Equal(17.5D, rbc.Reservering.ProvisiePercentage.Value)
+            rbc.WijzigKlant(eigenaar, False)
+            Dim regel = rbc.AddReserveringRegel(RegelSoort.Kosten)
+            rbc.WijzigCode(regel, kosten.ID)
+            Assert.Equal("Schoonmaak " & naam, rbc.Reservering.ReserveringRegel(regel).Omschrijving)
+        End Using
+    End Sub
 End Class
