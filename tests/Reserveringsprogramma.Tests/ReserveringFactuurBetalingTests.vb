@@ -26,7 +26,7 @@ Public Class ReserveringFactuurBetalingTests
     End Sub
 
     ' A saved week on a unit of its own at 700, for a customer of its own.
-    Private Shared Function NieuweReservering(rbc As ReserveringBeheerController, Optional ByRef accommodatieId As Integer = 0) As Integer
+    Friend Shared Function NieuweReservering(rbc As ReserveringBeheerController, Optional ByRef accommodatieId As Integer = 0) As Integer
         Dim naam = "FB " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim accommodatie As New Accommodatie With {.Naam = naam, .ReserveringGroepID = 2, .OnlineBeschikbaar = True}
         Dim klant As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1}

@@ -91,6 +91,30 @@ Public Class StamgegevensTests
     End Sub
 
     <Fact>
+    Public Sub AnOverpaidInvoiceIsOfferedForARefundUntilTheRefundIsBooked()
+        ProgramContainer()
+        ' frmSepa's list: invoices with a negative balance of customers of the chosen type.
+        Dim aangeboden = Function(id As Integer)
+                             Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                                 Return uow.ReserveringenGroupedView.FindAll().Where(Function(r) r.ID = id AndAlso r.Factuurdatum <> Nothing AndAlso r.Openstaand < 0 AndAlso r.Klanttype = KlantType.Klant).ToList()
+                             End Using
+                         End Function
+
+        Using rbc As New ReserveringBeheerController()
+            Dim id = ReserveringFactuurBetalingTests.NieuweReservering(rbc)
+            rbc.WijzigBetaling(rbc.AddBetaling(), Date.Today, 1, Nothing, 775D, "te veel")
+            rbc.MaakFactuur(Date.Now)
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+            Assert.Equal(-75D, aangeboden(id).Single().Openstaand)
+
+            ' Export with "Betalingen registreren" set: the refund is booked as frmSepa books it.
+            rbc.WijzigBetaling(rbc.AddBetaling(), Date.Now, 1, Nothing, -75D, "Via batch: sepa.xml")
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+            Assert.Empty(aangeboden(id))
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub ALetterLayoutIsPrintedInTheCustomersLanguage()
         ProgramContainer()
         ' The letters menu of frmMain's customer list has read the letters when a layout is made.
