@@ -250,9 +250,9 @@ Partial Public Class frmReservering
             btnFactuur.Enabled = True
             btnBevestiging.Enabled = True
             btnReservering.Enabled = True
-            ' The cancel button comes back only for invoiced reservations; otherwise it stays
-            ' disabled from the start of the save.
-            If varController.Reservering.Factuurnummer.HasValue Then
+            ' The cancel button comes back only for invoiced reservations not already cancelled or
+            ' credited (as the screen's update sets it); otherwise it stays disabled from the start of the save.
+            If varController.Reservering.Factuurnummer.HasValue AndAlso varController.Reservering.Status <> ReserveringStatus.GeannuleerdeFactuur AndAlso varController.Reservering.Status <> ReserveringStatus.GecrediteerdeFactuur Then
                 btnAnnulering.Enabled = True
             End If
             btnBrieven.Enabled = True

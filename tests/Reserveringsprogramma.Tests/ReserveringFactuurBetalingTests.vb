@@ -81,7 +81,10 @@ Public Class ReserveringFactuurBetalingTests
                 Assert.Equal(CInt(ReserveringStatus.Annulering), annulering.Status)
                 Assert.Equal("Ziekte", annulering.CancellationReason)
                 Assert.Equal(-700D, annulering.TotaalInclusiefBtw.Value)
+                ' The credit has a booking number of its own, so the cancelled invoice is saved again.
+                Assert.NotEqual(rbc.Reservering.Reserveringnummer, annulering.Reserveringnummer)
             End Using
+            rbc.Update(UpdateCheckAction.None, False, True, False)
         End Using
     End Sub
 

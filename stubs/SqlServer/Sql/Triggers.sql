@@ -20,6 +20,13 @@ CREATE TRIGGER UpdateInvoiceNumber BEFORE INSERT ON Reservering FOR EACH ROW
     SET NEW.Factuurnummer = (SELECT InvoiceNumber FROM FactuurNummer WHERE Id = NEW.FactuurNummerId);
     SET NEW.InvoicenumberWithPrefix = CONCAT(IFNULL((SELECT MIN(InvoicePrefix) FROM Instelling), ''), NEW.Factuurnummer);
   END IF$$
+-- A reservation that carries a new ReserveringNummer record (the credit AnnuleringVerwerken makes) gets its own booking
+-- number, the next one of Instelling, as its invoice number comes from its FactuurNummer record.
+CREATE TRIGGER CreateReservationNumber BEFORE INSERT ON Reservering FOR EACH ROW
+  IF NEW.ReserveringNummerId IS NOT NULL THEN
+    SET NEW.Reserveringnummer = (SELECT VolgendReserveringnummer FROM Instelling LIMIT 1);
+    UPDATE Instelling SET VolgendReserveringnummer = VolgendReserveringnummer + 1;
+  END IF$$
 CREATE TRIGGER UpdateInvoiceNumberOnUpdate BEFORE UPDATE ON Reservering FOR EACH ROW
   IF NEW.FactuurNummerId IS NOT NULL THEN
     SET NEW.Factuurnummer = (SELECT InvoiceNumber FROM FactuurNummer WHERE Id = NEW.FactuurNummerId);
