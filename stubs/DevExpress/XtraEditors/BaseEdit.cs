@@ -66,6 +66,8 @@ namespace DevExpress.XtraEditors
             {
                 if (value == DBNull.Value) value = null;
                 if (Equals(editValue, value)) return;
+                // Set by the designer between Properties.BeginInit and EndInit: kept and shown, no change events.
+                if (properties.IsLoading) { OldEditValue = editValue; editValue = value; UpdateDisplay(); return; }
                 var e = new ChangingEventArgs(editValue, value);
                 properties.RaiseEditValueChanging(this, e);
                 if (e.Cancel) { UpdateDisplay(); return; }
