@@ -65,8 +65,10 @@ namespace DevExpress.XtraEditors
         protected override void UpdateDisplay()
         {
             base.UpdateDisplay();
-            if (Properties.TextEditStyle == TextEditStyles.DisableTextEditor) TextBox.Click -= OpenOnClick;
-            if (Properties.TextEditStyle == TextEditStyles.DisableTextEditor) TextBox.Click += OpenOnClick;
+            // Without its text editor a combo box still shows the chosen item's text; it is picked from the list only.
+            if (Properties.TextEditStyle == TextEditStyles.HideTextEditor) { TextBox.Visible = true; TextBox.ReadOnly = true; }
+            TextBox.Click -= OpenOnClick;
+            if (Properties.TextEditStyle != TextEditStyles.Standard) TextBox.Click += OpenOnClick;
         }
         void OpenOnClick(object sender, EventArgs e) { if (!Properties.ReadOnly) ShowPopup(); }
     }
