@@ -13,7 +13,9 @@ namespace DevExpress.XtraGrid.Views.Base
         public string LevelName { get; set; }
         public bool IsDetailView { get { return ParentView != null; } }
         public BaseView ParentView { get; internal set; }
-        public virtual object DataSource { get; set; }
+        object dataSource;
+        /// <summary>The grid's data source for its main view; a detail view's own rows.</summary>
+        public virtual object DataSource { get { return dataSource ?? (grid != null && grid.MainView == this ? grid.DataSource : null); } set { dataSource = value; } }
 
         public GridControl GridControl
         {
