@@ -8,7 +8,6 @@ namespace DevExpress.XtraEditors.Repository
     // Settings of an editor with a drop-down.
     public class RepositoryItemPopupBase : RepositoryItemButtonEdit
     {
-        public RepositoryItemPopupBase() { Buttons.Add(new EditorButton(ButtonPredefines.Combo)); }
         public bool ShowDropDown { get; set; } = true;
         public bool PopupSizeable { get; set; }
         public ResizeMode PopupResizeMode { get; set; }
