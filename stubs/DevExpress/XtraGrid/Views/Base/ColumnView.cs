@@ -378,8 +378,11 @@ namespace DevExpress.XtraGrid.Views.Base
             var deleting = new RowDeletingEventArgs(rowHandle, row);
             RowDeleting?.Invoke(this, deleting);
             if (deleting.Cancel) return;
+            int index = handles[rowHandle], count = source.Count;
             if (row is System.Data.DataRowView rv) rv.Delete();
             else if (!source.IsFixedSize && !source.IsReadOnly) source.Remove(row);
+            // the rows after the removed one moved up a place: the focused handle then holds the next row
+            if (source.Count < count) handles = handles.Where(i => i != index).Select(i => i > index ? i - 1 : i).ToList();
             RefreshData();
             RowDeleted?.Invoke(this, new RowDeletedEventArgs(rowHandle, row));
         }
