@@ -21,8 +21,10 @@ namespace Garrofen.Shared
     }
 
     /// <summary>
-    /// Kind of a PriceAction. 030 sets Action for promotions and Discount (Korting) for discounts,
-    /// 032 also CouponDiscount; PriceCalculator treats only Korting as a plain discount.
+    /// Kind of a PriceAction. 030 sets Action for a plain percentage or amount (Soort Altijd,
+    /// Leeftijd...) and Discount for a tiered one (Soort Staffel...), which its price breakdown
+    /// calls StaffelKorting; PriceCalculator takes a Korting's own percentage or amount and
+    /// the tiers of every other kind. 032 also sets CouponDiscount.
     /// </summary>
     public enum ActionType
     {
@@ -33,8 +35,8 @@ namespace Garrofen.Shared
         PackageDiscount,
         CouponPackage,
         Action = Altijd,
-        StaffelKorting = Staffel,
-        Korting = Discount,
+        StaffelKorting = Discount,
+        Korting = Altijd,
     }
 
     public enum DiscountAmountType
