@@ -44,6 +44,8 @@ namespace DevExpress.XtraEditors.Repository
             if (f != null && Mask.UseMaskAsDisplayFormat && !string.IsNullOrEmpty(Mask.EditMask)
                 && (Mask.MaskType == MaskType.Numeric || Mask.MaskType == MaskType.DateTime || Mask.MaskType == MaskType.DateTimeAdvancingCaret || Mask.MaskType == MaskType.None))
             {
+                // A numeric "P" mask shows the value as the percentage itself (10 as "10,00 %"); only "p" takes a fraction
+                if (Mask.MaskType == MaskType.Numeric && Mask.EditMask.StartsWith("P") && (editValue is decimal || editValue is double || editValue is int)) f = Convert.ToDecimal(editValue) / 100m;
                 try { return f.ToString(Mask.EditMask, CultureInfo.CurrentCulture); } catch (FormatException) { }
             }
             return base.FormatValue(editValue);
