@@ -28,9 +28,9 @@ namespace Garrofen.Business.Handlers.Reports
             List<Klant> klanten = new List<Klant>();
 
             // The customer-number range is applied in memory after ToList, because Code is a
-            // string parsed with int.Parse; a Code that is not a whole number throws a
-            // FormatException and fails the whole report. Both bounds are inclusive.
-            klanten = _unitOfWork.Klant.AsNoTracking().Where(k => k.IsDeleted == null && k.KlantType == (int)message.Klanttype).ToList().Where(k => int.Parse(k.Code) >= message.VanafKlantnummer && int.Parse(k.Code) <= message.TotKlantnummer).ToList();
+            // string; a Code that is not a whole number (typed or imported) lies outside every
+            // range. Both bounds are inclusive.
+            klanten = _unitOfWork.Klant.AsNoTracking().Where(k => k.IsDeleted == null && k.KlantType == (int)message.Klanttype).ToList().Where(k => int.TryParse(k.Code, out var code) && code >= message.VanafKlantnummer && code <= message.TotKlantnummer).ToList();
 
             FillLand(klanten);
             FillTaal(klanten);
