@@ -9,8 +9,8 @@ using Newtonsoft.Json.Linq;
 namespace Mandrill
 {
     /// <summary>
-    /// Posts JSON (with the API key) to {base}/{call}.json, where base is the HttpClient's BaseAddress or the
-    /// public Mandrill address. A non-2xx reply throws MandrillException with the service's message.
+    /// Posts JSON (with the API key) to {base}/{call}.json, where base is the HttpClient's BaseAddress, else the
+    /// appSetting Mandrill.ApiUrl of the program's config when it holds one, else the public Mandrill address. A non-2xx reply throws MandrillException with the service's message.
     /// </summary>
     public class MandrillApi
     {
@@ -30,7 +30,7 @@ namespace Mandrill
         internal async Task<T> PostAsync<T>(string call, JObject body)
         {
             body["key"] = ApiKey;
-            var url = new Uri(_http.BaseAddress ?? new Uri(DefaultBaseUrl), call + ".json");
+            var url = new Uri(_http.BaseAddress ?? new Uri(System.Configuration.ConfigurationManager.AppSettings["Mandrill.ApiUrl"] ?? DefaultBaseUrl), call + ".json");
             using (var response = await _http.PostAsync(url, new StringContent(body.ToString(), Encoding.UTF8, "application/json")).ConfigureAwait(false))
             {
                 var text = await response.Content.ReadAsStringAsync().ConfigureAwait(false);
