@@ -35,6 +35,25 @@ namespace Garrofen.Tests
         }
 
         [Fact]
+        public void TheAddressListHoldsTheGuestsNumberedInTheRangeAndPassesOverANumberWithLetters()
+        {
+            var nr = new Random().Next(1000000, 9000000);
+            using (var uow = new UnitOfWork(ConnectionString))
+            {
+                foreach (var code in new[] { nr.ToString(), (nr + 1).ToString(), "A" + nr, (nr + 2).ToString() })
+                    uow.Klant.Add(new Klant { Contactpersoon = "Adres " + code, Code = code, KlantType = (int)KlantType.Klant, Land = 1, Taal = 1 });
+                uow.Commit();
+            }
+
+            var list = BusinessHandlerTests.Dispatcher().DispatchWithResult(new GetAdressenlijstKlantenRequest
+            {
+                Klanttype = KlantType.Klant, VanafKlantnummer = nr, TotKlantnummer = nr + 1
+            });
+
+            Assert.Equal(new[] { "Adres " + nr, "Adres " + (nr + 1) }, list.Select(k => k.Contactpersoon).OrderBy(n => n));
+        }
+
+        [Fact]
         public void TheDeparturesListHoldsTheGuestsLeavingOnItsLastDay()
         {
             var nr = new Random().Next(1000000, 9000000);
