@@ -11,9 +11,7 @@ Public Class EindafrekeningControllerTests
     Implements IDisposable
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each veld In {"varCache", "varCacheObjects"}
-            GetType(AccommodatieLijstController).GetField(veld, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
-        Next
+        ReserveringFactuurBetalingTests.LeegEenhedenLijst()
     End Sub
 
     <Fact>

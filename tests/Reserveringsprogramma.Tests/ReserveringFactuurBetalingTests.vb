@@ -15,6 +15,11 @@ Public Class ReserveringFactuurBetalingTests
     Implements IDisposable
 
     Public Sub Dispose() Implements IDisposable.Dispose
+        LeegEenhedenLijst()
+    End Sub
+
+    ' Empties the unit lists read here, so later tests read what they store.
+    Friend Shared Sub LeegEenhedenLijst()
         For Each veld In {"varCache", "varCacheObjects"}
             GetType(AccommodatieLijstController).GetField(veld, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
         Next
@@ -25,9 +30,8 @@ Public Class ReserveringFactuurBetalingTests
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
     End Sub
 
-    ' A saved week on a unit of its own at 700, for a customer of its own.
-    Friend Shared Function NieuweReservering(rbc As ReserveringBeheerController, Optional ByRef accommodatieId As Integer = 0) As Integer
-        Dim naam = "FB " & Guid.NewGuid().ToString("N").Substring(0, 8)
+    ' A unit of the plain group and a customer, both named naam, saved; the unit list is read anew.
+    Friend Shared Function NieuweEenheidEnKlant(naam As String) As (Accommodatie As Accommodatie, Klant As Klant)
         Dim accommodatie As New Accommodatie With {.Naam = naam, .ReserveringGroepID = 2, .OnlineBeschikbaar = True}
         Dim klant As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
@@ -36,6 +40,14 @@ Public Class ReserveringFactuurBetalingTests
             uow.Commit()
         End Using
         AccommodatieLijstController.InstanceGet().Notify(Nothing, CrudActie.None)
+        Return (accommodatie, klant)
+    End Function
+
+    ' A saved week on a unit of its own at 700, for a customer of its own.
+    Friend Shared Function NieuweReservering(rbc As ReserveringBeheerController, Optional ByRef accommodatieId As Integer = 0) As Integer
+        Dim naam = "FB " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim nieuw = NieuweEenheidEnKlant(naam)
+        Dim accommodatie = nieuw.Accommodatie, klant = nieuw.Klant
         accommodatieId = accommodatie.ID
         rbc.Create()
         rbc.WijzigAccommodatie(rbc.AddReserveringRegel(RegelSoort.Accommodatie), accommodatie.ID)

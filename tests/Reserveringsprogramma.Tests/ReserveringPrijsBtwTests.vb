@@ -22,14 +22,8 @@ Public Class ReserveringPrijsBtwTests
         Global.Reserveringsprogramma.StartContainer.Configure()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Dim naam = "PB " & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim accommodatie As New Accommodatie With {.Naam = naam, .ReserveringGroepID = 2, .OnlineBeschikbaar = True}
-        Dim klant As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1}
-        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-            uow.Accommodatie.Add(accommodatie)
-            uow.Klant.Add(klant)
-            uow.Commit()
-        End Using
-        AccommodatieLijstController.InstanceGet().Notify(Nothing, CrudActie.None)
+        Dim nieuw = ReserveringFactuurBetalingTests.NieuweEenheidEnKlant(naam)
+        Dim accommodatie = nieuw.Accommodatie, klant = nieuw.Klant
 
         ' Night prices as the price screen enters them (its list read first, as the main window's price
         ' list does): 80 from 1 to 8 July, 110 from 8 to 15 July.

@@ -12,9 +12,7 @@ Public Class ReserveringWijzigingControleTests
     Implements IDisposable
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        For Each veld In {"varCache", "varCacheObjects"}
-            GetType(AccommodatieLijstController).GetField(veld, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Nothing)
-        Next
+        ReserveringFactuurBetalingTests.LeegEenhedenLijst()
     End Sub
 
     <Fact>
@@ -22,14 +20,8 @@ Public Class ReserveringWijzigingControleTests
         Global.Reserveringsprogramma.StartContainer.Configure()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Dim naam = "WC " & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim accommodatie As New Accommodatie With {.Naam = naam, .ReserveringGroepID = 2, .OnlineBeschikbaar = True}
-        Dim klant As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1}
-        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-            uow.Accommodatie.Add(accommodatie)
-            uow.Klant.Add(klant)
-            uow.Commit()
-        End Using
-        AccommodatieLijstController.InstanceGet().Notify(Nothing, CrudActie.None)
+        Dim nieuw = ReserveringFactuurBetalingTests.NieuweEenheidEnKlant(naam)
+        Dim accommodatie = nieuw.Accommodatie, klant = nieuw.Klant
 
         Using rbc As New ReserveringBeheerController()
             rbc.Create()
