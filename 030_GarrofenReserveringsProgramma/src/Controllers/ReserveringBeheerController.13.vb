@@ -78,7 +78,7 @@ Partial Public Class ReserveringBeheerController
                 End If
             End If
             If acc.Eigenaar.HasValue Then
-                CalcuateAndApplyCommission(acc.Eigenaar.Value)
+                CalcuateAndApplyCommission(acc.ID)
             End If
             ' The index is looked up by reference, so it stays correct if the steps above moved
             ' the line.
