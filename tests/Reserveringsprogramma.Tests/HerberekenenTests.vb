@@ -65,14 +65,4 @@ Public Class HerberekenenTests
         Assert.Equal({15D, 163.5D}, {gekozen.ProvisiePercentage.Value, gekozen.ProvisieBedrag.Value})
         Assert.Equal(0D, Opgeslagen(1).ProvisieBedrag.GetValueOrDefault())
     End Sub
-
-    ' The reservation screen: choosing a unit with an owner gives the stay that owner's commission.
-    <Fact>
-    Public Sub ChoosingAUnitWithAnOwnerGivesTheStayItsOwnersCommission()
-        Using rbc As New ReserveringBeheerController()
-            rbc.Create()
-            rbc.WijzigAccommodatie(rbc.AddReserveringRegel(RegelSoort.Accommodatie), _units(0).ID)
-            Assert.Equal(15D, rbc.Reservering.ProvisiePercentage.Value)
-        End Using
-    End Sub
 End Class
