@@ -426,6 +426,12 @@ namespace Garrofen.Tests
                 (0, KlantType.Klant, 2, new DateTime(2030, 12, 1), new DateTime(2031, 1, 30), new DateTime(2031, 2, 3), 400m, 0m),
                 (0, KlantType.Klant, 0, new DateTime(2030, 12, 1), new DateTime(2031, 3, 10), new DateTime(2031, 3, 12), 1000m, 0m),
                 (0, KlantType.Eigenaar, 2, new DateTime(2030, 1, 1), new DateTime(2030, 6, 10), new DateTime(2030, 6, 12), 300m, 0m));
+            using (var uow = new UnitOfWork(new Connection().ConnectionString))
+            {
+                // The position is rent incl. VAT (the reports' titles, the owner dashboard): the rent excl. VAT is not it.
+                foreach (var regel in uow.ReserveringRegel.FindWhere(x => x.Accommodatie1.ReserveringGroepID == groep)) regel.PrijsExclusief = regel.PrijsInclusief / 2;
+                uow.Commit();
+            }
 
             var stand = Dispatcher()
                 .DispatchWithResult(new GetBoekingStandRequest { Year = 2031, Groups = new List<int> { groep } }).Single(s => s.GroepID == groep);

@@ -31,7 +31,7 @@ namespace Garrofen.Business.Handlers.Reports
         }
 
         /// <summary>
-        /// Rent (excl. VAT) per month of the year and of the year before, per group and for the
+        /// Rent (incl. VAT, as the reports' titles and the owner dashboard read it) per month of the year and of the year before, per group and for the
         /// whole park (GroepID 0). Invoices always count; reservations and confirmations only when
         /// asked. With a reference date only bookings made up to it (a year earlier for last year).
         /// </summary>
@@ -59,7 +59,7 @@ namespace Garrofen.Business.Handlers.Reports
                             foreach (var stand in standen.Where(s => s.GroepID == 0 || s.GroepID == groep))
                                 foreach (var m in new[] { stand.ChartDatasource[deel.Item1.Month - 1], stand.Totaal })
                                 {
-                                    var bedrag = regel.PrijsExclusief * deel.Item2;
+                                    var bedrag = regel.PrijsInclusief * deel.Item2;
                                     var nachten = deel.Item3 * (message.GuestNights ? r.AantalPersonen : 1);
                                     if (jaar == message.Year)
                                     {
