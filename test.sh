@@ -15,8 +15,9 @@ fi
 bash stubs/SqlServer/mariadb.sh
 export MONO_IOMAP=all
 dotnet build Garrofen.sln -nologo -v:q
-# databases of the program and the tests, made anew when the model changed (README "SQL Server stand-in")
-mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe garrofen_test garrofen_services garrofen
+# databases of the program and the tests, made anew when the model changed (README "SQL Server stand-in"); the tests' own always anew,
+# so a run reads the seed and not the rows earlier runs added
+mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe --fresh garrofen_test garrofen_services garrofen
 bash stubs/GarrofenServices/services.sh
 out=$(mktemp)
 set +e
