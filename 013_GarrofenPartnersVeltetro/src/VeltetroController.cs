@@ -7,7 +7,7 @@ namespace Garrofen.Partners.Veltetro
     public class VeltetroController
     {
         public static string Baseurl = "https://visitortax.galsaren.net/";
-        static string _url = "https://visitortax.galsaren.net/ProcessData.asmx";
+        static string _url = System.Configuration.ConfigurationManager.AppSettings["Veltetro.Url"] ?? "https://visitortax.galsaren.net/ProcessData.asmx";
 
         public static GetVTInfoResult GetVTInfo(Garrofen.Data.Models.Instelling instelling)
         {

@@ -12,7 +12,7 @@ namespace Garrofen.Keyplan
 {
     public static class KeyplanHelper
     {
-        private const string baseUriV2 = "https://login.keyplan.nl/api/v2/";
+        private static readonly string baseUriV2 = System.Configuration.ConfigurationManager.AppSettings["Keyplan.Url"] ?? "https://login.keyplan.nl/api/v2/";
 
 
         /// <summary>

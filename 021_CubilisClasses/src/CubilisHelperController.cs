@@ -9,10 +9,10 @@ namespace CubilisClasses
 {
     public class CubilisHelperController
     {
-        private static string accommodationsUrl = "https://cubilis.eu/plugins/pms_ota/accommodations.aspx";
-        private static string availabilityUrl = "https://cubilis.eu/plugins/pms_ota/set_availability.aspx";
-        private static string reservationsUrl = "https://cubilis.eu/plugins/pms_ota/reservations.aspx";
-        private static string confirmationUrl = "https://cubilis.eu/plugins/pms_ota/confirmreservations.aspx";
+        private static string accommodationsUrl = System.Configuration.ConfigurationManager.AppSettings["Cubilis.AccommodationsUrl"] ?? "https://cubilis.eu/plugins/pms_ota/accommodations.aspx";
+        private static string availabilityUrl = System.Configuration.ConfigurationManager.AppSettings["Cubilis.AvailabilityUrl"] ?? "https://cubilis.eu/plugins/pms_ota/set_availability.aspx";
+        private static string reservationsUrl = System.Configuration.ConfigurationManager.AppSettings["Cubilis.ReservationsUrl"] ?? "https://cubilis.eu/plugins/pms_ota/reservations.aspx";
+        private static string confirmationUrl = System.Configuration.ConfigurationManager.AppSettings["Cubilis.ConfirmationUrl"] ?? "https://cubilis.eu/plugins/pms_ota/confirmreservations.aspx";
 
         public class MyWebClient : WebClient
         {

@@ -9,7 +9,7 @@ Public Class AtLeisureBeheerController
     ''' <summary>
     ''' The {0} part is not filled in here. The same address is passed on every call.
     ''' </summary>
-    Private Shared _baseUrl As String = "https://{0}.jsonrpc-product.net/jsonrpc.htm"
+    Private Shared _baseUrl As String = If(System.Configuration.ConfigurationManager.AppSettings("AtLeisure.Url"), "https://{0}.jsonrpc-product.net/jsonrpc.htm")
 
     Public Shared Function GetAccommodations(username As String, pass As String) As List(Of AtLeisureClasses.Accommodation)
         ' Returns Nothing, not an empty list, when either credential is blank.

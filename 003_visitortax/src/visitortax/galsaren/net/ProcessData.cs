@@ -62,6 +62,7 @@ namespace visitortax.galsaren.net {
         public ProcessDataSoapClient(EndpointConfiguration endpointConfiguration, string remoteAddress) : 
                 base(ProcessDataSoapClient.GetBindingForEndpoint(endpointConfiguration), new System.ServiceModel.EndpointAddress(remoteAddress)) {
             this.Endpoint.Name = endpointConfiguration.ToString();
+            if (this.Endpoint.Binding is System.ServiceModel.BasicHttpBinding binding && remoteAddress.StartsWith("http:")) binding.Security.Mode = System.ServiceModel.BasicHttpSecurityMode.None;
         }
         
         /// <summary>
