@@ -198,7 +198,7 @@ Partial Public Class frmOnlineInstellingen
                     Me.cmbLayoutCustomerExtraInvoices.Properties.Items.Add(lLayout)
                     Me.cmbLayoutOwnerExtraInvoices.Properties.Items.Add(lLayout)
 
-                Case LayoutType.EindFactuur
+                Case LayoutType.Eindafrekening
                     Me.cmbLayoutOwnerEndInvoices.Properties.Items.Add(lLayout)
 
             End Select

@@ -25,12 +25,12 @@ Partial Public Class frmReservering
     Private Sub FillAfdrukButtons()
         'vul popup menu van afdrukbuttons
         Dim layouts = ReserveringLayoutLijstController.InstanceGet().FetchAll()
-        Dim layouts1 = From layout In layouts Where layout.LayoutType = LayoutType.Reservation
+        Dim layouts1 = From layout In layouts Where layout.LayoutType = LayoutType.Reservering
         Dim layouts2 = From layout In layouts Where layout.LayoutType = LayoutType.InmediateReservation
-        Dim layouts3 = From layout In layouts Where layout.LayoutType = LayoutType.Confirmation
-        Dim layouts5 = From layout In layouts Where layout.LayoutType = LayoutType.Invoice
+        Dim layouts3 = From layout In layouts Where layout.LayoutType = LayoutType.Bevestiging
+        Dim layouts5 = From layout In layouts Where layout.LayoutType = LayoutType.Factuur
         Dim layouts6 = From layout In layouts Where layout.LayoutType = LayoutType.InmediateInvoice
-        Dim layouts7 = From layout In layouts Where layout.LayoutType = LayoutType.Cancellation
+        Dim layouts7 = From layout In layouts Where layout.LayoutType = LayoutType.Annulering
 
         ' Pending and deleted bookings get the immediate-reservation and immediate-invoice layouts
         ' instead of the regular ones; the confirmation and cancellation lists do not depend on

@@ -1,7 +1,7 @@
 Namespace Controllers
     ''' <summary>
     ''' Kind of a print layout (ReserveringLayout.LayoutType). 0 to 7 in the order of the layout
-    ''' editor's list and of Business' ReserveringLayoutType; the English names are the same kinds.
+    ''' editor's list and of Business' ReserveringLayoutType.
     ''' </summary>
     Public Enum LayoutType
         Reservering = 0
@@ -19,10 +19,5 @@ Namespace Controllers
         InmediateReservation = 12
         InmediateInvoice = 13
         OpenstaandeFacturen = 14
-        Reservation = Reservering
-        Confirmation = Bevestiging
-        Invoice = Factuur
-        Cancellation = Annulering
-        EindFactuur = Eindafrekening
     End Enum
 End Namespace

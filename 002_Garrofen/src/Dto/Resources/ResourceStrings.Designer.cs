@@ -4332,11 +4332,38 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
+        ///   Looks up a localized string similar to Brief.
+        /// </summary>
+        public static string LayoutType_Brief {
+            get {
+                return ResourceManager.GetString("LayoutType_Brief", resourceCulture);
+            }
+        }
+        
+        /// <summary>
         ///   Looks up a localized string similar to Eindafrekening.
         /// </summary>
         public static string LayoutType_Eindafrekening {
             get {
                 return ResourceManager.GetString("LayoutType_Eindafrekening", resourceCulture);
+            }
+        }
+        
+        /// <summary>
+        ///   Looks up a localized string similar to Eindafrekening e-mail.
+        /// </summary>
+        public static string LayoutType_EindafrekeningEmail {
+            get {
+                return ResourceManager.GetString("LayoutType_EindafrekeningEmail", resourceCulture);
+            }
+        }
+        
+        /// <summary>
+        ///   Looks up a localized string similar to Extra factuur.
+        /// </summary>
+        public static string LayoutType_ExtraFactuur {
+            get {
+                return ResourceManager.GetString("LayoutType_ExtraFactuur", resourceCulture);
             }
         }
         
@@ -4359,11 +4386,47 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
+        ///   Looks up a localized string similar to Directe factuur.
+        /// </summary>
+        public static string LayoutType_InmediateInvoice {
+            get {
+                return ResourceManager.GetString("LayoutType_InmediateInvoice", resourceCulture);
+            }
+        }
+        
+        /// <summary>
+        ///   Looks up a localized string similar to Directe reservering.
+        /// </summary>
+        public static string LayoutType_InmediateReservation {
+            get {
+                return ResourceManager.GetString("LayoutType_InmediateReservation", resourceCulture);
+            }
+        }
+        
+        /// <summary>
+        ///   Looks up a localized string similar to Openstaande facturen.
+        /// </summary>
+        public static string LayoutType_OpenstaandeFacturen {
+            get {
+                return ResourceManager.GetString("LayoutType_OpenstaandeFacturen", resourceCulture);
+            }
+        }
+        
+        /// <summary>
         ///   Looks up a localized string similar to Order.
         /// </summary>
         public static string LayoutType_Order {
             get {
                 return ResourceManager.GetString("LayoutType_Order", resourceCulture);
+            }
+        }
+        
+        /// <summary>
+        ///   Looks up a localized string similar to Overzicht.
+        /// </summary>
+        public static string LayoutType_Overzicht {
+            get {
+                return ResourceManager.GetString("LayoutType_Overzicht", resourceCulture);
             }
         }
         
