@@ -13,7 +13,8 @@ namespace SqlServerStandIn
     /// <summary>
     /// Sets the stand-in databases up. As a program: SqlServer.StandIn.exe [--fresh NAME] NAME... creates each named database
     /// when it is missing or made from an older model (--fresh: always anew): a name ending in "_services" from GarrofenServicesContext's model, any other
-    /// from GarrofenContext's with the views, triggers and seed rows the program needs; each gets the functions of Sql/Functions.sql.
+    /// from GarrofenContext's with the views, triggers and seed rows the program needs; each gets the functions of Sql/Functions.sql,
+    /// and each program database (new or not) the program's own schema where the model's differs (Sql/Schema.sql).
     /// </summary>
     public static class MariaDbSetup
     {
@@ -140,6 +141,7 @@ namespace SqlServerStandIn
                 {
                     connection.Open();
                     RunScripts(connection, "Functions.sql"); // functions added since the database was made
+                    if (!name.EndsWith("_services")) RunScripts(connection, "Schema.sql"); // the program's own schema where the model's differs
                 }
                 fresh = false;
             }
