@@ -261,6 +261,9 @@ Public Class StamgegevensTests
         Dim id = c.AddGroep(Uniek("Groep"))
         c.Refresh()
         Dim groep = c.ReserveringGroep.First(Function(g) g.ID = id)
+        ' Stored as the schema's NOT NULL DEFAULT '' (the unit of work's commit fills null strings):
+        ' the translations screen splits it on opening.
+        Assert.Equal("", groep.ConnectedGroupsForMyEnvironment)
 
         c.WijzigLandNaam(groep, 2, "Group in English")
         c.UpdateGroep(groep)
