@@ -10,9 +10,14 @@ using System.Text;
 using System.Threading;
 using System.Web;
 using Garrofen.Api.Services;
+using Garrofen.Business;
+using Garrofen.Business.Handlers;
+using Garrofen.Business.Interfaces.Requests;
 using Garrofen.Dto;
 using Garrofen.Dto.Responses;
+using Garrofen.Gateways.StorageQueue;
 using Garrofen.Shared;
+using Microsoft.WindowsAzure.Storage;
 using ServiceStack;
 using ServiceStack.Text;
 
@@ -94,6 +99,31 @@ namespace GarrofenServicesStandIn
                 .SelectMany(d => d[1].Split(',')).Select(l => l.Split('|')).Where(l => l[0].Trim().Length > 0)
                 .Select(l => new BoundLock { Id = l[0].Trim(), Title = l.Length > 1 ? l[1].Trim() : l[0].Trim(), Description = database, BindDate = Started }).ToList();
 
+        // As the company's server does, the address look-up goes through 032's GetAdresByPostcodeHandler (PostcodeAPI at
+        // the appSetting PostcodeAPI.ApiUrl); no address found gives no PostcodeArea.
+        private static GetAdresByPostcodeResponse Address(string postcode, string houseNumber) => new GetAdresByPostcodeResponse
+        {
+            PostcodeArea = new GetAdresByPostcodeHandler().Handle(new GetAdresByPostcodeRequest { Postcode = postcode, HouseNumber = houseNumber })
+        };
+
+        private static readonly MessageController Queue = new MessageController(new StorageQueueGatewayProvider(new DefaultConfiguration()));
+
+        // As the company's server does, channel-manager update ids go on to the channel-manager functions' queue, one
+        // message per id (032 MessageController, as DirectMessageDeliverer sends them), in the storage that the
+        // appSetting ChannelManagerFunctionsStorageConnectionString names (azurite here). The functions' host makes its
+        // queues; here they are made when missing.
+        private static void Deliver(int databaseId, string commandType, int[] ids)
+        {
+            Log("channel manager update " + commandType + " database " + databaseId + " channels " + string.Join(",", ids ?? new int[0]));
+            if (!IsDatabase(databaseId)) return;
+            var queues = CloudStorageAccount.Parse(Config["ChannelManagerFunctionsStorageConnectionString"]).CreateCloudQueueClient();
+            // without retries, so a storage that is not running is answered at once
+            var once = new Microsoft.WindowsAzure.Storage.Queue.QueueRequestOptions { RetryPolicy = new Microsoft.WindowsAzure.Storage.RetryPolicies.NoRetry() };
+            foreach (var queue in new[] { "channel-manager-queue", "channel-manager-platform" }) queues.GetQueueReference(queue).CreateIfNotExists(once);
+            var server = new System.Data.SqlClient.SqlConnectionStringBuilder(Config["Server"]).DataSource;
+            foreach (var id in ids ?? new int[0]) Queue.DeliverMessage(Databases()[databaseId - 1], server, commandType, id);
+        }
+
         private static (int, object) SupportAnswer(int databaseId, bool change)
         {
             lock (SupportAccess)
@@ -125,8 +155,12 @@ namespace GarrofenServicesStandIn
                 case "channelmanagerupdateids":
                     var update = body.FromJson<ChannelManagerUpdateIds>();
                     if (!IsUser(update.Username, update.Password)) return Error(401, "Unauthorized", "Invalid UserName or Password");
-                    Log("channel manager update " + update.CommandType + " database " + update.DatabaseId + " channels " + string.Join(",", update.UpdateChannelIds ?? new int[0]));
+                    Deliver(update.DatabaseId, update.CommandType, update.UpdateChannelIds);
                     return (204, "");
+                case "getadresbypostcode":
+                    var lookup = body.FromJson<GetAdresByPostcode>();
+                    if (!IsUser(lookup.Username, lookup.Password)) return Error(401, "Unauthorized", "Invalid UserName or Password");
+                    return (200, Address(lookup.Postcode, lookup.HouseNumber));
             }
             if (!hasToken) return Error(401, "Unauthorized", "Not Authenticated");
             switch (name)
@@ -148,8 +182,11 @@ namespace GarrofenServicesStandIn
                     return (200, new GetTapKeyBoundLocksResponse { BoundLocks = BoundLocks(body.FromJson<GetTapKeyBoundLocks>().Database) });
                 case "channelmanagerupdateidsauth":
                     var updateAuth = body.FromJson<ChannelManagerUpdateIdsAuth>();
-                    Log("channel manager update " + updateAuth.CommandType + " database " + updateAuth.DatabaseId + " channels " + string.Join(",", updateAuth.UpdateChannelIds ?? new int[0]));
+                    Deliver(updateAuth.DatabaseId, updateAuth.CommandType, updateAuth.UpdateChannelIds);
                     return (204, "");
+                case "getadresbypostcodeauth":
+                    var lookupAuth = body.FromJson<GetAdresByPostcodeAuth>();
+                    return (200, Address(lookupAuth.Postcode, lookupAuth.HouseNumber));
             }
             return Error(404, "NotFound", "No route for " + name);
         }

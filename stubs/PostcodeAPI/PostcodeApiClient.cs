@@ -8,7 +8,8 @@ namespace PostcodeAPI
 {
     /// <summary>
     /// GETs {base}/postcodes/{postcode} and {base}/addresses/?postcode=..&amp;number=.. with the key in X-Api-Key;
-    /// a non-2xx reply throws HttpRequestException.
+    /// a non-2xx reply throws HttpRequestException. The default address is the appSetting PostcodeAPI.ApiUrl of the
+    /// program's config when it holds one.
     /// </summary>
     public class PostcodeApiClient
     {
@@ -20,6 +21,7 @@ namespace PostcodeAPI
         public PostcodeApiClient(string apiKey, string baseUrl = DefaultBaseUrl)
         {
             _apiKey = apiKey;
+            if (baseUrl == DefaultBaseUrl) baseUrl = System.Configuration.ConfigurationManager.AppSettings["PostcodeAPI.ApiUrl"] ?? baseUrl;
             _baseUrl = baseUrl.EndsWith("/") ? baseUrl : baseUrl + "/";
         }
 
