@@ -9,8 +9,9 @@ namespace DevExpress.XtraEditors
     // Combo with check boxes: the value lists the checked items' values separated by SeparatorChar.
     public class CheckedComboBoxEdit : PopupContainerEdit, DevExpress.Utils.Win.IPopupControl
     {
-        CheckedListBox list;
+        CheckedListBoxControl list;
         System.Collections.Generic.List<CheckedListBoxItem> shown;
+        CheckState[] opened;
         protected override RepositoryItem CreateRepositoryItem() { return new RepositoryItemCheckedComboBoxEdit(); }
         public new RepositoryItemCheckedComboBoxEdit Properties { get { return (RepositoryItemCheckedComboBoxEdit)base.Properties; } }
         public event DevExpress.XtraEditors.Controls.ItemCheckEventHandler ItemCheck { add { Properties.ItemCheck += value; } remove { Properties.ItemCheck -= value; } }
@@ -21,7 +22,7 @@ namespace DevExpress.XtraEditors
             set
             {
                 base.EditValue = value;
-                if (Properties.DataSource == null) Properties.SetEditValue(value, Properties.Items.Items.Cast<CheckedListBoxItem>().ToList());
+                Properties.SetEditValue(value, Properties.Items.Items.Cast<CheckedListBoxItem>().ToList());
             }
         }
 
@@ -39,30 +40,33 @@ namespace DevExpress.XtraEditors
 
         string Join(System.Collections.Generic.IEnumerable<object> values) { return string.Join(Properties.SeparatorChar + " ", values.Select(v => Convert.ToString(v))); }
 
+        // The drop-down is a CheckedListBoxControl over the items themselves (the popup window's
+        // ActiveControl, as Popup handlers read it), so their check states are what it shows and sets.
         protected override Control CreatePopupControl()
         {
             shown = Properties.GetItems();
             Properties.SetEditValue(EditValue, shown);
-            list = new CheckedListBox { CheckOnClick = true, IntegralHeight = false, BorderStyle = System.Windows.Forms.BorderStyle.FixedSingle };
-            for (int i = 0; i < shown.Count; i++) list.Items.Add(shown[i].ToString(), shown[i].Checked);
-            list.ItemCheck += (s, e) =>
-            {
-                if (!shown[e.Index].Enabled || !Properties.IsItemEnabled(e.Index, shown[e.Index])) { e.NewValue = e.CurrentValue; return; }
-                if (!Properties.AllowMultiSelect && e.NewValue == CheckState.Checked)
-                    for (int j = 0; j < list.Items.Count; j++) if (j != e.Index && list.GetItemChecked(j)) list.SetItemChecked(j, false);
-                Properties.RaiseItemCheck(this, new DevExpress.XtraEditors.Controls.ItemCheckEventArgs(e.Index, e.NewValue));
-            };
+            opened = shown.Select(i => i.CheckState).ToArray();
+            list = new CheckedListBoxControl { CheckOnClick = true, CheckMode = Properties.AllowMultiSelect ? CheckMode.Multiple : CheckMode.Single };
+            list.Items.AddRange(shown.ToArray());
+            list.GetItemEnabled += (s, e) => e.Enabled = e.Enabled && Properties.IsItemEnabled(e.Index, e.Item);
+            list.ItemCheck += (s, e) => Properties.RaiseItemCheck(this, e);
             list.KeyDown += (s, e) => { if (e.KeyCode == Keys.Enter) ClosePopup(); else if (e.KeyCode == Keys.Escape) CancelPopup(); };
             list.Height = Math.Max(1, Math.Min(shown.Count, Properties.DropDownRows)) * (list.ItemHeight + 2) + 6;
+            ((DevExpress.XtraEditors.Popup.CheckedPopupContainerForm)PopupWindow).ActiveControl = list;
             return list;
         }
 
         protected override object GetPopupValue()
         {
             if (list == null) return EditValue;
-            var values = Enumerable.Range(0, shown.Count).Where(i => list.GetItemChecked(i)).Select(i => shown[i].Value);
-            if (Properties.DataSource == null) for (int i = 0; i < shown.Count; i++) shown[i].Checked = list.GetItemChecked(i);
+            var values = shown.Where(i => i.Checked).Select(i => i.Value);
             return RaiseQueryResultValue(Properties.EditValueType == EditValueTypeCollection.List ? (object)values.ToList() : Join(values));
+        }
+
+        protected override void CancelPopupValue()
+        {
+            if (list != null) for (int i = 0; i < shown.Count; i++) shown[i].CheckState = opened[i];
         }
         public Form PopupWindow { get; } = new DevExpress.XtraEditors.Popup.CheckedPopupContainerForm();
     }

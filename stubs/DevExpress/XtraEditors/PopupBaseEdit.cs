@@ -53,6 +53,8 @@ namespace DevExpress.XtraEditors
 
         /// The value the open drop-down points at.
         protected virtual object GetPopupValue() { return EditValue; }
+        /// Undoes what the drop-down changed when it closes without its value.
+        protected virtual void CancelPopupValue() { }
 
         public virtual void ShowPopup()
         {
@@ -84,6 +86,7 @@ namespace DevExpress.XtraEditors
             {
                 var dd = dropDown;
                 dropDown = null;
+                if (!accept) CancelPopupValue();
                 var e = new CloseUpEventArgs(accept ? GetPopupValue() : EditValue, accept, mode);
                 if (Properties.RaiseCloseUp(this, e) && accept) EditValue = e.Value;
                 if (dd.Visible) dd.Close();

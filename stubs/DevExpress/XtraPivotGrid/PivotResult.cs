@@ -25,7 +25,8 @@ namespace DevExpress.XtraPivotGrid
         {
             if (!rowKeys.Contains(row)) rowKeys.Add(row);
             if (!colKeys.Contains(col)) colKeys.Add(col);
-            foreach (var k in new[] { Tuple.Create(row, col), Tuple.Create(row, Total), Tuple.Create(Total, col), Tuple.Create(Total, Total) })
+            // With an area empty its key is the total's key: a cell and its total are then one cell, counted once.
+            foreach (var k in new[] { Tuple.Create(row, col), Tuple.Create(row, Total), Tuple.Create(Total, col), Tuple.Create(Total, Total) }.Distinct())
             {
                 List<object>[] c;
                 if (!cells.TryGetValue(k, out c)) { c = DataFields.Select(_ => new List<object>()).ToArray(); cells[k] = c; }

@@ -8,7 +8,7 @@ namespace DevExpress.XtraEditors.Controls
     {
         public new CheckedListBoxItem this[int index] { get { return (CheckedListBoxItem)base[index]; } set { base[index] = value; } }
         public CheckedListBoxItem this[object value] { get { return All.FirstOrDefault(i => Equals(i.Value, value)); } }
-        IEnumerable<CheckedListBoxItem> All { get { return List.Cast<CheckedListBoxItem>(); } }
+        IEnumerable<CheckedListBoxItem> All { get { return InnerList.Cast<CheckedListBoxItem>(); } }
         public void AddRange(CheckedListBoxItem[] items) { base.AddRange(items); }
         public int Add(object value, string description) { return Add(new CheckedListBoxItem(value, description)); }
         public int Add(object value, bool isChecked) { return Add(new CheckedListBoxItem(value, isChecked)); }

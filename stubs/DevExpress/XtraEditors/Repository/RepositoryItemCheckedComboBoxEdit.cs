@@ -14,9 +14,13 @@ namespace DevExpress.XtraEditors.Repository
         public char SeparatorChar { get; set; } = ',';
         public bool SelectAllItemVisible { get; set; } = true;
         public string SelectAllItemCaption { get; set; } = "(Select All)";
-        public object DataSource { get; set; }
-        public string ValueMember { get; set; } = "";
-        public string DisplayMember { get; set; } = "";
+        object dataSource;
+        string valueMember = "", displayMember = "";
+        bool stale;
+        /// A new source (or member) drops the items; GetItems fills them again from its rows.
+        public object DataSource { get { return dataSource; } set { if (dataSource != null && value == null) Items.Clear(); dataSource = value; stale = value != null; } }
+        public string ValueMember { get { return valueMember; } set { valueMember = value ?? ""; stale = dataSource != null; } }
+        public string DisplayMember { get { return displayMember; } set { displayMember = value ?? ""; stale = dataSource != null; } }
         public int DropDownRows { get; set; } = 7;
         public bool AllowMultiSelect { get; set; } = true;
         public EditValueTypeCollection EditValueType { get; set; }
@@ -24,11 +28,18 @@ namespace DevExpress.XtraEditors.Repository
         public event GetItemEnabledEventHandler GetItemEnabled;
         public override BaseEdit CreateEditor() { return new CheckedComboBoxEdit(); }
 
-        /// Items from DataSource when it is set, else the Items list.
+        /// The Items list; bound to a DataSource, filled first with an item per row (ValueMember, DisplayMember).
         public List<CheckedListBoxItem> GetItems()
         {
-            if (DataSource == null) return Items.Items.Cast<CheckedListBoxItem>().ToList();
-            return DataMember.GetRows(DataSource).Cast<object>().Select(r => new CheckedListBoxItem(DataMember.GetValue(r, ValueMember), Convert.ToString(DataMember.GetValue(r, DisplayMember)))).ToList();
+            if (stale)
+            {
+                stale = false;
+                Items.BeginUpdate();
+                Items.Clear();
+                foreach (var r in DataMember.GetRows(dataSource)) Items.Add(new CheckedListBoxItem(DataMember.GetValue(r, valueMember), Convert.ToString(DataMember.GetValue(r, displayMember))));
+                Items.EndUpdate();
+            }
+            return Items.Items.Cast<CheckedListBoxItem>().ToList();
         }
 
         public bool IsItemEnabled(int index, object item)
@@ -50,18 +61,32 @@ namespace DevExpress.XtraEditors.Repository
         /// Checks the items whose values the edit value lists.
         public void SetEditValue(object editValue, IList<CheckedListBoxItem> items)
         {
+            var on = CheckedBy(editValue, items);
+            foreach (var i in items) i.Checked = on.Contains(i);
+        }
+
+        /// The items an edit value checks: those checked now when they give that value (values whose
+        /// texts are alike stay apart), else those whose values it lists.
+        List<CheckedListBoxItem> CheckedBy(object editValue, IList<CheckedListBoxItem> items)
+        {
+            var now = items.Where(i => i.Checked).ToList();
+            if (Text(now.Select(i => i.Value).ToList()) == Text(editValue)) return now;
             var parts = editValue is System.Collections.IEnumerable && !(editValue is string)
                 ? ((System.Collections.IEnumerable)editValue).Cast<object>().Select(o => Convert.ToString(o)).ToList()
                 : (Convert.ToString(editValue) ?? "").Split(SeparatorChar).Select(s => s.Trim()).Where(s => s.Length > 0).ToList();
-            foreach (var i in items) i.Checked = parts.Contains(Convert.ToString(i.Value));
+            return items.Where(i => parts.Contains(Convert.ToString(i.Value))).ToList();
+        }
+
+        string Text(object value)
+        {
+            if (!(value is System.Collections.IEnumerable) || value is string) return Convert.ToString(value) ?? "";
+            return string.Join(SeparatorChar + " ", ((System.Collections.IEnumerable)value).Cast<object>().Select(o => Convert.ToString(o)));
         }
 
         protected override string FormatValue(object editValue)
         {
             if (editValue == null || editValue == DBNull.Value) return NullText ?? "";
-            var items = GetItems();
-            SetEditValue(editValue, items);
-            var texts = items.Where(i => i.Checked).Select(i => i.ToString()).ToList();
+            var texts = CheckedBy(editValue, GetItems()).Select(i => i.ToString()).ToList();
             return texts.Count == 0 ? NullText ?? "" : string.Join(SeparatorChar + " ", texts);
         }
     }

@@ -17,14 +17,22 @@ namespace DevExpress.XtraScheduler.Reporting
         }
         public AppointmentBaseCollection GetAppointments() { return Storage == null ? new AppointmentBaseCollection() : Storage.GetAppointments(TimeInterval); }
 
-        /// <summary>One line per resource: its caption and its appointments in the interval.</summary>
+        /// <summary>A line per resource, its caption; with the appointments, a line under it for each of
+        /// its appointments in the interval (shared ones under each of their resources): dates and text.</summary>
         internal string Describe(bool withAppointments)
         {
-            var apts = GetAppointments();
-            return string.Join(Environment.NewLine, GetResources().Select(r => r.Caption + (withAppointments
-                ? ": " + string.Join("; ", apts.Where(a => Equals(a.ResourceId, r.Id) || (a.ResourceId != null && r.Id != null && a.ResourceId.ToString() == r.Id.ToString()))
-                    .Select(a => a.Start.ToShortDateString() + "-" + a.End.ToShortDateString() + " " + a.Subject))
-                : "")));
+            var apts = GetAppointments().OrderBy(a => a.Start).ToList();
+            var lines = new System.Collections.Generic.List<string>();
+            foreach (var r in GetResources())
+            {
+                lines.Add(r.Caption);
+                if (withAppointments)
+                    foreach (var a in apts.Where(a => a.ResourceIds.Any(id => SameId(id, r.Id))))
+                        lines.Add("  " + a.Start.ToShortDateString() + " - " + a.End.ToShortDateString() + "  " + string.Join(" ", (a.Subject ?? "").Split(new[] { '\r', '\n' }, StringSplitOptions.RemoveEmptyEntries).Select(t => t.Trim())));
+            }
+            return string.Join(Environment.NewLine, lines);
         }
+
+        static bool SameId(object a, object b) { return Equals(a, b) || (a != null && b != null && a.ToString() == b.ToString()); }
     }
 }
