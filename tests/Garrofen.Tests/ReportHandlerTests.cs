@@ -95,6 +95,28 @@ namespace Garrofen.Tests
         }
 
         [Fact]
+        public void TheOpenListHoldsACancelledInvoiceAndItsCreditOnceEach()
+        {
+            var nr = new Random().Next(1000000, 9000000);
+            using (var uow = new UnitOfWork(ConnectionString))
+            {
+                var (_, unit, klant) = Unit(uow, "Credit " + nr);
+                var factuur = Booking(uow, klant, unit, nr, new DateTime(2029, 10, 3), new DateTime(2029, 10, 10), (int)ReserveringStatus.GeannuleerdeFactuur, 380m, 0m);
+                uow.Commit();
+                Booking(uow, klant, unit, nr + 1, new DateTime(2029, 10, 3), new DateTime(2029, 10, 10), (int)ReserveringStatus.Annulering, -380m, 0m).BronReserveringID = factuur.ID;
+                uow.Commit();
+            }
+
+            // both are selected, the credit also as the child of the selected invoice
+            var list = BusinessHandlerTests.Dispatcher().DispatchWithResult(new GetReserveringenOpenstaandRequest
+            {
+                FromdId = nr, UntilId = nr + 1, From = new DateTime(2029, 10, 1), Until = new DateTime(2029, 10, 31)
+            });
+
+            Assert.Equal(new long?[] { nr, nr + 1 }, list.Select(p => p.Reserveringnummer).OrderBy(n => n));
+        }
+
+        [Fact]
         public void TheOccupancyRateCountsTheNightsRentedInTheGroupOfTheBookedUnit()
         {
             var nr = new Random().Next(1000000, 9000000);

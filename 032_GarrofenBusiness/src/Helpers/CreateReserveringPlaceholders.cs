@@ -202,7 +202,7 @@ namespace Garrofen.Business.Helpers
                 var parents = _unitOfWork.Reservering.FindAll().Where(r => hoofdIds.Contains(r.ID)).ToList().Distinct();
                 reserveringen.AddRange(parents);
                 // reserveringen zijn delen die child zijn
-                var childs = _unitOfWork.Reservering.FindAll().Where(r => r.BronReserveringID != null && ids.Contains(r.BronReserveringID.Value) && r.IsDeleted == null).ToList().Distinct();
+                var childs = _unitOfWork.Reservering.FindAll().Where(r => r.BronReserveringID != null && ids.Contains(r.BronReserveringID.Value) && !ids.Contains(r.ID) && r.IsDeleted == null).ToList().Distinct();
                 reserveringen.AddRange(childs);
             }
 
