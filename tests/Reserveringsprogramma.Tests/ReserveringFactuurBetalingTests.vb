@@ -100,6 +100,35 @@ Public Class ReserveringFactuurBetalingTests
         End Using
     End Sub
 
+    ' frmVerzamelfactuur: a booking that carries commission on a collective invoice, which has only product
+    ' lines and so no base of its own for a commission percentage; the booking keeps its commission.
+    <Fact>
+    Public Sub ACollectiveInvoiceOfABookingWithCommissionGetsItsTotalAndIsSaved()
+        Dim id, klantId As Integer
+        Using rbc As New ReserveringBeheerController()
+            id = NieuweReservering(rbc)
+            rbc.WijzigProvisiePercentage(15D)
+            rbc.Update(UpdateCheckAction.None, False, True, False)
+            klantId = rbc.Reservering.KlantID
+        End Using
+        Using verzamel As New VerzamelfactuurController()
+            verzamel.Create()
+            verzamel.WijzigKlant(klantId, True)
+            verzamel.AddReservations({ReserveringLijstController.FetchByID(id)}.ToList())
+            Assert.Equal(700D, verzamel.Factuur.TotaalInclusiefBtw.Value)
+            verzamel.Update()
+        End Using
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim boeking = uow.Reservering.FindById(id)
+            Assert.Equal(CInt(ReserveringStatus.Factuur), boeking.Status)
+            Assert.Equal(105D, boeking.ProvisieBedrag.Value)
+            Dim factuur = uow.Reservering.FindById(boeking.VerzamelFactuurID.Value)
+            Assert.Equal(CInt(ReserveringStatus.Verzamelfactuur), factuur.Status)
+            Assert.Equal(700D, factuur.TotaalInclusiefBtw.Value)
+            Assert.Null(factuur.ProvisieBedrag)
+        End Using
+    End Sub
+
     <Fact>
     Public Sub APaymentAndTheRefundOfAnOnlinePaymentAreBookedOnTheReservation()
         Dim instellingen As Tuple(Of Integer?, Boolean)

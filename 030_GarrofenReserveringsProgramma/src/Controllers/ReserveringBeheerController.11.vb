@@ -203,8 +203,10 @@ Namespace Controllers
             Next
 
             ' Turns an amount back into a percentage of the same lines. For example, 150 on 1,200
-            ' gives 150 / 12 = 12.5 percent. When no line qualifies, prijs is 0 and the Decimal
-            ' division throws.
+            ' gives 150 / 12 = 12.5 percent. Without such lines (a collective invoice has only
+            ' product lines) there is no base, and the percentage stays as it is, as in
+            ' WijzigTouroperatorProvisieBedrag.
+            If prijs = 0 Then Return
             varReservering.ProvisiePercentage = bedrag / (prijs / 100)
             BerekenProvisie(varReservering)
             Notify(varReservering, New ViewUpdateArgs(True, CrudActie.None, "WijzigProvisieBedrag()", bedrag))
