@@ -21,8 +21,8 @@ mono stubs/SqlServer/bin/Debug/net48/SqlServer.StandIn.exe --fresh garrofen_test
 bash stubs/GarrofenServices/services.sh
 out=$(mktemp)
 set +e
-# one test project at a time: both use the garrofen_test database
-dotnet test Garrofen.sln --no-build -nologo -m:1 2>&1 | tee "$out"
+# one test project at a time: both use the garrofen_test database; on a display of their own (frmImport's test opens the window)
+xvfb-run -a dotnet test Garrofen.sln --no-build -nologo -m:1 2>&1 | tee "$out"
 rc=${PIPESTATUS[0]}
 set -e
 passed=$(grep -oE 'Passed: +[0-9]+' "$out" | awk '{s+=$2} END {print s+0}')

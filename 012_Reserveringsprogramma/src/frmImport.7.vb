@@ -100,7 +100,7 @@ Partial Public Class frmImport
                         If Not (currentName = "+DITISEENNIEUWID+") AndAlso Not (KostenOmschrijving = currentName) Then
                             Try
                                 If String.IsNullOrWhiteSpace(Emailadres) Then
-                                    reservering.Reservering.Volwassen = Volwassenen.GetValueOrDefault(1)
+                                    reservering.Reservering.Volwassen = ImportIsVolwassen
                                 Else
                                     ' Guest counts come from semicolon-separated tags:
                                     ' "2x1;1x2;1x3" gives 2 adults, 1 child and 1 baby. A tag
@@ -157,8 +157,8 @@ Partial Public Class frmImport
                                     End If
                                 End Using
                             End If
-                            ' Restarts the adult total for the new reservation. After the loop
-                            ' only the last reservation receives this total.
+                            ' Restarts the adult total for the new reservation. Each reservation
+                            ' receives its own total when it is closed, the last one after the loop.
                             ImportIsVolwassen = 0
 
                             reservering.Create()
