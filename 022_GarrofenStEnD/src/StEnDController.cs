@@ -13,7 +13,7 @@ namespace Garrofen.StEnD
     {
         #region properties
 
-        private static string baseUri = "https://stdmoov.stadstoegang.net/rest/"; //baseurl
+        private static string baseUri = System.Configuration.ConfigurationManager.AppSettings["StEnD.Url"] ?? "https://stdmoov.stadstoegang.net/rest/"; //baseurl
 
         private static string v2orv3 = "v2"; //the options are v2 and v3
 

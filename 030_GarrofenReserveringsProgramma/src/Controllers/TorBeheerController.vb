@@ -24,11 +24,11 @@ Namespace Controllers
 				System.Net.ServicePointManager.SecurityProtocol = System.Net.SecurityProtocolType.Tls Or System.Net.SecurityProtocolType.Tls11 Or System.Net.SecurityProtocolType.Tls12
 				Dim tc As ITorClient = CType(CookComputing.XmlRpc.XmlRpcProxyGen.Create(GetType(ITorClient)), ITorClient)
 				If torType = 1 Then
-					tc.Url = "https://zoekenboek.vvvameland.nl/xmlrpc/"
+					tc.Url = If(Configuration.ConfigurationManager.AppSettings("Tor.AmelandUrl"), "https://zoekenboek.vvvameland.nl/xmlrpc/")
 				ElseIf torType = 2 Then
-					tc.Url = "https://zoekenboek.vvvschiermonnikoog.nl/xmlrpc/"
+					tc.Url = If(Configuration.ConfigurationManager.AppSettings("Tor.SchiermonnikoogUrl"), "https://zoekenboek.vvvschiermonnikoog.nl/xmlrpc/")
 				ElseIf torType = 3 Then
-					tc.Url = "https://zoekenboek.vvvterschelling.nl/xmlrpc/"
+					tc.Url = If(Configuration.ConfigurationManager.AppSettings("Tor.TerschellingUrl"), "https://zoekenboek.vvvterschelling.nl/xmlrpc/")
 				End If
 
 
