@@ -13,7 +13,7 @@ Namespace Controllers
     ''' </summary>
     Public Class WebhotelierBeheerController
 
-        Private Shared _baseUrl As String = "https://rest.reserve-online.net/"
+        Private Shared _baseUrl As String = If(System.Configuration.ConfigurationManager.AppSettings("Webhotelier.Url"), "https://rest.reserve-online.net/")
 
         ''' <summary>
         ''' Builds one allotment per day for the accommodation's Webhotelier code. It counts free

@@ -16,7 +16,7 @@ namespace Garrofen.Business.Helpers
     public class FeatureFlagValidator : IFeatureFlagValidator, IDisposable
     {
         private readonly ICacheClient _cacheClient;
-        private const string ApiUrl = "https://services.sample-platform.example/api/";
+        private static readonly string ApiUrl = System.Configuration.ConfigurationManager.AppSettings["FeatureFlags.ApiUrl"] ?? "https://services.sample-platform.example/api/";
         /// <summary>
         /// Stands in for an empty answer so that the cached list is never empty. A lookup using
         /// this exact name would match it.
