@@ -28,11 +28,21 @@ setsid mono Servers/bin/Debug/net48/Servers.StandIn.exe "$@" </dev/null >>"$log"
 pid=$!
 # it binds the free ports, says "ready PID", and ends at once when every port is taken already
 for _ in $(seq 80); do
-  if grep -q "ready $pid\$" "$log" || ! kill -0 "$pid" 2>/dev/null; then
-    for _ in $(seq 80); do up 2525 && up 10001 && exit 0; sleep 0.25; done
-    break
-  fi
+  { grep -q "ready $pid\$" "$log" || ! kill -0 "$pid" 2>/dev/null; } && up 2525 && up 10001 && break
   sleep 0.25
 done
-tail -n 20 "$log" >&2
-exit 1
+up 2525 && up 10001 || { tail -n 20 "$log" >&2; exit 1; }
+# The queues of the channel-manager storage account that the company's platform holds and reads, which the program only
+# writes to (029 StorageQueueGateway; e.g. "Reserveringen ophalen" of Cubilis and SmartHOTEL: new-reservations-queue):
+# made in azurite (its development account and key; an existing queue stays)
+/usr/bin/python3 - channel-manager-queue new-reservations-queue modified-reservations-queue channel-manager-batch \
+  channel-manager-platform <<'PY'
+import base64, email.utils, hashlib, hmac, sys, urllib.request
+account = 'devstoreaccount1'
+key = base64.b64decode('Eby8vdM02xNOcqFlqUwJPLlmEtlCDXJ1OUzFT50uSRZ6IFsuFq2UVErCz4I6tq/K1SZFPTOtr/KBHBeksoGMGw==')
+for queue in sys.argv[1:]:
+    headers = {'x-ms-date': email.utils.formatdate(usegmt=True), 'x-ms-version': '2019-02-02'}
+    signed = 'PUT\n' + '\n' * 11 + ''.join(k + ':' + v + '\n' for k, v in sorted(headers.items())) + '/' + account + '/' + account + '/' + queue
+    headers['Authorization'] = 'SharedKey ' + account + ':' + base64.b64encode(hmac.new(key, signed.encode(), hashlib.sha256).digest()).decode()
+    urllib.request.urlopen(urllib.request.Request('http://127.0.0.1:10001/' + account + '/' + queue, method='PUT', headers=headers))
+PY
