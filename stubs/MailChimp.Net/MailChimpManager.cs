@@ -3,12 +3,14 @@ namespace MailChimp.Net
 {
     public class MailChimpManager
     {
-        /// <summary>The key ends in "-{data centre}"; requests go to https://{data centre}.api.mailchimp.com/3.0/.</summary>
+        /// <summary>The key ends in "-{data centre}"; requests go to https://{data centre}.api.mailchimp.com/3.0/, or to the
+        /// address of the appSetting MailChimp.ApiUrl when the program's config holds one.</summary>
         public MailChimpManager(string apiKey)
         {
             var dc = apiKey.Contains("-") ? apiKey.Substring(apiKey.LastIndexOf('-') + 1) : "us1";
-            Lists = new ListLogic(apiKey, "https://" + dc + ".api.mailchimp.com/3.0/");
-            Members = new MemberLogic(apiKey, "https://" + dc + ".api.mailchimp.com/3.0/");
+            var baseUrl = System.Configuration.ConfigurationManager.AppSettings["MailChimp.ApiUrl"] ?? "https://" + dc + ".api.mailchimp.com/3.0/";
+            Lists = new ListLogic(apiKey, baseUrl);
+            Members = new MemberLogic(apiKey, baseUrl);
         }
         public ListLogic Lists { get; }
         public MemberLogic Members { get; }

@@ -12,6 +12,7 @@ namespace BuckarooSdk.Configuration
     /// <summary>
     /// The website key, secret and checkout address of one merchant. Every request carries an HMAC-SHA256
     /// "hmac websiteKey:signature:nonce:time" Authorization header over key, method, address, time, nonce and body hash.
+    /// Without an address given, the appSetting Buckaroo.ApiUrl of the program's config is taken when it holds one.
     /// </summary>
     public class BuckarooConnection
     {
@@ -26,7 +27,7 @@ namespace BuckarooSdk.Configuration
             _websiteKey = websiteKey;
             _secretKey = secretKey;
             _culture = culture;
-            _baseUrl = baseUrl ?? (isLive ? "https://checkout.buckaroo.nl/" : "https://testcheckout.buckaroo.nl/");
+            _baseUrl = baseUrl ?? System.Configuration.ConfigurationManager.AppSettings["Buckaroo.ApiUrl"] ?? (isLive ? "https://checkout.buckaroo.nl/" : "https://testcheckout.buckaroo.nl/");
             if (!_baseUrl.EndsWith("/")) _baseUrl += "/";
         }
 
