@@ -34,7 +34,8 @@ namespace DevExpress.XtraReports.UI
         readonly Dictionary<Tuple<XRControl, string>, object> designValues = new Dictionary<Tuple<XRControl, string>, object>();
         List<string[]> page;
         Frame current;
-        bool inPageBand;
+        bool inPageBand, breakPending;
+        int pageStart;
 
         public ReportRenderer(XtraReport report) { this.report = report; }
 
@@ -57,6 +58,7 @@ namespace DevExpress.XtraReports.UI
             Print(report.Bands.GetBandByType<TopMarginBand>());
             Print(report.Bands.GetBandByType<PageHeaderBand>());
             inPageBand = false;
+            pageStart = page.Count;
         }
 
         void EndPage()
@@ -67,7 +69,16 @@ namespace DevExpress.XtraReports.UI
             inPageBand = false;
         }
 
-        void NewPage() { if (inPageBand) return; EndPage(); StartPage(); }
+        // A page break takes effect when something more prints, so a new page's header shows the row printed on it,
+        // a break with nothing after it adds no page, and one on a page that holds only its page bands adds none.
+        void NewPage() { if (!inPageBand) breakPending = true; }
+
+        void BreakIfPending()
+        {
+            if (!breakPending || inPageBand) return;
+            breakPending = false;
+            if (page.Count > pageStart) { EndPage(); StartPage(); }
+        }
 
         void RenderLevel(XtraReportBase level, IList rows, Frame parent)
         {
@@ -284,7 +295,10 @@ namespace DevExpress.XtraReports.UI
             ApplyBindings(band, current);
             if (!band.Visible || !band.RaiseBeforePrint()) return;
             if (checkBreaks && band.PageBreak == PageBreak.BeforeBand) NewPage();
-            page.AddRange(RenderControls(band.Controls.Cast<XRControl>(), current));
+            BreakIfPending();
+            var rows = RenderControls(band.Controls.Cast<XRControl>(), current);
+            if (rows.Count > 0) BreakIfPending();
+            page.AddRange(rows);
             band.RaiseAfterPrint();
             if (checkBreaks && band.PageBreak == PageBreak.AfterBand) NewPage();
         }
@@ -308,7 +322,12 @@ namespace DevExpress.XtraReports.UI
                         rows.Add(tr.Cells.Select(cell => Text(cell, frame) ?? "").ToArray());
                     }
                 }
-                else if (c is XRPageBreak) { flush(); page.AddRange(rows); rows.Clear(); NewPage(); }
+                else if (c is XRPageBreak)
+                {
+                    flush();
+                    ApplyBindings(c, frame);
+                    if (c.Visible && c.RaiseBeforePrint()) { page.AddRange(rows); rows.Clear(); NewPage(); }
+                }
                 else if (c is XRChart chart)
                 {
                     flush();
