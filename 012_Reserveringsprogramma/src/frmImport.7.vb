@@ -31,6 +31,33 @@ Partial Public Class frmImport
             Dim VertrekTijd = InstellingenBeheerController.InstanceGet.GetObservableObject.Vertrektijd
 
             Dim ImportIsVolwassen = 0
+            ' The guest tags of the reservation being built, from its own rows.
+            Dim ImportGasten As String = Nothing
+            ' Sets the guest counts of the reservation being built when it is closed, the last one
+            ' after the loop: the adults' total of its rows, or its tags when they are given.
+            Dim ZetGasten = Sub()
+                                If String.IsNullOrWhiteSpace(ImportGasten) Then
+                                    reservering.Reservering.Volwassen = ImportIsVolwassen
+                                Else
+                                    ' Guest counts come from semicolon-separated tags:
+                                    ' "2x1;1x2;1x3" gives 2 adults, 1 child and 1 baby. A tag
+                                    ' whose remainder is not a whole number throws here, and the
+                                    ' reservation is reported as not processed.
+                                    Dim tags = ImportGasten.Split(";")
+                                    For Each tag As String In tags
+                                        If tag.Contains("x1") Then
+                                            reservering.Reservering.Volwassen = Integer.Parse(tag.Replace("x1", ""))
+                                        End If
+                                        If tag.Contains("x2") Then
+                                            reservering.Reservering.Kind = Integer.Parse(tag.Replace("x2", ""))
+                                        End If
+                                        If tag.Contains("x3") Then
+                                            reservering.Reservering.Baby = Integer.Parse(tag.Replace("x3", ""))
+                                        End If
+                                    Next
+
+                                End If
+                            End Sub
             For importindex As Integer = 0 To totalCount - 1
                 currentRow = _dataTable(importindex)
                 ' Rows without an accommodation name are skipped without an error and do not close
@@ -99,27 +126,7 @@ Partial Public Class frmImport
                         ' of Option Compare Text.
                         If Not (currentName = "+DITISEENNIEUWID+") AndAlso Not (KostenOmschrijving = currentName) Then
                             Try
-                                If String.IsNullOrWhiteSpace(Emailadres) Then
-                                    reservering.Reservering.Volwassen = ImportIsVolwassen
-                                Else
-                                    ' Guest counts come from semicolon-separated tags:
-                                    ' "2x1;1x2;1x3" gives 2 adults, 1 child and 1 baby. A tag
-                                    ' whose remainder is not a whole number throws here, and the
-                                    ' reservation is reported as not processed.
-                                    Dim tags = Emailadres.Split(";")
-                                    For Each tag As String In tags
-                                        If tag.Contains("x1") Then
-                                            reservering.Reservering.Volwassen = Integer.Parse(tag.Replace("x1", ""))
-                                        End If
-                                        If tag.Contains("x2") Then
-                                            reservering.Reservering.Kind = Integer.Parse(tag.Replace("x2", ""))
-                                        End If
-                                        If tag.Contains("x3") Then
-                                            reservering.Reservering.Baby = Integer.Parse(tag.Replace("x3", ""))
-                                        End If
-                                    Next
-
-                                End If
+                                ZetGasten()
 
                                 reservering.Update(UpdateCheckAction.None, False, True, True)
                             Catch ex As Exception
@@ -207,6 +214,10 @@ Partial Public Class frmImport
                                 currentName = KostenOmschrijving
                             End If
                         End If
+
+                        ' The row belongs to the reservation being built: its tags are that
+                        ' reservation's, not the one it closed.
+                        ImportGasten = Emailadres
 
                         Dim kostenvanaftotenmet As Boolean = KostenVanaf.HasValue AndAlso KostenTotEnMet.HasValue
 
@@ -358,7 +369,7 @@ Partial Public Class frmImport
 
             ' Saves the last grouped reservation, because no later row closes it.
             Try
-                reservering.Reservering.Volwassen = ImportIsVolwassen
+                ZetGasten()
                 reservering.Update(UpdateCheckAction.None, False, True, True)
             Catch ex As Exception
                 errors.Add($"laatste regel niet verwerkt: {ex.Message}")

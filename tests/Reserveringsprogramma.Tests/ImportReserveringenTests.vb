@@ -17,21 +17,22 @@ Public Class ImportReserveringenTests
     End Sub
 
     <Fact>
-    Public Sub EachImportedReservationKeepsTheAdultsOfItsOwnRows()
+    Public Sub EachImportedReservationKeepsTheGuestsOfItsOwnRows()
         Dim naam = "Import " & Guid.NewGuid().ToString("N").Substring(0, 8)
         Dim klant As New Klant With {.Contactpersoon = naam, .Code = naam, .Land = 1, .Taal = 1}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             uow.Klant.Add(klant)
-            For Each eenheid In {"A", "B"}
+            For Each eenheid In {"A", "B", "C"}
                 uow.Accommodatie.Add(New Accommodatie With {.Naam = naam & eenheid, .ReserveringGroepID = 2, .OnlineBeschikbaar = True})
             Next
             uow.Commit()
         End Using
         ReserveringFactuurBetalingTests.LeegEenhedenLijst()
         Dim bestand = Path.Combine(Path.GetTempPath(), naam & ".csv")
-        File.WriteAllLines(bestand, {"Accommodatie;Klant;Aankomstdatum;Vertrekdatum;Volwassenen;KostenPrijs;KostenOmschrijving",
-                                     $"{naam}A;{naam};2029-11-03;2029-11-10;2;450;{naam}1",
-                                     $"{naam}B;{naam};2029-11-03;2029-11-10;4;600;{naam}2"})
+        File.WriteAllLines(bestand, {"Accommodatie;Klant;Aankomstdatum;Vertrekdatum;Volwassenen;KostenPrijs;KostenOmschrijving;Gasten",
+                                     $"{naam}A;{naam};2029-11-03;2029-11-10;3;450;{naam}1;",
+                                     $"{naam}B;{naam};2029-11-03;2029-11-10;1;600;{naam}2;2x1",
+                                     $"{naam}C;{naam};2029-11-03;2029-11-10;1;500;{naam}3;""4x1;1x2"""})
         Using frm As New Global.Reserveringsprogramma.frmImport()
             Dim veld = Function(n As String) GetType(Global.Reserveringsprogramma.frmImport).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim blad = CType(CType(New ExcelDataSource With {.FileName = bestand}, IListSource).GetList(), DevExpress.DataAccess.Native.Excel.DataView)
@@ -45,7 +46,7 @@ Public Class ImportReserveringenTests
         End Using
         File.Delete(bestand)
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-            Assert.Equal({2, 4}, uow.Reservering.FindWhere(Function(r) r.KlantID = klant.ID).OrderBy(Function(r) r.ID).Select(Function(r) r.Volwassen).ToList())
+            Assert.Equal({"3/0", "2/0", "4/1"}, uow.Reservering.FindWhere(Function(r) r.KlantID = klant.ID).OrderBy(Function(r) r.ID).ToList().Select(Function(r) $"{r.Volwassen}/{r.Kind.GetValueOrDefault()}"))
         End Using
     End Sub
 End Class
