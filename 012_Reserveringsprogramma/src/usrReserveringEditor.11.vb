@@ -128,7 +128,7 @@ table {
     End Sub
 
     ''' <summary>
-    ''' Collects the package deals that fit each package line of the reservation. Lookups are cached
+    ''' Collects the package deals that fit each rent line of the reservation. Lookups are cached
     ''' per key in the control's cache.
     ''' </summary>
     Private Function GetValid(aankomstdatum As Date, vertrekdatum As Date, reserveringRegels() As ReserveringRegel, aantalPersonen As Integer, voorraad As List(Of CostOutstanding)) As List(Of ArrangementItem)
@@ -136,20 +136,15 @@ table {
 
         Using uow = New UnitOfWork(DatabaseController.ConnectionStringEF)
             For Each sr In reserveringRegels
-                If sr.RegelSoort = RegelSoort.Arrangement Then
+                If sr.RegelSoort = RegelSoort.Accommodatie Then
                     ' The cache key joins the line's cost period (arrival or departure when unset,
                     ' short-date format), accommodation and party size. For example, accommodation
-                    ' 12 and 4 persons give a key ending "_12_4", so package lines with equal
+                    ' 12 and 4 persons give a key ending "_12_4", so rent lines with equal
                     ' values reuse one lookup.
                     Dim key = $"{If(sr.KostenVanaf, aankomstdatum):d}{If(sr.KostenTotEnMet, vertrekdatum):d}_{sr.Accommodatie}_{aantalPersonen}"
                     If cache.ContainsKey(key) Then
                         output.AddRange(cache(key))
                     Else
-                        ' The requested combinations are awaited synchronously, so this blocks
-                        ' until the query finishes.
-                        Dim aangevraagd = AsyncHelpers.RunSync(Function() uow.Reservering.GetAangevraagd())
-                        Dim accs = reserveringRegels.Select(Function(r) r.Accommodatie.Value)
-
                         ' A package must be valid on both the arrival and the departure date.
                         Dim arrangementen = ArrangementLijstController.InstanceGet().FetchAll.Where(Function(ArrangementItem) ArrangementItem.ISValidForDate(aankomstdatum) AndAlso ArrangementItem.ISValidForDate(vertrekdatum)).ToList()
                         ' Only accommodations that can hold the whole party qualify.
@@ -157,11 +152,12 @@ table {
 
                         Dim out = New List(Of ArrangementItem)
 
-                        For Each combination In aangevraagd
-                            ' First() throws when no package is valid on the requested cost start
-                            ' date. FirstOrDefault leaves the accommodation Nothing when none
-                            ' qualifies.
-                            out.Add((arrangementen.Where(Function(arrangement) arrangement.IsValidForDate(CDate(combination.Item2.KostenVanaf))).First(), combination.Item2, accomodations.Where(Function(a) a.Voldoet(accs, combination.Item2.RolIndex, combination.Item2.ArrangementID)).FirstOrDefault()))
+                        ' Each of those packages that includes the line's accommodation, when that
+                        ' accommodation holds the party.
+                        For Each accommodatie In accomodations.Where(Function(a) a.ID = sr.Accommodatie)
+                            For Each arr In arrangementen.Where(Function(a) a.ArrangementAccommodaties.Any(Function(aa) aa.Accommodatie = accommodatie.ID))
+                                out.Add((arr, sr, accommodatie))
+                            Next
                         Next
 
                         cache(key) = out

@@ -325,9 +325,6 @@ namespace Garrofen.Data.Models
 
         /// <summary>True when one of this accommodation's blocks overlaps the period of the given block.</summary>
         public bool IsBlockedInDaterange(AccommodatieBlokkering blokkering) => AccommodatieBlokkering.Any(b => b.Vanaf <= blokkering.TotEnMet && blokkering.Vanaf <= b.TotEnMet);
-
-        /// <summary>True when this accommodation fills role rolIndex among the given accommodations and belongs to the package (when its package links are loaded).</summary>
-        public bool Voldoet(IEnumerable<int> accommodaties, int rolIndex, int? arrangementId) => accommodaties.ElementAtOrDefault(rolIndex) == ID && (arrangementId == null || ArrangementAccommodaties == null || ArrangementAccommodaties.Any(a => a.Arrangement == arrangementId));
     }
 
     public class AccommodationRoom : IBusinessEntity
