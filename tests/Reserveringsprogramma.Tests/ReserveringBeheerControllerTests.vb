@@ -231,18 +231,20 @@ Public Class ReserveringBeheerControllerTests
 
     ' An arrangement with a cost applied to a unit of the reservation (AddArrangment, as the
     ' rate plan chooser and the arrangement list of the reservation screen apply it): its line
-    ' is added beside the rent line with the cost as its sub line; a unit it does not include is refused.
+    ' is added beside the rent line with the cost as its sub line, priced per night at the
+    ' arrangement's price and counted once in the total; a unit it does not include is refused.
     <Fact>
     Public Sub AnArrangementWithACostIsAddedBesideTheRentLineWithItsCostAsSubLine()
-        Dim kosten As New ExtraKosten With {.Code = "A" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerReservering, .PrijsInclusiefBtw = 10D, .BtwPercentage = 3}
+        Dim kosten As New ExtraKosten With {.Code = "A" & Guid.NewGuid().ToString("N").Substring(0, 8), .PrijsSoort = PrijsSoort.PerDag, .PrijsInclusiefBtw = 12.5D, .BtwPercentage = 3}
         Using rbc = NieuweController()
             BewaarKosten(kosten)
             Dim arrangement As New Arrangement With {.ID = 9026, .Naam = "Paasweek"}
             arrangement.ArrangementAccommodaties.Add(New ArrangementAccommodaties With {.Arrangement = 9026, .Accommodatie = 1})
-            arrangement.ArrangementExtraKosten.Add(New ArrangementExtraKosten With {.Arrangement = 9026, .ExtraKosten = kosten.ID, .Prijs = 12.5D})
+            arrangement.ArrangementExtraKosten.Add(New ArrangementExtraKosten With {.Arrangement = 9026, .ExtraKosten = kosten.ID, .Prijs = 10D})
             arrangement.ArrangementLand.Add(New ArrangementLand With {.Arrangement = 9026, .Taal = 1, .Omschrijving = "Paasweek met ontbijt"})
             _arrangementen.Add(arrangement)
             MaakReservering(rbc, VrijeWeek(), 7)
+            Dim huur = rbc.Reservering.TotaalInclusiefBtw.Value
 
             rbc.AddArrangment(New ArrangementAccommodatie(9026, 1))
 
@@ -250,6 +252,8 @@ Public Class ReserveringBeheerControllerTests
             Assert.Equal(1, regel.ArrangementAccommodatieID)
             Assert.Equal("Paasweek met ontbijt", regel.Omschrijving)
             Assert.Equal(kosten.ID, regel.SubRegels.Single().Extrakosten)
+            Assert.Equal(70D, regel.SubRegels.Single().PrijsInclusief)
+            Assert.Equal(huur + 70D, rbc.Reservering.TotaalInclusiefBtw.Value)
             Assert.Contains(rbc.Reservering.ReserveringRegel, Function(r) r.Accommodatie.GetValueOrDefault = 1 AndAlso r.Parent Is Nothing)
 
             ' Asked again for a unit it does not include, the arrangement is refused and stays.

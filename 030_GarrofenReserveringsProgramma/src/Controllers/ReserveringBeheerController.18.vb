@@ -306,8 +306,9 @@ Namespace Controllers
 
             For Each rr In reservering.ReserveringRegel
 
-                ' Remark and combined rows add nothing to the totals or the VAT split.
-                If rr.RegelSoort <> RegelSoort.Tekst AndAlso rr.RegelSoort <> RegelSoort.AccommodatieSamengesteld Then
+                ' Remark and combined rows add nothing to the totals or the VAT split, nor does a
+                ' package line with sub lines: its amount is their sum, and they count themselves.
+                If rr.RegelSoort <> RegelSoort.Tekst AndAlso rr.RegelSoort <> RegelSoort.AccommodatieSamengesteld AndAlso Not (rr.RegelSoort = RegelSoort.Arrangement AndAlso rr.SubRegels.Any()) Then
 
                     reservering.TotaalInclusiefBtw += rr.PrijsInclusief
                     reservering.TotaalExclusiefBtw += rr.PrijsExclusief

@@ -199,10 +199,10 @@ Namespace Controllers
 
                         If Not mvrRegel.Extrakosten.HasValue Then
                             ' A line with a non-zero price must point to an extra cost or an
-                            ' accommodation, unless it is of kind OneroWinst. Zero-priced lines
-                            ' are exempt.
+                            ' accommodation, unless it is of kind OneroWinst or a package line
+                            ' (priced as the sum of its sub lines). Zero-priced lines are exempt.
                             If Not mvrRegel.Accommodatie.HasValue AndAlso
-                                        mvrRegel.RegelSoort <> RegelSoort.OneroWinst AndAlso
+                                        mvrRegel.RegelSoort <> RegelSoort.OneroWinst AndAlso mvrRegel.RegelSoort <> RegelSoort.Arrangement AndAlso
                                         mvrRegel.PrijsInclusief <> 0 Then
                                 Throw New ReserveringNummerException(My.Resources.ControllerStrings.EenRegelMetEenPrijsMoetGekoppeldZijnAanEen)
                             End If

@@ -162,14 +162,14 @@ Partial Public Class ReserveringBeheerController
                 For Each ArrKosten In arrangement.ArrangementExtraKosten
                     ' IndexOf returns -1 when no option line exists for this cost, and a new line
                     ' is then added below.
-                    Dim idx = varReservering.ReserveringRegel.IndexOf(varReservering.ReserveringRegel.Where(Function(r) r.Extrakosten IsNot Nothing AndAlso r.Extrakosten = ArrKosten.ExtraKosten AndAlso r.RegelSoort = RegelSoort.Arrangement).FirstOrDefault)
+                    Dim idx = varReservering.ReserveringRegel.IndexOf(varReservering.ReserveringRegel.Where(Function(r) r.Extrakosten IsNot Nothing AndAlso r.Extrakosten = ArrKosten.ExtraKosten AndAlso r.IsArrangementOptie).FirstOrDefault)
                     ' The package line is looked up again by its IDs on every pass, because
                     ' deleting the rent line above can shift positions and leave the earlier index
                     ' stale.
                     Nr = varReservering.ReserveringRegel.FindIndex(Function(r) r.ArrangementAccommodatieID.GetValueOrDefault = FixedAccommodations.Accommodatie AndAlso r.ArrangementID.GetValueOrDefault = FixedAccommodations.Arrangement)
                     If idx < 0 Then
-                        If varReservering.ReserveringRegel(Nr).SubRegels.Any(Function(sr) sr.Extrakosten = ArrKosten.ExtraKosten AndAlso sr.RegelSoort = RegelSoort.Arrangement) Then Continue For
-                        idx = AddReserveringRegel(RegelSoort.Arrangement)
+                        If varReservering.ReserveringRegel(Nr).SubRegels.Any(Function(sr) sr.Extrakosten = ArrKosten.ExtraKosten AndAlso sr.IsArrangementOptie) Then Continue For
+                        idx = AddReserveringRegel(RegelSoort.ExtraKostenArrangement)
                     End If
                     Dim Cost As ExtraKosten = GetCostById(ArrKosten.ExtraKosten)
                     ' A cost tied to specific accommodations is skipped for any other

@@ -127,5 +127,9 @@ namespace Garrofen.Data.Models
 		/// A cost line a rate plan adds (032's channel reservation import).
 		/// </summary>
 		RateplanToeslag = 49,
+		/// <summary>
+		/// A cost line an arrangement adds under its package line (030's WijzigArrangement), priced as a cost line.
+		/// </summary>
+		ExtraKostenArrangement = 50,
 	}
 }

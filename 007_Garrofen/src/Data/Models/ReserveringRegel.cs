@@ -113,9 +113,9 @@ namespace Garrofen.Data.Models
         public virtual ReserveringRegel Parent { get; set; }
         public RegelSoort RegelSoort { get; set; }
 
-        /// <summary>Position of this line among the package lines of its reservation (set when the requested lines are read).</summary>
+        /// <summary>True for a cost line that an arrangement added (RegelSoort.ExtraKostenArrangement).</summary>
         [NotMapped]
-        public int RolIndex { get; set; }
+        public bool IsArrangementOptie => RegelSoort == RegelSoort.ExtraKostenArrangement;
         // The package the online check found best for the line (apart from the chosen ArrangementID), its
         // cost and tax, and the babies in the line's unit (032 ArrangementHelper).
         public int? ArrangementIDID { get; set; }
