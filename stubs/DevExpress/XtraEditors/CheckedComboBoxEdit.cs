@@ -57,6 +57,9 @@ namespace DevExpress.XtraEditors
             return list;
         }
 
+        // Check states that Popup handlers set on the items show in the open drop-down.
+        public override void ShowPopup() { base.ShowPopup(); if (IsPopupOpen) list.Refresh(); }
+
         protected override object GetPopupValue()
         {
             if (list == null) return EditValue;
