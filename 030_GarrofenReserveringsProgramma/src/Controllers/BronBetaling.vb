@@ -1,10 +1,10 @@
 Namespace Controllers
 ''' <summary>
 ''' Where a payment came from when no payment method (Betaalwijze) made it; stored in Betaling.Via.
-''' Verrekening is 0: Betaalwijze IDs start at 1, so an offset payment between an invoice and a
-''' final settlement never counts as any payment method.
+''' Verrekening is the method Factuur (3): an offset payment between two invoices (a final
+''' settlement, a cancellation's credit), which frmBetaling shows with the other invoice's number.
 ''' </summary>
 Public Enum BronBetaling
-    Verrekening = 0
+    Verrekening = BetaalwijzeEnum.Factuur
 End Enum
 End Namespace

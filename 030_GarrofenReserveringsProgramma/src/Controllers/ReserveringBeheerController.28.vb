@@ -163,18 +163,6 @@ Namespace Controllers
                 DisableWerkAccommodatieRegelsBij = False
             End Try
 
-            ' Geld overzetten van annulering naar oorspronkelijke reservering.   
-            Dim mvrBetaling = varAnnulering.Betaling.Where(Function(r) r.BetaaldViaReservering = varAnnulering.ID).FirstOrDefault
-            ' Expects an existing payment on the cancellation booked via its own ID; without one
-            ' this line throws.
-            mvrBetaling.Bedrag = varAnnulering.TotaalInclusiefBtw.GetValueOrDefault()
-            mvrBetaling.BetalingVanReservering = varAnnulering.ID
-            mvrBetaling.BetaaldViaReservering = originalId
-            mvrBetaling.Via = 3
-            mvrBetaling.Datum = Date.Now
-            mvrBetaling.Referentie = String.Format(My.Resources.ControllerStrings.VerrekeningFactuurX0, varReservering.Factuurnummer.GetValueOrDefault())
-
-            ' Geld overzetten van originele reservering naar annulering.
             Dim varNewOriginal = _UnitOfWork.Reservering _
             .FindAll _
             .Include("UsedPricePart") _
@@ -186,31 +174,11 @@ Namespace Controllers
             .Include("Klant") _
             .Where(Function(r) r.ID = originalId) _
             .FirstOrDefault
-            ' An earlier transfer for this cancellation is reused, so recalculating again does not
-            ' add a second payment.
-            Dim mvrBetalingAnnuleren = varNewOriginal.Betaling.Where(Function(r) r.BetaaldViaReservering = varAnnulering.ID).FirstOrDefault
-            If mvrBetalingAnnuleren Is Nothing Then
-                mvrBetalingAnnuleren = varNewOriginal.Betaling.AddNew()
-            End If
-            ' Mirrors the cancellation's payment: a cancellation total of 150 gives +150 on the
-            ' original booking and -150 here.
-            mvrBetalingAnnuleren.Bedrag = -varAnnulering.TotaalInclusiefBtw.GetValueOrDefault()
-            mvrBetalingAnnuleren.BetalingVanReservering = originalId
-            mvrBetalingAnnuleren.BetaaldViaReservering = varAnnulering.ID
-            mvrBetalingAnnuleren.Via = 3
-            mvrBetalingAnnuleren.Datum = Date.Now
-            mvrBetalingAnnuleren.Referentie = String.Format(My.Resources.ControllerStrings.VerrekeningFactuurX0, varAnnulering.Factuurnummer.GetValueOrDefault())
-
-            _UnitOfWork.Betaling.Update(mvrBetalingAnnuleren)
+            VerrekenAnnulering(varAnnulering, varNewOriginal)
 
             varFactuurnummerToekennen = False
 
             RemoveEmptyRegels()
-
-            ' Paid amounts are summed after both transfers are set, so each booking's Betaald
-            ' includes the new transfer.
-            varAnnulering.Betaald = varAnnulering.Betaling.Sum(Function(mvrItem) mvrItem.Bedrag)
-            varNewOriginal.Betaald = varNewOriginal.Betaling.Sum(Function(mvrItem) mvrItem.Bedrag)
 
             ' Reizigers verwijderen.
             For i As Integer = varAnnulering.ReserveringReiziger.Count - 1 To 0 Step -1
@@ -222,6 +190,52 @@ Namespace Controllers
             _UnitOfWork.Reservering.Update(varNewOriginal)
 
             Update(UpdateCheckAction.Ignore, True, True, False)
+        End Sub
+
+        ''' <summary>
+        ''' Books the settlement pair of a cancellation, when it is saved (Update) and again on
+        ''' "Annulering herberekenen": the credit's total as a payment on the credit and its negative on
+        ''' the source booking, each paid via the other (Via 3, BetaalwijzeEnum.Factuur), both referring
+        ''' to the credit's invoice number. An earlier pair is reused. Each Betaald becomes the sum of its
+        ''' payments, so the two open amounts net to what is to be paid back.
+        ''' </summary>
+        Private Sub VerrekenAnnulering(varAnnulering As Reservering, varNewOriginal As Reservering)
+            ' Geld overzetten van annulering naar oorspronkelijke reservering.
+            ' GetValueOrDefault: a payment not paid via another booking (Nothing) would make the lifted
+            ' comparison Nothing, which a Boolean lambda cannot return.
+            Dim mvrBetaling = varAnnulering.Betaling.Where(Function(r) r.BetaaldViaReservering.GetValueOrDefault = varNewOriginal.ID).FirstOrDefault
+            If mvrBetaling Is Nothing Then
+                mvrBetaling = varAnnulering.Betaling.AddNew()
+            End If
+            mvrBetaling.Bedrag = varAnnulering.TotaalInclusiefBtw.GetValueOrDefault()
+            mvrBetaling.BetalingVanReservering = varAnnulering.ID
+            mvrBetaling.BetaaldViaReservering = varNewOriginal.ID
+            mvrBetaling.Via = 3
+            mvrBetaling.Datum = Date.Now
+            mvrBetaling.Referentie = String.Format(My.Resources.ControllerStrings.VerrekeningFactuurX0, varAnnulering.Factuurnummer.GetValueOrDefault())
+
+            ' Geld overzetten van originele reservering naar annulering.
+            ' An earlier transfer for this cancellation is reused, so recalculating again does not
+            ' add a second payment.
+            Dim mvrBetalingAnnuleren = varNewOriginal.Betaling.Where(Function(r) r.BetaaldViaReservering.GetValueOrDefault = varAnnulering.ID).FirstOrDefault
+            If mvrBetalingAnnuleren Is Nothing Then
+                mvrBetalingAnnuleren = varNewOriginal.Betaling.AddNew()
+            End If
+            ' Mirrors the cancellation's payment: a cancellation total of 150 gives +150 on the
+            ' original booking and -150 here.
+            mvrBetalingAnnuleren.Bedrag = -varAnnulering.TotaalInclusiefBtw.GetValueOrDefault()
+            mvrBetalingAnnuleren.BetalingVanReservering = varNewOriginal.ID
+            mvrBetalingAnnuleren.BetaaldViaReservering = varAnnulering.ID
+            mvrBetalingAnnuleren.Via = 3
+            mvrBetalingAnnuleren.Datum = Date.Now
+            mvrBetalingAnnuleren.Referentie = String.Format(My.Resources.ControllerStrings.VerrekeningFactuurX0, varAnnulering.Factuurnummer.GetValueOrDefault())
+
+            _UnitOfWork.Betaling.Update(mvrBetalingAnnuleren)
+
+            ' Paid amounts are summed after both transfers are set, so each booking's Betaald
+            ' includes the new transfer.
+            varAnnulering.Betaald = varAnnulering.Betaling.Sum(Function(mvrItem) mvrItem.Bedrag)
+            varNewOriginal.Betaald = varNewOriginal.Betaling.Sum(Function(mvrItem) mvrItem.Bedrag)
         End Sub
 
     End Class

@@ -182,7 +182,8 @@ Namespace Controllers
 #Region "Opslaan"
         ''' <summary>
         ''' Saves the reservation with its lines, payments and travellers and returns it with the
-        ''' credit booking that AnnuleringVerwerken made for a processed cancellation (else Nothing).
+        ''' credit booking that AnnuleringVerwerken made for a processed cancellation (else Nothing),
+        ''' saved with its settlement pair (VerrekenAnnulering).
         ''' strict first offers MeldingenVooropslaan to BeforeReserveringOpslaan, whose handler can
         ''' stop the save. When someone else saved the reservation after it was read, checkAction
         ''' decides (MagOpslaan). ignoreHistory leaves out the audit record; ignoreFacturatie skips
@@ -199,6 +200,10 @@ Namespace Controllers
             Dim annulering = AnnuleringVerwerken()
             If annulering IsNot Nothing Then
                 _UnitOfWork.Reservering.Add(annulering)
+                _UnitOfWork.Commit()
+                ' The credit's invoice number comes from the database (trigger): read back for the reference.
+                _UnitOfWork.Reservering.Refresh(annulering)
+                VerrekenAnnulering(annulering, varReservering)
                 _UnitOfWork.Commit()
             End If
             If MustUpdateAvailability(varReservering, oud) Then UpdateAvailability()
@@ -220,6 +225,9 @@ Namespace Controllers
             Dim annulering = Await AnnuleringVerwerkenAsync()
             If annulering IsNot Nothing Then
                 _UnitOfWork.Reservering.Add(annulering)
+                Await _UnitOfWork.CommitAsync()
+                Await _UnitOfWork.Reservering.RefreshAsync(annulering)
+                VerrekenAnnulering(annulering, varReservering)
                 Await _UnitOfWork.CommitAsync()
             End If
             If MustUpdateAvailability(varReservering, oud) Then Await UpdateAvailabilityAsync()
