@@ -425,6 +425,12 @@ Public Class frmBetaling
       XtraMessageBox.Show(Me, "Action not allowed", "Garrofen", MessageBoxButtons.OK, MessageBoxIcon.Exclamation)
       Return
     End If
+    ' The refund adds its own payment and frmRefund saves the reservation, so the placeholder from
+    ' Create is dropped first, as on cancel.
+    If varIsCreated Then
+      varController.RemoveBetaling(varController.Reservering.Betaling.Count - 1)
+      varIsCreated = False
+    End If
 
     Dim frmRefund = New frmRefund(Me.varController, Me.txtReferentie.Text)
     frmRefund.StartPosition = FormStartPosition.CenterParent
