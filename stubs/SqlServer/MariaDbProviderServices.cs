@@ -20,6 +20,11 @@ namespace SqlServerStandIn
         public static readonly MariaDbProviderServices Instance = new MariaDbProviderServices();
         static readonly DbProviderServices Inner = new MySqlProviderServices();
 
+        static MariaDbProviderServices()
+        {
+            System.Data.Entity.Infrastructure.Interception.DbInterception.Add(new InvariantNumberInterceptor());
+        }
+
         /// <summary>MySql.Data.Entity reads a changed row's computed columns back with the concurrency values it had before the
         /// update; the trigger has changed the rowversion by then, so that part of the read-back compares the key only.</summary>
         protected override DbCommandDefinition CreateDbCommandDefinition(DbProviderManifest providerManifest, DbCommandTree commandTree)

@@ -101,33 +101,40 @@ Public Class ReserveringFactuurBetalingTests
     End Sub
 
     ' Annulering of a paid invoice, then "Annulering herberekenen" on its credit: the pair that settles the credit
-    ' against the invoice, so the two open amounts net to what the guest gets back (150 of the 150 paid).
+    ' against the invoice, so the two open amounts net to what the guest gets back (150 of the 150 paid). In the
+    ' program's culture (nl-NL), as its start sets it.
     <Fact>
     Public Sub ACancelledPaidInvoiceAndItsCreditAreSettledAndStaySoWhenRecalculated()
-        Using rbc As New ReserveringBeheerController()
-            Dim id = NieuweReservering(rbc)
-            rbc.MaakFactuur(Date.Now)
-            rbc.WijzigBetaling(rbc.AddBetaling(), Date.Today, 1, Nothing, 150D, "overboeking")
-            rbc.Update(UpdateCheckAction.None, False, True, False)
-            rbc.MaakAnnulering(Date.Now, 0D, rbc.CalculateCancellation(False, 0D).Lines, Nothing, Nothing, "Ziekte")
-            Dim creditId = rbc.Update(UpdateCheckAction.None, False, True, False).Item2.ID
-            For herberekend = 0 To 1
-                Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-                    Dim bron = uow.Reservering.FindById(id), credit = uow.Reservering.FindById(creditId)
-                    Dim verrekening = uow.Betaling.FindWhere(Function(b) b.BetalingVanReservering = creditId).Single()
-                    Assert.Equal({-700D, id, 3}, {verrekening.Bedrag, verrekening.BetaaldViaReservering.Value, verrekening.Via})
-                    Assert.Equal(700D, uow.Betaling.FindWhere(Function(b) b.BetalingVanReservering = id AndAlso b.BetaaldViaReservering = creditId).Single().Bedrag)
-                    Assert.Equal({850D, -700D}, {bron.Betaald.Value, credit.Betaald.Value})
-                    Assert.Equal(-150D, bron.Openstaand + credit.Openstaand)
-                End Using
-                If herberekend = 0 Then
-                    Using herberekenen As New ReserveringBeheerController()
-                        herberekenen.Read(creditId)
-                        herberekenen.HerberekenAnnulering(id, creditId, 0D, herberekenen.CalculateCancellation(True, 0D).Lines)
+        Dim cultuur = Threading.Thread.CurrentThread.CurrentCulture
+        Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("nl-NL")
+        Try
+            Using rbc As New ReserveringBeheerController()
+                Dim id = NieuweReservering(rbc)
+                rbc.MaakFactuur(Date.Now)
+                rbc.WijzigBetaling(rbc.AddBetaling(), Date.Today, 1, Nothing, 150D, "overboeking")
+                rbc.Update(UpdateCheckAction.None, False, True, False)
+                rbc.MaakAnnulering(Date.Now, 0D, rbc.CalculateCancellation(False, 0D).Lines, Nothing, Nothing, "Ziekte")
+                Dim creditId = rbc.Update(UpdateCheckAction.None, False, True, False).Item2.ID
+                For herberekend = 0 To 1
+                    Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                        Dim bron = uow.Reservering.FindById(id), credit = uow.Reservering.FindById(creditId)
+                        Dim verrekening = uow.Betaling.FindWhere(Function(b) b.BetalingVanReservering = creditId).Single()
+                        Assert.Equal({-700D, id, 3}, {verrekening.Bedrag, verrekening.BetaaldViaReservering.Value, verrekening.Via})
+                        Assert.Equal(700D, uow.Betaling.FindWhere(Function(b) b.BetalingVanReservering = id AndAlso b.BetaaldViaReservering = creditId).Single().Bedrag)
+                        Assert.Equal({850D, -700D}, {bron.Betaald.Value, credit.Betaald.Value})
+                        Assert.Equal(-150D, bron.Openstaand + credit.Openstaand)
                     End Using
-                End If
-            Next
-        End Using
+                    If herberekend = 0 Then
+                        Using herberekenen As New ReserveringBeheerController()
+                            herberekenen.Read(creditId)
+                            herberekenen.HerberekenAnnulering(id, creditId, 0D, herberekenen.CalculateCancellation(True, 0D).Lines)
+                        End Using
+                    End If
+                Next
+            End Using
+        Finally
+            Threading.Thread.CurrentThread.CurrentCulture = cultuur
+        End Try
     End Sub
 
     ' frmVerzamelfactuur: a booking that carries commission on a collective invoice, which has only product
