@@ -130,7 +130,7 @@ namespace DevExpress.XtraReports.UI
                     f.Row = i < rows.Count ? rows[i] : null; f.Scope = rows; level.CurrentRow = f.Row;
                     if (detail != null && (detail.PageBreak == PageBreak.BeforeBand || (detail.PageBreak == PageBreak.BeforeBandExceptFirstEntry && i > 0))) NewPage();
                     Print(detail, false);
-                    foreach (var sub in subs) if (sub.Visible) RenderLevel(sub, RowsFor(sub, f), f);
+                    foreach (var sub in subs) if (sub.Visible) RenderLevel(sub, RowsFor(sub.DataSource, sub.DataMember, f), f);
                     if (detail != null && (detail.PageBreak == PageBreak.AfterBand || (detail.PageBreak == PageBreak.AfterBandExceptLastEntry && i < count - 1))) NewPage();
                 }
                 return;
@@ -156,14 +156,16 @@ namespace DevExpress.XtraReports.UI
             }
         }
 
-        IList RowsFor(DetailReportBand band, Frame parent)
+        // The rows of a detail report band or a chart: on the report's own data (or none) its DataMember is read
+        // on the row being printed.
+        IList RowsFor(object source, string member, Frame parent)
         {
-            var member = band.DataMember ?? "";
+            member = member ?? "";
             // A binding source over a type only (the designer's schema) holds no rows: the band reads its DataMember
             // from the master's rows, as one without a data source does.
-            var schemaOnly = band.DataSource is System.Windows.Forms.BindingSource bs && bs.DataSource is Type;
-            if (band.DataSource != null && !schemaOnly && band.DataSource != parent.Level.DataSource && band.DataSource != RootSource(parent))
-                return RowsOf(band.DataSource, member, false);
+            var schemaOnly = source is System.Windows.Forms.BindingSource bs && bs.DataSource is Type;
+            if (source != null && !schemaOnly && source != parent.Level.DataSource && source != RootSource(parent))
+                return RowsOf(source, member, false);
             for (var f = parent; f != null; f = f.Parent)
             {
                 var prefix = f.Member;
@@ -332,7 +334,8 @@ namespace DevExpress.XtraReports.UI
                 {
                     flush();
                     ApplyBindings(chart, frame);
-                    if (chart.Visible && chart.RaiseBeforePrint()) rows.AddRange(chart.PrintRows(RowsOf(chart.DataSource ?? frame.Level.DataSource, chart.DataMember, false)));
+                    if (chart.Visible && chart.RaiseBeforePrint())
+                        rows.AddRange(chart.PrintRows(string.IsNullOrEmpty(chart.DataMember) ? RowsOf(chart.DataSource ?? frame.Level.DataSource, chart.DataMember, false) : RowsFor(chart.DataSource, chart.DataMember, frame)));
                 }
                 else if (c is XRSubreport sr)
                 {

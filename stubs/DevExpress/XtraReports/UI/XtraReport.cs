@@ -64,7 +64,7 @@ namespace DevExpress.XtraReports.UI
         protected virtual void OnParametersRequestBeforeShow(ParametersRequestEventArgs e) { ParametersRequestBeforeShow?.Invoke(this, e); }
         protected virtual void OnParametersRequestSubmit(ParametersRequestEventArgs e) { ParametersRequestSubmit?.Invoke(this, e); }
 
-        // Builds the document: asks for data, then evaluates all bands.
+        // Builds the document: asks for data, raises the report's BeforePrint, then evaluates all bands.
         public void CreateDocument() => CreateDocument(false);
         public void CreateDocument(bool buildPagesInBackground)
         {
@@ -74,7 +74,8 @@ namespace DevExpress.XtraReports.UI
             try
             {
                 RaiseDataSourceDemanded();
-                PrintingSystem.SetDocument(new ReportRenderer(this).Render());
+                // The report's own BeforePrint comes before its document is built; a handler that cancels it gets none.
+                PrintingSystem.SetDocument(RaiseBeforePrint() ? new ReportRenderer(this).Render() : new List<List<string[]>>());
             }
             finally { thread.CurrentCulture = saved; }
         }
