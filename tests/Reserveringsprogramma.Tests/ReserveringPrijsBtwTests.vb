@@ -17,26 +17,24 @@ Public Class ReserveringPrijsBtwTests
         Next
     End Sub
 
-    <Fact>
-    Public Sub ARentOverTwoPricePeriodsIsSavedAndReadBackWithItsNinePercentVatInItsOwnTotal()
+    Public Sub New()
         Global.Reserveringsprogramma.StartContainer.Configure()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
-        Dim naam = "PB " & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim nieuw = ReserveringFactuurBetalingTests.NieuweEenheidEnKlant(naam)
-        Dim accommodatie = nieuw.Accommodatie, klant = nieuw.Klant
+    End Sub
 
-        ' Night prices as the price screen enters them (its list read first, as the main window's price
-        ' list does): 80 from 1 to 8 July, 110 from 8 to 15 July.
+    ' Night prices as the price screen enters them (its list read first, as the main window's price
+    ' list does): one price list a period, named naam, every night of the week at the period's price.
+    Private Shared Sub VoerNachtprijzenIn(naam As String, accommodatieId As Integer, ParamArray perioden As (Date, Date, Decimal)())
         PrijsLijstController.InstanceGet().FetchAll()
-        For Each periode In {(#7/1/2030#, #7/8/2030#, 80D), (#7/8/2030#, #7/15/2030#, 110D)}
+        For Each periode In perioden
             Using prijzen As New PrijsBeheerController()
                 prijzen.Create()
                 prijzen.WijzigNaam(naam)
                 prijzen.WijzigAantalNachten(1)
                 For Each dag As DayOfWeek In [Enum].GetValues(GetType(DayOfWeek))
-                    prijzen.WijzigAccommodatie(accommodatie.ID, True, dag)
+                    prijzen.WijzigAccommodatie(accommodatieId, True, dag)
                 Next
-                Dim ids As New List(Of Integer) From {accommodatie.ID}
+                Dim ids As New List(Of Integer) From {accommodatieId}
                 prijzen.WijzigPrijsMa(periode.Item3, True, ids) : prijzen.WijzigPrijsDi(periode.Item3, True, ids) : prijzen.WijzigPrijsWo(periode.Item3, True, ids)
                 prijzen.WijzigPrijsDo(periode.Item3, True, ids) : prijzen.WijzigPrijsVr(periode.Item3, True, ids) : prijzen.WijzigPrijsZa(periode.Item3, True, ids)
                 prijzen.WijzigPrijsZo(periode.Item3, True, ids)
@@ -44,6 +42,16 @@ Public Class ReserveringPrijsBtwTests
                 prijzen.Update(True)
             End Using
         Next
+    End Sub
+
+    <Fact>
+    Public Sub ARentOverTwoPricePeriodsIsSavedAndReadBackWithItsNinePercentVatInItsOwnTotal()
+        Dim naam = "PB " & Guid.NewGuid().ToString("N").Substring(0, 8)
+        Dim nieuw = ReserveringFactuurBetalingTests.NieuweEenheidEnKlant(naam)
+        Dim accommodatie = nieuw.Accommodatie, klant = nieuw.Klant
+
+        ' 80 from 1 to 8 July, 110 from 8 to 15 July.
+        VoerNachtprijzenIn(naam, accommodatie.ID, (#7/1/2030#, #7/8/2030#, 80D), (#7/8/2030#, #7/15/2030#, 110D))
 
         ' As the reservation screen makes it: the unit on its line, then the stay and the customer.
         Dim id As Integer
@@ -68,6 +76,29 @@ Public Class ReserveringPrijsBtwTests
             Assert.Equal(570D, rbc.Reservering.TotaalInclusiefBtw.Value)
             Assert.Equal(47.06D, rbc.Reservering.TotaalbtwOverig.Value)
             Assert.Equal(0D, rbc.Reservering.TotaalBtwNul.GetValueOrDefault() + rbc.Reservering.TotaalBtwHoog.GetValueOrDefault() + rbc.Reservering.TotaalBtwLaag.GetValueOrDefault())
+        End Using
+    End Sub
+
+    ' frmReservering's "Herberekenen" on a week typed at 700 and blocked, after the unit got 90 a
+    ' night: answered Nee the line keeps its 700; answered Ja it is priced again, 7 x 90, and its line
+    ' and the reservation's total follow the new unit price.
+    <Fact>
+    Public Sub ABlockedRentLineIsRecalculatedThroughOnlyWhenAskedTo()
+        Dim accommodatieId, id As Integer
+        Using rbc As New ReserveringBeheerController()
+            id = ReserveringFactuurBetalingTests.NieuweReservering(rbc, accommodatieId)
+        End Using
+        VoerNachtprijzenIn("PB " & accommodatieId, accommodatieId, (#9/1/2030#, #9/15/2030#, 90D))
+        Using rbc As New ReserveringBeheerController()
+            rbc.Read(id)
+            Dim huur = rbc.Reservering.ReserveringRegel.Single(Function(r) r.Accommodatie.Equals(accommodatieId))
+            rbc.LockRow(rbc.Reservering.ReserveringRegel.IndexOf(huur), True)
+            For Each ook In {False, True}
+                rbc.BerekenGeblokkeerdeAccommodaties = ook
+                rbc.Herberekenen()
+                Dim verwacht = If(ook, 630D, 700D)
+                Assert.Equal({verwacht, verwacht, verwacht}, {huur.EenheidPrijs.Value, huur.PrijsInclusief, rbc.Reservering.TotaalInclusiefBtw.Value})
+            Next
         End Using
     End Sub
 End Class

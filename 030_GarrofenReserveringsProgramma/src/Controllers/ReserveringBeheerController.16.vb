@@ -201,7 +201,9 @@ Namespace Controllers
 
             Try
                 Dim regel = varReservering.ReserveringRegel(regelIndex)
-                If DisableBerekenRegel OrElse regel.Lock Then Exit Sub
+                ' A blocked line is worked out only when blocked lines are to be recalculated too
+                ' (Herberekenen answered Ja), as WerkAccommodatieRegelsBij prices it then.
+                If DisableBerekenRegel OrElse (regel.Lock AndAlso Not BerekenGeblokkeerdeAccommodaties) Then Exit Sub
                 Dim cost As ExtraKosten = Nothing
                 If regel.Extrakosten IsNot Nothing Then
                     cost = GetCostById(regel.Extrakosten)
