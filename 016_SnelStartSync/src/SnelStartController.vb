@@ -323,8 +323,9 @@ Public Class SnelStartController
             ' A collection invoice books the rows of all its sub-invoices under its own number.
             For Each deelFactuur In ReserveringLijstController.Deelfacturen(factuur.ID)
                 For Each regel In deelFactuur.ReserveringRegel
-                    ' Advance and tourist-tax rows are never booked here.
-                    If regel.RegelSoort <> RegelSoort.Voorschot AndAlso regel.RegelSoort <> RegelSoort.Toeristenbelasting Then
+                    ' Advance and tourist-tax rows are never booked here, nor a package line with sub
+                    ' lines: its amount is their sum, and they are booked themselves.
+                    If regel.RegelSoort <> RegelSoort.Voorschot AndAlso regel.RegelSoort <> RegelSoort.Toeristenbelasting AndAlso Not (regel.RegelSoort = RegelSoort.Arrangement AndAlso regel.SubRegels.Any()) Then
                         indexRegel += 1
                         If indexRegel > journaalPost.prpAantalRegels Then
                             snelVerkoopRegel = journaalPost.mtdJpRegelAdd
@@ -543,7 +544,7 @@ Public Class SnelStartController
             snelVerkoopRegel.prpGWayBtwIDSet = enmGWayBtwID.Geen
             snelVerkoopRegel.prpGWayBtwTypeSet = enmGWayBtwType.Geen
             For Each regel In factuur.ReserveringRegel
-                If regel.RegelSoort <> RegelSoort.Voorschot AndAlso regel.RegelSoort <> RegelSoort.Toeristenbelasting Then
+                If regel.RegelSoort <> RegelSoort.Voorschot AndAlso regel.RegelSoort <> RegelSoort.Toeristenbelasting AndAlso Not (regel.RegelSoort = RegelSoort.Arrangement AndAlso regel.SubRegels.Any()) Then
                     indexRegel += 1
                     If indexRegel > journaalPost.prpAantalRegels Then
                         snelVerkoopRegel = journaalPost.mtdJpRegelAdd
@@ -746,6 +747,9 @@ Public Class SnelStartController
         If mvrRegel.RegelSoort = RegelSoort.Voorschot Then
             Return Nothing
         ElseIf mvrRegel.RegelSoort = RegelSoort.Toeristenbelasting Then
+            Return Nothing
+        ElseIf mvrRegel.RegelSoort = RegelSoort.Arrangement AndAlso mvrRegel.SubRegels.Any() Then
+            ' A package line's amount is the sum of its sub lines, which are booked themselves.
             Return Nothing
         End If
 
