@@ -127,7 +127,11 @@ Public Class ReserveringFactuurBetalingTests
                     If herberekend = 0 Then
                         Using herberekenen As New ReserveringBeheerController()
                             herberekenen.Read(creditId)
-                            herberekenen.HerberekenAnnulering(id, creditId, 0D, herberekenen.CalculateCancellation(True, 0D).Lines)
+                            ' frmBeforeCancellation's preview: paid is the 150 paid on the invoice, not its settlement with
+                            ' the credit, so it shows the 150 to pay back that the recalculation books.
+                            Dim voorbeeld = herberekenen.CalculateCancellation(True, 0D)
+                            Assert.Equal({150D, -150D}, {voorbeeld.Payed, voorbeeld.Total})
+                            herberekenen.HerberekenAnnulering(id, creditId, 0D, voorbeeld.Lines)
                         End Using
                     End If
                 Next

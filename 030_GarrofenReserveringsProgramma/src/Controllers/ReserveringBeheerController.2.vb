@@ -124,8 +124,9 @@ Namespace Controllers
 
             With cancellation
                 .TotalOriginal = te_annuleren_reservering.TotaalInclusiefBtw.GetValueOrDefault
-                ' Every stored payment counts as paid.
-                .Payed = te_annuleren_reservering.Betaling.Sum(Function(b) b.Bedrag)
+                ' What was paid on the booking: the settlement with its own credit (paid via the credit)
+                ' is left out, as the recalculation books that pair anew.
+                .Payed = te_annuleren_reservering.Betaling.Where(Function(b) cancellation.CancellationId = 0 OrElse b.BetaaldViaReservering.GetValueOrDefault <> cancellation.CancellationId).Sum(Function(b) b.Bedrag)
             End With
 
             'Annulerings regels aanmaken

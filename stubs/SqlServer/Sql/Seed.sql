@@ -23,9 +23,12 @@ INSERT INTO BtwPercentage (ID, Omschrijving, PercentageHuidig) VALUES (5, 'Overi
 -- Column defaults of the upgrade steps that are not 0: Betaalwijze.ReferenceRequired 1 (5.72), Accommodatie's
 -- TorToeslagIsPercentage/ATLToeslagIsPercentage 1 (5.50), InstellingenOnline.MaxBookNights 21 (5.40) and
 -- SendMailAfterBooking 1 (5.41).
+-- Payment methods (Betaling.Via): 3 is the invoice settlement to the program (frmBetaling, the settlement pairs;
+-- BetaalwijzeEnum.Factuur) and 4 Online (frmVerzamelFactuurBetaling), so cash stands on 5.
 INSERT INTO Betaalwijze (ID, Naam, ReferenceRequired) VALUES (1, 'Bank', 1)$$
 INSERT INTO Betaalwijze (ID, Naam, ReferenceRequired) VALUES (2, 'Pin', 1)$$
-INSERT INTO Betaalwijze (ID, Naam, ReferenceRequired) VALUES (3, 'Contant', 1)$$
+INSERT INTO Betaalwijze (ID, Naam, ReferenceRequired) VALUES (3, 'Factuur', 1)$$
+INSERT INTO Betaalwijze (ID, Naam, ReferenceRequired) VALUES (5, 'Contant', 1)$$
 INSERT INTO Account (ID, Name, Email) VALUES (1, 'Garrofen', 'garrofen@localhost')$$
 INSERT INTO Park (ID, Name, AccountID) VALUES (1, 'Park Garrofen', 1)$$
 INSERT INTO Gebruiker (ID, Naam, GarrofenAccountName, IsV2, NieuweRechtenStandaardAan) VALUES (1, 'Beheerder', 'garrofen', 1, 1)$$
