@@ -204,7 +204,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Verhuurcategorieën.
+        ///   Looks up a localized string similar to Arrangementen.
         /// </summary>
         public static string _Arrangements {
             get {
@@ -1068,6 +1068,15 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
+        ///   Looks up a localized string similar to Aantal jongeren.
+        /// </summary>
+        public static string AantalJongerenLabel {
+            get {
+                return ResourceManager.GetString("AantalJongerenLabel", resourceCulture);
+            }
+        }
+        
+        /// <summary>
         ///   Looks up a localized string similar to Aantal kinderen.
         /// </summary>
         public static string AantalKindLabel {
@@ -1365,7 +1374,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Alle accommodaties toevoegen.
+        ///   Looks up a localized string similar to Accommodaties toevoegen.
         /// </summary>
         public static string AddAccommodations {
             get {
@@ -1437,7 +1446,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Toevoegen aan de opstelling.
+        ///   Looks up a localized string similar to Optellen bij huur.
         /// </summary>
         public static string AddToRent {
             get {
@@ -1572,7 +1581,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Bedrag.
+        ///   Looks up a localized string similar to Aantal.
         /// </summary>
         public static string Amount {
             get {
@@ -1617,7 +1626,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Onzelfstandige verhuur.
+        ///   Looks up a localized string similar to Appartementen.
         /// </summary>
         public static string Appartments {
             get {
@@ -1671,7 +1680,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Weet u zeker dat u deze indeling wilt verwijderen.
+        ///   Looks up a localized string similar to Weet u zeker dat u indeling {0} wilt verwijderen.
         /// </summary>
         public static string AreYouSureDeleteLayout {
             get {
@@ -1707,7 +1716,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Verhuurcategorie.
+        ///   Looks up a localized string similar to Arrangement.
         /// </summary>
         public static string Arrangement {
             get {
@@ -1887,6 +1896,42 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
+        ///   Looks up a localized string similar to Campingbed.
+        /// </summary>
+        public static string BedType_Camping_bed {
+            get {
+                return ResourceManager.GetString("BedType_Camping_bed", resourceCulture);
+            }
+        }
+        
+        /// <summary>
+        ///   Looks up a localized string similar to Langwerpige bank.
+        /// </summary>
+        public static string BedType_Coach_Elongated {
+            get {
+                return ResourceManager.GetString("BedType_Coach_Elongated", resourceCulture);
+            }
+        }
+        
+        /// <summary>
+        ///   Looks up a localized string similar to Rechthoekige bank.
+        /// </summary>
+        public static string BedType_Coach_Rectangular {
+            get {
+                return ResourceManager.GetString("BedType_Coach_Rectangular", resourceCulture);
+            }
+        }
+        
+        /// <summary>
+        ///   Looks up a localized string similar to Kinderbed.
+        /// </summary>
+        public static string BedType_Cot {
+            get {
+                return ResourceManager.GetString("BedType_Cot", resourceCulture);
+            }
+        }
+        
+        /// <summary>
         ///   Looks up a localized string similar to 2-persoons.
         /// </summary>
         public static string BedType_Double {
@@ -1919,6 +1964,15 @@ namespace Garrofen.Dto.Resources {
         public static string BedType_LargeDouble {
             get {
                 return ResourceManager.GetString("BedType_LargeDouble", resourceCulture);
+            }
+        }
+        
+        /// <summary>
+        ///   Looks up a localized string similar to Opklapbed.
+        /// </summary>
+        public static string BedType_Roll_away_bed {
+            get {
+                return ResourceManager.GetString("BedType_Roll_away_bed", resourceCulture);
             }
         }
         
@@ -1968,8 +2022,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Arrangementen worden om...
-        ///en ...
+        ///   Looks up a localized string similar to Voor/Na.
         /// </summary>
         public static string BeforeOrAfter {
             get {
@@ -2086,7 +2139,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Geblokkeerd in boeking x.
+        ///   Looks up a localized string similar to Geblokkeerd in boeking {0}.
         /// </summary>
         public static string BlockedInReservationX {
             get {
@@ -2113,7 +2166,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Ontmoedig boekingen door te negeren bij aankomst.
+        ///   Looks up a localized string similar to Blokkering.
         /// </summary>
         public static string Blokkering {
             get {
@@ -2221,7 +2274,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Berekende commissie is exclusief BTW ({0}).
+        ///   Looks up a localized string similar to Berekende commissie is exclusief BTW.
         /// </summary>
         public static string CalculatedVommissionExcludesVat {
             get {
@@ -2358,7 +2411,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Vakantiehuisje.
+        ///   Looks up a localized string similar to Chalet.
         /// </summary>
         public static string Chalet {
             get {
@@ -2799,7 +2852,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Til drie dagen van tevoren.
+        ///   Looks up a localized string similar to 3 dagen.
         /// </summary>
         public static string day3 {
             get {
@@ -3276,6 +3329,15 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
+        ///   Looks up a localized string similar to E-mailadres 2.
+        /// </summary>
+        public static string EmailLabel2 {
+            get {
+                return ResourceManager.GetString("EmailLabel2", resourceCulture);
+            }
+        }
+        
+        /// <summary>
         ///   Looks up a localized string similar to Geen maximaal.
         /// </summary>
         public static string EmptyMaxstay {
@@ -3504,7 +3566,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Export naar Nuvopos bij uitchecken.
+        ///   Looks up a localized string similar to Exporteren naar Nuvopos bij inchecken.
         /// </summary>
         public static string ExportToNuvoposOnCheckin {
             get {
@@ -3855,7 +3917,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Kaartjes per groep.
+        ///   Looks up a localized string similar to Bedragen verzamelen per ticket.
         /// </summary>
         public static string GroupPaymentsByTicket {
             get {
@@ -4107,7 +4169,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Aanvulling.
+        ///   Looks up a localized string similar to Tussenvoegsel.
         /// </summary>
         public static string Insertion {
             get {
@@ -4188,7 +4250,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Allowantiecode Verkoop.
+        ///   Looks up a localized string similar to Dagboekcode verkoop.
         /// </summary>
         public static string JournalCodeSales {
             get {
@@ -4242,7 +4304,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Type plattegrond.
+        ///   Looks up a localized string similar to Keyplan type.
         /// </summary>
         public static string KeyplanType {
             get {
@@ -4647,7 +4709,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Staat maximaal.
+        ///   Looks up a localized string similar to Maximaal verblijf.
         /// </summary>
         public static string Maxstay {
             get {
@@ -4719,7 +4781,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Minimaal aantal personen {0}.
+        ///   Looks up a localized string similar to Minimaal aantal personen is {1}.
         /// </summary>
         public static string MinAantalPersonenMessage {
             get {
@@ -4764,7 +4826,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Staat minimaal.
+        ///   Looks up a localized string similar to Minimaal verblijf.
         /// </summary>
         public static string Minstay {
             get {
@@ -4827,7 +4889,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to My-Snelstart account aanmaken.
+        ///   Looks up a localized string similar to Mijn SnelStart gegevens.
         /// </summary>
         public static string MySnelStartCredentials {
             get {
@@ -4881,7 +4943,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Nieuwe verhuurcategorie.
+        ///   Looks up a localized string similar to Nieuw arrangement.
         /// </summary>
         public static string NewArrangement {
             get {
@@ -5007,7 +5069,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Nieuwe advertentie.
+        ///   Looks up a localized string similar to Nieuwe actie.
         /// </summary>
         public static string NewSpecialOffer {
             get {
@@ -5134,7 +5196,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Geen plaatsen of bedden.
+        ///   Looks up a localized string similar to Aantal slaapplaatsen / kampeerplaatsen.
         /// </summary>
         public static string NoSpotsOrBeds {
             get {
@@ -5431,7 +5493,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Plaatsen en layout.
+        ///   Looks up a localized string similar to Optimaliseren.
         /// </summary>
         public static string Optimize {
             get {
@@ -5575,7 +5637,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Korting vorig jaar.
+        ///   Looks up a localized string similar to Eigenaren vorig jaar.
         /// </summary>
         public static string OwnersLastYear {
             get {
@@ -5818,7 +5880,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Peildatum.
+        ///   Looks up a localized string similar to Tijdstip.
         /// </summary>
         public static string PointInTime {
             get {
@@ -5899,7 +5961,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Prijsberekening.
+        ///   Looks up a localized string similar to Prijstype.
         /// </summary>
         public static string PriceType {
             get {
@@ -5998,7 +6060,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Afwijkcode.
+        ///   Looks up a localized string similar to Rate code.
         /// </summary>
         public static string RateCode {
             get {
@@ -6133,7 +6195,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Verwijderen van de opstelling.
+        ///   Looks up a localized string similar to Uit huur halen.
         /// </summary>
         public static string RemoveFromRent {
             get {
@@ -6250,7 +6312,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Verkoopnummer.
+        ///   Looks up a localized string similar to Rekeningnummer verkoop.
         /// </summary>
         public static string SalesAccountNumber {
             get {
@@ -6376,7 +6438,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Geselecteerde boekingen.
+        ///   Looks up a localized string similar to Geselecteerde rijen.
         /// </summary>
         public static string SelectedRows {
             get {
@@ -6565,7 +6627,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Advertentie.
+        ///   Looks up a localized string similar to Actie.
         /// </summary>
         public static string SpecialOffer {
             get {
@@ -6637,7 +6699,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Start bedrag.
+        ///   Looks up a localized string similar to Afschrijving starten.
         /// </summary>
         public static string StartCharge {
             get {
@@ -6727,7 +6789,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Bungalow.
+        ///   Looks up a localized string similar to Zomerhuisje.
         /// </summary>
         public static string SummerCottage {
             get {
@@ -7249,7 +7311,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Deze datum is geblokkeerd, weet u zeker dat u wilt boeken?.
+        ///   Looks up a localized string similar to Deze datum is geblokkeerd ({0}), weet u zeker dat u wilt boeken?.
         /// </summary>
         public static string ThisDateIsBlockedAreYouSureQ {
             get {
@@ -7339,7 +7401,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Totaal BTW.
+        ///   Looks up a localized string similar to Totaal incl. BTW.
         /// </summary>
         public static string TotaalIncBtw {
             get {
