@@ -132,6 +132,9 @@ Partial Public Class frmImport
                             Catch ex As Exception
                                 errors.Add($"regel {importindex + 1} niet verwerkt: {ex.Message}")
                                 currentName = "+DITISEENNIEUWID+"
+                                ' The failed reservation's adults and tags are not the next one's.
+                                ImportIsVolwassen = 0
+                                ImportGasten = Nothing
                                 reservering.Create()
                                 ' The row that triggered the close is skipped too; it is not
                                 ' started as a new reservation.

@@ -6,6 +6,7 @@ Imports Garrofen.ReserveringsProgramma
 Imports Garrofen.ReserveringsProgramma.Entities
 Imports Garrofen.Reserveringsprogramma.Api
 Imports DevExpress.XtraBars
+Imports DevExpress.XtraEditors
 Imports System.Threading
 Imports Unity
 
@@ -334,6 +335,11 @@ Partial Public Class frmReservering
     ''' Click on a plug-in's button: runs the plug-in on the reservation being edited.
     ''' </summary>
     Private Sub pluginClick(plugin As IGarrofenPluginReservering)
-        plugin.Execute()
+        ' A plug-in refuses with an exception whose message is meant for the user.
+        Try
+            plugin.Execute()
+        Catch ex As Exception
+            XtraMessageBox.Show(Me, ex.Message, "Fout opgetreden", MessageBoxButtons.OK, MessageBoxIcon.Error)
+        End Try
     End Sub
 End Class

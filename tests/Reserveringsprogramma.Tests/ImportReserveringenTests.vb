@@ -22,7 +22,7 @@ Public Class ImportReserveringenTests
         Dim klant As New Klant With {.Contactpersoon = naam, .Code = naam, .Land = 1, .Taal = 1}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             uow.Klant.Add(klant)
-            For Each eenheid In {"A", "B", "C"}
+            For Each eenheid In {"A", "B", "C", "D", "E"}
                 uow.Accommodatie.Add(New Accommodatie With {.Naam = naam & eenheid, .ReserveringGroepID = 2, .OnlineBeschikbaar = True})
             Next
             uow.Commit()
@@ -32,7 +32,10 @@ Public Class ImportReserveringenTests
         File.WriteAllLines(bestand, {"Accommodatie;Klant;Aankomstdatum;Vertrekdatum;Volwassenen;KostenPrijs;KostenOmschrijving;Gasten",
                                      $"{naam}A;{naam};2029-11-03;2029-11-10;3;450;{naam}1;",
                                      $"{naam}B;{naam};2029-11-03;2029-11-10;1;600;{naam}2;2x1",
-                                     $"{naam}C;{naam};2029-11-03;2029-11-10;1;500;{naam}3;""4x1;1x2"""})
+                                     $"{naam}C;{naam};2029-11-03;2029-11-10;1;500;{naam}3;""4x1;1x2""",
+                                     $"{naam}D;{naam};2029-11-03;2029-11-10;1;400;{naam}4;ax2",
+                                     $"{naam}E;{naam};2029-11-03;2029-11-10;2;300;{naam}5;",
+                                     $"{naam}E;{naam};2029-11-03;2029-11-10;2;300;{naam}5;"})
         Using frm As New Global.Reserveringsprogramma.frmImport()
             Dim veld = Function(n As String) GetType(Global.Reserveringsprogramma.frmImport).GetField(n, BindingFlags.NonPublic Or BindingFlags.Instance)
             Dim blad = CType(CType(New ExcelDataSource With {.FileName = bestand}, IListSource).GetList(), DevExpress.DataAccess.Native.Excel.DataView)
@@ -42,11 +45,12 @@ Public Class ImportReserveringenTests
                 If blad.Columns.Any(Function(c) c.Name = doel) Then m.SourceField = doel
             Next
             GetType(Global.Reserveringsprogramma.frmImport).GetMethod("ImportReserveringen", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(frm, Nothing)
-            Assert.Empty(CType(veld("errors").GetValue(frm), List(Of String)))
+            ' The malformed tag of the fourth reservation is reported once, when the fifth's row closes it.
+            Assert.Single(CType(veld("errors").GetValue(frm), List(Of String)))
         End Using
         File.Delete(bestand)
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-            Assert.Equal({"3/0", "2/0", "4/1"}, uow.Reservering.FindWhere(Function(r) r.KlantID = klant.ID).OrderBy(Function(r) r.ID).ToList().Select(Function(r) $"{r.Volwassen}/{r.Kind.GetValueOrDefault()}"))
+            Assert.Equal({"3/0", "2/0", "4/1", "2/0"}, uow.Reservering.FindWhere(Function(r) r.KlantID = klant.ID).OrderBy(Function(r) r.ID).ToList().Select(Function(r) $"{r.Volwassen}/{r.Kind.GetValueOrDefault()}"))
         End Using
     End Sub
 End Class
