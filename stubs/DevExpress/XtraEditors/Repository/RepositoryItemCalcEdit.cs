@@ -3,9 +3,10 @@ using System.Globalization;
 
 namespace DevExpress.XtraEditors.Repository
 {
-    // Calculator editor settings; the value is a decimal.
+    // Calculator editor settings; the value is a decimal, the mask numeric.
     public class RepositoryItemCalcEdit : RepositoryItemPopupBase
     {
+        public RepositoryItemCalcEdit() { Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.Numeric; }
         public int Precision { get; set; } = 6;
         public bool ShowCloseButton { get; set; }
         public override BaseEdit CreateEditor() { return new CalcEdit(); }

@@ -4,9 +4,10 @@ using DevExpress.Utils;
 
 namespace DevExpress.XtraEditors.Repository
 {
-    // Number editor settings: bounds, step, whole or decimal numbers. A bound of 0..0 means no bounds.
+    // Number editor settings: bounds, step, whole or decimal numbers, a numeric mask. A bound of 0..0 means no bounds.
     public class RepositoryItemSpinEdit : RepositoryItemBaseSpinEdit
     {
+        public RepositoryItemSpinEdit() { Mask.MaskType = DevExpress.XtraEditors.Mask.MaskType.Numeric; }
         public decimal MinValue { get; set; }
         public decimal MaxValue { get; set; }
         public decimal Increment { get; set; } = 1;
