@@ -1179,11 +1179,13 @@ Public Class ExactController
     End Function
 
     ''' <summary>
-    ''' Commissie, ToeTeSlaan and Keuze lines, and lines priced at 0, never become sales entry
-    ''' lines.
+    ''' Commissie, ToeTeSlaan and Keuze lines, lines priced at 0, and a package line with sub lines
+    ''' (its amount is their sum, and they are booked themselves) never become sales entry lines.
     ''' </summary>
     Private Function SkipLine(regel As Data.Models.ReserveringRegel) As Boolean
         If regel.RegelSoort = RegelSoort.Commissie Then
+            Return True
+        ElseIf regel.RegelSoort = RegelSoort.Arrangement AndAlso regel.SubRegels.Any() Then
             Return True
         ElseIf regel.RegelSoort = RegelSoort.ToeTeSlaan Then
             Return True
@@ -1265,9 +1267,10 @@ Public Class ExactController
             ' to run.
             r2.ReserveringRegel.Sort(Function(a, b) a.Regelnummer.CompareTo(b.Regelnummer))
 
-            ' Only Normaal and NogTeControleren lines with an accommodation or extra costs are
-            ' sent. Payments follow them, so LineNumber is the position in this combined list.
-            records.AddRange(r2.ReserveringRegel.Where(Function(r) (r.Accommodatie IsNot Nothing OrElse r.Extrakosten IsNot Nothing) AndAlso (r.RegelSoort = RegelSoort.Normaal OrElse r.RegelSoort = RegelSoort.NogTeControleren)))
+            ' Only Normaal, NogTeControleren and a package's cost lines (ExtraKostenArrangement)
+            ' with an accommodation or extra costs are sent. Payments follow them, so LineNumber is
+            ' the position in this combined list.
+            records.AddRange(r2.ReserveringRegel.Where(Function(r) (r.Accommodatie IsNot Nothing OrElse r.Extrakosten IsNot Nothing) AndAlso (r.RegelSoort = RegelSoort.Normaal OrElse r.RegelSoort = RegelSoort.NogTeControleren OrElse r.RegelSoort = RegelSoort.ExtraKostenArrangement)))
 
             records.AddRange(betalingen)
 
