@@ -60,7 +60,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _AccommodationGroup_Delete {
             get {
@@ -69,7 +69,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _AccommodationGroup_NewEdit {
             get {
@@ -87,7 +87,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Accommodations_Delete {
             get {
@@ -96,7 +96,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to IsLimited.
+        ///   Looks up a localized string similar to Beperkt wijzigen.
         /// </summary>
         public static string _Accommodations_Limited {
             get {
@@ -105,7 +105,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.CleanState.
+        ///   Looks up a localized string similar to Schoonmaakstatus wijzigen.
         /// </summary>
         public static string _Accommodations_Limited_CleanState {
             get {
@@ -114,7 +114,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Descriptions.
+        ///   Looks up a localized string similar to Omschrijvingen wijzigen.
         /// </summary>
         public static string _Accommodations_Limited_Descriptions {
             get {
@@ -123,7 +123,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Features.
+        ///   Looks up a localized string similar to Kenmerken wijzigen.
         /// </summary>
         public static string _Accommodations_Limited_Features {
             get {
@@ -132,7 +132,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Images.
+        ///   Looks up a localized string similar to Afbeeldingen wijzigen.
         /// </summary>
         public static string _Accommodations_Limited_Images {
             get {
@@ -141,7 +141,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Accommodations_NewEdit {
             get {
@@ -159,7 +159,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Actions_Delete {
             get {
@@ -168,7 +168,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Actions_NewEdit {
             get {
@@ -186,7 +186,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Analysis_Delete {
             get {
@@ -195,7 +195,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Analysis_NewEdit {
             get {
@@ -213,7 +213,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Arrangements_Delete {
             get {
@@ -222,7 +222,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Arrangements_NewEdit {
             get {
@@ -240,7 +240,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _BlockAccommodation_Delete {
             get {
@@ -249,7 +249,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _BlockAccommodation_NewEdit {
             get {
@@ -258,7 +258,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Zonder reden blokkeren.
         /// </summary>
         public static string _BlockAccommodation_NewEdit_WithoutReason {
             get {
@@ -285,7 +285,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Costs_Delete {
             get {
@@ -294,7 +294,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Costs_NewEdit {
             get {
@@ -312,7 +312,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _DocumentLayouts_Delete {
             get {
@@ -321,7 +321,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _DocumentLayouts_NewEdit {
             get {
@@ -339,7 +339,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Favorites_Delete {
             get {
@@ -348,7 +348,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Favorites_NewEdit {
             get {
@@ -366,7 +366,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Features_Delete {
             get {
@@ -375,7 +375,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Features_NewEdit {
             get {
@@ -402,7 +402,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Guests_Delete {
             get {
@@ -411,7 +411,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Guests_NewEdit {
             get {
@@ -429,7 +429,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Holidays_Delete {
             get {
@@ -438,7 +438,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Holidays_NewEdit {
             get {
@@ -456,7 +456,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _LettersAndMailings_Delete {
             get {
@@ -465,7 +465,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _LettersAndMailings_NewEdit {
             get {
@@ -483,7 +483,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Owners_Delete {
             get {
@@ -492,7 +492,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Owners_NewEdit {
             get {
@@ -510,7 +510,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _PaymentMethods_Delete {
             get {
@@ -519,7 +519,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _PaymentMethods_NewEdit {
             get {
@@ -537,7 +537,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Payments_Delete {
             get {
@@ -546,7 +546,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Wijzigen.
         /// </summary>
         public static string _Payments_Edit {
             get {
@@ -555,7 +555,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Invoeren.
         /// </summary>
         public static string _Payments_NewEdit {
             get {
@@ -564,7 +564,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Terugbetalen.
         /// </summary>
         public static string _Payments_NewEdit_Refund {
             get {
@@ -582,7 +582,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Prices_Delete {
             get {
@@ -591,7 +591,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Prices_NewEdit {
             get {
@@ -609,7 +609,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Rateplans_Delete {
             get {
@@ -618,7 +618,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Rateplans_NewEdit {
             get {
@@ -636,7 +636,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Reports_Delete {
             get {
@@ -645,7 +645,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Reports_NewEdit {
             get {
@@ -663,7 +663,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Historie bekijken.
         /// </summary>
         public static string _Reservations_Audit {
             get {
@@ -672,7 +672,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Reservations_Delete {
             get {
@@ -681,7 +681,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to In verleden muteren.
         /// </summary>
         public static string _Reservations_EditInPast {
             get {
@@ -690,7 +690,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Beperkt wijzigen.
         /// </summary>
         public static string _Reservations_Limited {
             get {
@@ -699,7 +699,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.CheckinOut.
+        ///   Looks up a localized string similar to In- en uitchecken.
         /// </summary>
         public static string _Reservations_Limited_CheckinOut {
             get {
@@ -708,7 +708,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Color.
+        ///   Looks up a localized string similar to Kleur aanpassen.
         /// </summary>
         public static string _Reservations_Limited_Color {
             get {
@@ -717,7 +717,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.CostLinesAdd.
+        ///   Looks up a localized string similar to Kostenregels toevoegen.
         /// </summary>
         public static string _Reservations_Limited_CostLinesAdd {
             get {
@@ -726,7 +726,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.CostLinesEdit.
+        ///   Looks up a localized string similar to Kostenregels wijzigen.
         /// </summary>
         public static string _Reservations_Limited_CostLinesEdit {
             get {
@@ -735,7 +735,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Discount.
+        ///   Looks up a localized string similar to Korting wijzigen.
         /// </summary>
         public static string _Reservations_Limited_Discount {
             get {
@@ -744,7 +744,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Emergency.
+        ///   Looks up a localized string similar to Gegevens bij nood wijzigen.
         /// </summary>
         public static string _Reservations_Limited_Emergency {
             get {
@@ -753,7 +753,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Flag.
+        ///   Looks up a localized string similar to Vlag wijzigen.
         /// </summary>
         public static string _Reservations_Limited_Flag {
             get {
@@ -762,7 +762,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Freefield1.
+        ///   Looks up a localized string similar to Vrijveld 1 wijzigen.
         /// </summary>
         public static string _Reservations_Limited_Freefield1 {
             get {
@@ -771,7 +771,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Freefield2.
+        ///   Looks up a localized string similar to Vrijveld 2 wijzigen.
         /// </summary>
         public static string _Reservations_Limited_Freefield2 {
             get {
@@ -780,7 +780,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Freefield3.
+        ///   Looks up a localized string similar to Vrijveld 3 wijzigen.
         /// </summary>
         public static string _Reservations_Limited_Freefield3 {
             get {
@@ -789,7 +789,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Freefield4.
+        ///   Looks up a localized string similar to Vrijveld 4 wijzigen.
         /// </summary>
         public static string _Reservations_Limited_Freefield4 {
             get {
@@ -798,7 +798,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Freefield5.
+        ///   Looks up a localized string similar to Vrijveld 5 wijzigen.
         /// </summary>
         public static string _Reservations_Limited_Freefield5 {
             get {
@@ -807,7 +807,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Memo.
+        ///   Looks up a localized string similar to Memo wijzigen.
         /// </summary>
         public static string _Reservations_Limited_Memo {
             get {
@@ -816,7 +816,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.MoveAccommodation.
+        ///   Looks up a localized string similar to Accommodatie schuiven.
         /// </summary>
         public static string _Reservations_Limited_MoveAccommodation {
             get {
@@ -825,7 +825,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Limited.Travelers.
+        ///   Looks up a localized string similar to Reizigers toevoegen.
         /// </summary>
         public static string _Reservations_Limited_Travelers {
             get {
@@ -834,7 +834,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Reservations_NewEdit {
             get {
@@ -843,7 +843,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to NewEdit.Cancellation.
+        ///   Looks up a localized string similar to Annulering maken.
         /// </summary>
         public static string _Reservations_NewEdit_Cancellation {
             get {
@@ -852,7 +852,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to NewEdit.Confirmation.
+        ///   Looks up a localized string similar to Bevestiging maken.
         /// </summary>
         public static string _Reservations_NewEdit_Confirmation {
             get {
@@ -861,7 +861,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to NewEdit.Invoice.
+        ///   Looks up a localized string similar to Factuur maken.
         /// </summary>
         public static string _Reservations_NewEdit_Invoice {
             get {
@@ -870,7 +870,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to NewEdit.Option.
+        ///   Looks up a localized string similar to Reservering maken.
         /// </summary>
         public static string _Reservations_NewEdit_Option {
             get {
@@ -879,7 +879,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to NewEdit.Source.
+        ///   Looks up a localized string similar to Boekingsbron verplicht.
         /// </summary>
         public static string _Reservations_NewEdit_SourceRequired {
             get {
@@ -888,7 +888,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to NewEdit.Touroperator.
+        ///   Looks up a localized string similar to Touroperator verplicht.
         /// </summary>
         public static string _Reservations_NewEdit_TouroperatorRequired {
             get {
@@ -906,7 +906,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Reviews_Delete {
             get {
@@ -915,7 +915,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Reviews_NewEdit {
             get {
@@ -933,7 +933,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Wijzigen.
         /// </summary>
         public static string _Settings_Edit {
             get {
@@ -951,7 +951,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Tasks_Delete {
             get {
@@ -960,7 +960,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Tasks_NewEdit {
             get {
@@ -978,7 +978,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Touroperators_Delete {
             get {
@@ -987,7 +987,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Touroperators_NewEdit {
             get {
@@ -1005,7 +1005,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Verwijderen.
         /// </summary>
         public static string _Users_Delete {
             get {
@@ -1014,7 +1014,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to .
+        ///   Looks up a localized string similar to Nieuw en wijzigen.
         /// </summary>
         public static string _Users_NewEdit {
             get {
@@ -1716,7 +1716,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Arrangement.
+        ///   Looks up a localized string similar to Arrangement .
         /// </summary>
         public static string Arrangement {
             get {
@@ -2211,7 +2211,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Boekingsmodus.
+        ///   Looks up a localized string similar to Boekingstand.
         /// </summary>
         public static string BookingMode {
             get {
