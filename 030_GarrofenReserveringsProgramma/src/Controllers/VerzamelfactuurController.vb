@@ -92,10 +92,10 @@ Namespace Controllers
                 ' One commit saves the released and the newly linked reservations together.
                 db.Commit()
             End Using
-            ' Views are notified only after the commit, once per edited reservation. The invoice
-            ' itself is included.
+            ' Views are notified only after the commit: this controller's views of the saved
+            ' invoice, the reservation lists once per edited reservation, the invoice included.
+            Me.Notify(Me.Factuur, New ViewUpdateArgs(True, CrudActie.Update, "Update", ""))
             For Each res In bewerkteReserveringen
-                Me.Notify(res, New ViewUpdateArgs(True, CrudActie.Update, "Update", ""))
                 For Each r In ReserveringLijstItem.ConvertToLijstItems(res)
                     ReserveringLijstController.InstanceGet.Notify(r, CrudActie.Update)
                 Next
