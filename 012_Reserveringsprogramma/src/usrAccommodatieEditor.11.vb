@@ -195,15 +195,15 @@ Partial Public Class usrAccommodatieEditor
                     column.VisibleIndex = 6
                     Dim res = New RepositoryItemImageComboBox()
 
-                    res.Items.Add(New ImageComboBoxItem(BedType.Standard.GetDisplayName(), BedType.Standard))
-                    res.Items.Add(New ImageComboBoxItem(BedType.FutonMat.GetDisplayName(), BedType.FutonMat))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Cot.GetDisplayName(), BedType.Cot))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Camping_bed.GetDisplayName(), BedType.Camping_bed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Coach_Elongated.GetDisplayName(), BedType.Coach_Elongated))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Coach_Rectangular.GetDisplayName(), BedType.Coach_Rectangular))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Roll_away_bed.GetDisplayName(), BedType.Roll_away_bed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.SofaBed.GetDisplayName(), BedType.SofaBed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Bunk.GetDisplayName(), BedType.Bunk))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Standard.GetDisplayName(), BedType.Standard, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.FutonMat.GetDisplayName(), BedType.FutonMat, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Cot.GetDisplayName(), BedType.Cot, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Camping_bed.GetDisplayName(), BedType.Camping_bed, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Coach_Elongated.GetDisplayName(), BedType.Coach_Elongated, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Coach_Rectangular.GetDisplayName(), BedType.Coach_Rectangular, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Roll_away_bed.GetDisplayName(), BedType.Roll_away_bed, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.SofaBed.GetDisplayName(), BedType.SofaBed, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Bunk.GetDisplayName(), BedType.Bunk, -1))
 
                     column.ColumnEdit = res
                 ' Hidden columns are also kept out of the customization form.
@@ -246,15 +246,15 @@ Partial Public Class usrAccommodatieEditor
                     column.VisibleIndex = 7
                     Dim res = New RepositoryItemImageComboBox()
 
-                    res.Items.Add(New ImageComboBoxItem(BedType.Standard.GetDisplayName(), BedType.Standard))
-                    res.Items.Add(New ImageComboBoxItem(BedType.FutonMat.GetDisplayName(), BedType.FutonMat))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Cot.GetDisplayName(), BedType.Cot))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Camping_bed.GetDisplayName(), BedType.Camping_bed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Coach_Elongated.GetDisplayName(), BedType.Coach_Elongated))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Coach_Rectangular.GetDisplayName(), BedType.Coach_Rectangular))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Roll_away_bed.GetDisplayName(), BedType.Roll_away_bed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.SofaBed.GetDisplayName(), BedType.SofaBed))
-                    res.Items.Add(New ImageComboBoxItem(BedType.Bunk.GetDisplayName(), BedType.Bunk))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Standard.GetDisplayName(), BedType.Standard, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.FutonMat.GetDisplayName(), BedType.FutonMat, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Cot.GetDisplayName(), BedType.Cot, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Camping_bed.GetDisplayName(), BedType.Camping_bed, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Coach_Elongated.GetDisplayName(), BedType.Coach_Elongated, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Coach_Rectangular.GetDisplayName(), BedType.Coach_Rectangular, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Roll_away_bed.GetDisplayName(), BedType.Roll_away_bed, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.SofaBed.GetDisplayName(), BedType.SofaBed, -1))
+                    res.Items.Add(New ImageComboBoxItem(BedType.Bunk.GetDisplayName(), BedType.Bunk, -1))
 
                     column.ColumnEdit = res
                 Case Else

@@ -344,10 +344,10 @@ namespace DevExpress.XtraGrid.Views.Base
         public void SetFocusedRowCellValue(string fieldName, object value) { SetRowCellValue(focused, fieldName, value); }
         public void SetFocusedValue(object value) { SetRowCellValue(focused, FocusedColumn, value); }
 
-        /// <summary>Text shown for a value: column format, then the CustomColumnDisplayText handlers.</summary>
+        /// <summary>Text shown for a value: an image combo box editor's item description, else the column format; then the CustomColumnDisplayText handlers.</summary>
         public string GetColumnDisplayText(object value, GridColumn column, int listSourceRowIndex = -1)
         {
-            string text = column == null ? Convert.ToString(value, CultureInfo.CurrentCulture) : column.FormatValue(value);
+            string text = column == null ? Convert.ToString(value, CultureInfo.CurrentCulture) : column.ColumnEdit is DevExpress.XtraEditors.Repository.RepositoryItemImageComboBox ic ? ic.GetDisplayText(value) : column.FormatValue(value);
             if (CustomColumnDisplayText != null && column != null)
             {
                 var e = new CustomColumnDisplayTextEventArgs(column, value, text, listSourceRowIndex, GetRowHandle(listSourceRowIndex));
