@@ -29,6 +29,6 @@ Public Enum CrudActie
 	Alle = None
 	' Unsaved changes of an accommodation (usrAccommodatieEditor).
 	Conceptwijzigingen = 8
-	' A reservation's status changed: the customer editor reloads its booking history.
-	Status = 9
+	' A record was loaded: the customer editor reloads its booking history.
+	Status = Read
 End Enum
