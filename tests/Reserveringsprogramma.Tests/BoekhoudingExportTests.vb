@@ -60,6 +60,17 @@ Public Class BoekhoudingExportTests
     <Fact>
     Public Sub CashGetsTheInvoiceAsBookingsOfReceivableRentAndVat()
         Const ns = "https://www.cashweb.nl/?api/3.0"
+        ' Here the invoice also holds a breakfast package of 121: the package line is the sum of its
+        ' sub line, the breakfast cost on ledger 8020, which alone is booked.
+        Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+            Dim r = uow.Reservering.FindById(_factuur.ID)
+            Dim btw = _factuur.ReserveringRegel(0).Percentage
+            Dim pakket As New ReserveringRegel With {.RegelSoort = RegelSoort.Arrangement, .Omschrijving = "Ontbijtpakket", .Aantal = 1, .PrijsInclusief = 121D, .PrijsExclusief = 100D, .Btw = 21D, .Percentage = btw}
+            Dim ontbijt As New ReserveringRegel With {.RegelSoort = RegelSoort.ExtraKostenArrangement, .Parent = pakket, .ExtraKosten1 = New ExtraKosten With {.Code = "Ontbijt " & r.ID, .Grootboekrekening = 8020, .BtwPercentage = btw}, .Omschrijving = "Ontbijt", .Aantal = 1, .PrijsInclusief = 121D, .PrijsExclusief = 100D, .Btw = 21D, .Percentage = btw}
+            r.ReserveringRegel.Add(pakket) : r.ReserveringRegel.Add(ontbijt)
+            r.TotaalInclusiefBtw = 1331D
+            uow.Commit()
+        End Using
         Try
             Using cash As New Luisteraar("http://127.0.0.1:19115/cashweb/",
                 Function(method, pad, body)
@@ -73,7 +84,7 @@ Public Class BoekhoudingExportTests
 
                 Dim data = cash.Verzoeken.Where(Function(v) v.Contains("<data>")).Select(Function(v) Text.Encoding.UTF8.GetString(Convert.FromBase64String(Text.RegularExpressions.Regex.Match(v, "<data>(.*)</data>").Groups(1).Value))).Last()
                 Dim boekingen = XDocument.Parse(data).Root.Elements("R0301").Where(Function(m) m.Element("F0303").Value = _factuur.Reserveringnummer.ToString()).Select(Function(m) $"{m.Element("F0201").Value} {m.Element("F0307").Value}").ToArray()
-                Assert.Equal({"1300 121000", "8010 -100000", "1600 -21000"}, boekingen)
+                Assert.Equal({"1300 133100", "8010 -100000", "1600 -21000", "8020 -10000", "1600 -2100"}, boekingen)
             End Using
         Finally
             InstellingenBeheerController.Reset()

@@ -602,10 +602,13 @@ Namespace Controllers
             Dim instellingen As Instelling = InstellingenBeheerController.InstanceGet().GetObservableObject()
             Dim grootboekrekening As Integer?
 
-            ' Subtotal and remark lines carry no amount of their own and produce no entry.
+            ' Subtotal and remark lines carry no amount of their own and produce no entry. A package
+            ' line with sub lines is their sum, and they are booked themselves.
             If mvrRegel.RegelSoort = Data.Models.RegelSoort.Subtotaal Then
                 Return Nothing
             ElseIf mvrRegel.RegelSoort = Data.Models.RegelSoort.Opmerking Then
+                Return Nothing
+            ElseIf mvrRegel.RegelSoort = Data.Models.RegelSoort.Arrangement AndAlso mvrRegel.SubRegels.Any() Then
                 Return Nothing
             End If
 
