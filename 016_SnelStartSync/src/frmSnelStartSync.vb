@@ -84,11 +84,13 @@ Public Class frmSnelStartSync
 
     ''' <summary>
     ''' Opened inside 012, which has set up the container and the connection already. The mode is
-    ''' what the program takes as its second argument: "selectadmin", "--exact", else the SnelStart
-    ''' export.
+    ''' what the program takes as its second argument: "selectadmin", "--exact", else the export.
+    ''' The export runs the controller that BoekhoudFactory.StartActions picks by licence for the
+    ''' form's argument (this mode, or 012's Exact client), else the SnelStart export.
     ''' </summary>
     Public Sub New(mode As String)
         InitializeComponent()
+        _accesscode = mode
         _selectAdmin = mode = "selectadmin"
         _isExact = mode = "--exact"
         btnSluiten.Text = "Sluiten"
@@ -100,10 +102,14 @@ Public Class frmSnelStartSync
     ''' </summary>
     Public Sub New(exactClient As CustomExactOnlineClient)
         Me.New("--exact")
-        _exactClient = exactClient
+        _accesscode = exactClient
     End Sub
 
-    Private _exactClient As CustomExactOnlineClient
+    ''' <summary>
+    ''' The argument 012 opened the form with, for BoekhoudFactory.StartActions; Nothing in
+    ''' SnelStartSync.exe.
+    ''' </summary>
+    Private _accesscode As Object
 
     Private Sub frmSnelStartSync_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
     End Sub
@@ -201,23 +207,24 @@ Public Class frmSnelStartSync
     Private Sub Synchroniseren()
         _hasErrors = False
         Dim varInstelling As Instelling = InstellingenBeheerController.InstanceGet().GetObservableObject()
-        If _isExact Then
+        Dim varBoekhoud As IBoekhoudController = If(_accesscode Is Nothing, Nothing, BoekhoudFactory.StartActions(_accesscode))
+        If _isExact OrElse varBoekhoud IsNot Nothing Then
             Try
                 Dim varConnector = New Connector(varInstelling.KoppelingGebruiker, varInstelling.KoppelingWachtwoord, New Uri("https://auth.example/Exactauth/"))
-                Dim varExactClient As CustomExactOnlineClient = _exactClient
+                Dim varExactClient As CustomExactOnlineClient = Nothing
                 Dim varDivisionId As Integer
 
                 ' A numeric KoppelingAdministratie is used as the division id. Otherwise the
                 ' client is built without one.
-                ' A client given by 012 is used as it is.
-                If varExactClient IsNot Nothing Then
+                ' A controller picked in 012 is used as it is.
+                If varBoekhoud IsNot Nothing Then
                 ElseIf Integer.TryParse(varInstelling.KoppelingAdministratie, varDivisionId) Then
                     varExactClient = New CustomExactOnlineClient(varConnector.EndPoint, varDivisionId, GetAccessToken(varConnector))
                 Else
                     varExactClient = New CustomExactOnlineClient(varConnector.EndPoint, GetAccessToken(varConnector))
                 End If
 
-                Using varController As New ExactController(varExactClient)
+                Using varController As IBoekhoudController = If(varBoekhoud, New ExactController(varExactClient))
                     AddHandler varController.ProgressChanged, AddressOf varController_ProgressChangedExact
                     Dim varInst As Instelling = InstellingenBeheerController.InstanceGet().GetObservableObject
                     ' Taken before any data is read and saved as the new last-export date on
