@@ -17,7 +17,7 @@ namespace DevExpress.XtraReports.UI
     // Creates a report's plain document: pages of rows of cell texts. Each band prints once per occasion
     // (page header per page, group header per group, detail per row passing FilterString, nested detail reports per row),
     // with its controls' bindings evaluated against the current row and the report's parameters.
-    // Controls side by side make one row; each table row makes one row.
+    // Controls side by side make one row, read from the left; each table row makes one row.
     public class ReportRenderer
     {
         class Frame
@@ -308,8 +308,8 @@ namespace DevExpress.XtraReports.UI
         List<string[]> RenderControls(IEnumerable<XRControl> controls, Frame frame)
         {
             var rows = new List<string[]>();
-            var line = new List<string>(); float top = float.NaN;
-            Action flush = () => { if (line.Count > 0) rows.Add(line.ToArray()); line.Clear(); top = float.NaN; };
+            var line = new List<Tuple<float, string>>(); XRControl first = null;
+            Action flush = () => { if (line.Count > 0) rows.Add(line.OrderBy(t => t.Item1).Select(t => t.Item2).ToArray()); line.Clear(); first = null; };
             foreach (var c in controls.OrderBy(c => c.TopF).ThenBy(c => c.LeftF).ToList())
             {
                 if (c is XRTable table)
@@ -357,9 +357,12 @@ namespace DevExpress.XtraReports.UI
                 {
                     var text = Text(c, frame);
                     if (text == null) continue;
-                    if (!float.IsNaN(top) && Math.Abs(c.TopF - top) > 2) flush();
-                    if (float.IsNaN(top)) top = c.TopF;
-                    line.Add(text);
+                    // A line is the cells level with its first (tops within 2) or overlapping it for most of their height
+                    // (three quarters of the lower one); it reads by their left.
+                    if (first != null && c.TopF - first.TopF > 2
+                        && Math.Min(first.TopF + first.HeightF, c.TopF + c.HeightF) - c.TopF < 0.75f * Math.Min(first.HeightF, c.HeightF)) flush();
+                    if (first == null) first = c;
+                    line.Add(Tuple.Create(c.LeftF, text));
                 }
             }
             flush();
