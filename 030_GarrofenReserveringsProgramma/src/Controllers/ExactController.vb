@@ -420,8 +420,10 @@ Public Class ExactController
 
     ''' <summary>
     ''' Creates or updates one Exact account per customer, each in its own unit of work that is
-    ''' committed after that customer. New Exact ids are also written into the klanten list, so
-    ''' invoices exported later in the same run can use them. Empty or Nothing input does nothing.
+    ''' committed after that customer. New Exact ids are also written into the klanten list, and
+    ''' the customer list's Update notification flushes the cache KlantBeheerController.FetchByID
+    ''' reads, so invoices exported later in the same run can use them. Empty or Nothing input
+    ''' does nothing.
     ''' </summary>
     Public Sub SyncKlanten(klanten As List(Of Data.Models.Klant)) Implements IBoekhoudController.SyncKlanten
         'Voorlopig ExternalBookkeepingId gebruiken om te kijken of record nog exists
@@ -536,6 +538,7 @@ Public Class ExactController
 
 
         Next
+        KlantLijstController.InstanceGet().Notify(KlantLijstController.InstanceGet().GetObservableObject(), New ViewUpdateArgs(False, CrudActie.Update, "SyncKlanten()", ""))
 
     End Sub
 
