@@ -416,7 +416,7 @@ Public Class SnelStartController
                             ' ledger account.
                             If regel.PrijsInclusief - regel.PrijsExclusief <> 0 Then
                                 snelVerkoopRegel.prpGWayBtwTypeSet = enmGWayBtwType.Verkopen
-                                ' VAT rate IDs 1 to 4 map to a VAT code. Any other ID stops the
+                                ' VAT rate IDs 1 to 5 map to a VAT code. Any other ID stops the
                                 ' export with Mislukt.
                                 If regel.BtwPercentage.ID = 1 Then
                                     snelVerkoopRegel.prpGWayBtwIDSet = enmGWayBtwID.Geen
@@ -425,6 +425,8 @@ Public Class SnelStartController
                                 ElseIf regel.BtwPercentage.ID = 3 Then
                                     snelVerkoopRegel.prpGWayBtwIDSet = enmGWayBtwID.Hoog
                                 ElseIf regel.BtwPercentage.ID = 4 Then
+                                    snelVerkoopRegel.prpGWayBtwIDSet = enmGWayBtwID.Overig
+                                ElseIf regel.BtwPercentage.ID = 5 Then
                                     snelVerkoopRegel.prpGWayBtwIDSet = enmGWayBtwID.Overig
                                 Else
                                     factuur.CustomTag = New Status(ImportStatus.Mislukt, $"Onbekend btw-tarief  op regel '{regel.Omschrijving}' van factuur {factuur.Factuurnummer}")
@@ -455,6 +457,8 @@ Public Class SnelStartController
                                 ElseIf regel.BtwPercentage.ID = 3 Then
                                     snelVerkoopRegel.prpGWayBtwIDSet = enmGWayBtwID.Hoog
                                 ElseIf regel.BtwPercentage.ID = 4 Then
+                                    snelVerkoopRegel.prpGWayBtwIDSet = enmGWayBtwID.Overig
+                                ElseIf regel.BtwPercentage.ID = 5 Then
                                     snelVerkoopRegel.prpGWayBtwIDSet = enmGWayBtwID.Overig
                                 Else
                                     factuur.CustomTag = New Status(ImportStatus.Mislukt, $"Onbekend btw-tarief  op regel '{regel.Omschrijving}' van factuur {factuur.Factuurnummer}")
