@@ -17,7 +17,7 @@ Public Class BoekhoudingExportTests
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             Dim btw As New BtwPercentage With {.Omschrijving = "Hoog " & nummer, .PercentageHuidig = 21D, .Grootboekrekening = 1600}
             Dim huis As New Accommodatie With {.Naam = "Boekhouding " & nummer, .Grootboekrekening = 8010}
-            Dim klant As New Klant With {.Contactpersoon = "Boekhouding " & nummer, .Code = nummer.ToString(), .ExternalBookkeepingId = Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+            Dim klant As New Klant With {.Contactpersoon = "Boekhouding " & nummer, .Code = nummer.ToString(), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
             uow.BtwPercentage.Add(btw) : uow.Accommodatie.Add(huis) : uow.Klant.Add(klant)
             uow.Commit()
             Dim r As New Reservering With {.Klant = klant, .Reserveringnummer = nummer, .Factuurnummer = nummer, .Factuurdatum = #6/1/2090#, .Status = ReserveringStatus.Factuur, .Aankomstdatum = #7/1/2090#, .Vertrekdatum = #7/8/2090#, .Volwassen = 2, .TotaalInclusiefBtw = 1210D, .TotaalExclusiefBtw = 1000D}
@@ -33,22 +33,28 @@ Public Class BoekhoudingExportTests
         instelling.BtwPlichtig = True
     End Sub
 
+    ' The customer is new to Exact and was read (and cached) by the program before the export, as
+    ' the reservation screens do: the account the customer step makes is the invoice's customer.
     <Fact>
     Public Sub ExactGetsTheInvoiceAsASalesEntryOfRentAndVat()
         Dim rekening = Function(code As String) New Guid(code.PadLeft(32, "0"c))
+        Dim account = Guid.NewGuid()
         Try
             Using exact As New Luisteraar("http://127.0.0.1:19114/",
                 Function(method, pad, body)
                     If pad.Contains("GLAccounts/$count") Then Return "2"
                     If pad.Contains("GLAccounts") Then Return $"{{""d"":{{""results"":[{{""ID"":""{rekening("8010")}"",""Code"":""8010""}},{{""ID"":""{rekening("1600")}"",""Code"":""1600""}}]}}}}"
+                    If pad.Contains("crm/Accounts") Then Return $"{{""d"":{{""ID"":""{account}""}}}}"
                     Return $"{{""d"":{{""EntryID"":""{Guid.NewGuid()}""}}}}"
                 End Function)
+                KlantBeheerController.FetchByID(_factuur.KlantID)
                 Using controller As New ExactController(New Garrofen.ReserveringsProgramma.CustomExactOnlineClient("http://127.0.0.1:19114", 7, Function() "token"))
+                    controller.SyncKlanten(controller.ImportKlanten(#1/1/2000#, {_factuur}.ToList()))
                     Assert.True(controller.SyncFacturen(#1/1/2000#, {_factuur}.ToList(), Date.Now))
                 End Using
 
                 Dim entry = Newtonsoft.Json.Linq.JObject.Parse(exact.Verzoeken.Single(Function(v) v.StartsWith("POST /api/v1/7/salesentry/SalesEntries")).Split({vbLf}, 2, StringSplitOptions.None)(1))
-                Assert.Equal({"70", "1210", _factuur.Factuurnummer.ToString()}, {CStr(entry("Journal")), CStr(entry("AmountDC")), CStr(entry("InvoiceNumber"))})
+                Assert.Equal({"70", "1210", _factuur.Factuurnummer.ToString(), account.ToString()}, {CStr(entry("Journal")), CStr(entry("AmountDC")), CStr(entry("InvoiceNumber")), CStr(entry("Customer"))})
                 Dim regel = entry("SalesEntryLines").Single()
                 Assert.Equal({rekening("8010").ToString(), "1000", "210", "1600"}, {CStr(regel("GLAccount")), CStr(regel("AmountDC")), CStr(regel("VATAmountDC")), CStr(regel("VATCode"))})
             End Using

@@ -44,12 +44,14 @@ Public Class SnelStartControllerTests
         Assert.Empty(SnelStartController.BetalingenVoorExportSnelStart(Date.Now.AddHours(1), #6/1/2027#).Where(Function(b) b.ID = nieuw.ID))
     End Sub
 
+    ' Then a collective invoice whose post is changed in place: its sub-invoice's line at the seed's
+    ' 9 % rate (VAT id 5) is booked again with its VAT.
     <Fact>
     Public Sub AnInvoiceIsBookedDebitOnSalesAndCreditOnTheAccommodationAndVatLedgersWithoutTouristTax()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Dim map = IO.Path.Combine(IO.Path.GetTempPath(), "snelstart-" & Guid.NewGuid().ToString("N"))
         IO.Directory.CreateDirectory(map)
-        IO.File.WriteAllText(IO.Path.Combine(map, "adm.json"), "{""Grootboeken"":[{""Nummer"":8000,""Omschrijving"":""Verkoop"",""Groep"":""VerkoopFacturen""},{""Nummer"":8010,""Omschrijving"":""Huur""},{""Nummer"":1600,""Omschrijving"":""Btw""}]}")
+        IO.File.WriteAllText(IO.Path.Combine(map, "adm.json"), "{""Grootboeken"":[{""Nummer"":8000,""Omschrijving"":""Verkoop"",""Groep"":""VerkoopFacturen""},{""Nummer"":8010,""Omschrijving"":""Huur""},{""Nummer"":1600,""Omschrijving"":""Btw""},{""Nummer"":1610,""Omschrijving"":""Btw 9""}]}")
         Dim instelling = InstellingenBeheerController.InstanceGet().GetObservableObject()
         instelling.KoppelingServer = map
         instelling.KoppelingAdministratie = "adm"
@@ -57,6 +59,7 @@ Public Class SnelStartControllerTests
         instelling.KoppelingLoginName = "snelstart"
         instelling.KoppelingLoginPassword = Garrofen.Shared.Cryptography.Encrypt("snelstart", Nothing)
         instelling.BtwPlichtig = True
+        Dim klantId, huisId As Integer
         Try
             Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
                 Dim klant As New Klant With {.Contactpersoon = "SnelStart " & Guid.NewGuid().ToString(), .Code = "D" & Guid.NewGuid().ToString("N").Substring(0, 8), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
@@ -74,12 +77,37 @@ Public Class SnelStartControllerTests
                 Using controller As New SnelStartController()
                     Assert.True(controller.SyncFacturenNaarSnelStart(#1/1/2000#, New List(Of Reservering) From {factuur}))
                 End Using
+                klantId = klant.ID : huisId = huis.ID
+            End Using
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                Dim klant = uow.Klant.FindById(klantId)
+                Dim huis = uow.Accommodatie.FindById(huisId)
+                Dim negen = uow.BtwPercentage.FindById(5)
+                negen.Grootboekrekening = 1610
+                Dim verzamel As New Reservering With {.Klant = klant, .Aankomstdatum = #7/1/2027#, .Vertrekdatum = #7/8/2027#, .Status = ReserveringStatus.Verzamelfactuur, .Factuurnummer = 99003, .Factuurdatum = #6/1/2027#, .TotaalInclusiefBtw = 109D}
+                uow.Reservering.Add(verzamel)
+                uow.Commit()
+                Dim deel As New Reservering With {.Klant = klant, .VerzamelFactuurID = verzamel.ID, .Aankomstdatum = #7/1/2027#, .Vertrekdatum = #7/8/2027#, .Status = 2, .Factuurdatum = #6/1/2027#}
+                deel.ReserveringRegel.Add(New ReserveringRegel With {.Reservering1 = deel, .RegelSoort = RegelSoort.Accommodatie, .Accommodatie1 = huis, .Omschrijving = "Huur", .PrijsInclusief = 109D, .PrijsExclusief = 100D, .BtwPercentage = negen})
+                uow.Reservering.Add(deel)
+                uow.Commit()
+                Using controller As New SnelStartController()
+                    Assert.True(controller.SyncFacturenNaarSnelStart(#1/1/2000#, New List(Of Reservering) From {verzamel}))
+                    Assert.True(controller.SyncFacturenNaarSnelStart(#1/1/2000#, New List(Of Reservering) From {verzamel}))
+                End Using
             End Using
 
-            Dim post = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SnelStartGatewayNET.Administratie)(IO.File.ReadAllText(IO.Path.Combine(map, "adm.json"))).Posten.Single()
-            Assert.Equal({"8000 D126", "8010 C100", "1600 C21"}, post.Regels.Select(Function(r) $"{r.prpGWayGrootboekNummerSet} {If(r.prpGWayDebetSet <> 0, "D" & r.prpGWayDebetSet.ToString("0"), "C" & r.prpGWayCreditSet.ToString("0"))}").ToArray())
+            Dim posten = Newtonsoft.Json.JsonConvert.DeserializeObject(Of SnelStartGatewayNET.Administratie)(IO.File.ReadAllText(IO.Path.Combine(map, "adm.json"))).Posten
+            Dim regels = Function(p As SnelStartGatewayNET.clsGWayJournaalPost) p.Regels.Select(Function(r) $"{r.prpGWayGrootboekNummerSet} {If(r.prpGWayDebetSet <> 0, "D" & r.prpGWayDebetSet.ToString("0"), "C" & r.prpGWayCreditSet.ToString("0"))}").ToArray()
+            Assert.Equal(2, posten.Count)
+            Assert.Equal({"8000 D126", "8010 C100", "1600 C21"}, regels(posten(0)))
+            Assert.Equal({"8000 D109", "8010 C100", "1610 C9"}, regels(posten(1)))
         Finally
             InstellingenBeheerController.Reset()
+            Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
+                uow.BtwPercentage.FindById(5).Grootboekrekening = Nothing
+                uow.Commit()
+            End Using
         End Try
     End Sub
 
