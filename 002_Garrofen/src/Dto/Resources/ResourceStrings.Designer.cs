@@ -150,7 +150,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Akties.
+        ///   Looks up a localized string similar to Acties.
         /// </summary>
         public static string _Actions {
             get {
@@ -1158,7 +1158,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Accommodation was edited.
+        ///   Looks up a localized string similar to Accommodatie is gewijzigd.
         /// </summary>
         public static string AccommodationEdited {
             get {
@@ -1167,7 +1167,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Attic.
+        ///   Looks up a localized string similar to Zolder.
         /// </summary>
         public static string AccommodationRoomType_Attic {
             get {
@@ -1176,7 +1176,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Basement.
+        ///   Looks up a localized string similar to Kelder.
         /// </summary>
         public static string AccommodationRoomType_Basement {
             get {
@@ -1185,7 +1185,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Bathroom.
+        ///   Looks up a localized string similar to Badkamer.
         /// </summary>
         public static string AccommodationRoomType_Bathroom {
             get {
@@ -1194,7 +1194,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Bedroom.
+        ///   Looks up a localized string similar to Slaapkamer.
         /// </summary>
         public static string AccommodationRoomType_Bedroom {
             get {
@@ -1203,7 +1203,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Dining.
+        ///   Looks up a localized string similar to Eetkamer.
         /// </summary>
         public static string AccommodationRoomType_Dining {
             get {
@@ -1230,7 +1230,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Hall.
+        ///   Looks up a localized string similar to Hal.
         /// </summary>
         public static string AccommodationRoomType_Hall {
             get {
@@ -1239,7 +1239,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Kitchen.
+        ///   Looks up a localized string similar to Keuken.
         /// </summary>
         public static string AccommodationRoomType_Kitchen {
             get {
@@ -1248,7 +1248,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Laundry.
+        ///   Looks up a localized string similar to Wasruimte.
         /// </summary>
         public static string AccommodationRoomType_Laundry {
             get {
@@ -1257,7 +1257,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Livingroom.
+        ///   Looks up a localized string similar to Woonkamer.
         /// </summary>
         public static string AccommodationRoomType_LivingRoom {
             get {
@@ -1266,7 +1266,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to None.
+        ///   Looks up a localized string similar to Geen.
         /// </summary>
         public static string AccommodationRoomType_None {
             get {
@@ -1275,7 +1275,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Office.
+        ///   Looks up a localized string similar to Kantoor.
         /// </summary>
         public static string AccommodationRoomType_Office {
             get {
@@ -1284,7 +1284,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Storache.
+        ///   Looks up a localized string similar to Berging.
         /// </summary>
         public static string AccommodationRoomType_Storache {
             get {
@@ -1824,7 +1824,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to August.
+        ///   Looks up a localized string similar to Augustus.
         /// </summary>
         public static string August {
             get {
@@ -2067,7 +2067,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Betalingen via mijnomgeving.
+        ///   Looks up a localized string similar to Betalingen via mijn omgeving.
         /// </summary>
         public static string Betalingenviamijnomgeving {
             get {
@@ -2184,7 +2184,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Bookable nachten.
+        ///   Looks up a localized string similar to Aantal boekbare nachten.
         /// </summary>
         public static string Bookablenumberofnights {
             get {
@@ -6609,7 +6609,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Title voor Facebook en Google Plus.
+        ///   Looks up a localized string similar to Titel voor Facebook en Google Plus.
         /// </summary>
         public static string SocialMediaTitle {
             get {
@@ -6654,7 +6654,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Split kassakosten.
+        ///   Looks up a localized string similar to Kassakosten splitsen.
         /// </summary>
         public static string SplitCashRegisterTicketsForGuest {
             get {
@@ -6663,7 +6663,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Split kosten per gast.
+        ///   Looks up a localized string similar to Kosten splitsen per gast.
         /// </summary>
         public static string SplitCosts {
             get {
@@ -7626,7 +7626,7 @@ namespace Garrofen.Dto.Resources {
         }
         
         /// <summary>
-        ///   Looks up a localized string similar to Update accommodatieprijzen.
+        ///   Looks up a localized string similar to Accommodatieprijzen meewijzigen.
         /// </summary>
         public static string UpdateAccommodationPrices {
             get {
