@@ -112,18 +112,33 @@ namespace DevExpress.XtraGrid
             get { return dataSource; }
             set
             {
-                dataSource = value;
+                dataSource = value; Follow(value);
                 if (View is Views.Grid.GridView master && !master.Updating) master.CollapseAllDetails(); // a new data source closes the details
                 // a view without columns gets one per field of the rows, as its designer did not give any
                 if (View != null && View.Columns.Count == 0 && View.OptionsBehavior.AutoPopulateColumns) View.PopulateColumns();
                 RefreshDataSource(); mainView?.RaiseDataSourceChanged(); DataSourceChanged?.Invoke(this, EventArgs.Empty);
             }
         }
-        public string DataMember { get { return dataMember; } set { dataMember = value; RefreshDataSource(); } }
+        public string DataMember { get { return dataMember; } set { dataMember = value; Follow(dataSource); RefreshDataSource(); } }
         public event EventHandler DataSourceChanged;
         public event KeyEventHandler ProcessGridKey;
         public event EventHandler<ViewOperationEventArgs> ViewRegistered;
         public event EventHandler<ViewOperationEventArgs> ViewRemoved;
+
+        IBindingList bound;
+        /// <summary>Follows the bound list (a DataTable's view) as DevExpress does: rows added, removed or reset show at once, a changed row is repainted; not while the view is updating (its EndUpdate refreshes).</summary>
+        void Follow(object source)
+        {
+            if (bound != null) bound.ListChanged -= BoundListChanged;
+            bound = (source is System.Data.DataSet || source is System.Data.DataTable ? DevExpress.Data.DataValues.Rows(source, dataMember) : source) as IBindingList;
+            if (bound != null) bound.ListChanged += BoundListChanged;
+        }
+        void BoundListChanged(object sender, ListChangedEventArgs e)
+        {
+            if (filling || View == null || View.Updating) return;
+            if (e.ListChangedType == ListChangedType.ItemChanged) table.Invalidate(); else RefreshDataSource();
+        }
+        protected override void Dispose(bool disposing) { if (disposing) Follow(null); base.Dispose(disposing); }
 
         public BaseView MainView
         {

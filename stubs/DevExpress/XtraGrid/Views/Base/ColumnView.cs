@@ -241,7 +241,7 @@ namespace DevExpress.XtraGrid.Views.Base
             return GridControl.InvalidRowHandle;
         }
 
-        public override object GetRow(int rowHandle) { return IsDataRow(rowHandle) ? source[handles[rowHandle]] : null; }
+        public override object GetRow(int rowHandle) { return IsDataRow(rowHandle) && handles[rowHandle] < source.Count ? source[handles[rowHandle]] : null; } // a bound list may have lost rows since the handles were made
         public System.Data.DataRow GetDataRow(int rowHandle) { return (GetRow(rowHandle) as System.Data.DataRowView)?.Row; }
         public object GetFocusedRow() { return GetRow(focused); }
         public System.Data.DataRow GetFocusedDataRow() { return GetDataRow(focused); }
