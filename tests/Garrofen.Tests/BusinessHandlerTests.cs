@@ -85,8 +85,8 @@ namespace Garrofen.Tests
             int acc;
             using (var uow = new UnitOfWork(new Connection().ConnectionString))
             {
-                var owner = new Klant { Contactpersoon = "Eigenaar", Land = 1, Taal = 1 };
-                var guest = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
+                var owner = new Klant { Contactpersoon = "Eigenaar", Land = 136, Taal = 1 };
+                var guest = new Klant { Contactpersoon = "Gast", Land = 136, Taal = 1 };
                 uow.Klant.Add(owner);
                 uow.Klant.Add(guest);
                 uow.Commit();
@@ -128,7 +128,7 @@ namespace Garrofen.Tests
             int acc;
             using (var uow = new UnitOfWork(new Connection().ConnectionString))
             {
-                var klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
+                var klant = new Klant { Contactpersoon = "Gast", Land = 136, Taal = 1 };
                 var accommodatie = new Accommodatie { Naam = "Chalet " + Guid.NewGuid().ToString("N").Substring(0, 8), ReserveringGroepID = 1 };
                 var prijs = new Prijs { Naam = "Zomer", Vanaf = new DateTime(2032, 8, 1), Tot = new DateTime(2032, 9, 1) };
                 uow.Klant.Add(klant);
@@ -193,7 +193,7 @@ namespace Garrofen.Tests
             int factuurnummer = new Random().Next(100000, 999999);
             using (var uow = new UnitOfWork(new Connection().ConnectionString))
             {
-                var klant = new Klant { Contactpersoon = "Betaler", Land = 1, Taal = 1 };
+                var klant = new Klant { Contactpersoon = "Betaler", Land = 136, Taal = 1 };
                 var metFactuur = new Reservering { Klant = klant, Aankomstdatum = new DateTime(2027, 5, 1), Vertrekdatum = new DateTime(2027, 5, 8), Factuurnummer = factuurnummer };
                 var zonder = new Reservering { Klant = klant, Aankomstdatum = new DateTime(2027, 6, 1), Vertrekdatum = new DateTime(2027, 6, 8) };
                 uow.Klant.Add(klant);
@@ -248,7 +248,7 @@ namespace Garrofen.Tests
             Reservering unpaid, neverPaid, partly, later;
             using (var uow = new UnitOfWork(new Connection().ConnectionString))
             {
-                var klant = new Klant { Contactpersoon = "Wanbetaler", Land = 1, Taal = 1 };
+                var klant = new Klant { Contactpersoon = "Wanbetaler", Land = 136, Taal = 1 };
                 Reservering Add(int n, int day, decimal? betaald)
                 {
                     var r = new Reservering
@@ -282,7 +282,7 @@ namespace Garrofen.Tests
             var nr = new Random().Next(1000000, 9000000);
             using (var uow = new UnitOfWork(new Connection().ConnectionString))
             {
-                var klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
+                var klant = new Klant { Contactpersoon = "Gast", Land = 136, Taal = 1 };
                 uow.Klant.Add(klant);
                 void Add(int n, int month, int day, ReserveringStatus status) => uow.Reservering.Add(new Reservering
                 {
@@ -311,7 +311,7 @@ namespace Garrofen.Tests
             var day = new DateTime(2033, 2, 1);
             using (var uow = new UnitOfWork(new Connection().ConnectionString))
             {
-                var klant = new Klant { Contactpersoon = "Betaler", Land = 1, Taal = 1 };
+                var klant = new Klant { Contactpersoon = "Betaler", Land = 136, Taal = 1 };
                 var r = new Reservering { Klant = klant, Reserveringnummer = nr, Aankomstdatum = new DateTime(2033, 3, 1), Vertrekdatum = new DateTime(2033, 3, 8) };
                 uow.Klant.Add(klant);
                 uow.Reservering.Add(r);
@@ -339,8 +339,8 @@ namespace Garrofen.Tests
             int ownerId;
             using (var uow = new UnitOfWork(new Connection().ConnectionString))
             {
-                var owner = new Klant { Contactpersoon = "Eigenaar", Land = 1, Taal = 1 };
-                var other = new Klant { Contactpersoon = "Ander", Land = 1, Taal = 1 };
+                var owner = new Klant { Contactpersoon = "Eigenaar", Land = 136, Taal = 1 };
+                var other = new Klant { Contactpersoon = "Ander", Land = 136, Taal = 1 };
                 var invoice = new Reservering { Klant = owner, Aankomstdatum = new DateTime(2028, 4, 1), Vertrekdatum = new DateTime(2028, 4, 8), Status = 10 };
                 var reservation = new Reservering { Klant = owner, Aankomstdatum = new DateTime(2028, 5, 1), Vertrekdatum = new DateTime(2028, 5, 8) };
                 uow.Klant.Add(owner);
@@ -372,7 +372,7 @@ namespace Garrofen.Tests
             var email = Guid.NewGuid().ToString("N").Substring(0, 10) + "@example.nl";
             using (var uow = new UnitOfWork(new Connection().ConnectionString))
             {
-                uow.Klant.Add(new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1, Email = email, Wachtwoord = "oud" });
+                uow.Klant.Add(new Klant { Contactpersoon = "Gast", Land = 136, Taal = 1, Email = email, Wachtwoord = "oud" });
                 uow.Commit();
             }
             var dispatcher = Dispatcher();
@@ -408,7 +408,7 @@ namespace Garrofen.Tests
                 uow.Commit();
                 foreach (var b in boekingen)
                 {
-                    var r = new Reservering { Klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1, KlantType = (int)b.type }, Status = b.status, Datum = b.geboekt, Aankomstdatum = b.aankomst, Vertrekdatum = b.vertrek };
+                    var r = new Reservering { Klant = new Klant { Contactpersoon = "Gast", Land = 136, Taal = 1, KlantType = (int)b.type }, Status = b.status, Datum = b.geboekt, Aankomstdatum = b.aankomst, Vertrekdatum = b.vertrek };
                     uow.Reservering.Add(r);
                     var btw = uow.BtwPercentage.FindAll().First().ID;
                     uow.ReserveringRegel.Add(new ReserveringRegel { Reservering1 = r, Accommodatie = accs[b.acc].ID, RegelSoort = RegelSoort.Accommodatie, PrijsExclusief = b.huur, PrijsInclusief = b.huur, Percentage = btw });

@@ -50,7 +50,7 @@ namespace Garrofen.Tests
                 var instellingen = uow.InstellingenOnline.FindAll().FirstOrDefault();
                 if (instellingen == null) uow.InstellingenOnline.Add(instellingen = new InstellingenOnline());
                 instellingen.TijdZone = "Europe/Amsterdam";
-                var klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
+                var klant = new Klant { Contactpersoon = "Gast", Land = 136, Taal = 1 };
                 uow.Klant.Add(klant);
                 Reservering Book(int days, ReserveringStatus status)
                 {
@@ -88,7 +88,7 @@ namespace Garrofen.Tests
             int acc, nummer;
             using (var uow = new UnitOfWork(new BusinessHandlerTests.Connection().ConnectionString))
             {
-                klant = new Klant { Contactpersoon = "Gast", Land = 1, Taal = 1 };
+                klant = new Klant { Contactpersoon = "Gast", Land = 136, Taal = 1 };
                 var accommodatie = new Accommodatie { Naam = "Kamer " + code, ReserveringGroepID = 1, CubilisId = code, OnlineBeschikbaar = true, LinkedAccommodations = "" };
                 uow.Klant.Add(klant);
                 uow.Accommodatie.Add(accommodatie);
@@ -135,7 +135,7 @@ namespace Garrofen.Tests
                 c.RegisterInstance(free.Object);
                 c.RegisterInstance(M<IEmailController>().Object);
                 var countries = M<ICountryController>();
-                countries.Setup(l => l.FetchByTwoCharacterCode("NL")).Returns(new Land { ID = 1 });
+                countries.Setup(l => l.FetchByTwoCharacterCode("NL")).Returns(new Land { ID = 136 });
                 c.RegisterInstance(countries.Object);
                 c.RegisterInstance(M<IUpdateChannelsHelper>().Object);
                 c.RegisterInstance<IReserveringBeheerController>(new ReserveringBeheerController(new UnitOfWork(DatabaseController.ConnectionStringEF), units.Object,

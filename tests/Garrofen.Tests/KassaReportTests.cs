@@ -17,7 +17,7 @@ namespace Garrofen.Tests
             var nr = new Random().Next(1000000, 9000000);
             using (var uow = new UnitOfWork(new BusinessHandlerTests.Connection().ConnectionString))
             {
-                var klant = new Klant { Contactpersoon = "Kassa " + nr, Land = 1, Taal = 1 };
+                var klant = new Klant { Contactpersoon = "Kassa " + nr, Land = 136, Taal = 1 };
                 var r = new Reservering { Klant = klant, Reserveringnummer = nr, Aankomstdatum = new DateTime(2030, 6, 12), Vertrekdatum = new DateTime(2030, 6, 19), Status = 1, Volwassen = 2 };
                 foreach (var (omschrijving, prijs) in new[] { ("- Op rekening gezet - 13-06-2030", 0m), ("Koffie", 3.5m), ("- Op rekening gezet - 14-06-2030", 0m), ("Broodjes", 8m) })
                     r.ReserveringRegel.Add(new ReserveringRegel { Omschrijving = omschrijving, RegelSoort = RegelSoort.Normaal, Aantal = 1, PrijsInclusief = prijs, PrijsExclusief = prijs, Percentage = 1 });

@@ -16,7 +16,7 @@ namespace Garrofen.Tests
         static (ReserveringGroep groep, Accommodatie unit, Klant klant) Unit(UnitOfWork uow, string name)
         {
             var groep = new ReserveringGroep { Naam = name };
-            var klant = new Klant { Contactpersoon = name, Code = name.Split(' ').Last(), Land = 1, Taal = 1 };
+            var klant = new Klant { Contactpersoon = name, Code = name.Split(' ').Last(), Land = 136, Taal = 1 };
             uow.ReserveringGroep.Add(groep);
             uow.Klant.Add(klant);
             uow.Commit();
@@ -41,7 +41,7 @@ namespace Garrofen.Tests
             using (var uow = new UnitOfWork(ConnectionString))
             {
                 foreach (var code in new[] { nr.ToString(), (nr + 1).ToString(), "A" + nr, (nr + 2).ToString() })
-                    uow.Klant.Add(new Klant { Contactpersoon = "Adres " + code, Code = code, KlantType = (int)KlantType.Klant, Land = 1, Taal = 1 });
+                    uow.Klant.Add(new Klant { Contactpersoon = "Adres " + code, Code = code, KlantType = (int)KlantType.Klant, Land = 136, Taal = 1 });
                 uow.Commit();
             }
 

@@ -97,7 +97,7 @@ namespace Garrofen.Tests
             using (var uow = new UnitOfWork(Db))
             {
                 var arrival = new DateTime(2040, 1, 6).AddDays(7 * uow.Accommodatie.Count());
-                var klant = new Klant { Contactpersoon = "Web gast", Land = 1, Taal = 1 };
+                var klant = new Klant { Contactpersoon = "Web gast", Land = 136, Taal = 1 };
                 var accommodatie = new Accommodatie { Naam = "Chalet " + Guid.NewGuid().ToString("N").Substring(0, 8), ReserveringGroepID = 1, OnlineBeschikbaar = true };
                 var prijs = new Prijs { Naam = "Week", Vanaf = arrival, Tot = arrival.AddDays(7) };
                 uow.Klant.Add(klant);

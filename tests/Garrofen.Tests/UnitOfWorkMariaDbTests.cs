@@ -18,7 +18,7 @@ namespace Garrofen.Tests
         {
             using (var uow = new UnitOfWork(ConnectionString))
             {
-                var klant = new Klant { Contactpersoon = name, Woonplaats = "Garrofen", Land = 1, Taal = 1 };
+                var klant = new Klant { Contactpersoon = name, Woonplaats = "Garrofen", Land = 136, Taal = 1 };
                 var reservering = new Reservering { Klant = klant, Aankomstdatum = new DateTime(2027, 7, 3), Vertrekdatum = new DateTime(2027, 7, 10), Volwassen = 2, TotaalInclusiefBtw = 450m };
                 uow.Klant.Add(klant);
                 uow.Reservering.Add(reservering);

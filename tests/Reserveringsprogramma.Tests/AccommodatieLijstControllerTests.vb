@@ -15,8 +15,8 @@ Public Class AccommodatieLijstControllerTests
     <Fact>
     Public Sub AnOwnersListHoldsHisAccommodationsButNoObjects()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
-        Dim eigenaar As New Klant With {.Contactpersoon = "Eigenaar " & Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
-        Dim ander As New Klant With {.Contactpersoon = "Ander " & Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim eigenaar As New Klant With {.Contactpersoon = "Eigenaar " & Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
+        Dim ander As New Klant With {.Contactpersoon = "Ander " & Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
         Dim huis, object1, andermans As Accommodatie
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             uow.Klant.Add(eigenaar)

@@ -17,7 +17,7 @@ Public Class BoekhoudingExportTests
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             Dim btw As New BtwPercentage With {.Omschrijving = "Hoog " & nummer, .PercentageHuidig = 21D, .Grootboekrekening = 1600}
             Dim huis As New Accommodatie With {.Naam = "Boekhouding " & nummer, .Grootboekrekening = 8010}
-            Dim klant As New Klant With {.Contactpersoon = "Boekhouding " & nummer, .Code = nummer.ToString(), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+            Dim klant As New Klant With {.Contactpersoon = "Boekhouding " & nummer, .Code = nummer.ToString(), .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
             uow.BtwPercentage.Add(btw) : uow.Accommodatie.Add(huis) : uow.Klant.Add(klant)
             uow.Commit()
             Dim r As New Reservering With {.Klant = klant, .Reserveringnummer = nummer, .Factuurnummer = nummer, .Factuurdatum = #6/1/2090#, .Status = ReserveringStatus.Factuur, .Aankomstdatum = #7/1/2090#, .Vertrekdatum = #7/8/2090#, .Volwassen = 2, .TotaalInclusiefBtw = 1210D, .TotaalExclusiefBtw = 1000D}

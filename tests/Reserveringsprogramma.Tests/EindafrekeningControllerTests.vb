@@ -19,13 +19,13 @@ Public Class EindafrekeningControllerTests
         Global.Reserveringsprogramma.StartContainer.Configure()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Dim naam = "EA " & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim eigenaar As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1}
+        Dim eigenaar As New Klant With {.Contactpersoon = naam, .Land = 136, .Taal = 1}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             uow.Klant.Add(eigenaar)
             uow.Commit()
             Dim huis As New Accommodatie With {.Naam = naam, .ReserveringGroepID = 2, .Eigenaar = eigenaar.ID}
             uow.Accommodatie.Add(huis)
-            Dim gast As New Klant With {.Contactpersoon = naam & " gast", .Land = 1, .Taal = 1}
+            Dim gast As New Klant With {.Contactpersoon = naam & " gast", .Land = 136, .Taal = 1}
             Dim factuur As New Reservering With {.Klant = gast, .Aankomstdatum = #9/2/2030#, .Vertrekdatum = #9/9/2030#, .Status = 2, .Volwassen = 2, .ProvisiePercentage = 0D, .ProvisieBedrag = 0D}
             factuur.ReserveringRegel.Add(New ReserveringRegel With {.Omschrijving = "Huur", .RegelSoort = RegelSoort.Accommodatie, .Accommodatie1 = huis,
                 .KostenVanaf = #9/2/2030#, .KostenTotEnMet = #9/9/2030#, .Aantal = 1, .PrijsInclusief = 1210D, .PrijsExclusief = 1000D, .Percentage = 3})

@@ -17,8 +17,8 @@ Public Class HerberekenenTests
         Global.Reserveringsprogramma.StartContainer.Configure()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-            Dim eigenaar As New Klant With {.Contactpersoon = "Eigenaar " & _nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1, .Provisie = 15D}
-            Dim gast As New Klant With {.Contactpersoon = "Gast " & _nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+            Dim eigenaar As New Klant With {.Contactpersoon = "Eigenaar " & _nummer, .Woonplaats = "Garrofen", .Land = 136, .Taal = 1, .Provisie = 15D}
+            Dim gast As New Klant With {.Contactpersoon = "Gast " & _nummer, .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
             uow.Klant.Add(eigenaar) : uow.Klant.Add(gast)
             uow.Commit()
             Dim hoog = uow.BtwPercentage.FindAll().First(Function(b) b.PercentageHuidig = 21D).ID

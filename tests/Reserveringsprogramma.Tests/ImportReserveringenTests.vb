@@ -19,7 +19,7 @@ Public Class ImportReserveringenTests
     <Fact>
     Public Sub EachImportedReservationKeepsTheGuestsOfItsOwnRows()
         Dim naam = "Import " & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim klant As New Klant With {.Contactpersoon = naam, .Code = naam, .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = naam, .Code = naam, .Land = 136, .Taal = 1}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             uow.Klant.Add(klant)
             For Each eenheid In {"A", "B", "C", "D", "E"}

@@ -77,7 +77,7 @@ Public Class ReserveringBeheerControllerTests
         rbc.WijzigVertrekDatum(aankomst.AddDays(nachten))
         rbc.AddAccommodatie(accommodatie, True, Nothing, Nothing, False)
         rbc.WijzigAantalVolwassen(2)
-        Dim klant As New Klant With {.Contactpersoon = "Test RBC", .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = "Test RBC", .Land = 136, .Taal = 1}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             uow.Klant.Add(klant)
             uow.Commit()
@@ -151,14 +151,14 @@ Public Class ReserveringBeheerControllerTests
                 rbc.WijzigAantalVolwassen(2)
                 rbc.WijzigCode(rbc.AddReserveringRegel(RegelSoort.Kosten), kosten)
                 rbc.AddAccommodatie(1, True, Nothing, Nothing, False)
-                Dim klant As New Klant With {.Contactpersoon = "Test RBC import", .Land = 1, .Taal = 1}
+                Dim klant As New Klant With {.Contactpersoon = "Test RBC import", .Land = 136, .Taal = 1}
                 Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
                     uow.Klant.Add(klant)
                     uow.Commit()
                 End Using
                 _klanten.Add(klant)
                 rbc.WijzigKlant(klant, False)
-                rbc.AddReiziger("Gast", Nothing, "", "", "", "", "", 1, "", "", 1)
+                rbc.AddReiziger("Gast", Nothing, "", "", "", "", "", 136, "", "", 1)
                 rbc.Update(UpdateCheckAction.None, False, True, False)
                 nummers.Add(rbc.Reservering.Reserveringnummer)
             Next

@@ -33,7 +33,7 @@ Public Class ReserveringFactuurBetalingTests
     ' A unit of the plain group and a customer, both named naam, saved; the unit list is read anew.
     Friend Shared Function NieuweEenheidEnKlant(naam As String) As (Accommodatie As Accommodatie, Klant As Klant)
         Dim accommodatie As New Accommodatie With {.Naam = naam, .ReserveringGroepID = 2, .OnlineBeschikbaar = True}
-        Dim klant As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = naam, .Land = 136, .Taal = 1}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             uow.Accommodatie.Add(accommodatie)
             uow.Klant.Add(klant)
@@ -259,7 +259,7 @@ Public Class ReserveringFactuurBetalingTests
     <Fact>
     Public Sub AUnitOfAnOwnerAndACostGiveTheBookingTheOwnersCommissionAndTheCostsDescription()
         Dim naam = "FB " & Guid.NewGuid().ToString("N").Substring(0, 8)
-        Dim eigenaar As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1, .KlantType = KlantType.Eigenaar, .Provisie = 17.5D}
+        Dim eigenaar As New Klant With {.Contactpersoon = naam, .Land = 136, .Taal = 1, .KlantType = KlantType.Eigenaar, .Provisie = 17.5D}
         Dim kosten As New ExtraKosten With {.Code = naam, .PrijsInclusiefBtw = 75D, .BtwPercentage = 3}
         Dim accommodatie As Accommodatie
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)

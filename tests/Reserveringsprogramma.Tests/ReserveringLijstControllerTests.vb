@@ -19,7 +19,7 @@ Public Class ReserveringLijstControllerTests
     Public Sub OutstandingReservationsAreThoseArrivingInTheRangeWithAnOpenAmount()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Dim nummer = New Random().Next(100000000, 900000000)
-        Dim klant As New Klant With {.Contactpersoon = "Openstaand " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = "Openstaand " & nummer, .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
         Dim open = NieuweReservering(klant, nummer, Dag, Dag.AddDays(7), Nothing)
         open.TotaalInclusiefBtw = 500D : open.Betaald = 200D
         Dim betaald = NieuweReservering(klant, nummer + 1, Dag, Dag.AddDays(7), Nothing)
@@ -42,7 +42,7 @@ Public Class ReserveringLijstControllerTests
     Public Async Function AvailabilityBlocksTheChangeoverDayAndFreesTheLastDeparture() As Task
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Dim nummer = New Random().Next(100000000, 900000000)
-        Dim klant As New Klant With {.Contactpersoon = "Beschikbaarheid " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = "Beschikbaarheid " & nummer, .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
         Dim acc As New Accommodatie With {.Naam = "Beschikbaarheid " & nummer, .OnlineBeschikbaar = True}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             uow.Accommodatie.Add(acc)
@@ -64,7 +64,7 @@ Public Class ReserveringLijstControllerTests
     Public Sub PaidByMethodSumsTheReservationsPaymentsOfThatMethod()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Dim nummer = New Random().Next(100000000, 900000000)
-        Dim klant As New Klant With {.Contactpersoon = "Betaald " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = "Betaald " & nummer, .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
         Dim deze = NieuweReservering(klant, nummer, Dag, Dag.AddDays(7), Nothing)
         Dim andere = NieuweReservering(klant, nummer + 1, Dag, Dag.AddDays(7), Nothing)
         deze.Betaling.Add(New Betaling With {.Datum = Dag, .Bedrag = 100D, .Via = 1})
@@ -87,7 +87,7 @@ Public Class ReserveringLijstControllerTests
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Dim nummer = New Random().Next(100000000, 900000000)
         Dim aankomst As New Date(2046, 3, 10)
-        Dim klant As New Klant With {.Contactpersoon = "Toeristenbelasting " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = "Toeristenbelasting " & nummer, .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
         Dim statussen = {ReserveringStatus.Factuur, ReserveringStatus.Reservering, ReserveringStatus.Annulering}
         Dim accs = statussen.Select(Function(s) New Accommodatie With {.Naam = $"Toeristenbelasting {s} {nummer}", .Slaapplaatsen = 4}).ToList()
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
@@ -115,7 +115,7 @@ Public Class ReserveringLijstControllerTests
         UseTestDatabase()
         Dim nummer = New Random().Next(100000000, 900000000)
         Dim dag = Date.Today.AddMonths(3)
-        Dim klant As New Klant With {.Contactpersoon = "Herindelen " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = "Herindelen " & nummer, .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
         Dim groep As New ReserveringGroep With {.Naam = "Herindelen " & nummer}
         Dim a As New Accommodatie With {.Naam = $"Herindelen A {nummer}", .OnlineBeschikbaar = True}
         Dim b As New Accommodatie With {.Naam = $"Herindelen B {nummer}", .OnlineBeschikbaar = True}
@@ -156,7 +156,7 @@ Public Class ReserveringLijstControllerTests
     Public Sub AnInvoiceNotBookedYetIsListedForTheBookkeepingExport()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
         Dim nummer = New Random().Next(100000000, 900000000)
-        Dim klant As New Klant With {.Contactpersoon = "Boekhouding " & nummer, .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = "Boekhouding " & nummer, .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
         Dim factuur = NieuweReservering(klant, nummer, Dag, Dag.AddDays(7), Nothing)
         factuur.Status = ReserveringStatus.Factuur : factuur.Factuurnummer = nummer : factuur.Factuurdatum = Dag
         Dim reservering = NieuweReservering(klant, nummer + 1, Dag, Dag.AddDays(7), Nothing)

@@ -10,7 +10,7 @@ Public Class SnelStartControllerTests
     <Fact>
     Public Sub OnlyNewOrChangedPaymentsOfInvoicedBookingsByABookedMethodAreExported()
         DatabaseController.ConnectionString = MariaDbSetup.ConnectionString("garrofen_test")
-        Dim klant As New Klant With {.Contactpersoon = "SnelStart " & Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+        Dim klant As New Klant With {.Contactpersoon = "SnelStart " & Guid.NewGuid().ToString(), .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
         Dim metGrootboek As New Betaalwijze With {.Naam = "Pin", .Grootboekrekening = 1100}
         Dim zonderGrootboek As New Betaalwijze With {.Naam = "Kas"}
         Dim gefactureerd, nietGefactureerd As Reservering
@@ -62,7 +62,7 @@ Public Class SnelStartControllerTests
         Dim klantId, huisId As Integer
         Try
             Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-                Dim klant As New Klant With {.Contactpersoon = "SnelStart " & Guid.NewGuid().ToString(), .Code = "D" & Guid.NewGuid().ToString("N").Substring(0, 8), .Woonplaats = "Garrofen", .Land = 1, .Taal = 1}
+                Dim klant As New Klant With {.Contactpersoon = "SnelStart " & Guid.NewGuid().ToString(), .Code = "D" & Guid.NewGuid().ToString("N").Substring(0, 8), .Woonplaats = "Garrofen", .Land = 136, .Taal = 1}
                 Dim huis As New Accommodatie With {.Naam = "Huis SnelStart", .Grootboekrekening = 8010}
                 Dim btw As New BtwPercentage With {.Omschrijving = "Hoog", .PercentageHuidig = 21D, .Grootboekrekening = 1600}
                 Dim factuur As New Reservering With {.Klant = klant, .Aankomstdatum = #7/1/2027#, .Vertrekdatum = #7/8/2027#, .Status = 2, .Factuurnummer = 99002, .Factuurdatum = #6/1/2027#, .TotaalInclusiefBtw = 126D}

@@ -75,8 +75,8 @@ Public Class StamgegevensTests
     Public Sub MergingDuplicatesKeepsTheFirstCustomerAndRemovesTheOther()
         UseTestDatabase()
         Dim naam = Uniek("Dubbel")
-        Dim eerste As New Klant With {.Contactpersoon = naam, .Code = Uniek("A"), .Land = 1, .Taal = 1}
-        Dim tweede As New Klant With {.Contactpersoon = naam, .Code = Uniek("B"), .Land = 1, .Taal = 1}
+        Dim eerste As New Klant With {.Contactpersoon = naam, .Code = Uniek("A"), .Land = 136, .Taal = 1}
+        Dim tweede As New Klant With {.Contactpersoon = naam, .Code = Uniek("B"), .Land = 136, .Taal = 1}
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             uow.Klant.Add(eerste)
             uow.Klant.Add(tweede)
@@ -140,7 +140,7 @@ Public Class StamgegevensTests
     Public Sub TheLayoutPreviewSampleShowsAStoredCustomer()
         ProgramContainer()
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
-            uow.Klant.Add(New Klant With {.Contactpersoon = Uniek("Voorbeeld"), .Land = 1, .Taal = 1})
+            uow.Klant.Add(New Klant With {.Contactpersoon = Uniek("Voorbeeld"), .Land = 136, .Taal = 1})
             uow.Commit()
         End Using
 

@@ -13,7 +13,7 @@ Public Class TalroraReportTests
         Dim naam = "T" & Guid.NewGuid().ToString("N").Substring(0, 8)
         Using uow As New UnitOfWork(DatabaseController.ConnectionStringEF)
             Dim btw = uow.BtwPercentage.FindAll().First().ID
-            Dim klant As New Klant With {.Contactpersoon = naam, .Land = 1, .Taal = 1}
+            Dim klant As New Klant With {.Contactpersoon = naam, .Land = 136, .Taal = 1}
             uow.Klant.Add(klant)
             Dim a As New Accommodatie With {.Naam = naam & " A", .IsObject = True}, b As New Accommodatie With {.Naam = naam & " B", .IsObject = True}
             uow.Accommodatie.Add(a) : uow.Accommodatie.Add(b)

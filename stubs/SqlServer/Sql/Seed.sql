@@ -6,11 +6,11 @@
 INSERT INTO Taal (ID, Omschrijving, Code) VALUES (1, 'Nederlands', 'nl')$$
 INSERT INTO Taal (ID, Omschrijving, Code) VALUES (2, 'Engels', 'en')$$
 INSERT INTO Taal (ID, Omschrijving, Code) VALUES (3, 'Duits', 'de')$$
-INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (1, 'NLD', 'NL', 'Nederland', 1)$$
+INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (136, 'NLD', 'NL', 'Nederland', 1)$$
 INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (2, 'BEL', 'BE', 'België', 1)$$
 INSERT INTO Land (ID, Landcode, LandcodeTweeLetterig, Landnaam, TaalID) VALUES (3, 'DEU', 'DE', 'Duitsland', 3)$$
 -- Each country's name per language (the AVS export reads the English one).
-INSERT INTO LandOmschrijving (Taal, Land, Omschrijving) VALUES (1, 1, 'Nederland'), (2, 1, 'Netherlands'), (3, 1, 'Niederlande')$$
+INSERT INTO LandOmschrijving (Taal, Land, Omschrijving) VALUES (1, 136, 'Nederland'), (2, 136, 'Netherlands'), (3, 136, 'Niederlande')$$
 INSERT INTO LandOmschrijving (Taal, Land, Omschrijving) VALUES (1, 2, 'België'), (2, 2, 'Belgium'), (3, 2, 'Belgien')$$
 INSERT INTO LandOmschrijving (Taal, Land, Omschrijving) VALUES (1, 3, 'Duitsland'), (2, 3, 'Germany'), (3, 3, 'Deutschland')$$
 -- VAT codes as ReserveringBeheerController.BerekenTotalen books them: 3 = 21% (TotaalBtwHoog), 2 = 6% (TotaalBtwLaag),
