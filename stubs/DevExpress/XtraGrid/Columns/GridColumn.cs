@@ -41,7 +41,8 @@ namespace DevExpress.XtraGrid.Columns
         public Type UnboundDataType { get; set; }
         public void Group() { GroupIndex = View == null ? 0 : View.Columns.Count(c => c.GroupIndex >= 0); }
         public void UnGroup() { GroupIndex = -1; }
-        public string GetCaption() { return string.IsNullOrEmpty(Caption) ? FieldName : Caption; }
+        /// <summary>Caption, or when it is empty the field name with a space before each part that starts with a capital ("TotEnMet" reads "Tot En Met", "AuditID" "Audit ID").</summary>
+        public string GetCaption() { return string.IsNullOrEmpty(Caption) ? System.Text.RegularExpressions.Regex.Replace(FieldName ?? "", @"(?<=[\p{Ll}\d])(?=\p{Lu})|(?<=\p{Lu})(?=\p{Lu}\p{Ll})", " ") : Caption; }
         public string GetTextCaption() { return GetCaption(); }
 
         public bool Visible

@@ -18,7 +18,7 @@ namespace DevExpress.XtraGrid.Columns
         public GridColumn Add() { var c = new GridColumn(); base.Add(c); return c; }
         /// <summary>Adds a column and returns its index.</summary>
         public new int Add(GridColumn column) { base.Add(column); return Count - 1; }
-        public GridColumn AddField(string fieldName) { var c = new GridColumn { FieldName = fieldName, Caption = fieldName }; Add(c); return c; }
+        public GridColumn AddField(string fieldName) { var c = new GridColumn { FieldName = fieldName }; Add(c); return c; }
         public GridColumn AddVisible(string fieldName) { var c = AddField(fieldName); c.Visible = true; return c; }
         public GridColumn AddVisible(string fieldName, string caption) { var c = AddVisible(fieldName); c.Caption = caption; return c; }
 

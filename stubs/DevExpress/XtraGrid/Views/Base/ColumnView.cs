@@ -400,7 +400,7 @@ namespace DevExpress.XtraGrid.Views.Base
             Columns.Clear();
             int i = 0;
             foreach (var name in DataValues.Fields(DataValues.Rows(DataSource ?? GridControl?.DataSource, GridControl?.DataMember), null))
-                Columns.Add(new GridColumn { FieldName = name, Caption = name, Name = "col" + name, Visible = true, VisibleIndex = i++ });
+                Columns.Add(new GridColumn { FieldName = name, Name = "col" + name, Visible = true, VisibleIndex = i++ });
         }
 
         /// <summary>Visible columns by position; grouped columns show in their group rows instead.</summary>
