@@ -222,6 +222,7 @@ namespace DevExpress.XtraGrid
                         table.Columns.Add(new DataGridViewTextBoxColumn { HeaderText = c.GetCaption(), Width = Math.Max(20, c.Width), Name = c.Name ?? c.FieldName, ReadOnly = !c.OptionsColumn.AllowEdit || c.OptionsColumn.ReadOnly });
                     shown = cols;
                 }
+                else for (int i = 0; i < cols.Length; i++) table.Columns[i].HeaderText = cols[i].GetCaption();
                 table.ReadOnly = !view.Editable;
                 table.MultiSelect = view.MultiSelect;
                 shownRows = ShownRows(view, 0, new List<ShownRow>());

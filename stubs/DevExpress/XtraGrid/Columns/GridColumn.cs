@@ -14,7 +14,8 @@ namespace DevExpress.XtraGrid.Columns
         public ColumnView View { get; internal set; }
         public string Name { get; set; }
         public string FieldName { get; set; } = "";
-        public string Caption { get; set; } = "";
+        string caption = "";
+        public string Caption { get { return caption; } set { caption = value; View?.GridControl?.RefreshView(); } }
         public string CustomizationCaption { get; set; }
         public string ToolTip { get; set; }
         public object Tag { get; set; }
