@@ -13,7 +13,8 @@ namespace DevExpress.XtraEditors.Repository
         public MaskProperties Mask { get; private set; }
         public MaskSettings MaskSettings { get; private set; }
         public int MaxLength { get; set; }
-        public CharacterCasing CharacterCasing { get; set; }
+        public CharacterCasing CharacterCasing { get { return characterCasing; } set { if (characterCasing == value) return; characterCasing = value; OnPropertiesChanged(); } }
+        CharacterCasing characterCasing;
         public char PasswordChar { get; set; }
         public bool UseSystemPasswordChar { get; set; }
         public string NullValuePrompt { get; set; }
